@@ -1,0 +1,26 @@
+<%@ Page Language="C#" AutoEventWireup="true" CodeFile="DocumentManagementNew.aspx.cs" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_DocumentManagementNew" %>
+
+<%@ Register src="../Controls/DocumentNew.ascx" tagname="DocumentNew" tagprefix="uc1" %>
+
+<html xmlns="http://www.w3.org/1999/xhtml" >
+<head id="Head1" runat="server">
+    <title></title>
+</head>
+<body style="margin: 0 0 0 0;">
+    <form id="form1" runat="server">
+   
+    <div>
+    <asp:Panel ID="PnlParameterEdit" runat="server" Style="z-index: 100; left: 0px;
+                position: absolute; top: 0px">
+    <asp:WebPartManager ID="WebPartManager1" runat="server">
+    </asp:WebPartManager>
+        <asp:WebPartZone ID="WebPartZone1" runat="server">
+                <ZoneTemplate>
+            <uc1:DocumentNew ID="DocumentNew1" runat="server" />
+        </ZoneTemplate>
+            </asp:WebPartZone>
+        </asp:Panel>
+    </div>
+    </form>
+</body>
+</html>

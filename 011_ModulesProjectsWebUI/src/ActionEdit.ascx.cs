@@ -1,0 +1,25 @@
+using System.Web;
+using System.Web.Security;
+using System.Web.UI;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using System.Web.UI.HtmlControls;
+using Objects.BLL;
+using Objects.DAL;
+using System.Data.SqlClient;
+using System.Xml.Xsl;
+using System.Xml.XPath;
+using Telerik.Web.UI;
+using Objects.Utilities;
+using Objects.Commun;
+using System.Xml.Serialization;
+using Resources;
+
+namespace Modules.Projects.WebUI
+{
+    public partial class modules_projects_controls_actionedit : System.Web.UI.UserControl
+    {
+
+    }
+
+}

@@ -1,0 +1,27 @@
+using System;
+using System.Web;
+using System.Web.Security;
+using System.Web.UI;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using System.Web.UI.HtmlControls;
+using Objects.Commun;
+using Resources;
+
+namespace Modules.Projects.WebUI
+{
+    public partial class Modules_Projects_WebUI_ActionsEdit : System.Web.UI.Page
+    {
+        /// <summary>
+        /// Page load
+        /// </summary>
+        /// <param name="sender"></param>
+        /// <param name="e"></param>
+        protected void Page_Load(object sender, EventArgs e)
+        {
+            // Taken from the Messages resources on every load, postbacks included, so the title
+            // follows the request culture.
+            this.Page.Title = Messages.PageTitle_LblEditAction;
+        }
+    }
+}

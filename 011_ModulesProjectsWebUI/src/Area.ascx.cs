@@ -1,0 +1,22 @@
+using System.Web;
+using System.Web.Security;
+using System.Web.UI;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using System.Web.UI.HtmlControls;
+using System.Data.SqlTypes;
+using System.Data.SqlClient;
+using Telerik.Web.UI;
+using Objects.BLL;
+using Objects.DAL;
+using Resources;
+using Objects.Commun;
+
+namespace Modules.Projects.WebUI
+{
+    public partial class modules_projects_controls_questionnaires_area : System.Web.UI.UserControl
+    {
+
+    }
+
+}

@@ -1,0 +1,14 @@
+using System.Web;
+using System.Web.Security;
+using System.Web.UI;
+using System.Web.UI.HtmlControls;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using PelsaTor.ProjectsEntity;
+using PelsaTor;
+namespace Modules.Projects.WebUI
+{
+    public partial class Modules_Projects_WebUI_GeographicalSectorsNew : System.Web.UI.Page
+    {
+    }
+}

@@ -1,0 +1,28 @@
+using System;
+using System.Web;
+using System.Web.Security;
+using System.Web.UI;
+using System.Web.UI.HtmlControls;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using System.Web.SessionState;
+using Objects.Commun;
+using BLL.Projects;
+
+namespace Modules.Projects.WebUI
+{
+    public partial class Modules_Projects_WebUI_Actions : System.Web.UI.Page,IRequiresSessionState
+    {
+        protected void Page_Load(object sender, EventArgs e)
+        {
+            // Stored on every load so connected web parts see the action treatment code.
+            Session["Numtraitement"] = Commun.ACTIONTREAT;
+        }
+        /// <summary>
+        /// Empty so rendering a control outside the server form does not throw.
+        /// </summary>
+        public override void VerifyRenderingInServerForm(System.Web.UI.Control control)
+        {
+        }
+    }
+}

@@ -1,0 +1,31 @@
+using System.Web;
+using System.Web.Security;
+using System.Web.UI;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using System.Web.UI.HtmlControls;
+using Resources;
+using Objects.BLL;
+using Objects.DAL;
+using System.Data.SqlClient;
+using Objects.Utilities;
+using Objects.Commun;
+using System.Web.SessionState;
+using System.Web.Services;
+using System.Web.Script.Serialization;
+using System.Web.Configuration;
+using System.Xml.Xsl;
+using System.Xml.XPath;
+using System.Security.Cryptography;
+using Telerik.Web.UI;
+using System.Net.Security;
+
+
+namespace Modules.Projects.WebUI
+{
+    public partial class modules_projects_controls_patient : System.Web.UI.UserControl
+    {
+
+    }
+
+}

@@ -1,0 +1,13 @@
+using System.Web;
+using System.Web.Profile;
+using Objects.Commun;
+using Objects.BLL;
+using Objects.DAL;
+using System.Windows.Forms;
+using System.Xml.XPath;
+using System.Xml.Xsl;
+
+public partial class Masters_CallCenter_SingleColumn : System.Web.UI.MasterPage
+{
+ 
+}

@@ -1,0 +1,114 @@
+using System;
+using System.Collections.Generic;
+using System.Collections;
+using System.Web.UI.WebControls;
+
+namespace Objects.Projects
+{
+    /// <summary>
+    /// Orders Classification items for List.Sort by a named column and a direction text given at
+    /// construction.
+    /// </summary>
+    public class ClassificationCollection : IComparer<Classification>
+    {
+        #region Membres privés
+        private string _sortColumn;
+        private string _sortDirection;
+        #endregion
+
+        #region Constructeur
+
+        /// <summary>
+        /// Constructeur par défaut
+        /// </summary>
+        public ClassificationCollection(string sortDirection, string sortColumn)
+        {
+            _sortColumn = sortColumn;
+            _sortDirection = sortDirection;
+        }
+        #endregion
+
+        #region Methode
+        /// <summary>
+        /// An unknown or null column name leaves res at 0, so all pairs compare equal.
+        /// </summary>
+        public int Compare(Classification x, Classification y)
+        {
+            int res = 0;
+
+            // This is an exact, case-sensitive match against "Ascending". Every other value takes
+            // the else branch.
+            if (_sortDirection == SortDirection.Ascending.ToString())
+            {
+                switch (_sortColumn)
+                {
+                    case "TherapeuticClass1Label":
+                        res = System.String.Compare(y.TherapeuticClass1Label, x.TherapeuticClass1Label, System.StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "TherapeuticClass2Label":
+                        res = System.String.Compare(y.TherapeuticClass2Label, x.TherapeuticClass2Label, System.StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "CreatedDate":
+                        DateTime CreatedDate = y.CreatedDate;
+                        // The date goes through text and back in the current culture. The text
+                        // form carries no fractions of a second, so two dates within the same
+                        // second can compare unequal here.
+                        DateTime CreatedDateTempo = DateTime.Parse(CreatedDate.ToString());
+                        res = CreatedDateTempo.CompareTo(x.CreatedDate);
+                        break;
+                    case "CreatedBy":
+                        res = System.String.Compare(y.CreatedBy, x.CreatedBy, System.StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "ModifiedDate":
+                        DateTime ModifiedDate = y.ModifiedDate;
+                        DateTime ModifiedDateTempo = DateTime.Parse(ModifiedDate.ToString());
+                        res = ModifiedDateTempo.CompareTo(x.ModifiedDate);
+                        break;
+                    case "ModifiedBy":
+                        res = System.String.Compare(y.ModifiedBy, x.ModifiedBy, System.StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "LastUpdate":
+                        DateTime LastUpdate = y.LastUpdate;
+                        DateTime LastUpdateTempo = DateTime.Parse(LastUpdate.ToString());
+                        res = LastUpdateTempo.CompareTo(x.LastUpdate);
+                        break;
+                }
+            }
+            else
+            {
+                switch (_sortColumn)
+                {
+                    case "TherapeuticClass1Label":
+                        res = System.String.Compare(x.TherapeuticClass1Label, y.TherapeuticClass1Label, System.StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "TherapeuticClass2Label":
+                        res = System.String.Compare(x.TherapeuticClass2Label, y.TherapeuticClass2Label, System.StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "CreatedDate":
+                        DateTime CreatedDate = x.CreatedDate;
+                        DateTime CreatedDateTempo = DateTime.Parse(CreatedDate.ToString());
+                        res = CreatedDateTempo.CompareTo(y.CreatedDate);
+                        break;
+                    case "CreatedBy":
+                        res = System.String.Compare(x.CreatedBy, y.CreatedBy, System.StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "ModifiedDate":
+                        DateTime ModifiedDate = x.ModifiedDate;
+                        DateTime ModifiedDateTempo = DateTime.Parse(ModifiedDate.ToString());
+                        res = ModifiedDateTempo.CompareTo(y.ModifiedDate);
+                        break;
+                    case "ModifiedBy":
+                        res = System.String.Compare(x.ModifiedBy, y.ModifiedBy, System.StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "LastUpdate":
+                        DateTime LastUpdate = x.LastUpdate;
+                        // This is the same text round trip as the other date cases, done inline.
+                        res = DateTime.Parse(LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        break;
+                }
+            }
+            return res;
+        }
+        #endregion
+    }
+}

@@ -1,0 +1,97 @@
+using System;
+
+using System.Web.UI;
+using BLL = WSBudget.BLL;
+
+namespace Masters.Projects
+{
+    
+    /// <summary>
+    /// Master page with two content placeholders. Unlike the single and three-column layouts, it
+    /// extends the title for any non-null operation code.
+    /// </summary>
+    public class Masters_Parameters_DoubleColumn : System.Web.UI.MasterPage
+    {
+        #region Controls
+        protected System.Web.UI.HtmlControls.HtmlHead Head1;
+        protected ASP.masters_projects_controls_header_ascx Header1;
+        protected System.Web.UI.WebControls.ContentPlaceHolder Cph1;
+        protected System.Web.UI.WebControls.ContentPlaceHolder Cph2;
+        protected ASP.masters_projects_controls_footer_ascx Footer1;
+        protected System.Web.UI.HtmlControls.HtmlForm form1;
+        #endregion
+
+        #region Page_Load
+        /// <summary>
+        /// Page_Load
+        /// </summary>
+        /// <param name="sender"></param>
+        /// <param name="e"></param>
+        protected void Page_Load(object sender, EventArgs e)
+        {
+            string strModule = "";
+            string strTreat = "";
+
+            this.Page.Title = Resources.Messages.PageTitle_LblAppTitle;
+
+            // Here any non-null code adds labels to the title. There is no four-character test, so
+            // the code's length is not checked first.
+            if(Session["Numtraitement"]!=null)
+            {
+                //Get module
+                if (Session["Numtraitement"].ToString().Substring(0, 2).Equals("ED"))
+                {
+                    // An "ED" prefix maps to module key "06" for the module label.
+                    strModule = BLL.CommunManager.ReferencesGetLabel(
+                            "KeyCode", "06", "MNUMODULE", Profile.Culture);
+                }
+                else
+                {
+                    // Otherwise the first two characters of the code are the module key. For
+                    // example, "AB12" gives "AB".
+                    strModule = BLL.CommunManager.ReferencesGetLabel(
+                            "KeyCode", Session["Numtraitement"].ToString().Substring(0, 2), "MNUMODULE", Profile.Culture);
+                }
+
+                strTreat = BLL.CommunManager.ReferencesGetLabel(
+                     "KeyCode", Session["Numtraitement"].ToString(), Session["EditionTreat"].ToString(), Profile.Culture);
+
+                // The title has the form "<app title> - <module> : <operation>", localized through
+                // the profile culture.
+                Page.Title = Resources.Messages.PageTitle_LblAppTitle + " - " + strModule + " : " + strTreat;
+                
+
+            }
+        }
+        #endregion
+
+        #region Profile
+        /// <summary>
+        /// Profile component
+        /// </summary>
+        protected ProfileCommon Profile
+        {
+            get
+            {
+                // Typed access to the current user's profile, whose Culture picks the label
+                // language.
+                return ((ProfileCommon)(this.Context.Profile));
+            }
+        }
+        #endregion
+
+        #region ApplicationInstance
+        /// <summary>
+        /// ApplicationInstance component
+        /// </summary>
+        protected ASP.global_asax ApplicationInstance
+        {
+            get
+            {
+                return ((ASP.global_asax)(this.Context.ApplicationInstance));
+            }
+        }
+        #endregion
+
+    }
+}

@@ -1,0 +1,24 @@
+using System;
+using System.Web;
+using System.Web.Security;
+using System.Web.UI;
+using System.Web.UI.HtmlControls;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using RenroDex.Data;
+using Microsoft.Practices.Unity;
+using Microsoft.Practices.Unity.Configuration;
+
+
+namespace Modules.Editions.WebUI
+{
+    public partial class Modules_Editions_WebUI_EchantillonsByPatient : System.Web.UI.Page
+    {
+        protected void Page_Load(object sender, EventArgs e)
+        {
+            // Runs on every request, so this session points at this page's report until another
+            // report page overwrites it.
+            Session["Numtraitement"] = Objects.Commun.Commun.ECHANTIENTBYPATIENTTREAT;
+        }
+    }
+}

@@ -1,0 +1,56 @@
+using System;
+using System.Web;
+using System.Web.Security;
+using System.Web.UI;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using System.Web.UI.HtmlControls;
+namespace Modules.Editions.WebUI
+{
+    /// <summary>
+    /// Summary description for WebUI
+    /// </summary>
+    public class Modules_Editions_WebUI_NbFupEffectedByCordinator : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
+    {
+        #region Variables declaration
+
+        #region controls
+        protected System.Web.UI.WebControls.WebParts.WebPartConnection Wpc1;
+        protected System.Web.UI.WebControls.WebParts.WebPartManager WebPartManager1;
+        protected ASP.modules_editions_controls_editionheader_ascx EditionHeader1;
+        protected System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone1;
+        protected ASP.modules_editions_controls_nbfupeffectedbycordinator_ascx NbFupEffectedByCordinator1;
+        protected System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone2;
+        #endregion
+
+        #endregion
+     
+        #region Events
+        /// <summary>
+        /// Method used for load event  
+        /// </summary>
+        /// <param name="sender">source of the event</param>
+        /// <param name="e">argument of the event</param>
+        protected void Page_Load(object sender, System.EventArgs e)
+        {
+            // Runs on every load, postbacks included, so the session always names this report's
+            // treatment while the page is in use.
+            Session["Numtraitement"] = Objects.Commun.Commun.NBEFUPRELISEBYCORDINATOR;
+        }
+        #endregion
+
+        /// <summary>
+        /// Typed access to the current user's profile.
+        /// </summary>
+        protected ProfileCommon Profile
+        {
+            get { return (ProfileCommon)Context.Profile; }
+        }
+
+        protected ASP.global_asax ApplicationInstance
+        {
+            get { return (ASP.global_asax)Context.ApplicationInstance; }
+        }
+
+    }
+}

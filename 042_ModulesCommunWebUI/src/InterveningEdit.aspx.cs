@@ -1,0 +1,33 @@
+using System;
+using System.Web;
+using System.Web.Security;
+using System.Web.SessionState;
+using System.Web.UI;
+using System.Web.UI.HtmlControls;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using Resources;
+
+namespace Modules.Commun.WebUI
+{
+    public partial class Modules_Commun_WebUI_InterveningEdit : System.Web.UI.Page
+    {
+        protected HtmlHead Head1;
+        protected WebPartManager WebPartManager1;
+        /// <summary>
+        /// The only web part on this pop-up; it has no static connections.
+        /// </summary>
+        protected ASP.modules_commun_controls_interveningedit_ascx InterveningEdit1;
+        protected WebPartZone WebPartZone1;
+        protected Panel PnlParameterEdit;
+        protected HtmlForm form1;
+
+        protected void Page_Load(object sender, EventArgs e)
+        {
+            // The title comes from the localized resources at each load, replacing the placeholder
+            // title in the markup.
+            Page.Title = Messages.PageTitle_LblEditIntervenning;
+        }
+
+    }
+}

@@ -1,0 +1,22 @@
+using System;
+using System.Web;
+using System.Web.Security;
+using System.Web.UI;
+using System.Web.UI.WebControls;
+using System.Web.UI.WebControls.WebParts;
+using System.Web.UI.HtmlControls;
+namespace Modules.Commun.WebUI
+{
+  public partial class Modules_Commun_WebUI_ReferencielNew : System.Web.UI.Page
+  {
+    /// <summary>
+    /// Only sets the browser title from the localized message resources, on every request including
+    /// postbacks.
+    /// </summary>
+    protected void Page_Load(object sender, EventArgs e)
+    {
+      Page.Title = Resources.Messages.PageTitle_LblAddReferenciel;
+
+    }
+  }
+}

@@ -1,0 +1,17 @@
+<%@ Page Language="C#" AutoEventWireup="true" MasterPageFile="~/Masters/Administration/SingleColumn.master" CodeFile="TraceManagement.aspx.cs" Inherits="Modules.Commun.WebUI.Modules_Commun_WebUI_TraceManagement" Title="Untitled Page" %>
+
+
+<asp:Content ID="Content1" ContentPlaceHolderID="Cph1" runat="server">
+    
+    <asp:WebPartManager ID="WebPartManager1" runat="server">
+    </asp:WebPartManager>
+
+    <asp:WebPartZone runat="server" ID="WebPartZone1">
+        <ZoneTemplate>
+            
+     <uc1:TraceManagement ID="TraceManagement1" runat="server" />
+ 
+        </ZoneTemplate>
+    </asp:WebPartZone>     
+    
+</asp:Content>
