@@ -14,6 +14,7 @@ Partial Public Class GREEN_EN
     ''' Skin table handed to PageTheme through ControlSkins. The theme looks up a control's type and
     ''' SkinID here, and runs the matching builder below on that control.
     ''' </summary>
+    Private Shared __initialized As Boolean
     Private __controlSkins As System.Collections.Specialized.HybridDictionary
     ''' <summary>
     ''' Style sheet paths returned by LinkedStyleSheets. When it holds entries, ASP.NET emits them

@@ -93,9 +93,9 @@ namespace Privetec.Providers {
                     // insert instance in cache
                     cache.Insert(cacheKey, instance);
                 }
-                catch (Exception ex) {
+                catch (System.Exception ex) {
                     // The original exception is kept as InnerException for diagnosis.
-                    throw new Exception("Unable to load provider", ex);
+                    throw new System.Exception("Unable to load provider", ex);
                 }
             }
 

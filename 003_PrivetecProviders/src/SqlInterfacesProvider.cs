@@ -531,7 +531,7 @@ namespace Privetec.Providers
             // The SqlException is kept as the inner exception, so its Number and Errors stay
             // reachable. Callers that catch SqlException directly will not match the wrapper and
             // must inspect InnerException.
-            throw new Exception(newMessage, x);
+            throw new System.Exception(newMessage, x);
         }
 
         #endregion

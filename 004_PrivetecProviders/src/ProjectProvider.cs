@@ -506,12 +506,12 @@ namespace Privetec.Providers
 				cache.Insert(cacheKey, objProject);
 				return objProject;
 			}
-			catch (Exception exc)
+			catch (System.Exception exc)
 			{
 				// Every failure while building the provider surfaces as this one message. The real
 				// cause, such as a bad type name or a missing connection string, is kept only in
 				// the inner exception.
-				throw new Exception("Unable to load provider", exc);
+				throw new System.Exception("Unable to load provider", exc);
 
 			}
 		}

@@ -394,7 +394,7 @@ public override DataSet MulticriteriaSearchResultsCount(DataSet ds, string mode,
 				// means null or empty.
 				errMessage += p.ParameterName + "=" + p.Value + "\r\n";
 			}
-			throw new Exception(errMessage,x);
+			throw new System.Exception(errMessage,x);
 		}
 		#endregion
 	}

@@ -592,7 +592,7 @@ namespace Privetec.Providers
             // Throws a plain Exception, so callers catching SqlException no longer see these
             // failures. They have to catch Exception and read InnerException to get the server
             // error details.
-            throw new Exception(errMsg, x);
+            throw new System.Exception(errMsg, x);
         }
     }
 }

@@ -443,9 +443,9 @@ namespace Privetec.Providers
                     // it is removed or the cache reclaims it under memory pressure.
                     cache.Insert(cacheKey, provider);
                 }
-                catch (Exception e)
+                catch (System.Exception e)
                 {
-                    throw new Exception("Unable to load provider", e);
+                    throw new System.Exception("Unable to load provider", e);
                 }
             }
 

@@ -95,47 +95,6 @@ namespace Privetec.Providers
     #endregion
 
     #region Provider
-    /// <summary>
-    /// Holds one "add" entry. Name and type are kept apart, and every other attribute goes into
-    /// Attributes, which is what Initialize later receives.
-    /// </summary>
-    public class Provider
-    {
-        public Provider(XmlAttributeCollection attributes)
-        {
-            name = attributes["name"].Value;
-            this.providerType = attributes["type"].Value;
-
-            foreach (XmlAttribute attribute in attributes)
-            {
-                // Name and type are excluded, so Attributes holds only extra settings such as
-                // connectionStringName.
-                if ((attribute.Name != "name") && (attribute.Name != "type"))
-                    providerAttributes.Add(attribute.Name, attribute.Value);
-            }
-        }
-
-        //Name of the provider
-        private string name;
-        public string Name
-        {
-            get { return name; }
-        }
-
-        //Type of the Provider
-        private string providerType;
-        public string Type
-        {
-            get { return providerType; }
-        }
-
-        //Additional attributes
-        private NameValueCollection providerAttributes = new NameValueCollection();
-        public NameValueCollection Attributes
-        {
-            get { return providerAttributes; }
-        }
-    }
     #endregion
 
     #region EditionsProviderConfigurationHandler
@@ -312,12 +271,12 @@ namespace Privetec.Providers
                     //Add the provider to the cache
                     cache.Insert(cacheKey, provider);
                 }
-                catch (Exception e)
+                catch (System.Exception e)
                 {
                     // Any failure while loading, such as a missing provider entry, an unresolvable
                     // type or an unknown connection string name, is wrapped in this single
                     // exception, and the cause is kept as the inner exception.
-                    throw new Exception("Unable to load provider", e);
+                    throw new System.Exception("Unable to load provider", e);
                 }
             }
 
@@ -728,7 +687,7 @@ namespace Privetec.Providers
             foreach (SqlParameter sp in paramArray)
                 strError += sp.ParameterName + "=" + sp.Value + "\r\n";
 
-            throw new Exception(strError, x);
+            throw new System.Exception(strError, x);
         }
         #endregion
 

@@ -9,6 +9,7 @@ Partial Public Class CREME_EN
     ''' properties written in page markup. A page that needs another colour or size must set it in
     ''' code after the theme has been applied, or turn theming off for that control.
     ''' </summary>
+    Private Shared __initialized As Boolean
     Private __controlSkins As System.Collections.Specialized.HybridDictionary
 
     Private __linkedStyleSheets As String()

@@ -12,6 +12,7 @@ Namespace ASP
         ''' builder can cast to, because every builder throws InvalidCastException before setting
         ''' anything when handed a type its CType cannot convert.
         ''' </summary>
+        Private Shared __initialized As Boolean
         Private __controlSkins As System.Collections.Specialized.HybridDictionary
         ''' <summary>
         ''' This field backs LinkedStyleSheets. The getter hands out this same array rather than a

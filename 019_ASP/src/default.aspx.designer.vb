@@ -27,7 +27,7 @@ Partial Public Class CREME_FR
         Dim __ctrl As Anthem.GridView
         __ctrl = CType(ctrl, Anthem.GridView)
         __ctrl.EnabledDuringCallBack = false
-        __ctrl.SetAttribute("Style", "position: static")
+        CType(__ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("Style", "position: static")
         __ctrl.AutoGenerateColumns = false
         __ctrl.BackColor = System.Drawing.Color.White
         __ctrl.BorderColor = System.Drawing.Color.FromArgb(CType(204, Byte), CType(204, Byte), CType(204, Byte))
@@ -93,7 +93,7 @@ Partial Public Class CREME_FR
         Dim __ctrl As AnthemExtensions.GridView
         __ctrl = CType(ctrl, AnthemExtensions.GridView)
         __ctrl.EnabledDuringCallBack = false
-        __ctrl.SetAttribute("Style", "position: static")
+        CType(__ctrl, System.Web.UI.IAttributeAccessor).SetAttribute("Style", "position: static")
         __ctrl.AutoGenerateColumns = false
         __ctrl.BackColor = System.Drawing.Color.White
         __ctrl.BorderColor = System.Drawing.Color.FromArgb(CType(204, Byte), CType(204, Byte), CType(204, Byte))

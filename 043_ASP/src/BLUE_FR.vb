@@ -9,6 +9,7 @@ Partial Public Class [BLUE_FR]
     ''' HybridDictionary keeps a small number of entries as a list and switches to a hashtable once
     ''' the count grows.
     ''' </summary>
+    Private Shared __initialized As Boolean
     Private __controlSkins As System.Collections.Specialized.HybridDictionary
     
     ''' <summary>

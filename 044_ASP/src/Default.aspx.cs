@@ -6,8 +6,6 @@ using BLL;
 using Objects;
 using System.Web.Security;
 using Resources;
-using Telerik.Web.UI;
-using Services;
 
 public class _Default : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
 {

@@ -447,10 +447,10 @@ namespace Privetec.Providers {
           // nothing in the cache and the next request retries.
           return provider;
         }
-        catch(Exception e)  {
+        catch(System.Exception e)  {
           // Wrapping keeps the original error in InnerException; catching here also turns a failed
           // cast to CommunProvider into this same message.
-          throw new Exception("Unable to load provider",e);
+          throw new System.Exception("Unable to load provider",e);
         }
       }
     }

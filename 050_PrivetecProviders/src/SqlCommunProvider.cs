@@ -1361,7 +1361,7 @@ internal class SqlCommunProvider : CommunProvider
 		// Always throws, so every caller's catch block ends in an exception and the "return ds"
 		// after it is reached only on success. The SqlException is kept as InnerException, so
 		// callers can still read its Number and Errors through it.
-		throw new Exception(errorString,x);
+		throw new System.Exception(errorString,x);
 	}
 #endregion //----------------------------------------------------------
   

@@ -3,12 +3,10 @@ using System.Collections.Generic;
 
 using System.Data;
 
-using Privetec.Providers.Helpers;
 using Privetec.Providers;
 using Objects;
 using Objects.Editions;
 using Objects.Projects;
-using Objects.Projects.Question;
 
 namespace BLL
 {
@@ -441,10 +439,10 @@ namespace BLL
 
                                     // Orientation code "2" gives a vertical layout; any other
                                     // value, including empty, gives horizontal.
-                                    detail.P_OrientationCode = EnumExtendRepeatDirection.Horizontal;
+                                    detail.P_OrientationCode = Question.EnumExtendRepeatDirection.Horizontal;
 
                                     if (detail.OrientationCode == "2")
-                                        detail.P_OrientationCode = EnumExtendRepeatDirection.Vertical;
+                                        detail.P_OrientationCode = Question.EnumExtendRepeatDirection.Vertical;
 
                                     // The question label is shown unless the visibility code is
                                     // exactly "0".

@@ -4,7 +4,6 @@ using System.Linq;
 using System.Web;
 using System.Data;
 
-using Objects = Privetec.Objects;
 using Providers = Privetec.Providers;
 
 namespace BLL

@@ -3,15 +3,12 @@ using System.Collections.Generic;
 using System.Linq;
 
 using Objects;
-using Objects.SecurityDB;
 using Objects.Projects;
-using Objects.Delivered;
 using Privetec.Providers;
 using System.Data;
 using System.Web;
 using System.Data.SqlClient;
 using System.Configuration;
-using Privetec.Providers.DataAccess;
 using System.Data.Sql;
 using System.Web.Security;
 

@@ -8,14 +8,10 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using System.Collections.Generic;
 using Objects.Projects;
-using Objects.Communications;
-using Objects.Analysis;
 using System.Data.SqlClient;
 using Objects.Commun;
 using Objects.Users;
-using BLL.Analysis;
 using Privetec.Providers;
-using ExtendedDataTable;
 
 using System.Resources;
 

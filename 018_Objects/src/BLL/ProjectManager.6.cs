@@ -942,7 +942,7 @@ namespace BLL
         {
             if (!string.IsNullOrEmpty(projectCode))
             {
-                Objects.Projects.Event objEvent = new Privetec.Objects.Projects.Event();
+                Objects.Projects.Event objEvent = new Objects.Projects.Event();
                 objEvent.KeyWord = keyWord;
                 // A new event key is taken from the "EVENTKEY" counter on every call, so each
                 // logged event gets its own key.
@@ -954,7 +954,7 @@ namespace BLL
                 // callingRoleCode and callingKey arguments are not used.
                 objEvent.CallingRoleCode = "1";
                 
-                Objects.Projects.Project objProject = new Privetec.Objects.Projects.Project();
+                Objects.Projects.Project objProject = new Objects.Projects.Project();
                 // Reads the culture from the current web profile, so this only works inside an
                 // HTTP request with a profile.
                 objProject =  ProjectsGet("ProjectCode",projectCode,"",HttpContext.Current.Profile["Culture"].ToString());

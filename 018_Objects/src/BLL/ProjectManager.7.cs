@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Data;
 
-using Objects = Privetec.Objects;
 using Providers = Privetec.Providers;
 
 namespace BLL

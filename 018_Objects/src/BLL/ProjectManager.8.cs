@@ -9,12 +9,9 @@ using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Data.SqlClient;
 using Providers = Privetec.Providers;
-using DALC = Privetec.DALC;
-using Objects = Privetec.Objects;
 using System.Collections.Generic;
 using System.Net.Security;
 using System.Net.Mail;
-using Microsoft.Office.Interop.Outlook;
 /// <summary>
 /// Description résumée de ProjectManager
 /// </summary>
@@ -212,7 +209,7 @@ namespace BLL
                                                               string structCode, string langue)
     {
       DataSet dataSet = new DataSet();
-      List<Objects.Commun.Intervening> resultList = new List<Privetec.Objects.Commun.Intervening>();
+      List<Objects.Commun.Intervening> resultList = new List<Objects.Commun.Intervening>();
       DataRow[] rows; //Notation Uniforme
 
       //Chargement Refrenciels dont on a besoin (TYPE DE CONTACT)
@@ -306,7 +303,7 @@ namespace BLL
           }
         }
 
-        Objects.Commun.Intervening resultIntervening = new Privetec.Objects.Commun.Intervening();
+        Objects.Commun.Intervening resultIntervening = new Objects.Commun.Intervening();
         resultIntervening.InterveningKey = myIntervening["InterveningKey"].ToString();
         resultIntervening.Name = myIntervening["Name"].ToString();
         resultIntervening.FirstName = myIntervening["FirstName"].ToString();
@@ -404,7 +401,7 @@ namespace BLL
           myMedicalStructs["GeographicalSectorLabel"] = sectorRow["Label"];
         }
 
-        Objects.Projects.MedicalStruct resultMedicalStruct = new Privetec.Objects.Projects.MedicalStruct();
+        Objects.Projects.MedicalStruct resultMedicalStruct = new Objects.Projects.MedicalStruct();
         // The structure code is read from the FieldCode column, not from a StructCode column.
         resultMedicalStruct.StructCode = myMedicalStructs["FieldCode"].ToString();
         resultMedicalStruct.CorporateName = myMedicalStructs["CorporateName"].ToString();
@@ -592,7 +589,7 @@ namespace BLL
           currentPatient["EndOfProgrammFlagLabel"] = statutPatient["Label"];
         }
 
-        Objects.Projects.Patient resultPatient = new Privetec.Objects.Projects.Patient();
+        Objects.Projects.Patient resultPatient = new Objects.Projects.Patient();
         resultPatient.ProjectCode = currentPatient["ProjectCode"].ToString();
         resultPatient.PatientCode = currentPatient["PatientCode"].ToString();
         resultPatient.Name = currentPatient["Name"].ToString();
@@ -687,7 +684,7 @@ namespace BLL
       {
         foreach (DataRow rowForm in dataSet.Tables[0].Rows)
         {
-          Objects.Projects.FormHeader resultForm = new Privetec.Objects.Projects.FormHeader();
+          Objects.Projects.FormHeader resultForm = new Objects.Projects.FormHeader();
           resultForm.ProjectCode = rowForm["ProjectCode"].ToString();
           resultForm.FormCode = rowForm["FormCode"].ToString();
           resultForm.FormLabel = rowForm["FormLabel"].ToString();
@@ -734,7 +731,7 @@ namespace BLL
       {
         foreach (DataRow rowEvent in dataSet.Tables[0].Rows)
         {
-          Objects.Projects.Event resultEvent = new Privetec.Objects.Projects.Event();
+          Objects.Projects.Event resultEvent = new Objects.Projects.Event();
           resultEvent.ProjectCode = rowEvent["ProjectCode"].ToString();
           resultEvent.EventCode = rowEvent["EventCode"].ToString();
           resultEvent.EventModeCode = rowEvent["EventModeCode"].ToString();
@@ -822,7 +819,7 @@ namespace BLL
       {
         foreach (DataRow rowSector in dataSet.Tables[0].Rows)
         {
-          Objects.Projects.GeographicalSector resultsector = new Privetec.Objects.Projects.GeographicalSector();
+          Objects.Projects.GeographicalSector resultsector = new Objects.Projects.GeographicalSector();
           resultsector.SectorCode = rowSector["SectorCode"].ToString();
           resultsector.Label = rowSector["Label"].ToString();
           resultsector.IMS = rowSector["IMS"].ToString();

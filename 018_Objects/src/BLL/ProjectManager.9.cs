@@ -7,15 +7,12 @@ using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Collections.Generic;
-using Privetec.Exceptions.BLLException;
-using Privetec.Exceptions.DALException;
 using Privetec.Providers;
 
 using Objects.Projects;
 using Objects.Editions;
 using Objects.Commun;
 using Objects.Users;
-using Objects.Commun.Datas;
 
 namespace BLL
 {

@@ -11,16 +11,8 @@ namespace ASP {
     using System.Web.UI.WebControls;
     using System.Web.UI.WebControls.WebParts;
     using System.Web.UI.HtmlControls;
-    using Telerik.Web.Design;
-    using Telerik.Web.UI;
-    using Telerik.Charting;
-    using Telerik.Charting.Data;
-    using Telerik.Charting.Styles;
-    using Telerik.Charting.Extensions;
     using Objects;
-    using Broker;
     using BLL;
-    using DAL;
     using Resources;
 
     /// <summary>

@@ -3,7 +3,6 @@ using System.Data;
 using System.Data.SqlClient;
 using System.Configuration;
 using System.Collections.Generic;
-using Objects.Editions.DataAccessEditions;
 using Objects.Users;
 using System.Web.UI;
 using System.Web.UI.WebControls;

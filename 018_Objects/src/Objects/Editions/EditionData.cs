@@ -1,4 +1,3 @@
-using Privetec.Appros;
 
 namespace Objects.Editions
 {

@@ -1,5 +1,4 @@
 using System;
-using Privetec.Appros;
 
 namespace Objects.Editions
 {

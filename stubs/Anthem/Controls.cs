@@ -1,0 +1,134 @@
+// Stand-in for the Anthem.NET controls (assembly Anthem), written from the site's callers: its
+// pages, their compiled classes, markup and theme skins. Each control is the matching ASP.NET
+// control. Where Anthem would call back, the control posts the page back: AutoCallBack is
+// AutoPostBack. The other callback settings (UpdateAfterCallBack, AutoUpdateAfterCallBack,
+// EnabledDuringCallBack, ImageUrlDuringCallBack, PreCallBackFunction, EnableCallBack) are kept
+// and have no further effect: after a postback the whole page is drawn again anyway.
+namespace Anthem
+{
+    public class Button : System.Web.UI.WebControls.Button
+    {
+        public bool EnabledDuringCallBack { get; set; }
+    }
+
+    public class CheckBox : System.Web.UI.WebControls.CheckBox
+    {
+        public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnabledDuringCallBack { get; set; }
+    }
+
+    public class CheckBoxList : System.Web.UI.WebControls.CheckBoxList
+    {
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnabledDuringCallBack { get; set; }
+    }
+
+    public class DataList : System.Web.UI.WebControls.DataList
+    {
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+    }
+
+    public class DetailsView : System.Web.UI.WebControls.DetailsView
+    {
+    }
+
+    public class DropDownList : System.Web.UI.WebControls.DropDownList
+    {
+        public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnabledDuringCallBack { get; set; }
+    }
+
+    public class FileUpload : System.Web.UI.WebControls.FileUpload
+    {
+    }
+
+    public class GridView : System.Web.UI.WebControls.GridView
+    {
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnabledDuringCallBack { get; set; }
+    }
+
+    public class Image : System.Web.UI.WebControls.Image
+    {
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+    }
+
+    public class ImageButton : System.Web.UI.WebControls.ImageButton
+    {
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnabledDuringCallBack { get; set; }
+        public string ImageUrlDuringCallBack { get; set; }
+        public string PreCallBackFunction { get; set; }
+
+        /// <summary>Appends a statement to the script run when the button is clicked.</summary>
+        public void AddToOnClientClick(string script)
+        {
+            string current = OnClientClick;
+            if (!string.IsNullOrEmpty(current) && !current.TrimEnd().EndsWith(";"))
+                current += ";";
+            OnClientClick = current + script;
+        }
+    }
+
+    public class Label : System.Web.UI.WebControls.Label
+    {
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+    }
+
+    public class ListBox : System.Web.UI.WebControls.ListBox
+    {
+        public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnabledDuringCallBack { get; set; }
+    }
+
+    public class Panel : System.Web.UI.WebControls.Panel
+    {
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+    }
+
+    public class PlaceHolder : System.Web.UI.WebControls.PlaceHolder
+    {
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnableCallBack { get; set; }
+    }
+
+    public class RadioButton : System.Web.UI.WebControls.RadioButton
+    {
+        public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnabledDuringCallBack { get; set; }
+    }
+
+    public class RadioButtonList : System.Web.UI.WebControls.RadioButtonList
+    {
+        public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnabledDuringCallBack { get; set; }
+    }
+
+    public class RequiredFieldValidator : System.Web.UI.WebControls.RequiredFieldValidator
+    {
+    }
+
+    public class TextBox : System.Web.UI.WebControls.TextBox
+    {
+        public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
+        public bool UpdateAfterCallBack { get; set; }
+        public bool AutoUpdateAfterCallBack { get; set; }
+        public bool EnabledDuringCallBack { get; set; }
+    }
+}

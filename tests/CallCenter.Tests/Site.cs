@@ -1,0 +1,79 @@
+using System;
+using System.Collections.Generic;
+using System.Net;
+using System.Net.Http;
+using System.Text.RegularExpressions;
+using MySqlConnector;
+
+namespace CallCenter.Tests
+{
+    /// <summary>A browser-like client of the running site: keeps cookies, reads the hidden form
+    /// fields of the last page and posts them back with the given control values.</summary>
+    public class Site : IDisposable
+    {
+        public static readonly string Root = Environment.GetEnvironmentVariable("SITE_URL") ?? "http://127.0.0.1:8080/CallCenter/";
+        public const string Db = "Server=127.0.0.1;Port=3306;Database=belvonia;User ID=callcenter;Password=callcenter;";
+        readonly HttpClient http;
+        public string Html { get; private set; }
+        public Uri Url { get; private set; }
+
+        public Site()
+        {
+            http = new HttpClient(new HttpClientHandler { CookieContainer = new CookieContainer(), AllowAutoRedirect = true });
+            http.Timeout = TimeSpan.FromMinutes(2);
+        }
+
+        public string Get(string path)
+        {
+            return Read(http.GetAsync(new Uri(new Uri(Root), path)).Result);
+        }
+
+        /// <summary>Posts the current page's form back, with its hidden fields and the given values.</summary>
+        public string Post(Dictionary<string, string> values)
+        {
+            var form = new Dictionary<string, string>();
+            foreach (Match m in Regex.Matches(Html, "<input[^>]*type=\"hidden\"[^>]*>", RegexOptions.IgnoreCase))
+            {
+                var name = Regex.Match(m.Value, "name=\"([^\"]*)\"").Groups[1].Value;
+                form[name] = WebUtility.HtmlDecode(Regex.Match(m.Value, "value=\"([^\"]*)\"").Groups[1].Value);
+            }
+            foreach (var kv in values) form[kv.Key] = kv.Value;
+            var action = WebUtility.HtmlDecode(Regex.Match(Html, "<form[^>]*action=\"([^\"]*)\"", RegexOptions.IgnoreCase).Groups[1].Value);
+            return Read(http.PostAsync(new Uri(Url, action), new FormUrlEncodedContent(form)).Result);
+        }
+
+        public void SignIn(string user = "admin", string password = "Admin#2026")
+        {
+            Get("Modules/Users/WebUI/Login.aspx");
+            Post(new Dictionary<string, string> {
+                { Name("UserName"), user }, { Name("Password"), password }, { Name("LoginButton"), "Log In" } });
+        }
+
+        /// <summary>The posted name of the control whose id ends with the given one.</summary>
+        public string Name(string id)
+        {
+            var m = Regex.Match(Html, "name=\"([^\"]*\\$" + id + ")\"");
+            return m.Success ? m.Groups[1].Value : id;
+        }
+
+        string Read(HttpResponseMessage response)
+        {
+            Url = response.RequestMessage.RequestUri;
+            Html = response.Content.ReadAsStringAsync().Result;
+            return Html;
+        }
+
+        public static object Scalar(string sql, params (string, object)[] args)
+        {
+            using (var c = new MySqlConnection(Db))
+            {
+                c.Open();
+                var cmd = new MySqlCommand(sql, c);
+                foreach (var a in args) cmd.Parameters.AddWithValue(a.Item1, a.Item2);
+                return cmd.ExecuteScalar();
+            }
+        }
+
+        public void Dispose() { http.Dispose(); }
+    }
+}
