@@ -3,6 +3,7 @@
 set -euo pipefail
 cd "$(dirname "$0")/.."
 dotnet build CallCenter.slnx -nologo -v q
+export SITE_URL="http://127.0.0.1:${PORT:-8080}/CallCenter/"
 bash build/site.sh start
 trap 'bash build/site.sh stop' EXIT
 runner=$(ls ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net472/xunit.console.exe)
