@@ -5,6 +5,7 @@
 set -euo pipefail
 here=$(cd "$(dirname "$0")/.." && pwd)
 PORT=${PORT:-8080}
+WEB=${WEB:-$here/Web}
 RUN=${RUN:-/tmp/callcenter-run}
 mkdir -p "$RUN"
 
@@ -39,13 +40,13 @@ http {
       fastcgi_pass 127.0.0.1:$((PORT + 1));
       include /etc/nginx/fastcgi_params;
       fastcgi_param PATH_INFO "";
-      fastcgi_param SCRIPT_FILENAME $here/Web\$fastcgi_script_name;
+      fastcgi_param SCRIPT_FILENAME $WEB\$fastcgi_script_name;
     }
   }
 }
 CONF
   mkdir -p "$RUN/root"
-  MONO_IOMAP=all nohup fastcgi-mono-server4 /applications=/CallCenter:"$here/Web" \
+  MONO_IOMAP=all nohup fastcgi-mono-server4 /applications=/CallCenter:"$WEB" \
     /socket=tcp:127.0.0.1:$((PORT + 1)) /printlog=true /loglevels=Standard >"$RUN/mono.log" 2>&1 &
   echo $! >"$RUN/mono.pid"
   nginx -c "$RUN/nginx.conf"
