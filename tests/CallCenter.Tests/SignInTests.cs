@@ -24,8 +24,22 @@ namespace CallCenter.Tests
                 site.SignIn();
                 Assert.EndsWith("/CallCenter/Default.aspx", site.Url.AbsolutePath);
                 foreach (var button in new[] { "ImgBtnParameters", "ImgBtnAdministration", "ImgBtnProjects", "ImgBtnCallCenter", "ImgBtnEditions", "ImgBtnInterfaces" })
-                    Assert.Matches("<input[^>]*name=\"[^\"]*" + button + "\"(?![^>]*disabled)", site.Html);
+                    Assert.Matches("<input[^>]*name=\"[^\"]*" + button + "\"(?![^>]*(disabled|aspNetDisabled))", site.Html);
                 Assert.Equal(true, System.Convert.ToBoolean(Site.Scalar("select IsConnected from BELVONIA_Users where UserName='admin'")));
+            }
+        }
+
+        [Fact]
+        public void ModulesFollowTheProfilesAuthorisations()
+        {
+            var user = Site.CreateUser("Pw#1", ("01", "UPDATE"), ("05", "VISU"), ("03", "DESABLED"));
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                Assert.Matches("<input[^>]*name=\"[^\"]*ImgBtnParameters\"(?![^>]*(disabled|aspNetDisabled))", site.Html);
+                Assert.Matches("<input[^>]*name=\"[^\"]*ImgBtnEditions\"(?![^>]*(disabled|aspNetDisabled))", site.Html);
+                Assert.Matches("<input[^>]*name=\"[^\"]*ImgBtnProjects\"[^>]*aspNetDisabled[^>]*img_master_projects_deseabled", site.Html);
+                Assert.Matches("<input[^>]*name=\"[^\"]*ImgBtnInterfaces\"[^>]*aspNetDisabled", site.Html);
             }
         }
 

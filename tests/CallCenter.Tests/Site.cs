@@ -74,6 +74,18 @@ namespace CallCenter.Tests
             }
         }
 
+        /// <summary>Creates a signed-in-able user of a new profile (both named after the user)
+        /// with the given authorisation on every treatment of each module ("01" -> "UPDATE").</summary>
+        public static string CreateUser(string password, params (string module, string authorization)[] rights)
+        {
+            var user = "t" + Guid.NewGuid().ToString("N").Substring(0, 10);
+            Scalar("insert into Membership_Users (UserName, PasswordSalt, PasswordHash, IsApproved, CreationDate) values (@u, 's', sha2(concat('s', @p), 256), 1, now())", ("@u", user), ("@p", password));
+            Scalar("insert into BELVONIA_Users (UserName, InterveningKey, LanguageCode, ThemeCode, ProfileCode, LastTreatmentCode, IsConnected, IsActif, AccesCode) values (@u, '1', 'FR', 'BLUE', @u, '', 0, '1', '1')", ("@u", user));
+            foreach (var r in rights)
+                Scalar("insert into BELVONIA_TreatmentAuthorizations (ProfileCode, ModuleCode, TreatmentCode, AuthorizationCode) select distinct @u, ModuleCode, TreatmentCode, @a from Privetec_Treatments where ModuleCode = @m", ("@u", user), ("@m", r.module), ("@a", r.authorization));
+            return user;
+        }
+
         public void Dispose() { http.Dispose(); }
     }
 }
