@@ -271,9 +271,11 @@ CREATE PROCEDURE BELVONIA_ProjectAuthorizationsInsert(IN Mode VARCHAR(50), IN In
   IN UserName VARCHAR(100), IN ProjectCode VARCHAR(50), IN AuthorizationCode VARCHAR(50), IN CreatedBy VARCHAR(50),
   IN CreatedDate DATETIME, IN ModifiedBy VARCHAR(50), IN ModifiedDate DATETIME, IN LastUpdate DATETIME)
 BEGIN
-  INSERT INTO BELVONIA_ProjectAuthorizations (UserName, ProjectCode, AuthorizationCode, CreatedDate, CreatedBy,
+  -- The callers pass a user's InterveningKey: every user of that key gets the row once.
+  INSERT IGNORE INTO BELVONIA_ProjectAuthorizations (UserName, ProjectCode, AuthorizationCode, CreatedDate, CreatedBy,
     ModifiedDate, ModifiedBy, LastUpdate)
-  VALUES (BELVONIA_ResolveUserName(UserName), ProjectCode, AuthorizationCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate);
+  SELECT u.UserName, ProjectCode, AuthorizationCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate
+  FROM BELVONIA_Users u WHERE u.UserName = BELVONIA_ResolveUserName(UserName) OR u.InterveningKey = UserName;
 END //
 
 CREATE PROCEDURE BELVONIA_ProjectAuthorizationsUpdate(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50),

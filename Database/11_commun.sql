@@ -463,6 +463,20 @@ BEGIN
     SELECT 'FormDataHeaders' AS TAB, f.FormCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f
     WHERE CONCAT(f.ProjectCode, '-', f.PatientCode) = Value;
   END IF;
+  IF OldValue = 'QUESTIONCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDetails d WHERE d.QuestionCode = Value) THEN
+    SELECT 'FormDetails' AS TAB, d.FormCode AS Code, d.ProjectCode AS Label FROM BELVONIA_FormDetails d WHERE d.QuestionCode = Value;
+  END IF;
+  -- FORMCODE: project-form ("P1-F2") or project-form-area ("P1-F2-3") with answers captured.
+  IF OldValue = 'FORMCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDataDetails f
+       WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value OR CONCAT(f.ProjectCode, '-', f.FormCode, '-', f.SequenceArea) = Value) THEN
+    SELECT 'FormDataDetails' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataDetails f
+    WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value OR CONCAT(f.ProjectCode, '-', f.FormCode, '-', f.SequenceArea) = Value;
+  END IF;
+  -- QUESTIONAIRECODE: project-form ("P1-F2") filled in for patients.
+  IF OldValue = 'QUESTIONAIRECODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDataHeaders f WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value) THEN
+    SELECT 'FormDataHeaders' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f
+    WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value;
+  END IF;
 END //
 
 DELIMITER ;

@@ -17,7 +17,7 @@ for src in sources:
     namespaces = [(m.start(), m.group(1) or m.group(2)) for m in re.finditer(r'\bnamespace\s+([\w.]+)|\bNamespace\s+([\w.]+)', text)]
     classes = [(m.start(), m.group(1)) for m in re.finditer(
         r'^[ \t]*(?:(?:public|internal|partial|sealed|abstract|Public|Partial|Friend|MustInherit|NotInheritable)\s+)*[cC]lass\s+@?(\w+)', text, re.M)]
-    for m in re.finditer(r'AppRelativeVirtualPath\s*=\s*"(~/[^"]+)"', text):
+    for m in re.finditer(r'AppRelativeVirtualPath\s*=\s*@?"(~/[^"]+)"', text):
         cls = [c for p, c in classes if p < m.start()]
         ns = [n for p, n in namespaces if p < m.start()]
         if cls:

@@ -15,6 +15,8 @@ using Objects.Commun;
 using BLL;
 using Objects.Users;
 
+namespace Modules.Projects.Controls {
+    using Commun = Objects.Commun.Commun;
 public class Modules_Projects_Controls_MulticriteriaSearch : System.Web.UI.UserControl
 {
 
@@ -664,4 +666,5 @@ public class Modules_Projects_Controls_MulticriteriaSearch : System.Web.UI.UserC
     }
 
     #endregion
+}
 }

@@ -17,7 +17,7 @@ namespace Modules.Projects.WebUI
         protected WebPartConnection ConnexionStatic1;
         protected WebPartConnection ConnexionStatic2;
         protected WebPartManager WebPartManager1;
-        protected ASP.modules_projects_controls_projectheader_ascx ProjectHeader1;
+        protected Modules.Projects.Controls.Modules_Projects_Controls_ProjectHeader ProjectHeader1;
         protected WebPartZone WebPartZone1;
         protected ASP.modules_projects_controls_callcenterexceptionalmanagement_ascx CallCenterExceptionalManagement1;
         protected WebPartZone WebPartZone2;

@@ -20,9 +20,9 @@ namespace Modules.Projects.WebUI
         protected WebPartManager WebPartManager1;
         protected global::ASP.modules_projects_controls_projectcodelist_ascx ProjectCodeList1;
         protected WebPartZone WebPartZone1;
-        protected global::ASP.modules_projects_controls_documentlist_ascx DocumentList1;
+        protected global::Modules.Projects.Controls.Modules_Documents_Controls_DocumentList DocumentList1;
         protected WebPartZone WebPartZone2;
-        protected global::ASP.modules_projects_controls_documentdetail_ascx DocumentDetail1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_DocumentDetail DocumentDetail1;
         protected WebPartZone WebPartZone3;
 
         /// <summary>

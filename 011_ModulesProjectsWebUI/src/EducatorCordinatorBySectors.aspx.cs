@@ -16,7 +16,7 @@ namespace Modules.Projects.WebUI
     {
         protected HtmlHead Head1;
         protected WebPartManager WebPartManager1;
-        protected ASP.modules_projects_controls_educatorcordinatorbysectors_ascx EducatorCordinatorBySectors1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_EducatorCordinatorBySectors EducatorCordinatorBySectors1;
         protected WebPartZone WebPartZone1;
         protected Panel PnlParameterEdit;
         protected HtmlForm form1;

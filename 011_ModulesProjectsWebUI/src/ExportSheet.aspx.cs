@@ -11,7 +11,6 @@ namespace Modules.Projects.WebUI
     using Crystal = CrystalDecisions.CrystalReports.Engine;
     using Objects.Commun;
     using Objects.Projects;
-    using CrystalReport;
 
 
 

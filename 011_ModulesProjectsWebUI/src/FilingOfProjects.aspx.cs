@@ -15,7 +15,7 @@ namespace Modules.Projects.WebUI
         {
             // Records archiving as the current task in session; later pages in the same session
             // read this value until another page overwrites it.
-            Session["Numtraitement"] = Commun.FILINGPROJECTTREAT;
+            Session["Numtraitement"] = Objects.Commun.Commun.FILINGPROJECTTREAT;
         }
 
         /// <summary>

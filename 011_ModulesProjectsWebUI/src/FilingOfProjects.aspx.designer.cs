@@ -37,7 +37,7 @@ namespace Modules.Projects.WebUI {
         /// Auto-generated field.
         /// To modify move field declaration from designer file to code-behind file.
         /// </remarks>
-        protected global::ASP.modules_projects_controls_archivagelist_ascx ArchivageList1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_ArchivageList ArchivageList1;
 
         /// <summary>
         /// WebPartZone1 control.

@@ -6,11 +6,10 @@ using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using Objects.Commun;
-using Procedures.Projects.DataLayer;
-using Framework.Common;
 
 namespace Modules.Projects.WebUI
 {    
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_WebUI_GeographicalSectors : Page, System.Web.SessionState.IRequiresSessionState
     {
         protected void Page_Load(object sender, EventArgs e)

@@ -5,9 +5,6 @@ using System.Web.UI;
 using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
-using Modules.Common.BusinessLogicLayer;
-using Modules.Projects.Collections;
-using Modules.Projects.Entities;
 
 namespace Modules.Projects.WebUI
 {

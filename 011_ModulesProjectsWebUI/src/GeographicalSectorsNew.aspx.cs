@@ -4,8 +4,6 @@ using System.Web.UI;
 using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
-using PelsaTor.ProjectsEntity;
-using PelsaTor;
 namespace Modules.Projects.WebUI
 {
     public partial class Modules_Projects_WebUI_GeographicalSectorsNew : System.Web.UI.Page

@@ -5,7 +5,6 @@ using System.Web.UI;
 using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
-using PelsaTor;
 namespace Modules.Projects.WebUI
 {
     public partial class Modules_Projects_WebUI_HelpPatient : System.Web.UI.Page

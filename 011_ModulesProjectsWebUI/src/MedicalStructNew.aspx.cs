@@ -15,7 +15,7 @@ namespace Modules.Projects.WebUI
     public class Modules_Projects_WebUI_MedicalStructNew : System.Web.UI.Page, IRequiresSessionState
     {
         protected WebPartManager WebPartManager1;
-        protected global::ASP.modules_projects_controls_medicalstructnew_ascx MedicalStructNew1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_MedicalStructNew MedicalStructNew1;
         protected WebPartZone WebPartZone1;
         protected Panel Pnl;
         protected HtmlForm form1;

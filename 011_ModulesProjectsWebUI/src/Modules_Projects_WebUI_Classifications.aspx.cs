@@ -7,10 +7,10 @@ using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.SessionState;
 using Objects.Commun;
-using BLL.Projects;
 
 namespace Modules.Projects.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_WebUI_Classifications : System.Web.UI.Page,IRequiresSessionState
     {
         protected void Page_Load(object sender, EventArgs e)

@@ -6,13 +6,14 @@ using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using Objects.Commun;
-using BLL.Projects;
 using BLL;
 using System.Web.SessionState;
 namespace Modules.Projects.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_WebUI_ToolBoxDocumentManagenet : System.Web.UI.Page,IRequiresSessionState
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
        /// <summary>
        /// The treatment code must be stored first, because both title lookups below read it back
        /// from session.

@@ -9,6 +9,7 @@ using Objects.Commun;
 
 namespace Modules.Projects.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_WebUI_PatientManagement : System.Web.UI.Page
     {
         /// <summary>

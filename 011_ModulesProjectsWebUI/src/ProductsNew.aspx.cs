@@ -15,7 +15,7 @@ namespace Modules.Projects.WebUI
     {
         protected HtmlHead Head1;
         protected WebPartManager WebPartManager1;
-        protected ASP.modules_projects_controls_productnew_ascx ProductNew1;
+        protected Modules.Projects.Controls.Modules_Projects_Controls_ProductNew ProductNew1;
         protected WebPartZone WebPartZone1;
         protected Panel PnlParameterEdit;
         protected HtmlForm form1;

@@ -539,7 +539,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
             bool Disbale = true;
 
             Objects.Projects.Project ProtocolInfos = BLL.ProjectManager.ProjectsGet("ProjectCode", ProjectCode, "", Profile.Culture);
-            Objects.Projects.Action ActionInfos = BLL.ProjectManager.ActionGet("ActionCode", ProjectCode, ActionCode, Profile.Culture);
+            Objects.Projects.ActionBelvonia ActionInfos = BLL.ProjectManager.ActionGet("ActionCode", ProjectCode, ActionCode, Profile.Culture);
 
             if (ProtocolInfos.ProportioningTypeCode == "3")
             {

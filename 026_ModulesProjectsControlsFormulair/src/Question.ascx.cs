@@ -115,7 +115,7 @@ namespace Modules.Projects.Controls.Formulaire
         {
 
             // exception pour le texte libre
-            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.TexteLibre)
+            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Empty)
             {
                 return;
             }
@@ -149,7 +149,7 @@ namespace Modules.Projects.Controls.Formulaire
             }
 
             // exception pour le texte libre
-            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.TexteLibre)
+            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Empty)
             {
                 return;
             }
@@ -164,7 +164,7 @@ namespace Modules.Projects.Controls.Formulaire
         public System.Web.UI.Control BubbleEvents()
         {
             // exception pour le texte libre
-            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.TexteLibre)
+            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Empty)
             {
                 return null;
             }
@@ -260,7 +260,7 @@ namespace Modules.Projects.Controls.Formulaire
 
             // A radio in a horizontal layout is always locked, whatever the status, because it
             // cannot be proportioned and must be filled in full.
-            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Radio
+            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Choice_RadioButton
                 && ((Objects.Projects.FormDataHeader)(Session["FormDataHeader"])).ProjectProportionningType == Objects.Projects.FormDataHeader.EnumProjectProportionningType.Horizontal)
             {//cas d'un radio avec une disposition sous forme horizontal on ne peut pas se proportionner on est contrains de tout saisir
                 this.ChkSelected.Enabled = false;
@@ -281,11 +281,11 @@ namespace Modules.Projects.Controls.Formulaire
         private void FillControl()
         {
             // exception pour le texte libre
-            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.TexteLibre)
+            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Empty)
             {
                 return;
             }
-            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.MultiCriteria)
+            if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Choice_MulticriteriaSearch)
             {
                 // The control path is built from the choice name, so every ControleChoiceName
                 // value except TexteLibre must match an .ascx file in this folder or LoadControl
@@ -303,7 +303,7 @@ namespace Modules.Projects.Controls.Formulaire
                 ctrlMulticritere.ExtendMulticriteriaSearchCommand += new CommandEventHandler(ExtendMulticriteriaSearch_ExtendMulticriteriaSearchCommand);
                 this.PH_Question.Controls.Add(ctrlMulticritere);
             }
-            else if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.CheckBox)
+            else if (this.QuestionData.P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Choice_CheckBox)
             {
                 System.Web.UI.Control ctrlCheckbox; 
                 ctrlCheckbox = LoadControl("~/Modules/Projects/Controls/Formulaire/" + this.QuestionData.P_ControleChoiceName + ".ascx");

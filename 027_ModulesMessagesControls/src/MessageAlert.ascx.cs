@@ -11,6 +11,8 @@ namespace Modules.Messages.Controls
 {
     public partial class Modules_Messages_Controls_MessageAlert : System.Web.UI.UserControl
     {
+        protected Anthem.Label LblMessage;
+        protected Anthem.ImageButton ImgBtnValidate;
         protected void Page_Load(object sender, EventArgs e)
         {
             // Session["Message"] must hold a message before this control loads; otherwise the cast

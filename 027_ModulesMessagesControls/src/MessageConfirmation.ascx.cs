@@ -11,6 +11,9 @@ namespace Modules.Messages.Controls
 {
     public partial class Modules_Messages_Controls_MessageConfirmation : System.Web.UI.UserControl
     {
+        protected Anthem.Label LblMessage;
+        protected Anthem.ImageButton ImgBtnValidate;
+        protected Anthem.ImageButton ImgBtnCancel;
         protected void Page_Load(object sender, EventArgs e)
         {
 

@@ -11,6 +11,10 @@ namespace Modules.Messages.Controls
 {
     public partial class Modules_Messages_Controls_MessageRequiredQuestionsAlert : System.Web.UI.UserControl
     {
+        protected System.Web.UI.WebControls.Panel PnlConfirmation;
+        protected System.Web.UI.WebControls.Panel PnlLogMsg;
+        protected Anthem.Label LblMessage;
+        protected Anthem.ImageButton ImgBtnValidate;
         /// <summary>
         /// Reads the message from session on every request, callbacks included; if
         /// Session["Message"] is absent the cast yields null and the Description read throws.

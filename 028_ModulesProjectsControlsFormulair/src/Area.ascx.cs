@@ -7,24 +7,10 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 
 
-using Base.Exception;
-using Base.Log;
-using Base.Globalization;
-using Base.DB;
-using Base.Utils.Common.Cache;
 
-using Objects.Departements;
 using Objects.Projects;
 
-using BaseBusiness.Departements;
-using BaseBusiness.Opportunities;
-using BaseBusiness.ProjectIdeas;
-using BaseBusiness.Projects;
-using BaseBusiness.Prospects;
 
-using BaseModules.Projects.Search;
-using BaseModules.Projects.Projects;
-using BaseModules.Projects.Status;
 
 namespace Modules.Projects.Controls.FormulaireExceptional
 {

@@ -1,7 +1,6 @@
 using System;
 
 using System.Web.UI;
-using BLL = WSBudget.BLL;
 namespace Masters.Projects
 {
     

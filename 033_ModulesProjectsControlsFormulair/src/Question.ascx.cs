@@ -44,13 +44,13 @@ namespace Modules.Projects.Controls.FormulaireExceptional
             // The branches are checked in order and the first match wins. Box A under
             // ASSIETTE_COUT is greyed whatever the status. Any status other than P greys every
             // box. Only after those does the ENVELOPPE rule for box A on non-B forms apply.
-            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.A && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).ProjectProportionningType == Objects.Projects.FormDataHeader.EnumProjectProportionningType.ASSIETTE_COUT)
+            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Choice_RadioButton && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).ProjectProportionningType == Objects.Projects.FormDataHeader.EnumProjectProportionningType.ASSIETTE_COUT)
                 //Si il s'agit d'une case coché obligatoire lorsque le type de proportionnement est assiette et cout 
                 disabled = "true";
             else if (((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).ProjectStatusCode != Objects.Projects.FormDataHeader.EnumProjectStatus.P)
                 //Si le projet n'est pas en cours 
                 disabled = "true";
-            else if (((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).FormDataHeaderType != Objects.Projects.FormDataHeader.EnumDataHeaderType.B && ((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.A && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).ProjectProportionningType == Objects.Projects.FormDataHeader.EnumProjectProportionningType.ENVELOPPE)
+            else if (((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).FormDataHeaderType != Objects.Projects.FormDataHeader.EnumDataHeaderType.B && ((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Choice_RadioButton && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).ProjectProportionningType == Objects.Projects.FormDataHeader.EnumProjectProportionningType.ENVELOPPE)
                 //Si il s'agit d'une case coché bourse qui est coché dans le cas du proportionnement en envelppe
                 disabled = "true";
             else
@@ -94,7 +94,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
         /// </summary>
         public void GetChoiceList()
         {
-            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Libre)
+            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Empty)
                 return;
 
             // The ID must match the one given in FillControl ("Choice_" + P_QuestionId). Otherwise
@@ -137,7 +137,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
                 ChkSelected.Visible = false;
             }
 
-            Label lblTexteQuestion = new Label();
+            System.Web.UI.WebControls.Label lblTexteQuestion = new System.Web.UI.WebControls.Label();
             lblTexteQuestion.Text = ((Objects.Projects.Question)QuestionData).QuestionLabel;
             lblTexteQuestion.CssClass = "Question";
 
@@ -199,7 +199,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
 
 
             //Griser la case A pour un proportionnement en assiette et coût 
-            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.A && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).ProjectProportionningType == Objects.Projects.FormDataHeader.EnumProjectProportionningType.ASSIETTE_COUT)
+            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Choice_RadioButton && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).ProjectProportionningType == Objects.Projects.FormDataHeader.EnumProjectProportionningType.ASSIETTE_COUT)
             {
                 ChkSelected.Enabled = false;
                 return;
@@ -211,7 +211,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
                 return;
             }
 
-            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName != Objects.Projects.Question.ControleChoiceName.A && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).FormDataHeaderType != Objects.Projects.FormDataHeader.EnumDataHeaderType.A && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).ProjectStatusCode != Objects.Projects.FormDataHeader.EnumProjectStatus.C)
+            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName != Objects.Projects.Question.ControleChoiceName.Choice_RadioButton && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).FormDataHeaderType != Objects.Projects.FormDataHeader.EnumDataHeaderType.A && ((Objects.Projects.FormDataHeader)this.Session["FormDataHeaderExceptional"]).ProjectStatusCode != Objects.Projects.FormDataHeader.EnumProjectStatus.C)
             {
                 ChkSelected.Enabled = true;
                 return;
@@ -225,7 +225,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
         /// </summary>
         void FillControl()
         {
-            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Libre)
+            if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Empty)
                 return;
 
             if (((Objects.Projects.Question)QuestionData).P_ControleChoiceName == Objects.Projects.Question.ControleChoiceName.Choice_MulticriteriaSearch)

@@ -9,8 +9,30 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 
 
+namespace Modules.Commun.Controls
+{
 public partial class Modules_Commun_Controls_ParameterList : System.Web.UI.UserControl, Objects.Commun.IPartageCodeParam
 {
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblSeparator;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::skmMenu.Menu MParameters;
+        protected global::Anthem.Panel PanelGVUsersMenu;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterCode;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterValue;
+        protected global::Anthem.ImageButton ImgBtnFilter2;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterComment;
+        protected global::Anthem.ImageButton ImgBtnFilter3;
+        protected global::Anthem.Panel PnlFilter;
+        protected global::AnthemExtensions.GridView GVParameters;
     //*****************************  PROPERTIES  *****************************
     #region "Properties"
     protected ProfileCommon Profile
@@ -631,4 +653,5 @@ public partial class Modules_Commun_Controls_ParameterList : System.Web.UI.UserC
 
     #endregion
 
+}
 }

@@ -8,7 +8,6 @@ using System.Drawing;
 using System.Data;
 using Objects.Commun;
 using Objects.Projects;
-using Objects.Projects.Filters;
 using BLL;
 
 
@@ -336,14 +335,14 @@ namespace Modules.Projects.Controls
             {
                 if (Convert.ToDateTime(DTPStopDate.TextValue) < objlastfup.FollowupDate)
                 {
-                    MessageManager.AlertMsg(Messages.MsgStopDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPStopDate.TextValue).Replace("#2", objlastfup.FollowupDate.ToShortDateString()));
+                    MessageManager.AlertMsg(global::Resources.Messages.MsgStopDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPStopDate.TextValue).Replace("#2", objlastfup.FollowupDate.ToShortDateString()));
                     return false;
                 }
                 return true;
             }
             else
             {
-                MessageManager.AlertMsg(Messages.MsgInvalidDate.Replace("#1", this.DTPStopDate.TextValue));
+                MessageManager.AlertMsg(global::Resources.Messages.MsgInvalidDate.Replace("#1", this.DTPStopDate.TextValue));
                 return false;
             }
         }
@@ -357,14 +356,14 @@ namespace Modules.Projects.Controls
             {
                 if (Convert.ToDateTime(DTPBreakDate.TextValue) < objlastfup.FollowupDate)
                 {
-                    MessageManager.AlertMsg(Messages.MsgBreakDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPBreakDate.TextValue).Replace("#2", objlastfup.FollowupDate.ToShortDateString()));
+                    MessageManager.AlertMsg(global::Resources.Messages.MsgBreakDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPBreakDate.TextValue).Replace("#2", objlastfup.FollowupDate.ToShortDateString()));
                     return false;
                 }
                 return true;
             }
             else
             {
-                MessageManager.AlertMsg(Messages.MsgInvalidDate.Replace("#1", this.DTPBreakDate.TextValue));
+                MessageManager.AlertMsg(global::Resources.Messages.MsgInvalidDate.Replace("#1", this.DTPBreakDate.TextValue));
                 return false;
             }
 
@@ -634,7 +633,7 @@ namespace Modules.Projects.Controls
                 // passes, the same as in ValidateBreakDate.
                 if (objflwup.FollowupDate > Convert.ToDateTime(DTPBreakDate.TextValue))
                 {
-                    MessageManager.AlertMsg(Messages.MsgBreakDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPBreakDate.DateValue.ToShortDateString()).Replace("#2", objflwup.FollowupDate.ToShortDateString()));
+                    MessageManager.AlertMsg(global::Resources.Messages.MsgBreakDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPBreakDate.DateValue.ToShortDateString()).Replace("#2", objflwup.FollowupDate.ToShortDateString()));
                     // On this rejection the patient is returned without setting Flag, so the
                     // caller still saves the other fields, with the break flag left unchanged.
                     return objpatient;
@@ -708,7 +707,7 @@ namespace Modules.Projects.Controls
                 // message.
                 if (objflwup.FollowupDate > Convert.ToDateTime(DTPReturnDate.TextValue))
                 {
-                    MessageManager.AlertMsg(Messages.MsgBreakDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPReturnDate.DateValue.ToShortDateString()).Replace("#2", objflwup.FollowupDate.ToShortDateString()));
+                    MessageManager.AlertMsg(global::Resources.Messages.MsgBreakDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPReturnDate.DateValue.ToShortDateString()).Replace("#2", objflwup.FollowupDate.ToShortDateString()));
                     return objpatient;
                 }
 
@@ -815,7 +814,7 @@ namespace Modules.Projects.Controls
                 objflwup = ProjectManager.FollowUpGet("LastVisite", this.ProjectCode, "", this.PatientCode, "00", Profile.Culture);
                 if (objflwup.FollowupDate > Convert.ToDateTime(DTPStopDate.TextValue))
                 {
-                    MessageManager.AlertMsg(Messages.MsgStopDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPStopDate.DateValue.ToShortDateString()).Replace("#2", objflwup.FollowupDate.ToShortDateString()));
+                    MessageManager.AlertMsg(global::Resources.Messages.MsgStopDateMustBeInferieurToDernierFupDate.Replace("#1", this.DTPStopDate.DateValue.ToShortDateString()).Replace("#2", objflwup.FollowupDate.ToShortDateString()));
                     return objpatient;
                 }
                 
@@ -873,7 +872,7 @@ namespace Modules.Projects.Controls
                 }
                 else
                 {
-                    MessageManager.AlertMsg(Messages.MsgDeniedStopedPatient);
+                    MessageManager.AlertMsg(global::Resources.Messages.MsgDeniedStopedPatient);
                     objpatient.Flag = true;
                     chkStopFlag.Checked = false;
                     FillInfoStop();
@@ -989,35 +988,35 @@ namespace Modules.Projects.Controls
             if ((objPrj.LaunchDate > Convert.ToDateTime(DTPBeginTreatementDate.TextValue)) || (objPrj.LaunchDate > Convert.ToDateTime(DTPDeseaseDate.TextValue)) ||
                 (objPrj.LaunchDate > Convert.ToDateTime(DTPHospitalizationDate.TextValue)) || (objPrj.LaunchDate > Convert.ToDateTime(DTPInscriptionDate.TextValue)))
             {
-                MessageManager.AlertMsg(Messages.MsgAlertDatesMustBeSupLaunchDate.Replace("#date", objPrj.LaunchDate.ToShortDateString()));
+                MessageManager.AlertMsg(global::Resources.Messages.MsgAlertDatesMustBeSupLaunchDate.Replace("#date", objPrj.LaunchDate.ToShortDateString()));
                 return false;
             }
             else
             {
                 if (Convert.ToDateTime(DTPInscriptionDate.TextValue) < Convert.ToDateTime(DTPDeseaseDate.TextValue))
                 {
-                    MessageManager.AlertMsg(Messages.MsgAlertDateInscritMustBeSupDeseaseDate);
+                    MessageManager.AlertMsg(global::Resources.Messages.MsgAlertDateInscritMustBeSupDeseaseDate);
                     return false;
                 }
                 else
                 {
                     if (Convert.ToDateTime(DTPInscriptionDate.TextValue) < Convert.ToDateTime(DTPHospitalizationDate.TextValue))
                     {
-                        MessageManager.AlertMsg(Messages.MsgAlertDateInscritMustBeSupHospDate);
+                        MessageManager.AlertMsg(global::Resources.Messages.MsgAlertDateInscritMustBeSupHospDate);
                         return false;
                     }
                     else
                     {
                         if (Convert.ToDateTime(DTPBeginTreatementDate.TextValue) < Convert.ToDateTime(DTPDeseaseDate.TextValue))
                         {
-                            MessageManager.AlertMsg(Messages.MsgAlertDateBeginTreatMustBeSupDeseaseDate);
+                            MessageManager.AlertMsg(global::Resources.Messages.MsgAlertDateBeginTreatMustBeSupDeseaseDate);
                             return false;
                         }
                         else
                         {
                             if (Convert.ToDateTime(DTPBeginTreatementDate.TextValue) < Convert.ToDateTime(DTPHospitalizationDate.TextValue))
                             {
-                                MessageManager.AlertMsg(Messages.MsgAlertDateBeginTreatMustBeSupHospDate);
+                                MessageManager.AlertMsg(global::Resources.Messages.MsgAlertDateBeginTreatMustBeSupHospDate);
                                 return false;
                             }
                             else

@@ -127,8 +127,8 @@ namespace Modules.Projects.Controls
             //Ajouter les saber aux contrôles
             AddSabierToControls();
             //Messages
-            LblDetail.Text = Messages.MsgRequiredField;
-            LblDetailReferenciel.Text = Messages.MsgRequiredField;
+            LblDetail.Text = Resources.Messages.MsgRequiredField;
+            LblDetailReferenciel.Text = Resources.Messages.MsgRequiredField;
             LblDetailReferenciel.ForeColor = System.Drawing.Color.White;
             LblDetail.ForeColor = System.Drawing.Color.White;
 
@@ -380,7 +380,7 @@ namespace Modules.Projects.Controls
             }
             else
             {
-                MessageManager.AlertMsg(Messages.MsgRequiredField);
+                MessageManager.AlertMsg(Resources.Messages.MsgRequiredField);
             }
         }
         /// <summary>
@@ -417,7 +417,7 @@ namespace Modules.Projects.Controls
                     FileExtension = (String)S[S.Length - 1].ToString();
                     if (!(Objects.Commun.Commun.ValidateImage(FileExtension)))
                     {
-                        MessageManager.AlertMsg(Messages.MsgConfirmSaveImage);
+                        MessageManager.AlertMsg(Resources.Messages.MsgConfirmSaveImage);
                         return;
                     }
 
@@ -832,7 +832,7 @@ namespace Modules.Projects.Controls
                 else
                 {
                     LblDetailReferenciel.Visible = true;
-                    LblDetailReferenciel.Text = Messages.MsgExistData;
+                    LblDetailReferenciel.Text = Resources.Messages.MsgExistData;
                 }
             }
             // Colours are applied again because rebuilding the lists replaces their items.

@@ -13,8 +13,10 @@ using Objects.Editions;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_QuestionLibraryList : System.Web.UI.UserControl, IPartageQuestionCode
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         #region Proprietes
         public List<Question> CurrentViewList
         {

@@ -10,7 +10,7 @@ using AnthemExtensions;
 
 namespace Modules.Projects.Controls
 {
-    public class Modules_Projects_Controls_UserReplacementDetail : System.Web.UI.UserControl
+    public partial class Modules_Projects_Controls_UserReplacementDetail : System.Web.UI.UserControl
     {
         #region Controles
 

@@ -8,14 +8,6 @@ namespace Modules.Projects.Controls
 {
     public partial class Modules_Projects_Controls_UserReplacementDetail
     {
-        protected Anthem.Panel PnlUserDetail;
-        protected Anthem.Panel PnlMenu;
-        protected Anthem.Label LblTitle;
-        protected skmMenu.Menu MnuDetail;
-        protected Anthem.Panel PnlDetail;
-        protected Anthem.Label LblDetail;
-        protected Anthem.Panel PnlView;
-        protected Anthem.DataList lstData;
 
         protected override void FrameworkInitialize()
         {

@@ -1,5 +1,6 @@
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     using System;
     using System.Collections.Generic;
     using System.Drawing;

@@ -29,6 +29,8 @@ namespace Privetec.Web.Controls.Choices
         {
             Simple = 0,
             Multiple = 1,
+            None = Simple,
+            ShowChecked = Multiple,
         }
 
         public enum EnumExtendRepeatDirection

@@ -16,7 +16,7 @@ namespace Privetec.Web.Controls.Choices
     [ToolboxData("<{0}:ExtendMulticriteriaSearch runat=server></{0}:ExtendMulticriteriaSearch>")]
     public class ExtendMulticriteriaSearch:WebControl,INamingContainer
     {
-        public enum EnumExtendCheckType { Simple,Multiple };
+        public enum EnumExtendCheckType { Simple,Multiple, CheckBoxList = Multiple };
         public enum EnumExtendRunat { Client,Server };
         public enum EnumExtendRepeatDirection { Horizontal,Vertical}
          #region Methods

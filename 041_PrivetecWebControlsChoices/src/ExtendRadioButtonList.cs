@@ -34,7 +34,11 @@ namespace Privetec.Web.Controls.Choices
         public enum EnumExtendCheckType
         {
             Simple,
-            Multiple
+            Multiple,
+            radiobutton = Simple,
+            checkbox = Multiple,
+            None = Simple,
+            ShowChecked = Multiple
         }
 
         public enum EnumExtendRunat

@@ -156,7 +156,13 @@ namespace Privetec.Web.Controls.Choices
         {
             Numerique,
             TextCourt,
-            TextLong
+            TextLong,
+            R_Integer = Numerique,
+            R_String = TextCourt,
+            R_TextArea = TextLong,
+            Date = Numerique,
+            Alphanumeric = TextCourt,
+            Memo = TextLong
         }
         [Category("ExtendDesign"), DefaultValue(""), Description(""), NotifyParentProperty(true)]
         public EnumResponseDataType ResponseDataType
@@ -178,7 +184,8 @@ namespace Privetec.Web.Controls.Choices
         public enum EnumCulture
         {
             FR,
-            EN
+            EN,
+            GB = EN
         }
         [Category("ExtendDesign"), DefaultValue(""), Description(""), NotifyParentProperty(true)]
         public EnumCulture Culture

@@ -11,6 +11,8 @@ namespace Modules.Commun.WebUI
 {
   public partial class Modules_Commun_WebUI_DefaultAdmin : System.Web.UI.Page
   {
+    protected AnthemExtensions.ProgressBar ProgressBar1;
+
     protected void Page_Load(object sender, EventArgs e)
     {
       //Inscription de la page pour les callback

@@ -10,6 +10,7 @@ using Resources;
 
 namespace Modules.Commun.WebUI
 {
+    using Messages = Resources.Messages;
     public partial class Modules_Commun_WebUI_InterveningEdit : System.Web.UI.Page
     {
         protected HtmlHead Head1;

@@ -17,7 +17,7 @@ namespace Modules.Commun.WebUI
         /// </summary>
         protected HtmlHead Head1;
         protected WebPartManager WebPartManager1;
-        protected ASP.modules_commun_controls_interveningnew_ascx InterveningNew1;
+        protected Modules.Commun.Controls.Modules_Parameters_Controls_InterveningNew InterveningNew1;
         protected WebPartZone WebPartZone1;
         protected Panel PnlParameterEdit;
         protected HtmlForm form1;

@@ -8,6 +8,7 @@ namespace Modules.Commun.WebUI
 {
     public partial class Modules_Commun_WebUI_ParameterPhoto : System.Web.UI.Page
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         /// <summary>
         /// Serves one picture as GIF, chosen by the NumTraitement query value: a worker, a project,
         /// or any other value taken as a treatment code.

@@ -18,11 +18,11 @@ namespace Modules.Commun.WebUI
         protected WebPartConnection ConnexionStatic1;
         protected WebPartConnection ConnexionStatic2;
         protected WebPartManager WebPartManager1;
-        protected ASP.modules_commun_controls_referencekeywordreferencelist_ascx ReferenceKeyWordReferenceList1;
+        protected Modules.Commun.Controls.Modules_Commun_Controls_ReferenceKeyWordReferenceList ReferenceKeyWordReferenceList1;
         protected WebPartZone WebPartZone1;
-        protected ASP.modules_commun_controls_referencelist_ascx ReferenceList1;
+        protected Modules.Commun.Controls.Modules_Commun_Controls_ReferenceList ReferenceList1;
         protected WebPartZone WebPartZone2;
-        protected ASP.modules_commun_controls_referencedetail_ascx ReferenceDetail1;
+        protected Modules.Commun.Controls.Modules_Commun_Controls_ReferenceDetail ReferenceDetail1;
         protected WebPartZone WebPartZone3;
         protected AnthemExtensions.ProgressBar ProgressBar1;
 

@@ -11,7 +11,6 @@ namespace Modules.Commun.WebUI
     using System.Web.UI.WebControls.WebParts;
     using System.Web.UI.HtmlControls;
 
-    using Utils;
     #endregion
 
     /// <summary>

@@ -10,6 +10,7 @@ using Resources;
 
 namespace Modules.Commun.WebUI
 {
+    using Messages = Resources.Messages;
     public partial class Modules_Commun_WebUI_ReferenceNew : System.Web.UI.Page
     {
         protected HtmlHead Head1;
@@ -17,7 +18,7 @@ namespace Modules.Commun.WebUI
         /// <summary>
         /// The only web part on this pop-up page.
         /// </summary>
-        protected ASP.modules_commun_controls_referencenew_ascx ReferenceNew1;
+        protected Modules.Commun.Controls.Modules_Commun_Controls_ReferenceNew ReferenceNew1;
         protected WebPartZone WebPartZone1;
         protected Panel PnlParameterNew;
         protected HtmlForm form1;

@@ -8,6 +8,7 @@ using Resources;
 
 namespace Modules.Commun.WebUI
 {
+    using Messages = Resources.Messages;
     public partial class Modules_Commun_WebUI_ReferencielEdit : System.Web.UI.Page
     {
         /// <summary>

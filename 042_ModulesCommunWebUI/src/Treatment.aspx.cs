@@ -6,6 +6,7 @@ namespace Modules.Commun.WebUI
 {
     public partial class Modules_Parameters_WebUI_Treatment : System.Web.UI.Page
     {
+        protected AnthemExtensions.ProgressBar ProgressBar1;
         protected void Page_Load(object sender, EventArgs e)
         {
             // Registers the page so Anthem callbacks can reach UpdateCounter.

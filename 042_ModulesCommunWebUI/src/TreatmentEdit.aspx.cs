@@ -10,7 +10,6 @@ namespace Modules.Commun.WebUI
     using System.Web.UI.WebControls.WebParts;
     using System.Web.UI.HtmlControls;
 
-    using Utils;
 
     /// <summary>
     ///		Fenêtre technique Themis

@@ -2,7 +2,6 @@
 
 using System;
 using Objects.Commun;
-using Modules.Interfaces.Functions;
 
 #endregion
 

@@ -3,13 +3,12 @@
 using System;
 using System.Web;
 using Objects.Commun;
-using Modules.Interfaces.Functions;
-using App.VSProject;
 
 #endregion
 
 namespace Modules.Interfaces.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     /// <summary>
     /// Page : Planification des tâches
     /// </summary>

@@ -12,7 +12,7 @@ namespace Modules.Interfaces.WebUI
         /// The editor control sits inside WebPartZone1, and a web part zone requires the
         /// WebPartManager declared before it in the markup.
         /// </summary>
-        protected ASP.modules_interfaces_controls_planificationtasksedit_ascx PlanificationTasksEdit1;
+        protected Modules.Interfaces.Controls.Modules_Interfaces_Controls_PlanificationTasksEdit PlanificationTasksEdit1;
         protected System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone1;
         protected System.Web.UI.WebControls.Panel PnlPopUp;
         protected System.Web.UI.HtmlControls.HtmlForm form1;

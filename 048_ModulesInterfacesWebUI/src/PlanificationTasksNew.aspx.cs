@@ -1,8 +1,6 @@
 #region
 
 using System;
-using App.VSProject;
-using Modules.Interfaces.Functions;
 using Objects.Commun;
 
 #endregion

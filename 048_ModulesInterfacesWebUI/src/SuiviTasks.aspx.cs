@@ -3,13 +3,12 @@
 using System;
 using System.Web;
 using Objects.Commun;
-using Modules.Interfaces.Functions;
-using App.VSProject;
 
 #endregion
 
 namespace Modules.Interfaces.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     /// <summary>
     /// Page : Suivi des tâches planifiés
     /// </summary>
@@ -24,7 +23,7 @@ namespace Modules.Interfaces.WebUI
         protected System.Web.UI.WebControls.WebParts.WebPartManager WebPartManager1;
         protected ASP.modules_interfaces_controls_suivitasks_ascx SuiviTasks1;
         protected System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone1;
-        protected ASP.modules_interfaces_controls_suivitasksdetail_ascx SuiviTasksDetail1;
+        protected Modules.Interfaces.Controls.Modules_Interfaces_Controls_SuiviTasksDetail SuiviTasksDetail1;
         protected System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone2;
 
         #endregion

@@ -15,6 +15,7 @@ using skmMenu;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ArchivageList : UserControl, IPartageProject
     {
         #region Properties

@@ -7,6 +7,7 @@ using Objects.Projects;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_GeographicalSectorNew : UserControl
     {
         #region Properties

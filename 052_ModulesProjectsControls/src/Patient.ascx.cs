@@ -8,17 +8,66 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls; 
 using Objects.Commun;
 using Objects.Messages;
-using Objects.Settings;
-using Objects.Properties;
 using Objects.Users;
-using Objects.Treatments;
 using Objects.Projects;
 using Objects.Editions;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_Patient : System.Web.UI.UserControl, IPartageVisibility
     {
+        protected AnthemExtensions.GridView GVPatient;
+        protected System.Web.UI.WebControls.GridView GVPatientExport;
+        protected Anthem.ImageButton ImgBtnDebut;
+        protected Anthem.ImageButton ImgBtnExport;
+        protected Anthem.ImageButton ImgBtnFilter0;
+        protected Anthem.ImageButton ImgBtnFilter1;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected Anthem.ImageButton ImgBtnFilter3;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected Anthem.ImageButton ImgBtnFilter5;
+        protected Anthem.ImageButton ImgBtnFilter6;
+        protected Anthem.ImageButton ImgBtnFilter7;
+        protected Anthem.ImageButton ImgBtnFilter8;
+        protected Anthem.ImageButton ImgBtnFilter9;
+        protected Anthem.ImageButton ImgBtnFin;
+        protected Anthem.ImageButton ImgBtnNextPage;
+        protected Anthem.ImageButton ImgBtnPatientFilter10;
+        protected Anthem.ImageButton ImgBtnPatientFilter11;
+        protected Anthem.ImageButton ImgBtnPatientFilter12;
+        protected Anthem.ImageButton ImgBtnPatientFilter13;
+        protected Anthem.ImageButton ImgBtnPatientFilter14;
+        protected Anthem.ImageButton ImgBtnPatientFilter15;
+        protected Anthem.ImageButton ImgBtnPrevPage;
+        protected Anthem.ImageButton ImgBtnPrés;
+        protected Anthem.ImageButton ImgBtnSuiv;
+        protected Anthem.Label LblNbrItem;
+        protected Anthem.Label LblStatus;
+        protected skmMenu.Menu MnuPatient;
+        protected Anthem.Panel PnlMenuPatient;
+        protected Anthem.Panel PnllFilter;
+        protected Anthem.RadioButtonList RbtPatients;
+        protected AnthemExtensions.FilterTextBox TxtFilterAddressComplete;
+        protected AnthemExtensions.FilterTextBox TxtFilterBeginTreatementDateLabel;
+        protected AnthemExtensions.FilterTextBox TxtFilterBirthDate;
+        protected AnthemExtensions.FilterTextBox TxtFilterConfidentialData;
+        protected AnthemExtensions.FilterTextBox TxtFilterDateEndOfProgramm;
+        protected AnthemExtensions.FilterTextBox TxtFilterEndOfProgrammFlagLabel;
+        protected AnthemExtensions.FilterTextBox TxtFilterFamilySituationLabel;
+        protected AnthemExtensions.FilterTextBox TxtFilterFirstName;
+        protected AnthemExtensions.FilterTextBox TxtFilterInscriptionDateLabel;
+        protected AnthemExtensions.FilterTextBox TxtFilterName;
+        protected AnthemExtensions.FilterTextBox TxtFilterPatientCode;
+        protected AnthemExtensions.FilterTextBox TxtFilterSexLabel;
+        protected AnthemExtensions.FilterTextBox TxtFilterStatusLabel;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterBreakDate;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterBreakFlag;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterBreakSubject;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterStopDate;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterStopFlag;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterStopSubject;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         /// <summary>
         /// The list is kept in the session, so it survives callbacks. The first read stores an
         /// empty list, so later reads share that same instance.

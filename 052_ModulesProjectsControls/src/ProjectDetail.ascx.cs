@@ -9,8 +9,10 @@ using BLL;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ProjectDetail : System.Web.UI.UserControl
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         #region "Propriétés"
         public string ProjectCode
         {

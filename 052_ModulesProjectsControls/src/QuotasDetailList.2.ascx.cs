@@ -11,6 +11,7 @@ using Objects.Users;
 using Commun = Objects.Commun.Commun;
 
 namespace Modules.Projects.Controls {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_QuotasDetailList : System.Web.UI.UserControl {
 
         /// <summary>

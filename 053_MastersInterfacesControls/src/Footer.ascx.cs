@@ -7,7 +7,6 @@ using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using BLL;
-using Objects.Partners;
 using Resources;
 using Objects.Commun;
 using Objects.Users;
@@ -15,6 +14,7 @@ using System.Data.SqlClient;
 
 namespace Masters.Interfaces.Controls 
 {
+    using Commun = Objects.Commun.Commun;
     /// <summary>
     /// Footer user control that shows the version, current module and view, and user rights, and
     /// records the user's current treatment.

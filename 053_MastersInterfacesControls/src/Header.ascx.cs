@@ -11,13 +11,13 @@ using System.Xml.Linq;
 using System.Collections.Generic;
 using Objects.Commun;
 using Objects.Users;
-using Objects.Partners;
 using BLL;
 using Resources;
 
 
 namespace Masters.Interfaces.Controls 
 {
+    using Commun = Objects.Commun.Commun;
     /// <summary>
     /// Header user control that builds the module image menu and wires the toolbox image buttons to
     /// Commun.BoiteOutils.

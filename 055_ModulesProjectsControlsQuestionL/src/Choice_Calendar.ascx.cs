@@ -9,6 +9,7 @@ namespace Modules.Projects.Controls.QuestionLibrary
 {
     public partial class Modules_Projects_Controls_QuestionLibrary_Choice_Calendar : System.Web.UI.UserControl
     {
+        protected global::Privetec.Web.Controls.Choices.ExtendCalendar ExtendCalendar1;
         /// <summary>
         /// Kept in ViewState so the question survives postbacks; the getter creates an empty
         /// Question on first read, so callers never get null.

@@ -9,6 +9,7 @@ namespace Modules.Projects.Controls.QuestionLibrary
 {
     public partial class Modules_Projects_Controls_QuestionLibrary_Choice_RadioButton : System.Web.UI.UserControl
     {
+        protected global::Privetec.Web.Controls.Choices.ExtendRadioButtonList ExtendRadioButtonList1;
         /// <summary>
         /// Kept in ViewState across postbacks; the getter creates an empty Question on first read,
         /// so callers never get null.

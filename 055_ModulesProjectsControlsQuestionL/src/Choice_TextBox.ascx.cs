@@ -13,6 +13,7 @@ namespace Modules.Projects.Controls.QuestionLibrary
 {
 	public partial class Modules_Projects_Controls_QuestionLibrary_Choice_TextBox : System.Web.UI.UserControl
 	{
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
 		#region Propriétés
 		/// <summary>
 		/// The question and its choices live in view state, so the control can rebuild or read back

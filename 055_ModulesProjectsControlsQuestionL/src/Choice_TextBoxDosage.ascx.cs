@@ -12,6 +12,8 @@ namespace Modules.Projects.Controls.QuestionLibrary
 {
     public partial class Modules_Projects_Controls_QuestionLibrary_Choice_TextBoxDosage : System.Web.UI.UserControl
     {
+        protected global::Privetec.Web.Controls.Choices.ExtendTextWithDrpPrecision ExtendTextWithDrpPrecision1;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         /// <summary>
         /// Kept in ViewState across postbacks; the getter creates an empty Question on first read,
         /// so callers never get null.

@@ -7,7 +7,6 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 
 using Objects.Projects;
-using Objects.GenericClass;
 using Anthem;
 
 
@@ -129,7 +128,7 @@ namespace Modules.Projects.Controls.QuestionLibrary
                 ChkSelected.Visible = false;
             }
 
-            Label Lbl = new Label();
+            System.Web.UI.WebControls.Label Lbl = new System.Web.UI.WebControls.Label();
             Lbl.Text = QuestionData.QuestionLabel;
             Lbl.CssClass = "Question";
 

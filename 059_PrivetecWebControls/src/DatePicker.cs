@@ -39,7 +39,7 @@ namespace Privetec.Web.Controls
         /// matter here, not the numeric values.
         /// </summary>
         private enum ViewStateConstants { ValidationGroup = 0, RegularExpression, ErrorMessage, RegExText, CalendarPosition, FormatString, ExpandLabel, CollapseLabel, ApplyDefaultStyle, CausesValidation, CalendarImgPrevURL, CalendarImgNextURL }
-        public enum CalendarDisplay { DisplayOver, DisplayLeft, DisplayRight, DisplayBelow }
+        public enum CalendarDisplay { DisplayOver, DisplayLeft, DisplayRight, DisplayBelow, Down = DisplayBelow, Bottom_Left = DisplayBelow, Bottom = DisplayBelow, Under = DisplayBelow, RightDown = DisplayRight, layBottom = DisplayBelow, Left = DisplayLeft, Up = DisplayOver }
 
         #endregion
 

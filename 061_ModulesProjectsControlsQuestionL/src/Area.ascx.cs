@@ -13,6 +13,7 @@ namespace Modules.Projects.Controls.QuestionLibrary
 {
     public partial class Modules_Projects_Controls_QuestionLibrary_Area : System.Web.UI.UserControl
     {
+        protected Anthem.PlaceHolder PH_Area;
         protected void Page_Load(object sender, EventArgs e)
         {
 

@@ -39,7 +39,9 @@ namespace CallCenter.Tests
             }
             foreach (var kv in values) form[kv.Key] = kv.Value;
             var action = WebUtility.HtmlDecode(Regex.Match(Html, "<form[^>]*action=\"([^\"]*)\"", RegexOptions.IgnoreCase).Groups[1].Value);
-            return Read(http.PostAsync(new Uri(Url, action), new FormUrlEncodedContent(form)).Result);
+            // Encoded by hand: FormUrlEncodedContent refuses values longer than Uri's limit (large view states).
+            var body = string.Join("&", System.Linq.Enumerable.Select(form, kv => WebUtility.UrlEncode(kv.Key) + "=" + WebUtility.UrlEncode(kv.Value)));
+            return Read(http.PostAsync(new Uri(Url, action), new StringContent(body, System.Text.Encoding.UTF8, "application/x-www-form-urlencoded")).Result);
         }
 
         public void SignIn(string user = "admin", string password = "Admin#2026")

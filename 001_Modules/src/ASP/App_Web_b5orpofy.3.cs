@@ -315,7 +315,7 @@ namespace Modules.Projects.WebUI {
         /// Champ généré automatiquement.
         /// Pour modifier, déplacez la déclaration du champ du fichier de concepteur dans le fichier de code-behind.
         /// </remarks>
-        protected global::ASP.modules_projects_controls_medicalstructlist_ascx MedicalStructList1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_MedicalStructList MedicalStructList1;
         
         /// <summary>
         /// WebPartZone1 control.

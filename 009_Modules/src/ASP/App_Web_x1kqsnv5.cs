@@ -2,7 +2,7 @@ namespace ASP {
     
     
     [System.Runtime.CompilerServices.CompilerGlobalScopeAttribute()]
-    public class modules_projects_controls_projecthelpermanagement_ascx : Modules.Projects.Controls.Modules_Projects_Controls_ProjectHelperManagement {
+    public class modules_projects_controls_projecthelpermanagement_ascx : global::Modules_Projects_Controls_ProjectHelperManagement {
         
         private static bool @__initialized;
         

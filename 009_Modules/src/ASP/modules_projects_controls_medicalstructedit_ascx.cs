@@ -1026,8 +1026,7 @@ namespace ASP {
             @__ctrl.ID = "PnlNewReferenciel";
             @__ctrl.Height = new System.Web.UI.WebControls.Unit(450D, System.Web.UI.WebControls.UnitType.Pixel);
             // The reference entry panel starts hidden and renders nothing until the code-behind
-            // shows it. The other two top-level panels set no Visible value and keep the default
-            // of visible.
+            // shows it.
             @__ctrl.Visible = false;
             @__ctrl.Width = new System.Web.UI.WebControls.Unit(316D, System.Web.UI.WebControls.UnitType.Pixel);
             System.Web.UI.IParserAccessor @__parser = ((System.Web.UI.IParserAccessor)(@__ctrl));
@@ -1343,8 +1342,9 @@ namespace ASP {
             @__ctrl.ApplyStyleSheetSkin(this.Page);
             @__ctrl.ID = "PnlNewGeographicalStruct";
             @__ctrl.Height = new System.Web.UI.WebControls.Unit(450D, System.Web.UI.WebControls.UnitType.Pixel);
-            // No Visible value is set, so the geographic structure panel renders next to the
-            // establishment panel unless the code-behind hides it.
+            // Hidden until "NEW" is picked in the sector list, like the referenciel panel, so its
+            // required fields do not block the save of the structure.
+            @__ctrl.Visible = false;
             @__ctrl.Width = new System.Web.UI.WebControls.Unit(320D, System.Web.UI.WebControls.UnitType.Pixel);
             System.Web.UI.IParserAccessor @__parser = ((System.Web.UI.IParserAccessor)(@__ctrl));
             @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl("\r\n    "));

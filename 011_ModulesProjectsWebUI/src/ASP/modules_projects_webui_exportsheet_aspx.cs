@@ -10,7 +10,6 @@ namespace ASP {
     using CrystalDecisions.CrystalReports.Engine;
     using Objects.Commun;
     using Objects.Projects;
-    using CrystalReport;
     
     
     /// <summary>

@@ -2,7 +2,6 @@ namespace ASP {
     using System;
     using System.Web;
     using System.Web.Caching;
-    using System.Web.DataAccess;
     using System.Web.Profile;
     using System.Web.Security;
     using System.Web.UI;
@@ -33,7 +32,7 @@ namespace ASP {
             if ((ASP.masters_parameters_controls_header_ascx.@__initialized == false)) {
                 dependencies = new string[1];
                 dependencies[0] = "~/Masters/Parameters/Controls/Header.ascx";
-                ASP.masters_parameters_controls_header_ascx.@__fileDependencies = this.GetWrappedFileDependencies(dependencies);
+                ASP.masters_parameters_controls_header_ascx.@__fileDependencies = dependencies;
                 ASP.masters_parameters_controls_header_ascx.@__initialized = true;
             }
         }

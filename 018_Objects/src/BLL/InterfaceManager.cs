@@ -541,11 +541,7 @@ namespace BLL
         public static DataTable DataErrorsListDetail(String mode, String request)
         {
             String connectionString = ConfigurationManager.ConnectionStrings["BELVONIAConnection"].ToString();
-            SqlConnection sqlConnection = new SqlConnection(connectionString);
-
-            DataSet dsListDataErrorDetail = new DataSet();
-            SqlDataAdapter da = new SqlDataAdapter(request, sqlConnection);
-            da.Fill(dsListDataErrorDetail);
+            DataSet dsListDataErrorDetail = Privetec.ApplicationBlocks.Data.SqlHelper.ExecuteDataset(connectionString, CommandType.Text, request);
 
             return dsListDataErrorDetail.Tables[0];
         }

@@ -480,10 +480,7 @@ namespace BLL
             dtFreeResponseList.Columns.Add("ModifiedBy");
 
             string DBConnectionString = ConfigurationManager.ConnectionStrings["BELVONIAConnection"].ToString();
-            SqlConnection cn = new SqlConnection(DBConnectionString);
-            DataSet MyDataSet = new DataSet();
-            SqlDataAdapter travelAdapter = new SqlDataAdapter(request, cn);
-            travelAdapter.Fill(MyDataSet);
+            DataSet MyDataSet = Privetec.ApplicationBlocks.Data.SqlHelper.ExecuteDataset(DBConnectionString, CommandType.Text, request);
 
             DataRow drFreeResponse;
             foreach (DataRow dr in MyDataSet.Tables[0].Rows)
@@ -622,10 +619,7 @@ namespace BLL
             }
 
             string DBConnectionString = ConfigurationManager.ConnectionStrings["BELVONIAConnection"].ToString();
-            SqlConnection cn = new SqlConnection(DBConnectionString);
-            DataSet MyDataSet = new DataSet();
-            SqlDataAdapter travelAdapter = new SqlDataAdapter(request, cn);
-            travelAdapter.Fill(MyDataSet);
+            DataSet MyDataSet = Privetec.ApplicationBlocks.Data.SqlHelper.ExecuteDataset(DBConnectionString, CommandType.Text, request);
 
             DataRow drFreeResponse;
             foreach (DataRow dr in MyDataSet.Tables[0].Rows)

@@ -6,7 +6,6 @@ namespace ASP {
     using System.Drawing;
     using System.Data.SqlTypes;
     using System.Xml.XPath;
-    using System.Web.Services;
     using System.Web.Security;
     using System.Web.SessionState;
     using System.Web.UI.WebControls;
@@ -17,10 +16,6 @@ namespace ASP {
     using System.Web.Caching;
     using Anthem;
     using Microsoft.VisualBasic;
-    using Telerik.WebControls.RadEditorUtils;
-    using Telerik.Web.UI;
-    using System.Data.Linq;
-    using Microsoft.VisualBasic.CompilerServices;
     
     /// <summary>
     /// Page-side half of the AreaRank control. It builds the control tree declared in AreaRank.ascx

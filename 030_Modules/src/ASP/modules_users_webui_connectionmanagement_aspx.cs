@@ -7,9 +7,6 @@ namespace ASP {
     using System.Web.UI.WebControls.WebParts;
     using System.Web.UI.HtmlControls;
     using Anthem;
-    using Privetec.Web.Components;
-    using Elegance.Components;
-    using Microsoft.Reporting.WebForms;
 
     
     /// <summary>

@@ -93,7 +93,7 @@ namespace ASP
         }
 
         #region Interventions
-        private Anthem.Panel BuildPnlVisibilityIntervenings()
+        private Anthem.Panel __BuildControlPnlVisibilityIntervenings()
         {
             Anthem.Panel panel = CreateVisibilityPanel("PnlVisibilityIntervenings", true);
             // The field is assigned before children are added so code-behind members point at the
@@ -108,6 +108,92 @@ namespace ASP
             panel.Controls.Add(BuildGVIntervening());
             panel.Controls.Add(new LiteralControl("\r\n  </div>\r\n"));
             return panel;
+        }
+
+        private Anthem.Panel BuildPnlFilterIntervening()
+        {
+            Anthem.Panel panel = CreateFilterPanel("PnlFilterIntervening", 1640);
+            PnlFilterIntervening = panel;
+
+            TxtFilterName = CreateFilterTextBox("TxtFilterName", 180);
+            ImgBtnFilter1 = CreateFilterButton("ImgBtnFilter1", ImgBtnFilter1_Click);
+            TxtFilterFirstName = CreateFilterTextBox("TxtFilterFirstName", 180);
+            ImgBtnFilter2 = CreateFilterButton("ImgBtnFilter2", ImgBtnFilter1_Click);
+            TxtFilterSpeciality = CreateFilterTextBox("TxtFilterSpeciality", 180);
+            ImgBtnFilter4 = CreateFilterButton("ImgBtnFilter4", ImgBtnFilter1_Click);
+            TxtFilterPhone = CreateFilterTextBox("TxtFilterPhone", 130);
+            ImgBtnFilter5 = CreateFilterButton("ImgBtnFilter5", ImgBtnFilter1_Click);
+            TxtFilterType = CreateFilterTextBox("TxtFilterType", 130);
+            ImgBtnFilter7 = CreateFilterButton("ImgBtnFilter7", ImgBtnFilter1_Click);
+            TxtFilterConfidentInfo = CreateFilterTextBox("TxtFilterConfidentInfo", 175);
+            ImgBtnFilter6 = CreateFilterButton("ImgBtnFilter6", ImgBtnFilter1_Click);
+            TxtFilterAddress = CreateFilterTextBox("TxtFilterAddress", 525);
+            ImgBtnFilter8 = CreateFilterButton("ImgBtnFilter8", ImgBtnFilter1_Click);
+
+            panel.Controls.Add(new LiteralControl("\r\n    <table border=\"0\" cellpadding=\"0\" cellspacing=\"0\" style=\"height: 20px\">\r\n        <tr>\r\n            <td style=\"width: 180px; height: 20px\">\r\n                "));
+            panel.Controls.Add(TxtFilterName);
+            panel.Controls.Add(new LiteralControl(FilterButtonCell));
+            panel.Controls.Add(ImgBtnFilter1);
+            panel.Controls.Add(new LiteralControl(FilterTextCell("width: 180px; height: 20px")));
+            panel.Controls.Add(TxtFilterFirstName);
+            panel.Controls.Add(new LiteralControl(FilterButtonCell));
+            panel.Controls.Add(ImgBtnFilter2);
+            panel.Controls.Add(new LiteralControl(FilterTextCell("width: 180px; height: 20px")));
+            panel.Controls.Add(TxtFilterSpeciality);
+            panel.Controls.Add(new LiteralControl(FilterButtonCell));
+            panel.Controls.Add(ImgBtnFilter4);
+            panel.Controls.Add(new LiteralControl(FilterTextCell("width: 130px; height: 20px")));
+            panel.Controls.Add(TxtFilterPhone);
+            panel.Controls.Add(new LiteralControl(FilterButtonCell));
+            panel.Controls.Add(ImgBtnFilter5);
+            panel.Controls.Add(new LiteralControl(FilterTextCell("width: 130px; height: 20px")));
+            panel.Controls.Add(TxtFilterType);
+            panel.Controls.Add(new LiteralControl(FilterButtonCell));
+            panel.Controls.Add(ImgBtnFilter7);
+            panel.Controls.Add(new LiteralControl(FilterTextCell("width: 175px; height: 20px")));
+            panel.Controls.Add(TxtFilterConfidentInfo);
+            panel.Controls.Add(new LiteralControl(FilterButtonCell));
+            panel.Controls.Add(ImgBtnFilter6);
+            panel.Controls.Add(new LiteralControl(FilterTextCell("width: 525px; height: 20px")));
+            panel.Controls.Add(TxtFilterAddress);
+            panel.Controls.Add(new LiteralControl(FilterButtonCell));
+            panel.Controls.Add(ImgBtnFilter8);
+            panel.Controls.Add(new LiteralControl("\r\n            </td>\r\n        </tr>\r\n    </table>\r\n"));
+            return panel;
+        }
+
+        private AnthemExtensions.GridView BuildGVIntervening()
+        {
+            AnthemExtensions.GridView grid = new AnthemExtensions.GridView();
+            GVIntervening = grid;
+            grid.ApplyStyleSheetSkin(Page);
+            grid.ID = "GVIntervening";
+            grid.AllowPaging = true;
+            grid.PagerSettings.Visible = false;
+            grid.AllowSorting = true;
+            grid.DataKeyNames = new string[] { "InterveningKey" };
+            grid.Width = Unit.Pixel(1640);
+            grid.AutoGenerateColumns = false;
+            grid.RowClickEvent = AnthemExtensions.RowClickEvent.DoubleClick;
+            grid.PageSize = 100;
+            grid.HeaderStyle.CssClass = "ms-formlabel FixedHeader";
+
+            // Column indexes 1 to 7 are read by the code-behind (headers, confidential column 6).
+            BoundField keyField = CreateBoundField("InterveningKey", 0);
+            keyField.Visible = false;
+            grid.Columns.Add(keyField);
+            grid.Columns.Add(CreateBoundField("Name", 200));
+            grid.Columns.Add(CreateBoundField("FirstName", 200));
+            grid.Columns.Add(CreateBoundField("SpecialityLabel", 200));
+            grid.Columns.Add(CreateBoundField("Phone", 150));
+            grid.Columns.Add(CreateBoundField("InterveningTypeLabel", 150));
+            grid.Columns.Add(CreateBoundField("ConfidentialInformation", 195));
+            grid.Columns.Add(CreateBoundField("Address", 545));
+
+            grid.RowDataBound += GVIntervening_RowDataBound;
+            grid.Sorting += GVIntervening_Sorting;
+            grid.SelectedIndexChanging += GVIntervening_SelectedIndexChanging;
+            return grid;
         }
         #endregion
 
@@ -189,7 +275,7 @@ namespace ASP
             return grid;
         }
 
-        private Anthem.Panel BuildPnlVisibilityWorkPlaces()
+        private Anthem.Panel __BuildControlPnlVisibilityWorkPlaces()
         {
             // The medical structure list starts hidden; the sector list panel starts visible.
             Anthem.Panel panel = CreateVisibilityPanel("PnlVisibilityWorkPlaces", false);
@@ -205,7 +291,7 @@ namespace ASP
         #endregion
 
         #region Sector
-        private Anthem.Panel BuildPnlSectorFilter()
+        private Anthem.Panel __BuildControlPnlSectorFilter()
         {
             Anthem.Panel panel = CreateFilterPanel("PnlSectorFilter", 974);
             PnlSectorFilter = panel;
@@ -234,12 +320,12 @@ namespace ASP
             return panel;
         }
 
-        private void ApplySectorHeaderStyle(TableItemStyle style)
+        private void __BuildControl__control55(TableItemStyle style)
         {
             style.CssClass = "ms-formlabel FixedHeader";
         }
 
-        private BoundField BuildSectorCodeField()
+        private BoundField __BuildControl__control57()
         {
             // Hidden but still bound, so the sector code stays in the grid's column set without
             // being shown.
@@ -248,17 +334,17 @@ namespace ASP
             return field;
         }
 
-        private BoundField BuildSectorLabelField()
+        private BoundField __BuildControl__control59()
         {
             return CreateBoundField("Label");
         }
 
-        private BoundField BuildSectorIMSField()
+        private BoundField __BuildControl__control60()
         {
             return CreateBoundField("IMS", 200);
         }
 
-        private BoundField BuildSectorETMSField()
+        private BoundField __BuildControl__control62()
         {
             return CreateBoundField("ETMS", 200);
         }

@@ -878,19 +878,9 @@ namespace Modules.Editions.WebUI {
     /// IRequiresSessionState gives this page read/write session access. Without it the Session
     /// write in Page_Load would fail.
     /// </summary>
-    public class Modules_Editions_WebUI_NbInclusionPatient : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState {
+    public partial class Modules_Editions_WebUI_NbInclusionPatient : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState {
         
-        protected System.Web.UI.WebControls.WebParts.WebPartConnection Wpc1;
-        
-        protected System.Web.UI.WebControls.WebParts.WebPartManager WebPartManager1;
-        
-        protected ASP.modules_editions_controls_editionheader_ascx EditionHeader1;
-        
-        protected System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone1;
-        
-        protected ASP.modules_editions_controls_nbinclusionpatient_ascx NbInclusionPatient1;
-        
-        protected System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone2;
+        // The controls are declared and built in NbInclusionPatient.aspx.cs.
         
         /// <summary>
         /// This casts the request profile to the typed profile class. It is only valid while

@@ -70,7 +70,10 @@ namespace Modules.Projects.Controls.FormulaireExceptional{
 /// </summary>
 public class Modules_Projects_Controls_FormulaireExceptional_Choice_TextBox : System.Web.UI.UserControl
 {
+        /// <summary>Form in use: the same control answers the scheduled call's form (Formulaire/).</summary>
+        protected string HeaderSessionKey { get { return AppRelativeVirtualPath.Contains("/FormulaireExceptional/") ? "FormDataHeaderExceptional" : "FormDataHeader"; } }
         protected ExtendTextBox ExtendTextBox1;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
 
 #region "property"
 
@@ -131,9 +134,9 @@ public void SetChoiceList()
 
     // Only "FR" gives French formatting; any other culture falls back to gb.
     if (Profile.Culture == "FR")
-    {  this.ExtendTextBox1.Culture = ExtendTextBox.EnumCulture.fr; }
+    {  this.ExtendTextBox1.Culture = ExtendTextBox.EnumCulture.FR; }
     else
-    {  this.ExtendTextBox1.Culture = ExtendTextBox.EnumCulture.gb;}
+    {  this.ExtendTextBox1.Culture = ExtendTextBox.EnumCulture.EN;}
 
 
 
@@ -144,17 +147,17 @@ public void SetChoiceList()
         case Question.ResponseDataType.String:
             this.ExtendTextBox1.ExtendTextHeight = 20;
             this.ExtendTextBox1.ExtendTextWidth = 100;
-            this.ExtendTextBox1.ResponseDataType = ExtendTextBox.EnumResponseDataType.String;
+            this.ExtendTextBox1.ResponseDataType = ExtendTextBox.EnumResponseDataType.TextCourt;
             break;
         case Question.ResponseDataType.Numeric:
             this.ExtendTextBox1.ExtendTextHeight = 20;
             this.ExtendTextBox1.ExtendTextWidth = 150;
-            this.ExtendTextBox1.ResponseDataType = ExtendTextBox.EnumResponseDataType.Numeric;
+            this.ExtendTextBox1.ResponseDataType = ExtendTextBox.EnumResponseDataType.Numerique;
             break;
         case Question.ResponseDataType.TextArea:
             this.ExtendTextBox1.ExtendTextHeight = 50;
             this.ExtendTextBox1.ExtendTextWidth = 250;
-            this.ExtendTextBox1.ResponseDataType = ExtendTextBox.EnumResponseDataType.TextArea;
+            this.ExtendTextBox1.ResponseDataType = ExtendTextBox.EnumResponseDataType.TextLong;
             break;
     }
 
@@ -183,7 +186,7 @@ public void SetChoiceList()
     }
     // Same rule as the other controls: editable only when the header is not Nulle and the project
     // is Open.
-    if (((Objects.Projects.FormDataHeader)Session["FormDataHeaderExceptional"]).FormDataHeaderType == Objects.Projects.FormDataHeader.EnumDataHeaderType.Nulle || ((Objects.Projects.FormDataHeader)Session["FormDataHeaderExceptional"]).ProjectStatusCode != Objects.Projects.FormDataHeader.EnumProjectStatus.Open)
+    if (((Objects.Projects.FormDataHeader)Session[HeaderSessionKey]).FormDataHeaderType == Objects.Projects.FormDataHeader.EnumDataHeaderType.Nulle || ((Objects.Projects.FormDataHeader)Session[HeaderSessionKey]).ProjectStatusCode != Objects.Projects.FormDataHeader.EnumProjectStatus.Open)
     { this.ExtendTextBox1.Enabled = false; }
     else
     { this.ExtendTextBox1.Enabled = true; }

@@ -297,14 +297,14 @@ namespace Objects.Commun
 
         #region Projects
         /// <summary>
-        /// A project may be changed while it is open (status "0").
+        /// A project may be changed while it is open (status "1"; "0" is closed).
         /// </summary>
         public static bool IsUpdatedProject(string projectCode)
         {
             if (string.IsNullOrEmpty(projectCode))
                 return false;
             Objects.Projects.Project project = BLL.ProjectManager.ProjectsGet("ProjectCode", projectCode, "", Profile.Culture);
-            return project.ProjectCode == projectCode && project.StatusCode == "0";
+            return project.ProjectCode == projectCode && project.StatusCode == "1";
         }
 
         /// <summary>
@@ -717,7 +717,7 @@ namespace Objects.Commun
 
         public static bool ValidMail(string mail)
         {
-            return !string.IsNullOrEmpty(mail) && Regex.IsMatch(mail.Trim(), @"^[^@\s;]+@[^@\s;]+\.[^@\s;]+$");
+            return string.IsNullOrEmpty(mail) || Regex.IsMatch(mail.Trim(), @"^[^@\s;]+@[^@\s;]+\.[^@\s;]+$");
         }
 
         /// <summary>Accepts an image file extension (".gif", "jpg"...) or an image content type.</summary>

@@ -113,15 +113,13 @@ namespace Objects.Commun
     {
         List<FindIntervening> myFindInterveningList = new List<FindIntervening>();
         string strSQLConnection = ConfigurationManager.ConnectionStrings["BELVONIAConnection"].ToString();
-        SqlConnection cnSQL = new SqlConnection(strSQLConnection);
         DataSet dsResults = new DataSet();
 
         myFindInterveningList.Clear();
 
         if (!string.IsNullOrEmpty(request))
         {
-            SqlDataAdapter daCommand = new SqlDataAdapter(request, cnSQL);
-            daCommand.Fill(dsResults);
+            dsResults = Privetec.ApplicationBlocks.Data.SqlHelper.ExecuteDataset(strSQLConnection, CommandType.Text, request);
 
             if (dsResults.Tables.Count > 0)
             {

@@ -5,7 +5,10 @@ namespace Objects.Editions
     /// <summary>
     /// Tells an export how to format a column's values: as a number, as text or as a date.
     /// </summary>
-    public enum ExportDataType { Numerique, String, DateTime}
+    public enum ExportDataType { Numerique, String, DateTime,
+        Text = String, FromString = String, Header = String, DT_STRING = String, Menu = String,
+        Int = Numerique, Integer = Numerique, Number = Numerique, Float = Numerique, DT_CURRENCY = Numerique,
+        Date = DateTime, Tdate = DateTime, TypeDate = DateTime }
 
     /// <summary>
     /// Passes an edition selection and its period between pages. BeginPeriod and EndPeriod are

@@ -34,7 +34,18 @@ namespace Objects.Projects
             Canceled = 0,
             Closed = 1,
             FollowUp = 2,
-            Opened = 3
+            Opened = 3,
+            Undefined = FollowUp,
+            Exceptional = FollowUp,
+            ManageObjDerived = FollowUp,
+            B = FollowUp,
+            RandomisationOut = FollowUp,
+            Edited = Opened,
+            None = Canceled,
+            Temporary = Canceled,
+            A = Canceled,
+            Nulle = Canceled,
+            FormData = Canceled
         }
 
         #endregion
@@ -47,7 +58,12 @@ namespace Objects.Projects
         public enum EnumProjectProportionningType
         {
             Fixe = 0,
-            Variable = 1
+            Variable = 1,
+            BalancedArms = Fixe,
+            Horizontal = Fixe,
+            ASSIETTE_COUT = Fixe,
+            Deddie = Fixe,
+            ENVELOPPE = Variable
         }
         #endregion
 
@@ -59,7 +75,13 @@ namespace Objects.Projects
         public enum EnumProjectStatus
         {
             Closed = 0,
-            Opened = 1
+            Opened = 1,
+            Temporarily = Closed,
+            C = Closed,
+            ProjetPublie = Opened,
+            P = Opened,
+            Open = Opened,
+            Verouille = Opened
         }
 
         #endregion

@@ -24,32 +24,53 @@ namespace Objects.Projects
             Choice_Boolean,
             Choice_MulticriteriaSearch,
             Choice_Calendar,
-            Empty
+            Empty,
+            Label = Empty,
+            Choice_hourDate = Empty
         }
 
         public enum CritereaSearch
         {
             ChoiceCode,
-            ChoiceLabel
+            ChoiceLabel,
+            EQ = ChoiceCode,
+            Code = ChoiceCode,
+            LIKE = ChoiceLabel,
+            Undetermined = ChoiceLabel
         }
 
         public enum EnumExtendCheckType
         {
             Simple = 0,
-            Multiple = 1
+            Multiple = 1,
+            ShowChecked = Multiple,
+            checkbox = Multiple,
+            RadioButton = Simple,
+            CheckBox = Multiple
         }
 
         public enum EnumExtendRepeatDirection
         {
             Horizontal = 0,
-            Vertical = 1
+            Vertical = 1,
+            Horizontal_layout_rectangle_to_text = Horizontal,
+            Vertical_Layout_circle_to_text = Vertical
         }
 
         public enum ResponseDataType
         {
             Numerique,
             TextCourt,
-            TextLong
+            TextLong,
+            R_Long = Numerique,
+            R_String = TextCourt,
+            R_TextArea = TextLong,
+            Date = Numerique,
+            Alphanumeric = TextCourt,
+            Memo = TextLong,
+            Numeric = Numerique,
+            String = TextCourt,
+            TextArea = TextLong
         }
 
         private int _displayedResponseNumber;
@@ -320,12 +341,7 @@ namespace Objects.Projects
 
             string cnn =
                 System.Configuration.ConfigurationManager.ConnectionStrings["BELVONIAConnection"].ToString();
-            SqlConnection myConnection = new SqlConnection(cnn);
-
-            DataSet ds = new DataSet();
-
-            SqlDataAdapter cmd = new SqlDataAdapter(QuestionRequest, myConnection);
-            cmd.Fill(ds);
+            DataSet ds = Privetec.ApplicationBlocks.Data.SqlHelper.ExecuteDataset(cnn, CommandType.Text, QuestionRequest);
 
             if (ds.Tables.Count > 0 && ds.Tables[0].Columns.Count >= 1)
             {

@@ -42,7 +42,7 @@ namespace Modules.Projects.WebUI {
         /// Champ généré automatiquement.
         /// Pour modifier, déplacez la déclaration du champ du fichier de concepteur dans le fichier de code-behind.
         /// </remarks>
-        protected global::ASP.modules_projects_controls_formulaireexceptional_callcenterexceptionalview_ascx CallCenterExceptionalView1;
+        protected global::Modules.Projects.Controls.FormulaireExceptional.Modules_Projects_Controls_FormulaireExceptional_CallCenterExceptionalView CallCenterExceptionalView1;
         
         /// <summary>
         /// WebPartZone1 control.
@@ -132,7 +132,7 @@ namespace Modules.Projects.WebUI {
         /// Champ généré automatiquement.
         /// Pour modifier, déplacez la déclaration du champ du fichier de concepteur dans le fichier de code-behind.
         /// </remarks>
-        protected global::ASP.modules_projects_controls_patientrectifquotas_ascx PatientRectifQuotas1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_PatientRectifQuotas PatientRectifQuotas1;
         
         /// <summary>
         /// WebPartZone1 control.

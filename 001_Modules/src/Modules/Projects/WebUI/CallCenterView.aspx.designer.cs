@@ -38,7 +38,7 @@ namespace Modules.Projects.WebUI {
         /// Champ généré automatiquement.
         /// Pour modifier, déplacez la déclaration de champ du fichier de concepteur dans le fichier de code-behind.
         /// </remarks>
-        protected global::ASP.modules_projects_controls_formulaire_callcenterview_ascx CallCenterView1;
+        protected global::Modules.Projects.Controls.Formulaire.Modules_Projects_Controls_Formulaire_CallCenterView CallCenterView1;
         
         /// <summary>
         /// WebPartZone1 control.

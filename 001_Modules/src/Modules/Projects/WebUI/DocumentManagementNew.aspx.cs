@@ -5,12 +5,8 @@ using System.Web.UI;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
-using Modules.Commun.WebUI;
 using Objects.Commun;
-using Objects.WebUI.Commun;
-using Data;
 using System.Data.SqlClient;
-using Objects.Commun.Log;
 
 namespace Modules.Projects.WebUI
 {

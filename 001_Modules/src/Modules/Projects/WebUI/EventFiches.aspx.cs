@@ -22,7 +22,7 @@ namespace Modules.Projects.WebUI
         protected void Page_Load(object sender, EventArgs e)
         {
             // Set the userdata treatment Code
-            Session["Numtraitement"] = Commun.EVENTFICHETREAT;
+            Session["Numtraitement"] = Objects.Commun.Commun.EVENTFICHETREAT;
         }
         /// <summary>
         /// Left empty so controls can render outside the server form without an exception.

@@ -9,6 +9,7 @@ using Resources;
 
 namespace Modules.Projects.WebUI
 {
+    using Messages = Resources.Messages;
     public partial class Modules_Projects_WebUI_EventsEdit : System.Web.UI.Page
     {
         /// <summary>

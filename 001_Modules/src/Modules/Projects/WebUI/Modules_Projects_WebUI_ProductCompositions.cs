@@ -42,7 +42,7 @@ namespace Modules.Projects.WebUI {
         /// Champ généré automatiquement.
         /// Pour modifier, déplacez la déclaration du champ du fichier de concepteur dans le fichier de code-behind.
         /// </remarks>
-        protected global::ASP.modules_projects_controls_productcompositionlist_ascx ProductCompositionList1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_ProductCompositionList ProductCompositionList1;
         
         /// <summary>
         /// WebPartZone1 control.
@@ -60,7 +60,7 @@ namespace Modules.Projects.WebUI {
         /// Champ généré automatiquement.
         /// Pour modifier, déplacez la déclaration du champ du fichier de concepteur dans le fichier de code-behind.
         /// </remarks>
-        protected global::ASP.modules_projects_controls_productcompositiondetail_ascx ProductCompositionDetail1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_ProductCompositionDetail ProductCompositionDetail1;
         
         /// <summary>
         /// WebPartZone2 control.

@@ -38,7 +38,7 @@ namespace Modules.Projects.WebUI {
         /// Champ généré automatiquement.
         /// Pour modifier, déplacez la déclaration de champ du fichier de concepteur dans le fichier de code-behind.
         /// </remarks>
-        protected global::ASP.modules_projects_controls_productcompositionsedit_ascx ProductCompositionsEdit1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_ProductCompositionsEdit ProductCompositionsEdit1;
         
         /// <summary>
         /// WebPartZone1 control.

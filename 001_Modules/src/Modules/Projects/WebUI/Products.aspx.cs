@@ -5,9 +5,7 @@ using System.Web.UI;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
-using Data;
 using Objects.Commun;
-using Objects.Commun.Performance;
 
 namespace Modules.Projects.WebUI
 {

@@ -16,7 +16,7 @@ namespace Modules.Projects.WebUI
         /// </summary>
         protected void Page_Load(object sender, EventArgs e)
         {
-            this.Page.Title = Messages.PageTitle_LblProjectActor;
+            this.Page.Title = Resources.Messages.PageTitle_LblProjectActor;
         }
     }
 }

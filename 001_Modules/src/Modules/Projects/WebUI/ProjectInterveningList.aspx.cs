@@ -9,6 +9,7 @@ using Objects.Commun;
 
 namespace Modules.Projects.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     /// <summary>
     /// ProjectIntervening page is the intervening page
     /// </summary>

@@ -10,6 +10,7 @@ using Objects.Commun;
 
 namespace Modules.Projects.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_WebUI_ProjectQCM : System.Web.UI.Page
     {
         #region Methods

@@ -21,7 +21,7 @@ namespace Modules.Projects.WebUI
         protected void Page_Load(object sender, EventArgs e)
         {
             // Modify the title according to the current language
-            Page.Title = Messages.PageTitle_LblNewProject;
+            Page.Title = Resources.Messages.PageTitle_LblNewProject;
         }
     }
 }

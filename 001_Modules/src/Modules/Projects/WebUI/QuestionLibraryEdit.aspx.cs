@@ -5,7 +5,6 @@ using System.Web.UI;
 using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
-using Objects.Projects.CampaignDefinition;
 using Resources;
 
 namespace Modules.Projects.WebUI
@@ -18,7 +17,7 @@ namespace Modules.Projects.WebUI
         /// </summary>
         protected void Page_Load(object sender, EventArgs e)
         {
-            this.Page.Title = Messages.PageTitle_LblEditQuestionLibrary;
+            this.Page.Title = Resources.Messages.PageTitle_LblEditQuestionLibrary;
         }
     }
 }

@@ -8,6 +8,7 @@ using System.Web.UI.HtmlControls;
 using Objects.Commun;
 namespace Modules.Projects.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_WebUI_QuestionsLaibrary : System.Web.UI.Page
     {
         #region Methods

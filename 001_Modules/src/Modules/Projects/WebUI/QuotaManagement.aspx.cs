@@ -11,6 +11,8 @@ namespace Modules.Projects.WebUI
 {
     public partial class Modules_Projects_WebUI_QuotaManagement : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
     {
+        protected global::ASP.masters_commun_controls_currentconstruction_ascx CurrentConstruction1;
+
         /// <summary>
         /// Runs on every request, so any treatment number left in the session by a previous page is
         /// cleared here.

@@ -11,6 +11,7 @@ using Objects.Commun;
 
 namespace Modules.Projects.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     /// <summary>
     /// Code-behind for UserReplacements.aspx, which shows the replacement list and the replacement
     /// detail joined by a static connection.
@@ -28,11 +29,11 @@ namespace Modules.Projects.WebUI
         
         protected global::System.Web.UI.WebControls.WebParts.WebPartManager WebPartManager1;
         
-        protected global::ASP.modules_projects_controls_userreplacementlist_ascx UserReplacementList1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_UserReplacementList UserReplacementList1;
         
         protected global::System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone1;
         
-        protected global::ASP.modules_projects_controls_userreplacementdetail_ascx UserReplacementDetail1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_UserReplacementDetail UserReplacementDetail1;
         
         protected global::System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone2;
         /// <summary>

@@ -20,7 +20,7 @@ namespace Modules.Projects.WebUI {
         
         protected global::System.Web.UI.WebControls.WebParts.WebPartManager WebPartManager1;
         
-        protected global::ASP.modules_projects_controls_patientedit_ascx PatientEdit1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_PatientEdit PatientEdit1;
         
         protected global::System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone1;
         

@@ -8,7 +8,6 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using System.Collections.Generic;
 using Objects.Projects;
-using Objects.Contacts;
 using System.Data.SqlTypes;
 using BLL;
 
@@ -16,6 +15,36 @@ namespace Modules.Projects.Controls
 {
     public partial class Modules_Projects_Controls_ActionEdit : System.Web.UI.UserControl
     {
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnDebut;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnPrevPage;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnPrés;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnSuiv;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnNextPage;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnFin;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnNew;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnSave;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnCancel;
+        protected global::System.Web.UI.WebControls.Panel PnlMenu;
+        protected global::System.Web.UI.WebControls.Label LblTimingMode;
+        protected global::System.Web.UI.WebControls.DropDownList DrpTimingMode;
+        protected global::System.Web.UI.WebControls.Label LblActionLabel;
+        protected global::System.Web.UI.WebControls.TextBox TxtActionLabel;
+        protected global::System.Web.UI.WebControls.RequiredFieldValidator Val1;
+        protected global::System.Web.UI.WebControls.Label LblRoleSource;
+        protected global::System.Web.UI.WebControls.DropDownList DrpRoleSource;
+        protected global::System.Web.UI.WebControls.Label LblRoleDestination;
+        protected global::System.Web.UI.WebControls.DropDownList DrpRoleDestination;
+        protected global::System.Web.UI.WebControls.Label LblTimingDeadLine;
+        protected global::System.Web.UI.WebControls.TextBox TxtTimingDeadLine;
+        protected global::System.Web.UI.WebControls.Label LblComment;
+        protected global::System.Web.UI.WebControls.TextBox TxtComment;
+        protected global::Anthem.CheckBox ChkActive;
+        protected global::Anthem.CheckBox ChkEchantillonFlag;
+        protected global::System.Web.UI.WebControls.Panel Pnl1;
+        protected global::System.Web.UI.WebControls.Label LblDetail;
+        protected global::System.Web.UI.WebControls.Panel PnlDetail;
+        protected global::System.Web.UI.WebControls.Panel PnlProduct;
+
         /// <summary>
         /// The list lives in session, so every read sees the same list the listing page stored; if
         /// none is there an empty list is stored and returned, never null.

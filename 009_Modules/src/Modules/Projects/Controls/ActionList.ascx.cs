@@ -11,6 +11,34 @@ namespace Modules.Projects.Controls
 {
     public partial class Modules_Projects_Controls_ActionList : System.Web.UI.UserControl, Objects.Projects.IPartageVisibility
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::AnthemExtensions.GridView GVActions;
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblSeparator;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::skmMenu.Menu MnuActions;
+        protected global::Anthem.Panel PnlMenuAction;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterTimingModeLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter3;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterActionLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter0;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterRoleSourceLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterRoleDestinationLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter2;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterActivityFlagLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter4;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterEchantillonFlagLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter5;
+        protected global::Anthem.Panel PnlFilter;
+
         #region " VARIABLES "
 
         //**SESSION

@@ -12,6 +12,7 @@ using Objects.Projects;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_FollowUpCancellaton : System.Web.UI.UserControl
     {
         #region Properties

@@ -4,7 +4,6 @@ namespace Modules.Projects.Controls
     using System;
     using System.Web.UI;
     using System.Web.UI.WebControls;
-    using Modules.Patients.Librairies;
     using System.Web.UI.WebControls.WebParts;
     using Objects.Commun;
     using BLL;

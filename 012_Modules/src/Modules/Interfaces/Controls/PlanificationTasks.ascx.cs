@@ -13,6 +13,33 @@ namespace Modules.Interfaces.Controls
 
     public partial class Modules_Interfaces_Controls_PlanificationTasks : System.Web.UI.UserControl, Objects.Interfaces.IPartageInterfaceInformation
     {
+        #region Controls
+        protected Anthem.ImageButton ImgBtnExport;
+        protected Anthem.ImageButton ImgBtnDebut;
+        protected Anthem.ImageButton ImgBtnPrevPage;
+        protected Anthem.ImageButton ImgBtnPrés;
+        protected Anthem.ImageButton ImgBtnSuiv;
+        protected Anthem.ImageButton ImgBtnNextPage;
+        protected Anthem.ImageButton ImgBtnFin;
+        protected Anthem.Label LblStatus;
+        protected Anthem.Label LblSeparator;
+        protected Anthem.Label LblNbrItem;
+        protected skmMenu.Menu MnuTasks;
+        protected Anthem.Panel PnlPlanificationsTasksMenu;
+        protected AnthemExtensions.FilterTextBox TxtFilterLaunchCode;
+        protected Anthem.ImageButton ImgBtnFilter0;
+        protected AnthemExtensions.FilterTextBox TxtFilterTaskLabel;
+        protected Anthem.ImageButton ImgBtnFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFilterProjectCode;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFilterOtherCode;
+        protected Anthem.ImageButton ImgBtnFilter3;
+        protected AnthemExtensions.FilterTextBox TxtFilterOriginalLastUpdate;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected Anthem.Panel PnlFilter;
+        protected AnthemExtensions.GridView GVTask;
+        protected Anthem.Panel PnlPlanificationTasks;
+        #endregion
         #region Session
         #region Profil
         protected ProfileCommon Profile

@@ -15,6 +15,7 @@ using Objects.Projects;
 
 namespace Modules.Interfaces.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public class Modules_Interfaces_Controls_PlanificationTasksNew : System.Web.UI.UserControl
     {
         #region Controles

@@ -17,8 +17,22 @@ using Objects.Interfaces;
 
 namespace Modules.Interfaces.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Interfaces_Controls_ProjectHeader : System.Web.UI.UserControl, IPartageInterfaceProjectCode
     {
+        #region Controls
+        protected Anthem.Panel PnlData;
+        protected Anthem.DropDownList DrpProject;
+        protected Anthem.Label LblProduct;
+        protected Anthem.Label LblDataProduct;
+        protected Anthem.Label LblResponsible;
+        protected Anthem.Label LblDataResponsible;
+        protected Anthem.Image ImgProject;
+        protected Anthem.Label LblLaunchDate;
+        protected Anthem.Label LblDataLaunchDate;
+        protected Anthem.Label LblStatusLabel;
+        protected Anthem.Label LblDataStatusLabel;
+        #endregion
         #region ProfileCommon About current user
 
         /// <summary>

@@ -6,6 +6,53 @@ namespace Modules.Interfaces.Controls
 {
     public partial class Modules_Interfaces_Controls_SuiviTasks : System.Web.UI.UserControl, Objects.Interfaces.IPartageInterfaceInformationSuivie
     {
+        #region Controls
+        protected Anthem.CheckBox ChkLunchActivity;
+        protected System.Web.UI.WebControls.Label LblTransfertDate;
+        protected System.Web.UI.WebControls.Label LblDataTransfertDate;
+        protected System.Web.UI.WebControls.Label LblLunch;
+        protected System.Web.UI.WebControls.Label LblDataLunch;
+        protected System.Web.UI.WebControls.Label LblReturn;
+        protected System.Web.UI.WebControls.Label LblDataReturn;
+        protected Anthem.Panel PnlExecutionTasks;
+        protected Anthem.ImageButton ImgBtnExport;
+        protected Anthem.ImageButton ImgBtnDebut;
+        protected Anthem.ImageButton ImgBtnPrevPage;
+        protected Anthem.ImageButton ImgBtnPrés;
+        protected Anthem.ImageButton ImgBtnSuiv;
+        protected Anthem.ImageButton ImgBtnNextPage;
+        protected Anthem.ImageButton ImgBtnFin;
+        protected Anthem.Label LblStatus;
+        protected Anthem.Label LblSeparator;
+        protected Anthem.Label LblNbrItem;
+        protected Anthem.RadioButtonList RbtType;
+        protected Anthem.ImageButton ImgBtnExec;
+        protected skmMenu.Menu MnuTasks;
+        protected Anthem.Panel PnlPlanificationsTasksMenu;
+        protected AnthemExtensions.FilterTextBox TxtFilterLaunchCode;
+        protected Anthem.ImageButton ImgBtnFilter0;
+        protected AnthemExtensions.FilterTextBox TxtFilterTaskLabel;
+        protected Anthem.ImageButton ImgBtnFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFilterProjectCode;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFilterOtherCode;
+        protected Anthem.ImageButton ImgBtnFilter3;
+        protected AnthemExtensions.FilterTextBox TxtFilterOriginalLastUpdate;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected Anthem.Panel PnlFilter;
+        protected AnthemExtensions.GridView GVTask;
+        protected Anthem.Panel PnlPlanificationTasks;
+        protected AnthemExtensions.FilterTextBox TxtFilterErrorLabel;
+        protected Anthem.ImageButton ImgBtnFilter10;
+        protected AnthemExtensions.FilterTextBox TxtFilterErrorCount;
+        protected Anthem.ImageButton ImgBtnFilter11;
+        protected AnthemExtensions.FilterTextBox TxtFilterRequestg;
+        protected Anthem.ImageButton ImgBtnFilter12;
+        protected Anthem.Panel PnlFilterDataErrors;
+        protected AnthemExtensions.GridView GVDataErrors;
+        protected Anthem.Panel PnlDataErrors;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        #endregion
         #region Properties
 
         /// <summary>
@@ -1027,7 +1074,7 @@ namespace Modules.Interfaces.Controls
 			((Objects.Interfaces.Task)Session["SuivieTaskFilter"]).TaskLabel = TxtFilterTaskLabel.Text;
 			((Objects.Interfaces.Task)Session["SuivieTaskFilter"]).ProjectCode = TxtFilterProjectCode.Text;
 			((Objects.Interfaces.Task)Session["SuivieTaskFilter"]).OtherCode = TxtFilterOtherCode.Text;
-			((Objects.Interfaces.Task)Session["TaskFilter"]).OriginalLastUpdateLabel = TxtFilterOriginalLastUpdate.Text;
+			((Objects.Interfaces.Task)Session["SuivieTaskFilter"]).OriginalLastUpdateLabel = TxtFilterOriginalLastUpdate.Text;
 
             // The filtered view is always built from the full session list, so successive filters
             // do not narrow each other. After filtering, the view is sorted and rebound.

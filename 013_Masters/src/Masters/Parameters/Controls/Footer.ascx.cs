@@ -8,11 +8,11 @@ using System.Data.Sql;
 using System.Data.SqlClient;
 using System.Collections.Generic;
 using Objects.Commun;
-using Objects.Macro;
 using Objects.Users;
 
 namespace Masters.Parameters.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Masters_Parameters_Controls_Footer : System.Web.UI.UserControl
     {
         // appel de la classe de gestion de Profile

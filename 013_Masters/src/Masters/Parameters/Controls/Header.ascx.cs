@@ -9,13 +9,13 @@ using System.Data.Sql;
 using System.Data.SqlClient;
 using Objects.Commun;
 using Objects.Users;
-using Objects.Macro;
 using System.Collections.Generic;
 using System.Configuration;
 using skmMenu;
 
 namespace Masters.Parameters.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Masters_Parameters_Controls_Header : System.Web.UI.UserControl
     {
         // appel de la classe de gestion de Profile
@@ -29,6 +29,11 @@ namespace Masters.Parameters.Controls
         {
             get { return (ASP.global_asax)this.Context.ApplicationInstance; }
         }
+
+        // Module whose treatments make the menu, and its home page; the Administration, Projects
+        // and Editions headers, built on this one, give theirs.
+        protected virtual string ModuleCode { get { return "01"; } }
+        protected virtual string ModuleHomePage { get { return "DefaultParameter.aspx"; } }
 
         protected void Page_Load(object sender, System.EventArgs e)
         {
@@ -58,7 +63,7 @@ namespace Masters.Parameters.Controls
             string currenturl = HttpContext.Current.Request.Path;
             // The list is stored in Session and then sorted in place by TreatmentCode, so the menu
             // items appear in ascending code order.
-            Session["MnuTreatmentList"] = BLL.CommunManager.TreatmentsList("TreatDistinctTheme", "01", Profile.Culture, "");
+            Session["MnuTreatmentList"] = BLL.CommunManager.TreatmentsList("TreatDistinctTheme", ModuleCode, Profile.Culture, "");
             ((List<Treatment>)Session["MnuTreatmentList"]).Sort(new TreatmentCollection(SortDirection.Ascending.ToString(), "TreatmentCode"));
 
             skmMenu.MenuItem mnuChild;
@@ -78,7 +83,7 @@ namespace Masters.Parameters.Controls
                         mnuChild = new skmMenu.MenuItem();
                         // The current module shows its active image, except on
                         // DefaultParameter.aspx. Session["Numtraitement"] must be set here too.
-                        if (mnu_treat.TreatmentCode == Session["Numtraitement"].ToString() && !currenturl.Contains("DefaultParameter.aspx"))
+                        if (mnu_treat.TreatmentCode == Session["Numtraitement"].ToString() && !currenturl.Contains(ModuleHomePage))
                         {
                             // Only ".gif" names are swapped. This also changes the shared list
                             // item kept in Session.

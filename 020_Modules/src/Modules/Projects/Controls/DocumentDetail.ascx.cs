@@ -12,6 +12,15 @@ namespace Modules.Projects.Controls
 {
     public partial class Modules_Projects_Controls_DocumentDetail : System.Web.UI.UserControl
     {
+        protected global::Anthem.Panel PnlGlobalDetail;
+        protected global::Anthem.Panel PnlMenu;
+        protected global::Anthem.Label LblTitle;
+        protected global::skmMenu.Menu MnuDetail;
+        protected global::Anthem.Panel PnlDetail;
+        protected global::Anthem.Label LblDetail;
+        protected global::Anthem.Panel PnlView;
+        protected global::Anthem.DataList lstData;
+
         #region propriete
         protected ProfileCommon Profile
         {

@@ -13,6 +13,20 @@ namespace Modules.Projects.Controls
 {
     public partial class Modules_Projects_Controls_DocumentNew : System.Web.UI.UserControl
     {
+        protected global::System.Web.UI.WebControls.Panel PnlNewDocument;
+        protected global::System.Web.UI.WebControls.Panel PnlMenu;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnSave;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnCancel;
+        protected global::System.Web.UI.WebControls.Panel PnlDocument;
+        protected global::System.Web.UI.WebControls.Label LblConfident;
+        protected global::System.Web.UI.WebControls.DropDownList DrpConfident;
+        protected global::System.Web.UI.WebControls.Label LblPatient;
+        protected global::System.Web.UI.WebControls.DropDownList DrpPatient;
+        protected global::System.Web.UI.WebControls.Label Lbldoc;
+        protected global::System.Web.UI.WebControls.FileUpload Doc;
+        protected global::System.Web.UI.WebControls.Panel PnlDetail;
+        protected global::System.Web.UI.WebControls.Label LblDetail;
+
         protected ProfileCommon Profile
         {
             get

@@ -28,11 +28,13 @@ using RadioButtonList = Anthem.RadioButtonList;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     /// <summary>
     /// Classe de messagerie des relances (Relances envoyés)
     /// </summary>
     public partial class Modules_Projects_Controls_FollowUpSend : UserControl
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         #region Declarations
 
         #region Session

@@ -14,8 +14,52 @@ using Anthem;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ProductEdit : System.Web.UI.UserControl
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnDebut;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnPrevPage;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnPrés;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnSuiv;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnNextPage;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnFin;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnNew;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnSave;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnCancel;
+        protected global::System.Web.UI.WebControls.Panel PanelEditMenu;
+        protected global::System.Web.UI.WebControls.Label LblProductCode;
+        protected global::Anthem.TextBox TxtProductCode;
+        protected global::System.Web.UI.WebControls.RequiredFieldValidator Val1;
+        protected global::System.Web.UI.WebControls.Label LblProductLabel;
+        protected global::Anthem.TextBox TxtProductLabel;
+        protected global::System.Web.UI.WebControls.RequiredFieldValidator Val2;
+        protected global::System.Web.UI.WebControls.Label LblChimical;
+        protected global::Anthem.DropDownList DrpMolecule;
+        protected global::Anthem.DropDownList DrpChimical;
+        protected global::System.Web.UI.WebControls.Label LblLaboratory;
+        protected global::Anthem.DropDownList DrpLaboratory;
+        protected global::System.Web.UI.WebControls.Label LblTherapeuticClass1;
+        protected global::Anthem.DropDownList DrpTherapeuticClass1;
+        protected global::System.Web.UI.WebControls.Label LblTherapeuticClass2;
+        protected global::Anthem.DropDownList DrpTherapeuticClass2;
+        protected global::Anthem.CheckBox ChkCompetitor;
+        protected global::Anthem.CheckBox ChkIsNotChoice;
+        protected global::System.Web.UI.WebControls.Panel Pnl1;
+        protected global::System.Web.UI.WebControls.Label LblDetail;
+        protected global::System.Web.UI.WebControls.Panel PnlDetail;
+        protected global::Anthem.Panel PnlNewProduct;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnReferencielSave;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnReferencielCancel;
+        protected global::System.Web.UI.WebControls.Panel PnlReferencielMenu;
+        protected global::System.Web.UI.WebControls.Label LblTitle;
+        protected global::System.Web.UI.WebControls.Label LblLabel;
+        protected global::System.Web.UI.WebControls.TextBox TxtLabel;
+        protected global::System.Web.UI.WebControls.Panel Pnl;
+        protected global::System.Web.UI.WebControls.Label LblDetailReferenciel;
+        protected global::System.Web.UI.WebControls.Panel PnlDetailReferenciel;
+        protected global::Anthem.Panel PnlNewReferenciel;
+
         public List<Product> CurrentViewList
         {
             get

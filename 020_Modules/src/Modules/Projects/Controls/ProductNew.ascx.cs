@@ -17,6 +17,42 @@ namespace Modules.Projects.Controls
     /// <summary>Contrôle pour Produit Nouveau</summary>
     public partial class Modules_Projects_Controls_ProductNew : System.Web.UI.UserControl
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::Anthem.Panel PnlNewProduct;
+        protected global::Anthem.Panel PanelEditMenu;
+        protected global::Anthem.ImageButton ImgBtnSave;
+        protected global::Anthem.ImageButton ImgBtnCancel;
+        protected global::Anthem.Panel Pnl1;
+        protected global::Anthem.Label LblProductCode;
+        protected global::Anthem.TextBox TxtProductCode;
+        protected global::Anthem.RequiredFieldValidator Val1;
+        protected global::Anthem.Label LblProductLabel;
+        protected global::Anthem.TextBox TxtProductLabel;
+        protected global::Anthem.RequiredFieldValidator Val2;
+        protected global::Anthem.Label LblChimical;
+        protected global::Anthem.DropDownList DrpChimical;
+        protected global::Anthem.Label LblLaboratory;
+        protected global::Anthem.DropDownList DrpLaboratory;
+        protected global::Anthem.Label LblTherapeuticClass1;
+        protected global::Anthem.DropDownList DrpTherapeuticClass1;
+        protected global::Anthem.Label LblTherapeuticClass2;
+        protected global::Anthem.DropDownList DrpTherapeuticClass2;
+        protected global::Anthem.CheckBox ChkCompetitor;
+        protected global::Anthem.CheckBox ChkIsNotChoice;
+        protected global::System.Web.UI.WebControls.Panel PnlDetail;
+        protected global::Anthem.Label LblDetail;
+        protected global::Anthem.Panel PnlNewReferenciel;
+        protected global::System.Web.UI.WebControls.Panel PnlReferencielMenu;
+        protected global::Anthem.ImageButton ImgBtnReferencielSave;
+        protected global::Anthem.ImageButton ImgBtnReferencielCancel;
+        protected global::System.Web.UI.WebControls.Panel Pnl;
+        protected global::Anthem.Label LblTitle;
+        protected global::System.Web.UI.WebControls.Label LblLabel;
+        protected global::System.Web.UI.WebControls.TextBox TxtLabel;
+        protected global::System.Web.UI.WebControls.RequiredFieldValidator RequiredFieldValidator3;
+        protected global::System.Web.UI.WebControls.Panel PnlDetailReferenciel;
+        protected global::Anthem.Label LblDetailReferenciel;
+
         #region Properties
 
         /// <summary>

@@ -13,10 +13,10 @@ using Objects.Editions;
 using Objects.Users;
 using Objects.Projects;
 using skmMenu;
-using Objects.Attributes;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ProjectList : System.Web.UI.UserControl, IPartageProject
     {
         /// <summary>

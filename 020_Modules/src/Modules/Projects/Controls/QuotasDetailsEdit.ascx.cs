@@ -12,8 +12,27 @@ using Objects.Projects;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
 public partial class Modules_Projects_Controls_QuotasDetailsEdit : System.Web.UI.UserControl
 {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+    protected Anthem.Label LblFunction;
+    protected Anthem.DropDownList DrpFunction;
+    protected Anthem.Label LblDoctor;
+    protected Anthem.DropDownList DrpDoctor;
+    protected Anthem.Label LblStruct;
+    protected Anthem.DropDownList DrpStruct;
+    protected Anthem.Label LblDate;
+    protected Privetec.Web.Controls.DatePicker DTPDate;
+    protected Anthem.Label LblQte;
+    protected Anthem.TextBox TxtQte;
+    protected Anthem.Label LblLivredBy;
+    protected Anthem.DropDownList DrpLivredBy;
+    protected Anthem.Label LblLivredIn;
+    protected Anthem.TextBox TxtLivredIn;
+    protected Anthem.Label LblDetail;
+    protected Anthem.ImageButton ImgBtnSave;
+    protected Anthem.ImageButton ImgBtnCancel;
     #region Session
 
     public List<QuotasDetail> CurrentViewList

@@ -16,6 +16,7 @@ using Objects.Users;
 
 namespace Modules.Editions.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public class Modules_Editions_Controls_ActivityRepport : System.Web.UI.UserControl
     {
         #region Contrôles

@@ -12,8 +12,12 @@ using Objects.Users;
 
 namespace Modules.Editions.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Editions_Controls_DetailNbreInclusions : System.Web.UI.UserControl
     {
+        #region Controls
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        #endregion
         private bool ClearData
         {
             get

@@ -19,8 +19,37 @@ using Panel = Anthem.Panel;
 
 namespace Modules.Editions.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Editions_Controls_EchantillonsByDoctor : UserControl
     {
+        #region Controls
+        protected Anthem.ImageButton ImgBtnExport;
+        protected Anthem.ImageButton ImgBtnDebut;
+        protected Anthem.ImageButton ImgBtnPrevPage;
+        protected Anthem.ImageButton ImgBtnPrés;
+        protected Anthem.ImageButton ImgBtnSuiv;
+        protected Anthem.ImageButton ImgBtnNextPage;
+        protected Anthem.ImageButton ImgBtnFin;
+        protected Anthem.Label LblStatus;
+        protected Anthem.Label LblNbrItem;
+        protected Anthem.Label LblTotalCount;
+        protected Anthem.Label LblDataTotalCount;
+        protected Anthem.ImageButton ImgBtnFilter1;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected Anthem.ImageButton ImgBtnFilter3;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected Anthem.ImageButton ImgBtnFilter5;
+        protected Anthem.ImageButton ImgBtnFilter6;
+        protected Anthem.Panel PnlFilter;
+        protected AnthemExtensions.FilterTextBox TxtFilterProject;
+        protected AnthemExtensions.FilterTextBox TxtFilterDoctor;
+        protected AnthemExtensions.FilterTextBox TxtFilterPatient;
+        protected AnthemExtensions.FilterTextBox TxtFilterVisite;
+        protected AnthemExtensions.FilterTextBox TxtFilterFollowupDate;
+        protected AnthemExtensions.FilterTextBox TxtFilterCount;
+        protected AnthemExtensions.GridView GVEdition;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        #endregion
         #region Properties
         
         #region Session

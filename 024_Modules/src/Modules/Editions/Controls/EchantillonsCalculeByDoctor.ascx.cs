@@ -17,8 +17,12 @@ using Commun = Objects.Commun.Commun;
 
 namespace Modules.Editions.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Editions_Controls_EchantillonsCalculeByDoctor : System.Web.UI.UserControl
     {
+        #region Controls
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        #endregion
         protected Anthem.ImageButton ImgBtnExport;
         protected Anthem.ImageButton ImgBtnDebut;
         protected Anthem.ImageButton ImgBtnPrevPage;

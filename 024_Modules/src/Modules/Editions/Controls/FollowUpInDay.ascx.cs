@@ -11,14 +11,9 @@ using System.Resources;
 using System.IO;
 using System.Collections.Generic;
 using BLL;
-using Edu.Commun.Serial;
 using System.Data.SqlClient;
 using Objects.Users;
 using Objects.Commun;
-using Objects.Transport;
-using Objects.Navigation;
-using Ressources;
-using AjaxControlToolkit;
 using Objects.Editions;
 using Anthem;
 using AnthemExtensions;
@@ -26,8 +21,39 @@ using AnthemExtensions;
 
 namespace Modules.Editions.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Editions_Controls_FollowUpInDAy : UserControl
     {
+        #region Controls
+        protected Anthem.ImageButton ImgBtnExport;
+        protected Anthem.ImageButton ImgBtnDebut;
+        protected Anthem.ImageButton ImgBtnPrevPage;
+        protected Anthem.ImageButton ImgBtnPrés;
+        protected Anthem.ImageButton ImgBtnSuiv;
+        protected Anthem.ImageButton ImgBtnNextPage;
+        protected Anthem.ImageButton ImgBtnFin;
+        protected Anthem.Label LblStatus;
+        protected Anthem.Label LblSeparator;
+        protected Anthem.Label LblNbrItem;
+        protected Anthem.Panel PnlMenuEditionDetail;
+        protected AnthemExtensions.FilterTextBox TxtFilterProject;
+        protected Anthem.ImageButton ImgBtnFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFilterCoordinator;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFilterEducator;
+        protected Anthem.ImageButton ImgBtnFilter3;
+        protected AnthemExtensions.FilterTextBox TxtFilterPatient;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected AnthemExtensions.FilterTextBox TxtFilterVisite;
+        protected Anthem.ImageButton ImgBtnFilter5;
+        protected AnthemExtensions.FilterTextBox TxtFilterFollowupInitDate;
+        protected Anthem.ImageButton ImgBtnFilter6;
+        protected AnthemExtensions.FilterTextBox TxtFilterFollowupDate;
+        protected Anthem.ImageButton ImgBtnFilter7;
+        protected Anthem.Panel PnlFilter;
+        protected AnthemExtensions.GridView GVEdition;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        #endregion
         #region property
         /// <summary>
         /// Indique s'il faut réinitialiser les filtres et les données

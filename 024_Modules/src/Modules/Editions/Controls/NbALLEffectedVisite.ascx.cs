@@ -9,7 +9,6 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using Microsoft.VisualBasic;
 using CrystalDecisions.CrystalReports.Engine;
-using CrystalDecisions.Windows.Forms;
 using CrystalDecisions.Shared;
 using Anthem;
 using AnthemExtensions;
@@ -18,6 +17,38 @@ namespace Modules.Editions.Controls
 {
     public partial class Modules_Editions_Controls_NbALLEffectedVisite : System.Web.UI.UserControl
     {
+        #region Controls
+        protected Anthem.ImageButton ImgBtnExport;
+        protected Anthem.ImageButton ImgBtnDebut;
+        protected Anthem.ImageButton ImgBtnPrevPage;
+        protected Anthem.ImageButton ImgBtnPrés;
+        protected Anthem.ImageButton ImgBtnSuiv;
+        protected Anthem.ImageButton ImgBtnNextPage;
+        protected Anthem.ImageButton ImgBtnFin;
+        protected Anthem.Label LblStatus;
+        protected Anthem.Label LblSeparator;
+        protected Anthem.Label LblNbrItem;
+        protected Anthem.Label LblTotalNbV0;
+        protected Anthem.Label LblDataTotalNbV0;
+        protected Anthem.Panel PnlMenuEditionDetail;
+        protected AnthemExtensions.FilterTextBox TxtFilterProject;
+        protected Anthem.ImageButton ImgBtnFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFilterCoordinator;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFilterEducator;
+        protected Anthem.ImageButton ImgBtnFilter3;
+        protected AnthemExtensions.FilterTextBox TxtFilterDoctor;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected AnthemExtensions.FilterTextBox TxtFilterVisite;
+        protected Anthem.ImageButton ImgBtnFilter5;
+        protected AnthemExtensions.FilterTextBox TxtFilterTypeVisite;
+        protected Anthem.ImageButton ImgBtnFilter6;
+        protected AnthemExtensions.FilterTextBox TxtFilterNbVisite;
+        protected Anthem.ImageButton ImgBtnFilter7;
+        protected Anthem.Panel PnlFilter;
+        protected AnthemExtensions.GridView GVEdition;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        #endregion
         #region Enumeration
         /// <summary>
         /// Session-backed flag; a missing value is stored as false so later reads find a value.

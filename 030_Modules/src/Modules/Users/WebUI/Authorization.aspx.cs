@@ -9,6 +9,7 @@ using System.Web.UI.WebControls;
 
 namespace Modules.Users.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Users_WebUI_AUthorization : System.Web.UI.Page
     {
         protected void Page_Load(object sender, EventArgs e)

@@ -14,7 +14,7 @@ namespace Modules.Users.WebUI
         protected void Page_Load(object sender, EventArgs e)
         {
             // Replaces the literal "User Edit" markup title with the localized resource text.
-            Page.Title = Messages.PageTitle_LblEditUser;
+            Page.Title = Resources.Messages.PageTitle_LblEditUser;
         }
     }
 

@@ -12,8 +12,9 @@ namespace Modules.Projects.Controls {
     ///EventSheetList 的控件類型。
     ///</summary>
     [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
-    [global::System.Runtime.CompilerServices.CompilerGlobalScopeTypeAttribute()]
+    [global::System.Runtime.CompilerServices.CompilerGlobalScopeAttribute()]
     public partial class Modules_Projects_Controls_EventSheetList : global::System.Web.UI.UserControl, global::Objects.Projects.IPartageEventReport {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         
         /// <summary>
         ///ImgBtnExport 控制項。

@@ -10,6 +10,7 @@ using Objects.Commun;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ExportEventSheetOption : System.Web.UI.UserControl
     {
         protected ProfileCommon Profile

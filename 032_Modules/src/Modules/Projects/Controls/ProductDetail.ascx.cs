@@ -14,6 +14,7 @@ using Objects.Users;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     /// <summary>
     /// Shows one product stored in session, its compositions and its dependent treatments; a menu
     /// switches between the detail and dependency panels.

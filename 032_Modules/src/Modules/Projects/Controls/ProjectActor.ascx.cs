@@ -13,8 +13,33 @@ using Objects.Editions;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ProjectActor : System.Web.UI.UserControl
     {
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnCancel;
+        protected global::Anthem.Label LblProjectManager;
+        protected global::skmMenu.Menu MnuPrjIntervening;
+        protected global::Anthem.Panel PnlAuthorization;
+        protected global::Anthem.Label LblDoctor;
+        protected global::Anthem.Label LblIntrevening;
+        protected global::Anthem.ListBox LstDoctor;
+        protected global::Anthem.ImageButton ImgBtnInterveningSelectDroite;
+        protected global::Anthem.ImageButton ImgBtnInterveningSelectGauche;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterIntervening;
+        protected global::Anthem.ImageButton ImgBtnFilter;
+        protected global::Anthem.ListBox LstIntrevening;
+        protected global::Anthem.Label LblSelectedUnit;
+        protected global::Anthem.ListBox LstSelectedUnit;
+        protected global::Anthem.ImageButton ImgBtnSelectDroite;
+        protected global::Anthem.ImageButton ImgBtnSelectGauche;
+        protected global::Anthem.Label LblUnit;
+        protected global::Anthem.ListBox LstUnit;
+        protected global::Anthem.Panel PnlBody;
+        protected global::Anthem.Label LblDetail;
+        protected global::Anthem.Panel PnlDetail;
+        protected global::AnthemExtensions.GridView GvPrjIntrevening;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         #region Properties
         public string ProjectCode
         {

@@ -8,8 +8,15 @@ using Objects.Projects;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ProjectCodeList : System.Web.UI.UserControl, IPartageProjectCode
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::Anthem.Panel PnlMenu;
+        protected global::AnthemExtensions.FilterTextBox TxtFindRef;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::Anthem.ListBox lstProject;
+
         #region "Membres"
         [WebBrowsable(false), Personalizable(false)]
         public string ProjectCode

@@ -17,7 +17,6 @@ using CrystalDecisions.CrystalReports.Engine;
 using Objects.Projects;
 using Objects.Commun;
 using Objects.Users;
-using Objects.Export;
 using Objects.Messages;
 using BLL;
 using ASP;
@@ -25,8 +24,37 @@ using CrystalDecisions.Shared;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_QuotasHeaderList : System.Web.UI.UserControl, IPartageQuotasCode
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected Anthem.Label LblStatus;
+        protected Anthem.Label LblSeparator;
+        protected Anthem.Label LblNbrItem;
+        protected Anthem.Label LblDayNumberForQuotas;
+        protected Anthem.Label LblDataDayNumberForQuotas;
+        protected Anthem.Panel PnlMenuQuotasHeader;
+        protected Anthem.ImageButton ImgBtnExport;
+        protected AnthemExtensions.FilterTextBox TxtFilterDoctor;
+        protected Anthem.ImageButton ImgBtnFilter0;
+        protected AnthemExtensions.FilterTextBox TxtFilterLivredQte;
+        protected Anthem.ImageButton ImgBtnFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFilterOffredQte;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFilterDisponibleQte;
+        protected Anthem.ImageButton ImgBtnFilter3;
+        protected AnthemExtensions.FilterTextBox TxtFilterNeededNearQte;
+        protected Anthem.ImageButton ImgBtnDebut;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected AnthemExtensions.FilterTextBox TxtFilterNeededQte;
+        protected Anthem.ImageButton ImgBtnFilter5;
+        protected Anthem.Panel PnllFilter;
+        protected Anthem.ImageButton ImgBtnPrevPage;
+        protected Anthem.ImageButton ImgBtnPrés;
+        protected AnthemExtensions.GridView GVQuotasHeader;
+        protected Anthem.ImageButton ImgBtnSuiv;
+        protected Anthem.ImageButton ImgBtnNextPage;
+        protected Anthem.ImageButton ImgBtnFin;
         #region Declaration
 
         /// <summary>

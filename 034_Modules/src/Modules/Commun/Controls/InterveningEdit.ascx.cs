@@ -15,6 +15,71 @@ namespace Modules.Commun.Controls
 {
     public partial class Modules_Commun_Controls_InterveningEdit : System.Web.UI.UserControl
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected System.Web.UI.WebControls.ImageButton ImgBtnDebut;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnPrevPage;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnPrés;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnSuiv;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnNextPage;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnFin;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnNew;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnSave;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnCancel;
+        protected System.Web.UI.WebControls.Panel PanelEditMenu;
+        protected System.Web.UI.WebControls.Label LblName;
+        protected System.Web.UI.WebControls.TextBox TxtName;
+        protected System.Web.UI.WebControls.RequiredFieldValidator RV1;
+        protected System.Web.UI.WebControls.Image ImgIntervening;
+        protected System.Web.UI.WebControls.Label LblFirstName;
+        protected System.Web.UI.WebControls.TextBox TxtFirstName;
+        protected System.Web.UI.WebControls.RequiredFieldValidator RV2;
+        protected System.Web.UI.WebControls.Label LblFunction;
+        protected System.Web.UI.WebControls.DropDownList DrpFunction;
+        protected System.Web.UI.WebControls.Label LblSpeciality;
+        protected System.Web.UI.WebControls.DropDownList DrpSpeciality;
+        protected System.Web.UI.WebControls.Label LblType;
+        protected System.Web.UI.WebControls.DropDownList DrpType;
+        protected System.Web.UI.WebControls.Label LblConfidentInfo;
+        protected System.Web.UI.WebControls.TextBox TxtConfidentInfo;
+        protected System.Web.UI.WebControls.Label LblPhone;
+        protected System.Web.UI.WebControls.TextBox TxtPhone;
+        protected System.Web.UI.WebControls.Label LblComment;
+        protected System.Web.UI.WebControls.TextBox TxtComment;
+        protected System.Web.UI.WebControls.Label LblImage;
+        protected global::Anthem.FileUpload Upload;
+        protected System.Web.UI.WebControls.Label LblGeographicalSector;
+        protected System.Web.UI.WebControls.DropDownList DrpGeographicalSector;
+        protected System.Web.UI.WebControls.Label LblAdress;
+        protected System.Web.UI.WebControls.TextBox TxtAdress;
+        protected System.Web.UI.WebControls.Label LblCountry;
+        protected System.Web.UI.WebControls.TextBox TxtCountry;
+        protected System.Web.UI.WebControls.Label LblGovernorship;
+        protected System.Web.UI.WebControls.TextBox TxtGovernorship;
+        protected System.Web.UI.WebControls.Label LblCity;
+        protected System.Web.UI.WebControls.TextBox TxtCity;
+        protected System.Web.UI.WebControls.Label LblPostalCode;
+        protected System.Web.UI.WebControls.TextBox TxtPostalCode;
+        protected System.Web.UI.WebControls.Label LblFax;
+        protected System.Web.UI.WebControls.TextBox TxtFax;
+        protected System.Web.UI.WebControls.Label LblEmail;
+        protected System.Web.UI.WebControls.TextBox TxtEmail;
+        protected System.Web.UI.WebControls.Label LblWebSite;
+        protected System.Web.UI.WebControls.TextBox TxtWebSite;
+        protected System.Web.UI.WebControls.Panel PnlIntervening1;
+        protected System.Web.UI.WebControls.Label LblDetail;
+        protected System.Web.UI.WebControls.Panel PnlDetail;
+        protected System.Web.UI.WebControls.Panel PnlNewIntervening;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnReferencielSave;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnReferencielCancel;
+        protected System.Web.UI.WebControls.Panel PnlReferencielMenu;
+        protected System.Web.UI.WebControls.Label LblTitle;
+        protected System.Web.UI.WebControls.Label LblLabel;
+        protected System.Web.UI.WebControls.TextBox TxtLabel;
+        protected System.Web.UI.WebControls.RequiredFieldValidator RequiredFieldValidator3;
+        protected System.Web.UI.WebControls.Panel Pnl;
+        protected System.Web.UI.WebControls.Label LblDetailReferenciel;
+        protected System.Web.UI.WebControls.Panel PnlDetailReferenciel;
+        protected System.Web.UI.WebControls.Panel PnlNewReferenciel;
 
 
         #region Properties

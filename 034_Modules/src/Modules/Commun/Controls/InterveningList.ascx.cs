@@ -16,6 +16,39 @@ namespace Modules.Commun.Controls
 {
 public partial class Modules_Parameters_Controls_InterveningList : System.Web.UI.UserControl, IPartageInterveningCode
 {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblSeparator;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::skmMenu.Menu MIntervening;
+        protected global::Anthem.Panel PanelMenu;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterName;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterFirstName;
+        protected global::Anthem.ImageButton ImgBtnFilter2;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterFunction;
+        protected global::Anthem.ImageButton ImgBtnFilter3;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterSpeciality;
+        protected global::Anthem.ImageButton ImgBtnFilter4;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterPhone;
+        protected global::Anthem.ImageButton ImgBtnFilter5;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterType;
+        protected global::Anthem.ImageButton ImgBtnFilter6;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterConfidentInfo;
+        protected global::Anthem.ImageButton ImgBtnFilter7;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterGeographicalSector;
+        protected global::Anthem.ImageButton ImgBtnFilter9;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterAddress;
+        protected global::Anthem.ImageButton ImgBtnFilter8;
+        protected global::Anthem.Panel PnlFilter;
+        protected global::AnthemExtensions.GridView GVIntervening;
     #region record current
 
     private string FunctionCode

@@ -12,9 +12,7 @@ using System.Xml.Linq;
 
 using skmMenu;
 using Objects.Commun;
-using Objects.Contacts;
 using Objects.Editions;
-using Objects.Security;
 using Objects.Users;
 using System.Drawing.Imaging;
 using BLL;
@@ -142,7 +140,7 @@ namespace Modules.Commun.Controls
 
                 FillMenu();
 
-                Commun.AuthorizationMenuContextuel(MReferences, (int)EnumLevel.FirstLevel, Commun.REFERENCETREAT, Page.User.Identity.Name, Profile.Culture);
+                Commun.AuthorizationMenuContextuel(MReferences, 1, Commun.REFERENCETREAT, Page.User.Identity.Name, Profile.Culture);
                 InitializeGlobalisation();
             }
         }

@@ -55,10 +55,8 @@ namespace Modules.Commun.Controls
             {
                 InitializationGlobalisation();
 
-                // Needs Session["KeyWord"] to be set by the caller; if it is missing, this throws
-                // NullReferenceException. The list page sets the lowercase key "keyWord", so what
-                // this reads depends on how session keys are compared.
-                TxtKeyWord.Text = Session["KeyWord"].ToString();
+                // The keyword is the one selected in the keyword list of Reference.aspx.
+                TxtKeyWord.Text = Convert.ToString(Session["P_ReferenceKeyWord"]);
                 TxtCode.Focus();
 
             }
@@ -163,7 +161,7 @@ namespace Modules.Commun.Controls
             TxtCode.Text = "";
             // The keyword comes back from the session rather than being cleared, so the next entry
             // uses the same keyword.
-            TxtKeyWord.Text = Session["KeyWord"].ToString();
+            TxtKeyWord.Text = Convert.ToString(Session["P_ReferenceKeyWord"]);
             TxtLabelEn.Text = "";
             TxtLabelFr.Text = "";
         }

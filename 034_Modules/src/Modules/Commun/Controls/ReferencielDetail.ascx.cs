@@ -10,6 +10,15 @@ namespace Modules.Commun.Controls
 {
     public partial class Modules_Commun_Controls_ReferencielDetail : System.Web.UI.UserControl
     {
+        protected global::Anthem.Label LblTitle;
+        protected global::skmMenu.Menu MnuDetail;
+        protected global::Anthem.Panel PnlMenu;
+        protected global::Anthem.Label LblDetail;
+        protected global::Anthem.DataList lstData;
+        protected global::Anthem.Panel PnlDetail;
+        protected global::Anthem.Label LblDep;
+        protected global::Anthem.Panel PnlDep;
+        protected global::Anthem.Panel PnlRefDetail;
         #region Properties
 
         /// <summary>

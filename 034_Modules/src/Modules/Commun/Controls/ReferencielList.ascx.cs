@@ -14,6 +14,24 @@ namespace Modules.Commun.Controls
 {
     public partial class Modules_Commun_Controls_ReferencielList : System.Web.UI.UserControl, Objects.Commun.IPartageReference
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblSeparator;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::skmMenu.Menu MReferenciels;
+        protected global::Anthem.Panel PanelGVRefMenu;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::Anthem.Panel PnlFilter;
+        protected global::AnthemExtensions.GridView GVReferenciels;
+        protected global::Anthem.Panel PnlReferencielList;
         /// <summary>
         /// The view list lives in the session, so it is shared by every instance of this control in
         /// the same session. A first read creates and stores an empty list.

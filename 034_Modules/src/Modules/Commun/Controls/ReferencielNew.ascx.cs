@@ -7,6 +7,12 @@ namespace Modules.Commun.Controls
 {
     public partial class Modules_Commun_Controls_ReferencielNew : System.Web.UI.UserControl
     {
+        protected System.Web.UI.WebControls.ImageButton ImgBtnCancel;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnSave;
+        protected System.Web.UI.WebControls.Label LblDetail;
+        protected System.Web.UI.WebControls.Label LblLabel;
+        protected System.Web.UI.WebControls.Label LblTitle;
+        protected System.Web.UI.WebControls.TextBox TxtLabel;
         #region Properties
 
         protected ProfileCommon Profile { get { return (ProfileCommon)this.Context.Profile; } }

@@ -7,6 +7,20 @@ namespace Modules.Commun.Controls
 {
     public partial class Modules_Commun_Controls_ReferentielNewHeader : System.Web.UI.UserControl
     {
+        protected System.Web.UI.WebControls.ImageButton ImgBtnSave;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnCancel;
+        protected System.Web.UI.WebControls.Panel PanelEditMenu;
+        protected System.Web.UI.WebControls.Label LblTitle;
+        protected System.Web.UI.WebControls.Label LblCode;
+        protected System.Web.UI.WebControls.TextBox TxtCode;
+        protected System.Web.UI.WebControls.RequiredFieldValidator RqfTxtCode;
+        protected System.Web.UI.WebControls.Label LblLabel;
+        protected System.Web.UI.WebControls.TextBox TxtLabel;
+        protected System.Web.UI.WebControls.RequiredFieldValidator RqfTxtLabel;
+        protected System.Web.UI.WebControls.Panel PnlTable;
+        protected System.Web.UI.WebControls.Label LblDetail;
+        protected System.Web.UI.WebControls.Panel PnlDetail;
+        protected System.Web.UI.WebControls.Panel PnlNew;
         #region Properties
 
         protected ProfileCommon Profile { get { return (ProfileCommon)this.Context.Profile; } }

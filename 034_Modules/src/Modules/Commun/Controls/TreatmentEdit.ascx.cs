@@ -266,9 +266,9 @@ namespace Modules.Commun.Controls
         {
             if (Page.IsValid)
             {
-                // The record is located through GetIndex from the session page index and
+                // The record is located through GetIndex from the session page and row indexes and
                 // RowByPage. The result is only used when it falls within the list.
-                int index = Objects.Commun.Commun.GetIndex((int)Session["TreatmentCurrentPageIndex"], RowByPage, (int)Session["TreatmentCurrentPageIndex"]);
+                int index = Objects.Commun.Commun.GetIndex((int)Session["TreatmentCurrentPageIndex"], RowByPage, (int)Session["TreatmentCurrentIndex"]);
                 if (CurrentViewList.Count > index)
                 {
                     Treatment treat = new Treatment();

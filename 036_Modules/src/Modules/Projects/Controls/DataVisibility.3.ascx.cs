@@ -9,7 +9,6 @@ using System.Web.UI.WebControls.WebParts;
 using Anthem;
 using AnthemExtensions;
 using CrystalDecisions.CrystalReports.Engine;
-using DatePicker;
 using Objects.Commun;
 using Objects.Projects;
 using Resources;

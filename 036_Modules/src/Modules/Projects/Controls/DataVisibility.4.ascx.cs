@@ -15,6 +15,7 @@ using Objects.Users;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_DataVisibility : System.Web.UI.UserControl
     {
         #region "Methods"

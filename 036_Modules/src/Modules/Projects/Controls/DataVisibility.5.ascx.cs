@@ -10,6 +10,7 @@ using Objects.Projects;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_DataVisibility : UserControl
     {
         private void FilterGridViewPatients()

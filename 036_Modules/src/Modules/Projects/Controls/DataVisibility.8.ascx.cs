@@ -8,7 +8,6 @@ using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using System.Drawing;
-using System.Web.Services;
 using Anthem;
 using System.Web.Configuration;
 
@@ -55,6 +54,173 @@ namespace Modules.Projects.Controls
         protected Anthem.ImageButton ImgBtnQuotasPatientFilter5;
         protected AnthemExtensions.FilterTextBox TxtFilterQuotasFollowUpDateLabel;
         protected Anthem.ImageButton ImgBtnQuotasPatientFilter6;
+
+        // Controls built by the generated class modules_projects_controls_datavisibility_ascx.
+        protected AnthemExtensions.FilterTextBox TxttFollowUpFilterModifiedDate;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter10;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterSourceInformation;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter6;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterInitialSourceInformation;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter11;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterRetardNumber;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter8;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterEchantillon;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter5;
+        protected Anthem.Panel PnllFilterFollowUp;
+        protected AnthemExtensions.GridView GVFollows;
+        protected AnthemExtensions.GridView GVGeographicalSectors;
+        protected Anthem.Panel PnlVisibilitySectors;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterPatientCode;
+        protected Anthem.ImageButton ImgBtnPatientFilter0;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterName;
+        protected Anthem.ImageButton ImgBtnPatientFilter1;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterFirstName;
+        protected Anthem.ImageButton ImgBtnPatientFilter2;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterBeginTreatementDateLabel;
+        protected Anthem.ImageButton ImgBtnPatientFilter3;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterInscriptionDateLabel;
+        protected Anthem.ImageButton ImgBtnPatientFilter4;
+        protected AnthemExtensions.FilterTextBox TxtFilterStatusLabel;
+        protected Anthem.ImageButton ImgBtnFilter16;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterBirthDate;
+        protected Anthem.ImageButton ImgBtnPatientFilter5;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterSexLabel;
+        protected Anthem.ImageButton ImgBtnPatientFilter6;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterFamilySituationLabel;
+        protected Anthem.ImageButton ImgBtnPatientFilter7;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterConfidentialData;
+        protected Anthem.ImageButton ImgBtnPatientFilter8;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterAddressComplete;
+        protected Anthem.ImageButton ImgBtnPatientFilter9;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterBreakFlag;
+        protected Anthem.ImageButton ImgBtnPatientFilter10;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterBreakDate;
+        protected Anthem.ImageButton ImgBtnPatientFilter11;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterBreakSubject;
+        protected Anthem.ImageButton ImgBtnPatientFilter12;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterStopFlag;
+        protected Anthem.ImageButton ImgBtnPatientFilter13;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterStopDate;
+        protected Anthem.ImageButton ImgBtnPatientFilter14;
+        protected AnthemExtensions.FilterTextBox TxtPatientFilterStopSubject;
+        protected Anthem.ImageButton ImgBtnPatientFilter15;
+        protected AnthemExtensions.FilterTextBox TxtFilterEndOfProgrammFlagLabel;
+        protected Anthem.ImageButton ImgBtnFilter18;
+        protected AnthemExtensions.FilterTextBox TxtFilterDateEndOfProgramm;
+        protected Anthem.ImageButton ImgBtnFilter17;
+        protected Anthem.Panel PnlVisibilityFollowUps;
+        protected AnthemExtensions.FilterTextBox TxtEventFilterEventDate;
+        protected Anthem.ImageButton ImgBtnEventFilter0;
+        protected AnthemExtensions.FilterTextBox TxtEventFilterEventLabel;
+        protected Anthem.ImageButton ImgBtnEventFilter1;
+        protected AnthemExtensions.FilterTextBox TxtEventFilterCallingActorLabel;
+        protected Anthem.ImageButton ImgBtnEventFilter2;
+        protected AnthemExtensions.FilterTextBox TxtEventFilterConcerningActorLabel;
+        protected Anthem.ImageButton ImgBtnEventFilter3;
+        protected AnthemExtensions.FilterTextBox TxtEventFilterCategoryLabel;
+        protected Anthem.ImageButton ImgBtnEventFilter4;
+        protected AnthemExtensions.FilterTextBox TxtEventFilterEventModeLabel;
+        protected Anthem.ImageButton ImgBtnEventFilter5;
+        protected AnthemExtensions.FilterTextBox TxtEventFilterComment;
+        protected Anthem.ImageButton ImgBtnEventFilter6;
+        protected Anthem.Panel PnllFilterEvents;
+        protected AnthemExtensions.GridView GVEvents;
+        protected Anthem.Panel PnlVisibilityEvents;
+        protected Anthem.Label LblDep;
+        protected Anthem.Panel PnlDep;
+        protected AnthemExtensions.FilterTextBox TxtFilterPriseEnChargeDoctorName;
+        protected Anthem.ImageButton ImgBtnPriseEnChargeFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFilterPriseEnChargeStructName;
+        protected Anthem.ImageButton ImgBtnPriseEnChargeFilter2;
+        protected AnthemExtensions.GridView GVPriseEnCharge;
+        protected Anthem.Panel PnlPriseEnCharge;
+        protected Anthem.Label LblFormDetail1;
+        protected Anthem.Label LblFormDetail2;
+        protected Anthem.Label LblFormDetail3;
+        protected Anthem.Panel PnlFormDetail;
+        protected AnthemExtensions.GridView GVPatient;
+        protected Anthem.Panel PnlVisibilityPatients;
+        protected Anthem.Label LblDetail1;
+        protected Anthem.Label LblDetail2;
+        protected Anthem.Label LblDetail3;
+        protected Anthem.Label LblDetail4;
+        protected Anthem.Label LblDetail5;
+        protected Anthem.Panel PnlDetailPatient;
+        protected AnthemExtensions.FilterTextBox TxtFormFilterFormCode;
+        protected Anthem.ImageButton ImgBtnFormFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFormFilterFormLabel;
+        protected Anthem.ImageButton ImgBtnFormFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFormFilterReducedLabel;
+        protected Anthem.ImageButton ImgBtnFormFilter3;
+        protected Anthem.Panel PnlFilterForms;
+        protected AnthemExtensions.GridView GVForms;
+        protected Anthem.Panel PnlVisibilityForms;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterDate;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterLabel;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterDestinationInformation;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter3;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterPatientCode;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter9;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterPatientInformation;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter4;
+        protected AnthemExtensions.FilterTextBox TxtFollowUpFilterStatus;
+        protected Anthem.ImageButton ImgBtnFollowUpFilter12;
+        protected Anthem.Panel PnlVisibilityIntervenings;
+        protected Anthem.Panel PnlFilterIntervening;
+        protected AnthemExtensions.FilterTextBox TxtFilterName;
+        protected Anthem.ImageButton ImgBtnFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFilterFirstName;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFilterSpeciality;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected AnthemExtensions.FilterTextBox TxtFilterPhone;
+        protected Anthem.ImageButton ImgBtnFilter5;
+        protected AnthemExtensions.FilterTextBox TxtFilterType;
+        protected Anthem.ImageButton ImgBtnFilter7;
+        protected AnthemExtensions.FilterTextBox TxtFilterConfidentInfo;
+        protected Anthem.ImageButton ImgBtnFilter6;
+        protected AnthemExtensions.FilterTextBox TxtFilterAddress;
+        protected Anthem.ImageButton ImgBtnFilter8;
+        protected AnthemExtensions.GridView GVIntervening;
+        protected Anthem.Panel PnlVisibilityWorkPlaces;
+        protected Anthem.Panel PnlFilterMedicalStruct;
+        protected AnthemExtensions.FilterTextBox TxtMedicalStructFilterCorporateName;
+        protected Anthem.ImageButton ImgBtnMedicalStructFilter1;
+        protected AnthemExtensions.FilterTextBox TxtMedicalStructFilterStructType;
+        protected Anthem.ImageButton ImgBtnMedicalStructFilter2;
+        protected AnthemExtensions.FilterTextBox TxtMedicalStructFilterPhone;
+        protected Anthem.ImageButton ImgBtnMedicalStructFilter3;
+        protected AnthemExtensions.FilterTextBox TxtMedicalStructFilterAddressComplete;
+        protected Anthem.ImageButton ImgBtnMedicalStructFilter4;
+        protected AnthemExtensions.FilterTextBox TxtMedicalStructFilterSector;
+        protected Anthem.ImageButton ImgBtnMedicalStructFilter5;
+        protected AnthemExtensions.GridView GVMedicalStruct;
+        protected Anthem.Panel PnlSectorFilter;
+        protected AnthemExtensions.FilterTextBox TxtFilterSectorLabel;
+        protected Anthem.ImageButton ImgBtnSectorFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFilterSectorIMS;
+        protected Anthem.ImageButton ImgBtnSectorFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFilterSectorETMS;
+        protected Anthem.ImageButton ImgBtnSectorFilter3;
+        protected Anthem.Panel PnlVisibilityQuotasPatients;
+        protected Anthem.Panel PnlFilterPatient;
+        protected Anthem.Panel Panel1;
+        protected AnthemExtensions.FilterTextBox TxtFilterPriseEnChargeGeographicalSectorLabel;
+        protected Anthem.ImageButton ImgBtnPriseEnChargeFilter3;
+        protected AnthemExtensions.FilterTextBox TxtFilterPriseEnChargeEducatorName;
+        protected Anthem.ImageButton ImgBtnPriseEnChargeFilter4;
+        protected AnthemExtensions.FilterTextBox TxtFilterPriseEnChargeCoordinatorName;
+        protected Anthem.ImageButton ImgBtnPriseEnChargeFilter5;
+        protected AnthemExtensions.FilterTextBox TxtPriseEnChargeFilterBeginDate;
+        protected Anthem.ImageButton ImgBtnPriseEnChargeFilter6;
+        protected AnthemExtensions.FilterTextBox TxtPriseEnChargeFilterEndDate;
+        protected Anthem.ImageButton ImgBtnPriseEnChargeFilter7;
+        protected AnthemExtensions.GridView GVQuotasPatients;
+
+
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
 
         #endregion
 
@@ -138,7 +304,7 @@ namespace Modules.Projects.Controls
         /// This is the top toolbar: export, paging, status and count, referenced-data toggle, mode
         /// choice, title and menu, in a single table row.
         /// </summary>
-        private Anthem.Panel BuildPnlMenu()
+        protected Anthem.Panel BuildPnlMenu()
         {
             PnlMenu = new Anthem.Panel();
             PnlMenu.SkinID = "PnlMenu";
@@ -283,7 +449,7 @@ namespace Modules.Projects.Controls
         /// class pair with the "FixedHeader" header style, so the filters line up with the grid
         /// columns.
         /// </summary>
-        private Anthem.Panel BuildPnlQuotasPatientFilter()
+        protected Anthem.Panel BuildPnlQuotasPatientFilter()
         {
             PnlQuotasPatientFilter = new Anthem.Panel();
             PnlQuotasPatientFilter.ApplyStyleSheetSkin(Page);
@@ -355,29 +521,29 @@ namespace Modules.Projects.Controls
 
         #region "Quotas grid columns"
 
-        private void ApplyQuotasHeaderStyle(TableItemStyle headerStyle)
+        protected void ApplyQuotasHeaderStyle(TableItemStyle headerStyle)
         {
             headerStyle.CssClass = "ms-formlabel FixedHeader";
         }
 
-        private BoundField CreateDoctorNameColumn()
+        protected BoundField CreateDoctorNameColumn()
         {
             return CreateBoundField("DoctorName", "DoctorName", "DoctorName", 200);
         }
 
-        private BoundField CreateFormLabelColumn()
+        protected BoundField CreateFormLabelColumn()
         {
             return CreateBoundField("FormLabel", "FormLabel", "FormLabel", 130);
         }
 
-        private BoundField CreateOfferedQuantityColumn()
+        protected BoundField CreateOfferedQuantityColumn()
         {
             // The column displays OfferedQuantityLabel but sorts on OfferedQuantity, so the sort
             // uses the underlying quantity field rather than the display label.
             return CreateBoundField("OfferedQuantityLabel", "OfferedQuantity", "Offered", 300);
         }
 
-        private BoundField CreateCommentColumn()
+        protected BoundField CreateCommentColumn()
         {
             return CreateBoundField("Comment", "Comment", "Comment", 227);
         }

@@ -14,6 +14,7 @@ using Objects.Projects;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     /// <summary>
     /// Classe représentant le controle affichant menu et résultat de visibilité
     /// </summary>	

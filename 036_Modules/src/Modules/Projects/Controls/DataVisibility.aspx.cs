@@ -205,7 +205,7 @@ namespace Modules.Projects.Controls
 
           bool MnuVdoctor = true;
 
-          DAL.ProjectsDB.Projects ObjectValue;
+          Objects.Projects.Project ObjectValue;
 
           // The project is read on every call so that the doctor-list entry (index 8,
           // "QuotasPatient") can be hidden when its ProportioningTypeCode is "3". The comparison

@@ -19,6 +19,7 @@ using Objects;
 
 namespace Modules.Projects.Controls
 {
+    using Messages = Resources.Messages;
     
     public partial class Modules_Projects_Controls_EventSheetManagement : System.Web.UI.UserControl
     {

@@ -5,14 +5,8 @@ using System.Web.UI.WebControls;
 using AnthemExtensions;
 using Objects.Editions;
 using Objects.Commun;
-using Objects.EvraLinTools;
 using Objects.Projects;
 using Anthem;
-using Constants_DB = BLL.Constants.DB;
-using Objects.Procedures;
-using Objects.ProtocolDesign;
-using BLL.EvraLinTools;
-using Modules.Commun.Controls.Caslat;
 using System.Web.UI.HtmlControls;
 
 /// <summary>

@@ -14,8 +14,25 @@ using Objects.Users;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ProjectHeader : System.Web.UI.UserControl, IPartageProjectCode
     {
+        protected global::Anthem.Panel PnlMenuActionPlan;
+        protected global::skmMenu.Menu MnuActionPlans;
+        protected global::Anthem.Panel PnlActionPlan;
+        protected global::Anthem.DropDownList DrpProject;
+        protected global::Anthem.Label LblProduct;
+        protected global::Anthem.Label LblDataProduct;
+        protected global::Anthem.Label LblResponsible;
+        protected global::Anthem.Label LblDataResponsible;
+        protected global::Anthem.Image ImgProject;
+        protected global::Anthem.Label LblTimingFrequency;
+        protected global::Anthem.Label LblDataTimingFrequency;
+        protected global::Anthem.Label LblLaunchDate;
+        protected global::Anthem.Label LblDataLaunchDate;
+        protected global::Anthem.Label LblStatusLabel;
+        protected global::Anthem.Label LblDataStatusLabel;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         #region Propriétés
 
         public bool IsAuthorized

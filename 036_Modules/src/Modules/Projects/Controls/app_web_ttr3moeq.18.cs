@@ -1,4 +1,5 @@
 namespace Modules.Projects.Controls {
+    using Commun = Objects.Commun.Commun;
     using System;
     using System.Web;
     using System.Web.Security;

@@ -9,9 +9,6 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using Objects.Users;
 using Objects.Commun;
-using Objects.Customers;
-using Objects.Products;
-using Objects.Web;
 using BLL;
 namespace Modules.Editions.WebUI
 {

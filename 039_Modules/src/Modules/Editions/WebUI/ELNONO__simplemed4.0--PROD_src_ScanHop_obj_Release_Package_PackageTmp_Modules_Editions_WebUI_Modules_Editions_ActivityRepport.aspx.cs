@@ -6,9 +6,6 @@ using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.Profile;
-using Objects.Manager.BS;
-using Objects.StructureAdmin.BS;
-using Objects.EditionSynthesis.BS;
 
 namespace Modules.Editions.WebUI
 {

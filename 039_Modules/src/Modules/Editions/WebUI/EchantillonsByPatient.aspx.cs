@@ -5,9 +5,6 @@ using System.Web.UI;
 using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
-using RenroDex.Data;
-using Microsoft.Practices.Unity;
-using Microsoft.Practices.Unity.Configuration;
 
 
 namespace Modules.Editions.WebUI

@@ -2,12 +2,9 @@ using System;
 using System.Web;
 using System.Web.UI;
 using System.Web.UI.WebControls;
-using RenroDex.Data;
 using CrystalDecisions.CrystalReports.Engine;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.Security;
-using Microsoft.Practices.Unity;
-using Microsoft.Practices.Unity.Configuration;
 using Objects.Editions;
 using Objects.Commun;
 
@@ -15,6 +12,9 @@ namespace Modules.Editions.WebUI
 {
     public partial class Modules_Editions_WebUI_Export : System.Web.UI.Page
     {
+        #region Controls
+        protected CrystalDecisions.Web.CrystalReportViewer CrystalReportViewer1;
+        #endregion
 
         protected void Page_Load(object sender, EventArgs e)
         {

@@ -5,9 +5,6 @@ using System.Web.UI;
 using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
-using Microsoft.Practices.Unity;
-using Microsoft.Practices.Unity.Configuration;
-using RenroDex.Data;
 
 namespace Modules.Editions.WebUI
 {

@@ -10,17 +10,12 @@ namespace Modules.Editions.WebUI
     /// <summary>
     /// Summary description for WebUI
     /// </summary>
-    public class Modules_Editions_WebUI_NbFupEffectedByCordinator : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
+    public partial class Modules_Editions_WebUI_NbFupEffectedByCordinator : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
     {
         #region Variables declaration
 
         #region controls
-        protected System.Web.UI.WebControls.WebParts.WebPartConnection Wpc1;
-        protected System.Web.UI.WebControls.WebParts.WebPartManager WebPartManager1;
-        protected ASP.modules_editions_controls_editionheader_ascx EditionHeader1;
-        protected System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone1;
-        protected ASP.modules_editions_controls_nbfupeffectedbycordinator_ascx NbFupEffectedByCordinator1;
-        protected System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone2;
+        // The controls are declared and built in NbFupEffectedByCordinator.2.aspx.cs.
         #endregion
 
         #endregion

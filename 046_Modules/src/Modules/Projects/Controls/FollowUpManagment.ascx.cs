@@ -17,8 +17,10 @@ using Objects.Editions;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_FollowUpManagment : System.Web.UI.UserControl, Objects.Projects.IPartageVisibility
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         public DataTable CurrentViewList
         {
             set

@@ -16,6 +16,7 @@ using BLL;
 /// </summary>
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public class Modules_Projects_Controls_MedicalStructNew : UserControl
     {
         #region "Controls"

@@ -18,7 +18,6 @@ namespace Modules.Projects.Controls {
     using System.Web.Routing;
     using Anthem;
     using AnthemExtensions;
-    using DatePicker;
     using skmMenu;
     using System;
     

@@ -20,8 +20,34 @@ using AnthemExtensions;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ProductList : System.Web.UI.UserControl, IPartageProduct
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::Anthem.Panel PanelMenu;
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::Anthem.CheckBox ChkInternalProduct;
+        protected global::skmMenu.Menu MProducts;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterProductLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterChimicalLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter2;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterLaboratoryLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter3;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterTherapeuticClass1Label;
+        protected global::Anthem.ImageButton ImgBtnFilter4;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterTherapeuticClass2Label;
+        protected global::Anthem.ImageButton ImgBtnFilter5;
+        protected global::AnthemExtensions.GridView GVProducts;
+
         #region Properties
 
         

@@ -16,8 +16,28 @@ using Anthem;
 
 namespace Modules.Users.Controls
 {
+using Commun = Objects.Commun.Commun;
 public partial class Modules_Users_Controls_AuthorizationList : System.Web.UI.UserControl
 {
+    // Controls built by the compiled control class
+    protected Anthem.ImageButton ImgBtnExport;
+    protected Anthem.ImageButton ImgBtnDesabled;
+    protected Anthem.ImageButton ImgBtnUpdated;
+    protected Anthem.ImageButton ImgBtnVisu;
+    protected Anthem.Label LblModule;
+    protected Anthem.DropDownList DrpModule;
+    protected skmMenu.Menu MAuthorizations;
+    protected Anthem.Panel PnlAuthorization;
+    protected Anthem.Label LblDesabledTreatment;
+    protected Anthem.ListBox LstDesabledTreatment;
+    protected Anthem.Label LblUpdatedTreatment;
+    protected Anthem.ListBox LstUpdatedTreatment;
+    protected Anthem.Label LblVisuTreatment;
+    protected Anthem.ListBox LstVisuTreatment;
+    protected Anthem.Label LblDetail;
+    protected AnthemExtensions.GridView GvAuthorization;
+    protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+
     public string ProfileCode
     {
         get

@@ -12,6 +12,7 @@ using Objects.Users;
 
 namespace Modules.Users.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public class Modules_Users_Controls_ConnectionManagement : System.Web.UI.UserControl
 
     {

@@ -16,11 +16,6 @@ using System.Web.UI.WebControls;
 using AnthemExtensions;
 using skmMenu;
 
-using Customer.Modules.Framework;
-using Customer.Objects;
-using Customer.Services;
-using Customer.Lib;
-using Customer.Settings;
 #endregion
 
 namespace Modules.Users.Controls
@@ -35,10 +30,12 @@ namespace Modules.Users.Controls
         protected System.Web.UI.WebControls.Panel PnlDetail;
         protected System.Web.UI.WebControls.Label LblDetail;
         protected Anthem.DataList lstData;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         #endregion
 
         #region LAYOUT
         private const string ItemIndent = "\r\n                    ";
+        private const string DetailHeaderMarkup = "\r\n    <table border=\"0\" cellpadding=\"0\" cellspacing=\"0\">\r\n        <tr>\r\n            <td>\r\n                ";
 
         /* data field shown in each row of the detail list, and the caption shown before it */
         private static readonly string[,] DetailRows = new string[,]

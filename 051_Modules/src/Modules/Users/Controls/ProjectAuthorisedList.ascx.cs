@@ -15,8 +15,41 @@ using AnthemExtensions;
 
 namespace Modules.Users.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Users_Controls_ProjectAuthorisedList : System.Web.UI.UserControl
     {
+        // Controls built by the compiled control class
+        protected Anthem.ImageButton ImgBtnExport;
+        protected Anthem.ImageButton ImgBtnDesabled;
+        protected Anthem.ImageButton ImgBtnVisu;
+        protected Anthem.ImageButton ImgBtnUpdated;
+        protected skmMenu.Menu MAuthorizations;
+        protected Anthem.Panel PnlAuthorization;
+        protected Anthem.Label LblDesabled;
+        protected Anthem.ListBox LstDesabled;
+        protected Anthem.Label LblVisu;
+        protected Anthem.ListBox LstVisu;
+        protected Anthem.Label LblAvailableProject;
+        protected Anthem.ListBox LstAvailableProject;
+        protected Anthem.Label LblUserName;
+        protected Anthem.Label LblDataUserName;
+        protected Anthem.Label LblProfile;
+        protected Anthem.Label LblDataProfile;
+        protected Anthem.Label LblFollowUp;
+        protected Anthem.Label LblDataFollowUp;
+        protected Anthem.CheckBox chkAccesOnly;
+        protected Anthem.Panel PnlMenuDetail;
+        protected AnthemExtensions.FilterTextBox TxtFilterModule;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFilterTreatment;
+        protected Anthem.ImageButton ImgBtnFilter3;
+        protected AnthemExtensions.FilterTextBox TxtFilterAuthorisation;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected Anthem.Panel PnlFilter;
+        protected AnthemExtensions.GridView GVTreat;
+        protected AnthemExtensions.GridView GvAuthorization;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+
         #region "Session"
 
         /// <summary>

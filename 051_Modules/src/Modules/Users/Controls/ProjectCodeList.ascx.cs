@@ -43,15 +43,15 @@ namespace Modules.Users.Controls
             get
             {
                 // An empty string stands for "nothing selected" when the session holds no value.
-                if (Session["InterveningSelectedKey"] != null)
+                if (Session["P_UserInterveningKey"] != null)
                 {
-                    return Session["InterveningSelectedKey"].ToString();
+                    return Session["P_UserInterveningKey"].ToString();
                 }
                 return "";
             }
             set
             {
-                Session["InterveningSelectedKey"] = value;
+                Session["P_UserInterveningKey"] = value;
             }
         }
 

@@ -12,6 +12,11 @@ namespace Modules.Users.Controls
 {
     public partial class Modules_Users_Controls_UserChangePassword : System.Web.UI.UserControl
     {
+        protected System.Web.UI.WebControls.Panel PnlMenu;
+        protected skmMenu.Menu MnuOption;
+        protected System.Web.UI.WebControls.Panel PnlChangePassword;
+        protected System.Web.UI.WebControls.ChangePassword ChangePassword;
+
         protected void Page_Load(object sender, EventArgs e)
         {
             // The menu and the texts are set only on the first load; later postbacks keep them.

@@ -10,6 +10,7 @@ using skmMenu;
 
 namespace Modules.Users.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Users_Controls_UserDetail : System.Web.UI.UserControl
     {
         #region "Session"

@@ -7,7 +7,6 @@ using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using skmMenu;
-using System.Web.UI.Design;
 using Objects.Users;
 using Objects.Editions;
 
@@ -20,8 +19,44 @@ using BLL;
 
 namespace Modules.Users.Controls
 {
+using Commun = Objects.Commun.Commun;
 public partial class Modules_Users_Controls_UserList : UserControl, Objects.Users.IPartageUserName
 {
+    // Controls built by the compiled control class
+    protected Anthem.ImageButton ImgBtnExport;
+    protected Anthem.ImageButton ImgBtnDebut;
+    protected Anthem.ImageButton ImgBtnPrevPage;
+    protected Anthem.ImageButton ImgBtnPrés;
+    protected Anthem.ImageButton ImgBtnSuiv;
+    protected Anthem.ImageButton ImgBtnNextPage;
+    protected Anthem.ImageButton ImgBtnFin;
+    protected Anthem.Label LblStatus;
+    protected Anthem.Label LblSeparator;
+    protected Anthem.Label LblNbrItem;
+    protected skmMenu.Menu MUsers;
+    protected Anthem.Panel PanelGVUsersMenu;
+    protected AnthemExtensions.FilterTextBox TxtFilterUserName;
+    protected Anthem.ImageButton ImgBtnFilter1;
+    protected AnthemExtensions.FilterTextBox TxtFilterName;
+    protected Anthem.ImageButton ImgBtnFilter2;
+    protected AnthemExtensions.FilterTextBox TxtFilterProfile;
+    protected Anthem.ImageButton ImgBtnFilter3;
+    protected AnthemExtensions.FilterTextBox TxtIP;
+    protected Anthem.ImageButton ImgBtnFilter4;
+    protected AnthemExtensions.FilterTextBox TxtFilterLanguage;
+    protected Anthem.ImageButton ImgBtnFilter5;
+    protected AnthemExtensions.FilterTextBox TxtFilterTheme;
+    protected Anthem.ImageButton ImgBtnFilter6;
+    protected AnthemExtensions.FilterTextBox TxtFilterAccesLabel;
+    protected Anthem.ImageButton ImgBtnFilter7;
+    protected AnthemExtensions.FilterTextBox TxtFilterIsActifLabel;
+    protected Anthem.ImageButton ImgBtnFilter8;
+    protected AnthemExtensions.FilterTextBox TxtFilterComment;
+    protected Anthem.ImageButton ImgBtnFilter9;
+    protected Anthem.Panel PnlFilter;
+    protected AnthemExtensions.GridView GVUsers;
+    protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+
 
     /// <summary>
     /// The filtered and sorted list behind the grid, kept in the session. Reading it when absent

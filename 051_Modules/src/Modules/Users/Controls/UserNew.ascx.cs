@@ -8,11 +8,11 @@ using System.Web.UI.HtmlControls;
 using Objects.Users;
 using Objects.Commun;
 using Objects.Projects;
-using Objects.Commande;
 using BLL;
 
 namespace Modules.Users.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Users_Controls_UserNew : System.Web.UI.UserControl
     {
         protected void Page_Load(object sender, EventArgs e)

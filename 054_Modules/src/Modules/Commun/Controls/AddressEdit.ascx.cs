@@ -14,8 +14,50 @@ using Objects.Projects;
 
 namespace Modules.Commun.Controls
 {
+    using Messages = Resources.Messages;
     public partial class Modules_Commun_Controls_AddressEdit : System.Web.UI.UserControl
     {
+        #region "Controls"
+        protected Label LblDetail;
+        protected Label LblDetailGeographicalSector;
+        protected Label lblCorporateName;
+        protected Panel PnlEdit;
+        protected Label LblAdress;
+        protected TextBox TxtAdress;
+        protected Label LblCountry;
+        protected TextBox TxtCountry;
+        protected Label LblGovernorship;
+        protected TextBox TxtGovernorship;
+        protected Label LblPostalCode;
+        protected TextBox TxtPostalCode;
+        protected Label LblCity;
+        protected TextBox TxtCity;
+        protected Label LblPhone;
+        protected TextBox TxtPhone;
+        protected Label LblFax;
+        protected TextBox TxtFax;
+        protected Label LblEmail;
+        protected TextBox TxtEmail;
+        protected Label LblWebSite;
+        protected TextBox TxtWebSite;
+        protected Label LblGeographicalSector;
+        protected DropDownList DrpGeographicalSector;
+        protected ImageButton ImgBtnSave;
+        protected ImageButton ImgBtnCancel;
+        protected ImageButton ImgBtnDelete;
+        protected Panel PnlEditGeographicalSector;
+        protected Label LblCode;
+        protected TextBox TxtCode;
+        protected Label LblLabel;
+        protected TextBox TxtLabel;
+        protected Label LblIMS;
+        protected TextBox TxtIMS;
+        protected Label LblETMS;
+        protected TextBox TxtETMS;
+        protected ImageButton ImgBtnSaveGeographicalSector;
+        protected ImageButton ImgBtnCancelGeographicalSector;
+        #endregion
+
         #region "Proprirty"
 
         protected new ProfileCommon Profile

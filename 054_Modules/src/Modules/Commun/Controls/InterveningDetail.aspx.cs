@@ -8,7 +8,6 @@ using System.Drawing;
 using skmMenu;
 using Anthem;
 using AnthemExtensions;
-using AnthemExtensions.InputExtender;
 using System.Web.Services;
 using System.Resources;
 using System.Data.SqlClient;

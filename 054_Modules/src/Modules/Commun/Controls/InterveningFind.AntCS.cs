@@ -8,12 +8,10 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 
 using Objects.Commun;
-using Objects.Parameters;
-using Objects.Reports;
 
 namespace Modules.Commun.Controls
 {
-    public class Modules_Parameters_Controls_InterveningFind : System.Web.UI.UserControl
+    public partial class Modules_Parameters_Controls_InterveningFind : System.Web.UI.UserControl
     {
         #region Attribut
         #region Page

@@ -15,58 +15,6 @@ namespace Modules.Commun.Controls
     public partial class Modules_Parameters_Controls_InterveningFind
     {
 
-        #region CONTROLES
-
-        protected Panel PnlSeach;
-        protected Panel PnlSearchMenu;
-        protected ImageButton ImgBtnSaveSearch;
-        protected ImageButton ImgBtnCancelSearch;
-        protected ImageButton ImgBtnNew;
-        protected ImageButton ImgBtnSearch;
-        protected ImageButton ImgBtnCancel;
-        protected ImageButton ImgBtnCollapse;
-        protected ImageButton ImgBtnShow;
-
-        protected Panel PnlBody;
-        protected Panel PnlTest;
-        protected Label LblFindName;
-        protected TextBox TxtFindName;
-        protected Label LblFindFunction;
-        protected DropDownList DrpFunction;
-        protected Label LblFindFirstName;
-        protected TextBox TxtFindFirstName;
-        protected Label LblFindSpeciality;
-        protected DropDownList DrpSpeciality;
-
-        protected Panel PnlGrid;
-        protected Anthem.Panel PnllProductMenu;
-        protected Anthem.ImageButton ImgBtnDebut;
-        protected Anthem.ImageButton ImgBtnPrevPage;
-        protected Anthem.ImageButton ImgBtnPrés;
-        protected Anthem.ImageButton ImgBtnSuiv;
-        protected Anthem.ImageButton ImgBtnNextPage;
-        protected Anthem.ImageButton ImgBtnFin;
-        protected Anthem.Label LblStatus;
-
-        protected Panel PnllFindProductFilter;
-        protected TextBox TxtFilterName;
-        protected TextBox TxtFilterFirstName;
-        protected TextBox TxtFilterComment;
-
-        protected Panel Panel2;
-        protected CheckBox chkSelectAll;
-        protected LinkButton LblName;
-        protected LinkButton LblFirstName;
-        protected LinkButton LblComment;
-
-        protected HtmlGenericControl div1;
-        protected AnthemExtensions.GridView GVResults;
-
-        protected Panel PnlFooterSearchMenu;
-        protected ImageButton ImgBtnAccepted;
-        protected ImageButton ImgBtnNotAccepted;
-
-        #endregion
 
         #region CONSTRUCTION DE L'INTERFACE
 

@@ -7,6 +7,7 @@ using System.Web.UI.WebControls.WebParts;
 namespace Modules.Commun.Controls {
 
     public partial class Modules_Parameters_Controls_InterveningDetail : UserControl {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
 
         /// <summary>
         /// Empty string when no practitioner has been selected yet in this session.

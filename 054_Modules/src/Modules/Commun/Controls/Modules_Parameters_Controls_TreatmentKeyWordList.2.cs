@@ -6,6 +6,7 @@ using System.Web.UI.WebControls.WebParts;
 namespace Modules.Commun.Controls {
 
     public partial class Modules_Parameters_Controls_TreatmentKeyWordList : UserControl, Objects.Commun.IPartageCodeModule {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
 
         /// <summary>
         /// Runs on every request, including postbacks.

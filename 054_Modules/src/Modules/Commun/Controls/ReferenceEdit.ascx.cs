@@ -17,6 +17,21 @@ namespace Modules.Commun.Controls
 {
     public  partial class Modules_Commun_Controls_ReferenceEdit : System.Web.UI.UserControl
     {
+        protected System.Web.UI.WebControls.ImageButton ImgBtnCancel;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnDebut;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnDelete;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnFin;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnNew;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnNextPage;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnPrevPage;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnPrés;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnSave;
+        protected System.Web.UI.WebControls.ImageButton ImgBtnSuiv;
+        protected System.Web.UI.WebControls.Label LblDetail;
+        protected System.Web.UI.WebControls.Label LblLabelEn;
+        protected System.Web.UI.WebControls.Label LblLabelFr;
+        protected System.Web.UI.WebControls.TextBox TxtLabelEn;
+        protected System.Web.UI.WebControls.TextBox TxtLabelFr;
         #region Variables
         #endregion
         #region Properties
@@ -254,7 +269,7 @@ namespace Modules.Commun.Controls
 
         protected void ImgBtnNew_Click(object sender, System.Web.UI.ImageClickEventArgs e)
         {
-            Response.Redirect("/" + Session["SitePath"].ToString() + "/Modules/Parameters/WebUI/ReferenceNew.aspx");
+            Response.Redirect("/" + Session["SitePath"].ToString() + "/Modules/Commun/WebUI/ReferenceNew.aspx");
         }
         protected void ImgBtnDelete_Click(object sender, System.Web.UI.ImageClickEventArgs e)
         {

@@ -17,6 +17,7 @@ namespace Modules.Commun.Controls
 {
 	public partial class Modules_Commun_Controls_TraceManagement : System.Web.UI.UserControl
 	{
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
 		#region Properties
 		public List<Trace> CurrentViewList
 		{

@@ -15,8 +15,37 @@ using BLL;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_MedicalStructList : System.Web.UI.UserControl, Objects.Projects.IPartageStructCode 
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::Anthem.Panel PanelMenu;
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblSeparator;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::skmMenu.Menu MMedicalStruct;
+        protected global::Anthem.Panel PnlFilter;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterCorporateName;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterStructType;
+        protected global::Anthem.ImageButton ImgBtnFilter2;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterGeographicalSector;
+        protected global::Anthem.ImageButton ImgBtnFilter6;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterPhone;
+        protected global::Anthem.ImageButton ImgBtnFilter3;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterAddressComplete;
+        protected global::Anthem.ImageButton ImgBtnFilter4;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterConfidentialInformation;
+        protected global::Anthem.ImageButton ImgBtnFilter5;
+        protected global::AnthemExtensions.GridView GVMedicalStruct;
+
 // ***********************************   
 // [Gestion des variables de session]
 // ***********************************

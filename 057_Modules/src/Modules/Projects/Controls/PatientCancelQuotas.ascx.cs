@@ -9,32 +9,9 @@ using Objects.Projects;
 
 namespace Modules.Projects.Controls
 {
-    public class Modules_Projects_Controls_PatientCancelQuotas : System.Web.UI.UserControl
+    using Commun = Objects.Commun.Commun;
+    public partial class Modules_Projects_Controls_PatientCancelQuotas : System.Web.UI.UserControl
     {
-        protected Anthem.ImageButton ImgBtnDebut;
-        protected Anthem.ImageButton ImgBtnPrevPage;
-        protected Anthem.ImageButton ImgBtnPrés;
-        protected Anthem.ImageButton ImgBtnSuiv;
-        protected Anthem.ImageButton ImgBtnNextPage;
-        protected Anthem.ImageButton ImgBtnFin;
-        protected Anthem.Label LblStatus;
-        protected Anthem.Label LblSeparator;
-        protected Anthem.Label LblNbrItem;
-        protected Anthem.Label LblPatientCode;
-        protected Anthem.Panel PnlMenuAction;
-        protected AnthemExtensions.FilterTextBox TxtFilterQuotasDoctorName;
-        protected Anthem.ImageButton ImgBtnQuotasPatientFilter1;
-        protected AnthemExtensions.FilterTextBox TxtFilterQuotasFormLabel;
-        protected Anthem.ImageButton ImgBtnQuotasPatientFilter2;
-        protected AnthemExtensions.FilterTextBox TxtFilterQuotasOfferedQuantityLabel;
-        protected Anthem.ImageButton ImgBtnQuotasPatientFilter3;
-        protected AnthemExtensions.FilterTextBox TxtFilterQuotasFollowUpDateLabel;
-        protected Anthem.ImageButton ImgBtnQuotasPatientFilter4;
-        protected AnthemExtensions.FilterTextBox TxtFilterComment;
-        protected Anthem.ImageButton ImgBtnQuotasPatientFilter5;
-        protected Anthem.Panel PnlQuotasPatientFilter;
-        protected AnthemExtensions.GridView GVQuotasPatients;
-        protected Anthem.Panel PnlDetail;
 
         protected ProfileCommon Profile
         {

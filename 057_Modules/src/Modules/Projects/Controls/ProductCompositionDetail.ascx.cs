@@ -6,6 +6,7 @@ using Objects.Users;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     #region Using Directives
     using System.Web.UI.WebControls;
     using System.Web.UI.WebControls.WebParts;
@@ -18,6 +19,13 @@ namespace Modules.Projects.Controls
 
     public partial class Modules_Projects_Controls_ProductCompositionDetail : System.Web.UI.UserControl
     {
+        protected global::Anthem.Panel PnlGlobalDetail;
+        protected global::Anthem.Panel PnlMenu;
+        protected global::Anthem.Label LblTitle;
+        protected global::skmMenu.Menu MnuDetail;
+        protected global::Anthem.Panel PnlDetail;
+        protected global::Anthem.DataList lstData;
+
         #region private attribute
 
         /// <summary>

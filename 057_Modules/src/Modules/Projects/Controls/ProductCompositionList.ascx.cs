@@ -21,8 +21,29 @@ using BLL;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
 	public partial class Modules_Projects_Controls_ProductCompositionList : UserControl, IPartageProductComposition
 	{
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::Anthem.Panel PanelMenu;
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::Anthem.CheckBox ChkInternalProduct;
+        protected global::skmMenu.Menu MProductComposition;
+        protected global::Anthem.Panel PnlFilter;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterProductCode;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterChimicalCode;
+        protected global::Anthem.ImageButton ImgBtnFilter2;
+        protected global::AnthemExtensions.GridView GVProductComposition;
+
         #region Properties
 
         public List<ProductComposition> CurrentViewList

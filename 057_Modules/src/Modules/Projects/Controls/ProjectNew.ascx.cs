@@ -16,6 +16,7 @@ using Commun = Objects.Commun.Commun;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public class Modules_Projects_Controls_ProjectNew : System.Web.UI.UserControl
     {
         protected Anthem.ImageButton ImgBtnSave;
@@ -321,7 +322,7 @@ namespace Modules.Projects.Controls
                 }
                 else
                 {
-                    LblDetail.Text = Messages.LblDataMustNumeric;
+                    LblDetail.Text = Resources.Messages.LblDataMustNumeric;
                     LblDetail.Visible = true;
                     return;
                 }
@@ -339,7 +340,7 @@ namespace Modules.Projects.Controls
                     }
                     else
                     {
-                        LblDetail.Text = Messages.LblDataMustNumeric;
+                        LblDetail.Text = Resources.Messages.LblDataMustNumeric;
                         LblDetail.Visible = true;
                         return;
                     }
@@ -349,7 +350,7 @@ namespace Modules.Projects.Controls
                     }
                     else
                     {
-                        LblDetail.Text = Messages.LblDataMustNumeric;
+                        LblDetail.Text = Resources.Messages.LblDataMustNumeric;
                         LblDetail.Visible = true;
                         return;
                     }
@@ -393,7 +394,7 @@ namespace Modules.Projects.Controls
                 }
                 else
                 {
-                    LblDetail.Text = Messages.LblDataMustNumeric;
+                    LblDetail.Text = Resources.Messages.LblDataMustNumeric;
                     LblDetail.Visible = true;
                     return;
                 }
@@ -407,7 +408,7 @@ namespace Modules.Projects.Controls
                     }
                     else
                     {
-                        LblDetail.Text = Messages.LblDataMustNumeric;
+                        LblDetail.Text = Resources.Messages.LblDataMustNumeric;
                         LblDetail.Visible = true;
                         return;
                     }
@@ -417,7 +418,7 @@ namespace Modules.Projects.Controls
                     }
                     else
                     {
-                        LblDetail.Text = Messages.LblDataMustNumeric;
+                        LblDetail.Text = Resources.Messages.LblDataMustNumeric;
                         LblDetail.Visible = true;
                         return;
                     }

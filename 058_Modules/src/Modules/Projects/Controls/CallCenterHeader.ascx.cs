@@ -12,14 +12,12 @@ using Modules.Projects.WebUI;
 
 using Objects.Projects;
 using Objects.Users;
-using Objects.Recipients;
 using Objects.Commun;
-using Objects.Commun.ObjectPeristenceLayer;
-using Objects.Parameters;
 using BLL;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_CallCenterHeader : System.Web.UI.UserControl, IPartageCallCenter
     {
         #region IPartageCallCenter Members

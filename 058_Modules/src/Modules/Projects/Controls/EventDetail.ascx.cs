@@ -6,7 +6,6 @@ using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using Anthem;
 using Objects.Commun;
-using Objects.HumanResources;
 using Objects.Users;
 using Objects.Projects;
 using BLL;
@@ -15,6 +14,7 @@ using skmMenu;
 
     namespace Modules.Projects.Controls
     {
+    using Commun = Objects.Commun.Commun;
         public class Modules_Projects_Controls_EventDetail : System.Web.UI.UserControl
         {
         protected Anthem.Label LblTitle;

@@ -11,6 +11,7 @@ using Resources;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     using Anthem;
     using BLL;
     using Objects.Commun;

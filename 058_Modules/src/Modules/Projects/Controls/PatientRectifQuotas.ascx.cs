@@ -13,6 +13,7 @@ namespace Modules.Projects.Controls
 {
     public partial class Modules_Projects_Controls_PatientRectifQuotas : System.Web.UI.UserControl
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         #region properties
 
         public string ProjectCode

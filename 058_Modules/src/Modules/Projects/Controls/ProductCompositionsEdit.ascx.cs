@@ -14,8 +14,40 @@ using Objects.Projects;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ProductCompositionsEdit : System.Web.UI.UserControl
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::System.Web.UI.WebControls.Panel PnlNewProductComposition;
+        protected global::System.Web.UI.WebControls.Panel PnlMenu;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnSave;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnCancel;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnNew;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnDebut;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnPrevPage;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnPrés;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnSuiv;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnNextPage;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnFin;
+        protected global::System.Web.UI.WebControls.Panel PnlProductComposition;
+        protected global::System.Web.UI.WebControls.Label LblProduct;
+        protected global::System.Web.UI.WebControls.DropDownList DrpProduct;
+        protected global::System.Web.UI.WebControls.Label LblChimical;
+        protected global::System.Web.UI.WebControls.DropDownList DrpChimical;
+        protected global::System.Web.UI.WebControls.Panel PnlDetail;
+        protected global::System.Web.UI.WebControls.Label LblDetail;
+        protected global::System.Web.UI.WebControls.Panel PnlNewReferenciel;
+        protected global::System.Web.UI.WebControls.Panel PnlReferencielMenu;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnReferencielSave;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnReferencielCancel;
+        protected global::System.Web.UI.WebControls.Panel Pnl;
+        protected global::System.Web.UI.WebControls.Label LblTitle;
+        protected global::System.Web.UI.WebControls.Label LblLabel;
+        protected global::System.Web.UI.WebControls.TextBox TxtLabel;
+        protected global::System.Web.UI.WebControls.RequiredFieldValidator RequiredFieldValidator3;
+        protected global::System.Web.UI.WebControls.Panel PnlDetailReferenciel;
+        protected global::System.Web.UI.WebControls.Label LblDetailReferenciel;
+
         //****************************************************************************
         //****************************************************************************
         //*********************** Properties

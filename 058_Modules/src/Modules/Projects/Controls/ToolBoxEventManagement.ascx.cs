@@ -18,8 +18,10 @@ using Anthem;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Projects_Controls_ToolBoxEventManagement : UserControl
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         #region Properties
 
         /// <summary>

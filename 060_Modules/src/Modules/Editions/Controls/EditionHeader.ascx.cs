@@ -11,7 +11,6 @@ using System.Collections.Generic;
 using Objects.Commun;
 using System.Data.Common;
 using System.Data.SqlClient;
-using Objects.PrivetecTable;
 using Resources;
 using Privetec;
 using System.Data.OleDb;
@@ -24,6 +23,21 @@ using BLL;
         /// </summary>
         public partial class Modules_Editions_Controls_EditionHeader : System.Web.UI.UserControl, IPartageEditSelection
         {
+            #region Controls
+            protected System.Web.UI.WebControls.Label LblEditionTitile;
+            protected Anthem.Panel PnlMenuEditionHedaer;
+            protected System.Web.UI.WebControls.Label LblSelection;
+            protected Anthem.DropDownList DrpSelection;
+            protected Anthem.ImageButton ImgBtnSelection;
+            protected Anthem.ImageButton ImgBtnEvent;
+            protected System.Web.UI.WebControls.Label LblBeginDate;
+            protected Privetec.Web.Controls.DatePicker DTPBeginDate;
+            protected System.Web.UI.WebControls.Label LblEndDate;
+            protected Privetec.Web.Controls.DatePicker DTPEndDate;
+            protected Anthem.Button BtnExecute;
+            protected Anthem.Panel PnlEditionHedaer;
+            protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+            #endregion
             /// <summary>
             /// Gets or sets the 'IsExecuted' value.
             /// </summary>

@@ -13,6 +13,7 @@ using Objects.Commun;
 
 namespace  Modules.Editions.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Editions_Controls_NbALLEffectedVisiteHorsV0 : System.Web.UI.UserControl
     {
 

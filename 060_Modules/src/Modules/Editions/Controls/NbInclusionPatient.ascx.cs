@@ -7,13 +7,13 @@ using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using System.Collections.Generic;
-using VariousDataBase;
 using BLL;
 using Objects.Editions;
 using Objects.Commun;
 
 namespace Modules.Editions.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public class Modules_Editions_Controls_NbInclusionPatient : System.Web.UI.UserControl
     {
         #region Contrôles

@@ -12,8 +12,34 @@ using Objects.Commun;
 
 namespace Modules.Editions.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Editions_Controls_StatistiqueByEventType : System.Web.UI.UserControl
     {
+        #region Controls
+        protected Anthem.ImageButton ImgBtnExport;
+        protected Anthem.ImageButton ImgBtnDebut;
+        protected Anthem.ImageButton ImgBtnPrevPage;
+        protected Anthem.ImageButton ImgBtnPrés;
+        protected Anthem.ImageButton ImgBtnSuiv;
+        protected Anthem.ImageButton ImgBtnNextPage;
+        protected Anthem.ImageButton ImgBtnFin;
+        protected Anthem.Label LblStatus;
+        protected Anthem.Label LblNbrItem;
+        protected Anthem.Label LblTotalNbV0;
+        protected Anthem.Label LblDataTotalNbV0;
+        protected Anthem.Panel PnlFilter;
+        protected AnthemExtensions.FilterTextBox TxtFilterProject;
+        protected Anthem.ImageButton ImgBtnFilter1;
+        protected AnthemExtensions.FilterTextBox TxtFilterCoordinator;
+        protected Anthem.ImageButton ImgBtnFilter2;
+        protected AnthemExtensions.FilterTextBox TxtFilterEducator;
+        protected Anthem.ImageButton ImgBtnFilter3;
+        protected AnthemExtensions.FilterTextBox TxtFilterEvent;
+        protected Anthem.ImageButton ImgBtnFilter4;
+        protected AnthemExtensions.FilterTextBox TxtFilterNbVisite;
+        protected Anthem.ImageButton ImgBtnFilter5;
+        protected AnthemExtensions.GridView GVEdition;
+        #endregion
         #region ObjectReference
         protected ProfileCommon Profile
         {

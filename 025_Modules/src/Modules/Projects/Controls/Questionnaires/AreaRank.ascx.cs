@@ -6,6 +6,25 @@ namespace Modules.Projects.Controls.Questionnaires
 {
     public partial class Modules_Projects_Controls_Questionnaires_AreaRank : System.Web.UI.UserControl
     {
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
+        protected global::System.Web.UI.WebControls.Panel PnlMenu;
+        protected global::Anthem.ImageButton ImgBtnHaut;
+        protected global::Anthem.ImageButton ImgBtnBas;
+        protected global::Anthem.ListBox lstLeftArea;
+        protected global::Anthem.ListBox lstRightArea;
+        protected global::Anthem.Label LblArea1;
+        protected global::Anthem.ImageButton ImgBtnMAZ1;
+        protected global::Anthem.ImageButton ImgBtnCut1;
+        protected global::Anthem.ImageButton ImgBtnPaste1;
+        protected global::Anthem.Image ImgEdit1;
+        protected global::Anthem.Image ImgCollapseExpand1;
+        protected global::Anthem.Panel PnlRadDockingZone1;
+        protected global::Telerik.WebControls.RadDockableObject RadDockableObject1;
+        protected global::Telerik.WebControls.RadDockingZone RadDockingZone1;
+        protected global::System.Web.UI.WebControls.Panel PnlDetail;
+        protected global::Telerik.WebControls.RadDockingManager RDM;
+        protected global::Anthem.ImageButton ImgBtnSave;
+        protected global::Anthem.ImageButton ImgBtnCancel;
         public Objects.Projects.FormHeader Form
         {
             get

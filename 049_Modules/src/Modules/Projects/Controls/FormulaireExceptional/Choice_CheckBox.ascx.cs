@@ -1,11 +1,4 @@
 using System;
-using ConstantCode = Objects.Extensions.ConstantCodeMenu;
-using MenuCodesArrays = Objects.Extensions.ConstantCodeMenu.MenuCodesArrays;
-using DataAccessLayer.Extensions.FormDataDAO ;
-using Objects.Common;
-using Objects.Extensions;
-using BusinessLayer.Extensions.MenuBU;
-using BusinessLayer.Extensions.FormDataBU;
 using Objects.Projects;
 using Privetec.Web.Controls.Choices ;  
 
@@ -25,7 +18,11 @@ namespace Modules.Projects.Controls.FormulaireExceptional
     /// </summary>
     public class Modules_Projects_Controls_FormulaireExceptional_Choice_CheckBox: System.Web.UI.UserControl
     {
+        /// <summary>Form in use: the same control answers the scheduled call's form (Formulaire/).</summary>
+        protected string HeaderSessionKey { get { return AppRelativeVirtualPath.Contains("/FormulaireExceptional/") ? "FormDataHeaderExceptional" : "FormDataHeader"; } }
         protected ExtendCheckBoxList ExtendCheckBoxList1;
+        /// <summary>Raised by the list's choices (the scheduled call's Question subscribes to it).</summary>
+        public event System.Web.UI.WebControls.CommandEventHandler ExtendCheckBoxListCommand { add { ExtendCheckBoxList1.ExtendCheckBoxListCommand += value; } remove { ExtendCheckBoxList1.ExtendCheckBoxListCommand -= value; } }
 
 # region "property"
 
@@ -135,11 +132,11 @@ public void SetChoiceList()
     }
 
 
-    this.ExtendCheckBoxList1.ExtendCheckType = ExtendCheckBoxList.EnumExtendCheckType.CheckBox;
+    this.ExtendCheckBoxList1.ExtendCheckType = ExtendCheckBoxList.EnumExtendCheckType.Multiple;
     // Check boxes are the default; only an explicit RadioButton type changes it.
     if (QuestionData.P_CheckType == Question.EnumExtendCheckType.RadioButton)
     {
-        this.ExtendCheckBoxList1.ExtendCheckType = ExtendCheckBoxList.EnumExtendCheckType.RadioButton;
+        this.ExtendCheckBoxList1.ExtendCheckType = ExtendCheckBoxList.EnumExtendCheckType.Simple;
     }
 
 
@@ -208,7 +205,7 @@ public void SetChoiceList()
     }
     // Editing stays off when the header type is Nulle or the project is not Open; needs
     // Session["FormDataHeaderExceptional"] to hold a FormDataHeader.
-    if (((Objects.Projects.FormDataHeader)Session["FormDataHeaderExceptional"]).FormDataHeaderType == Objects.Projects.FormDataHeader.EnumDataHeaderType.Nulle || ((Objects.Projects.FormDataHeader)Session["FormDataHeaderExceptional"]).ProjectStatusCode != Objects.Projects.FormDataHeader.EnumProjectStatus.Open)
+    if (((Objects.Projects.FormDataHeader)Session[HeaderSessionKey]).FormDataHeaderType == Objects.Projects.FormDataHeader.EnumDataHeaderType.Nulle || ((Objects.Projects.FormDataHeader)Session[HeaderSessionKey]).ProjectStatusCode != Objects.Projects.FormDataHeader.EnumProjectStatus.Open)
     {
         this.ExtendCheckBoxList1.Enabled = false;
     }

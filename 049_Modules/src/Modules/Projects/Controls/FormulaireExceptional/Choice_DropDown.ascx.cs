@@ -1,11 +1,4 @@
 using System;
-using ConstantCode = Objects.Extensions.ConstantCodeMenu;
-using MenuCodesArrays = Objects.Extensions.ConstantCodeMenu.MenuCodesArrays;
-using DataAccessLayer.Extensions.FormDataDAO ;
-using Objects.Common;
-using Objects.Extensions;
-using BusinessLayer.Extensions.MenuBU;
-using BusinessLayer.Extensions.FormDataBU;
 using Objects.Projects;
 using Privetec.Web.Controls.Choices ;  
 
@@ -27,6 +20,8 @@ namespace Modules.Projects.Controls.FormulaireExceptional
     /// </summary>
     public class Modules_Projects_Controls_FormulaireExceptional_Choice_DropDown: System.Web.UI.UserControl
     {
+        /// <summary>Form in use: the same control answers the scheduled call's form (Formulaire/).</summary>
+        protected string HeaderSessionKey { get { return AppRelativeVirtualPath.Contains("/FormulaireExceptional/") ? "FormDataHeaderExceptional" : "FormDataHeader"; } }
         protected Privetec.Web.Controls.Choices.ExtendDropDownList ExtendDropDownList1;
 
 #region "property"
@@ -159,7 +154,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
             }
 
             // Read-only unless the header type is not Nulle and the project is Open.
-            if (((Objects.Projects.FormDataHeader)Session["FormDataHeaderExceptional"]).FormDataHeaderType == Objects.Projects.FormDataHeader.EnumDataHeaderType.Nulle || ((Objects.Projects.FormDataHeader)Session["FormDataHeaderExceptional"]).ProjectStatusCode != Objects.Projects.FormDataHeader.EnumProjectStatus.Open)
+            if (((Objects.Projects.FormDataHeader)Session[HeaderSessionKey]).FormDataHeaderType == Objects.Projects.FormDataHeader.EnumDataHeaderType.Nulle || ((Objects.Projects.FormDataHeader)Session[HeaderSessionKey]).ProjectStatusCode != Objects.Projects.FormDataHeader.EnumProjectStatus.Open)
             {
                 this.ExtendDropDownList1.Enabled = false;
             }

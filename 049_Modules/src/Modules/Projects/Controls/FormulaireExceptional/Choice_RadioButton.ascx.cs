@@ -6,7 +6,6 @@ using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using Objects.Projects;
-using Objects.PatientCard;
 
 namespace Modules.Projects.Controls.FormulaireExceptional
 {
@@ -16,6 +15,8 @@ namespace Modules.Projects.Controls.FormulaireExceptional
     /// </summary>
     public class Modules_Projects_Controls_FormulaireExceptional_Choice_RadioButton : System.Web.UI.UserControl
     {
+        /// <summary>Form in use: the same control answers the scheduled call's form (Formulaire/).</summary>
+        protected string HeaderSessionKey { get { return AppRelativeVirtualPath.Contains("/FormulaireExceptional/") ? "FormDataHeaderExceptional" : "FormDataHeader"; } }
         protected Privetec.Web.Controls.Choices.ExtendRadioButtonList ExtendRadioButtonList1;
 
         /// <summary>
@@ -88,15 +89,15 @@ namespace Modules.Projects.Controls.FormulaireExceptional
             ExtendRadioButtonList1.ExtendWidthPrecisionValue = 120;
             // Vertical and radio button are the defaults. Only the Horizontal and CheckBox
             // question settings override them.
-            ExtendRadioButtonList1.ExtendRepeatDirection = Privetec.Web.Controls.Choices.ExtendRadioButtonList.EnumExtendRepeatDirection.Veryiical;
+            ExtendRadioButtonList1.ExtendRepeatDirection = Privetec.Web.Controls.Choices.ExtendRadioButtonList.EnumExtendRepeatDirection.Vertical;
             if (QuestionData.P_OrientationCode == Objects.Projects.Question.EnumExtendRepeatDirection.Horizontal)
             {
                 ExtendRadioButtonList1.ExtendRepeatDirection = Privetec.Web.Controls.Choices.ExtendRadioButtonList.EnumExtendRepeatDirection.Horizontal;
             }
-            ExtendRadioButtonList1.ExtendCheckType = Privetec.Web.Controls.Choices.ExtendRadioButtonList.EnumExtendCheckType.RadioButton;
+            ExtendRadioButtonList1.ExtendCheckType = Privetec.Web.Controls.Choices.ExtendRadioButtonList.EnumExtendCheckType.Simple;
             if (QuestionData.P_CheckType == Objects.Projects.Question.EnumExtendCheckType.CheckBox)
             {
-                ExtendRadioButtonList1.ExtendCheckType = Privetec.Web.Controls.Choices.ExtendRadioButtonList.EnumExtendCheckType.CheckBox;
+                ExtendRadioButtonList1.ExtendCheckType = Privetec.Web.Controls.Choices.ExtendRadioButtonList.EnumExtendCheckType.Multiple;
             }
             ExtendRadioButtonList1.ExtendDisplayedChoiceNumber = QuestionData.DisplayedResponseNumber;
             Privetec.Web.Controls.Choices.ExtendListItem ListItem;
@@ -163,8 +164,8 @@ namespace Modules.Projects.Controls.FormulaireExceptional
             // The header is read from the session with "as" and then dereferenced, so a missing
             // header throws NullReferenceException. Editing is on only for a non-FormData header
             // whose project status is Verouille. Either other case disables the list.
-            if ((Session["FormDataHeaderExceptional"] as FormDataHeader).FormDataHeaderType == FormDataHeader.EnumDataHeaderType.FormData ||
-                (Session["FormDataHeaderExceptional"] as FormDataHeader).ProjectStatusCode != FormDataHeader.EnumProjectStatus.Verouille)
+            if ((Session[HeaderSessionKey] as FormDataHeader).FormDataHeaderType == FormDataHeader.EnumDataHeaderType.FormData ||
+                (Session[HeaderSessionKey] as FormDataHeader).ProjectStatusCode != FormDataHeader.EnumProjectStatus.Verouille)
             {
                 ExtendRadioButtonList1.Enabled = false;
             }

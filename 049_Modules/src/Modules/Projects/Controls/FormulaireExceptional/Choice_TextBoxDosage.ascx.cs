@@ -6,7 +6,6 @@ using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using Objects.Projects;
-using Objects.PatientCard;
 
 namespace Modules.Projects.Controls.FormulaireExceptional
 {
@@ -15,6 +14,8 @@ namespace Modules.Projects.Controls.FormulaireExceptional
     /// </summary>
     public class Modules_Projects_Controls_FormulaireExceptional_Choice_TextBoxDosage : System.Web.UI.UserControl
     {
+        /// <summary>Form in use: the same control answers the scheduled call's form (Formulaire/).</summary>
+        protected string HeaderSessionKey { get { return AppRelativeVirtualPath.Contains("/FormulaireExceptional/") ? "FormDataHeaderExceptional" : "FormDataHeader"; } }
         protected Privetec.Web.Controls.Choices.ExtendTextWithDrpPrecision ExtendTextWithDrpPrecision1;
 
         public FormDataDetail QuestionData
@@ -83,14 +84,14 @@ namespace Modules.Projects.Controls.FormulaireExceptional
             // A Deddie proportioning type always locks the control. Otherwise it can be edited
             // only for a RandomisationOut header on a Verouille project. A missing session header
             // throws NullReferenceException.
-            if ((Session["FormDataHeaderExceptional"] as FormDataHeader).ProjectProportionningType == FormDataHeader.EnumProjectProportionningType.Deddie)
+            if ((Session[HeaderSessionKey] as FormDataHeader).ProjectProportionningType == FormDataHeader.EnumProjectProportionningType.Deddie)
             {
                 ExtendTextWithDrpPrecision1.Enabled = false;
             }
             else
             {
-                if ((Session["FormDataHeaderExceptional"] as FormDataHeader).FormDataHeaderType != FormDataHeader.EnumDataHeaderType.RandomisationOut ||
-                    (Session["FormDataHeaderExceptional"] as FormDataHeader).ProjectStatusCode != FormDataHeader.EnumProjectStatus.Verouille)
+                if ((Session[HeaderSessionKey] as FormDataHeader).FormDataHeaderType != FormDataHeader.EnumDataHeaderType.RandomisationOut ||
+                    (Session[HeaderSessionKey] as FormDataHeader).ProjectStatusCode != FormDataHeader.EnumProjectStatus.Verouille)
                 {
                     ExtendTextWithDrpPrecision1.Enabled = false;
                 }

@@ -1,5 +1,0 @@
-<%@ Page Language="C#" MasterPageFile="~/Masters/Projects/Default.master" AutoEventWireup="true" CodeFile="DefaultProjects.aspx.cs"
-    Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_DefaultProjects" Title="Untitled Page" %>
-
-<asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" Runat="Server">
-</asp:Content>

@@ -1,0 +1,39 @@
+namespace Modules.Projects.Controls {
+    public partial class Modules_Projects_Controls_FollowUpSend {
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.ImageButton ImgBtnSave;
+        protected global::Anthem.ImageButton ImgBtnCancel;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblSeparator;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::Anthem.Label LblSendData;
+        protected global::Anthem.DropDownList DrpActor;
+        protected global::Anthem.RadioButtonList RbtFollowUps;
+        protected global::System.Web.UI.WebControls.Panel PanelMenu;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterDate;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::AnthemExtensions.FilterTextBox FilterTextLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter2;
+        protected global::AnthemExtensions.FilterTextBox FilterTextDestination;
+        protected global::Anthem.ImageButton ImgBtnFilter3;
+        protected global::AnthemExtensions.FilterTextBox FilterTextpatient;
+        protected global::Anthem.ImageButton ImgBtnFilter4;
+        protected global::AnthemExtensions.FilterTextBox FilterTextSource;
+        protected global::Anthem.ImageButton ImgBtnFilter5;
+        protected global::Anthem.Panel PnlFilter;
+        protected global::AnthemExtensions.GridView GVFollowUpsManagment;
+        protected global::Anthem.Label LblDetail1;
+        protected global::Anthem.Label LblDetail2;
+        protected global::Anthem.Label LblDetail3;
+        protected global::Anthem.Label LblDetail4;
+        protected global::Anthem.Label LblDetail5;
+        protected global::Anthem.Panel PnlDetailPatient;
+        protected global::System.Web.UI.WebControls.Label LblDetail;
+        protected global::System.Web.UI.WebControls.Panel PnlDetail;
+    }
+}

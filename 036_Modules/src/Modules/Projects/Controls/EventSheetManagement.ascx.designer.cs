@@ -1,0 +1,45 @@
+namespace Modules.Projects.Controls {
+    public partial class Modules_Projects_Controls_EventSheetManagement {
+        protected global::Anthem.ImageButton ImgBtnSave;
+        protected global::Anthem.ImageButton ImgBtnCancel;
+        protected global::Anthem.Label LblProject;
+        protected global::Anthem.Label LblDataProject;
+        protected global::Anthem.ImageButton ImgBtnValidate;
+        protected global::Anthem.Panel PanelEditMenu;
+        protected global::Anthem.Label LblFicheType;
+        protected global::Anthem.DropDownList DrpFicheType;
+        protected global::Anthem.Label LblEvent;
+        protected global::Anthem.DropDownList DrpEvent;
+        protected global::Anthem.Label LblCallDate;
+        protected global::Privetec.Web.Controls.DatePicker DTPCallDate;
+        protected global::Anthem.Label LblPatient;
+        protected global::Anthem.DropDownList DrpPatient;
+        protected global::Anthem.Label LblPatientInfo;
+        protected global::Anthem.Label LblComment;
+        protected global::Anthem.TextBox TxtComment;
+        protected global::Anthem.Label LblBeginEventDate;
+        protected global::Privetec.Web.Controls.DatePicker DTPBeginEventDate;
+        protected global::Anthem.Label LblEndEventDate;
+        protected global::Privetec.Web.Controls.DatePicker DTPEndEventDate;
+        protected global::Anthem.Label LblEvolution;
+        protected global::Anthem.CheckBoxList ChkEvolution;
+        protected global::Anthem.CheckBox ChkFlqgGravite;
+        protected global::Anthem.CheckBoxList ChkGravite;
+        protected global::Anthem.Label LblEffectTTT;
+        protected global::Anthem.RadioButtonList RbtEffect;
+        protected global::Anthem.Label LblIncrimineProduct;
+        protected global::Anthem.DropDownList DrpIncrimineProduct;
+        protected global::Anthem.Label LblProductBeginEventDate;
+        protected global::Privetec.Web.Controls.DatePicker DTPProductBeginEventDate;
+        protected global::Anthem.Label LblProductEndEventDate;
+        protected global::Privetec.Web.Controls.DatePicker DTPProductEndEventDate;
+        protected global::AnthemExtensions.GridView GVTreatment;
+        protected global::Anthem.Label LblMaladie;
+        protected global::Anthem.ListBox LstMaladie;
+        protected global::Anthem.Label LblDoctor;
+        protected global::Anthem.Label LblDataDoctor;
+        protected global::Anthem.Panel PnlSheet;
+        protected global::Anthem.Label LblDetail;
+        protected global::Anthem.Panel PnlDetail;
+    }
+}

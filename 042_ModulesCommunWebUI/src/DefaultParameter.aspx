@@ -1,3 +1,0 @@
-<%@ Page Language="C#" MasterPageFile="~/Masters/Parameters/Default.master" AutoEventWireup="true" Inherits="Modules.Commun.WebUI.Modules_Commun_WebUI_DefaultParameter" CodeBehind="DefaultParameter.aspx.cs" Title="Untitled Page" %>
-<asp:Content ContentPlaceHolderID="ContentPlaceHolder1" ID="Content2"  runat="server">
-</asp:Content>

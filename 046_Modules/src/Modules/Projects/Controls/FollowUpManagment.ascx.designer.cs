@@ -1,0 +1,42 @@
+namespace Modules.Projects.Controls {
+    public partial class Modules_Projects_Controls_FollowUpManagment {
+        protected global::Anthem.Panel PnlMenuFollowUpsManagment;
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::Anthem.DropDownList DrpSourceKey;
+        protected global::Anthem.TextBox TxtFilterTop;
+        protected global::Anthem.ImageButton ImgBtnFilterTop;
+        protected global::Anthem.CheckBox ChkStatus;
+        protected global::Anthem.CheckBox ChkType;
+        protected global::skmMenu.Menu MnuFollowUpsManagment;
+        protected global::Anthem.Panel PnllFilter;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterDate;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterPatienCode;
+        protected global::Anthem.ImageButton ImgBtnFilter2;
+        protected global::AnthemExtensions.FilterTextBox FilterTextpatient;
+        protected global::Anthem.ImageButton ImgBtnFilter10;
+        protected global::AnthemExtensions.FilterTextBox FilterTextLabel;
+        protected global::Anthem.ImageButton ImgBtnFilter3;
+        protected global::AnthemExtensions.FilterTextBox FilterTextStatus;
+        protected global::Anthem.ImageButton ImgBtnFilter4;
+        protected global::AnthemExtensions.FilterTextBox FilterTextDestination;
+        protected global::Anthem.ImageButton ImgBtnFilter5;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterModifiedDate;
+        protected global::Anthem.ImageButton ImgBtnFilter7;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterlSourceInformation;
+        protected global::Anthem.ImageButton ImgBtnFilter8;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterInitialSourceInformation;
+        protected global::Anthem.ImageButton ImgBtnFilter9;
+        protected global::AnthemExtensions.FilterTextBox FilterTextSourceRole;
+        protected global::Anthem.ImageButton ImgBtnFilter6;
+        protected global::AnthemExtensions.GridView GVFollowUpsManagment;
+    }
+}

@@ -1,0 +1,10 @@
+<%@ Page Language="C#" AutoEventWireup="true" %>
+<%@ Register Src="~/Modules/Messages/Controls/MessageAlert.ascx" TagName="MessageAlert" TagPrefix="uc1" %>
+<html>
+<head id="Head1" runat="server"><title></title></head>
+<body>
+<form id="form1" runat="server">
+    <uc1:MessageAlert ID="MessageAlert1" runat="server" />
+</form>
+</body>
+</html>

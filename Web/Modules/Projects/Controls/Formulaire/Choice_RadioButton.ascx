@@ -1,0 +1,1 @@
+<%@ Control Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.Controls.FormulaireExceptional.Modules_Projects_Controls_FormulaireExceptional_Choice_RadioButton" %><%@ Register Assembly="Privetec.Web.Controls.Choices" Namespace="Privetec.Web.Controls.Choices" TagPrefix="cc1" %><cc1:ExtendRadioButtonList ID="ExtendRadioButtonList1" runat="server" />

@@ -1,0 +1,1 @@
+<%@ Control Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.Controls.FormulaireExceptional.Modules_Projects_Controls_FormulaireExceptional_Choice_TextBoxDosage" %><%@ Register Assembly="Privetec.Web.Controls.Choices" Namespace="Privetec.Web.Controls.Choices" TagPrefix="cc1" %><cc1:ExtendTextWithDrpPrecision ID="ExtendTextWithDrpPrecision1" runat="server" />

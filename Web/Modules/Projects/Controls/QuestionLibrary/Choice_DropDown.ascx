@@ -1,0 +1,3 @@
+<%@ Control Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.Controls.QuestionLibrary.Modules_Projects_Controls_QuestionLibrary_Choice_DropDown" %>
+<%@ Register Assembly="Privetec.Web.Controls.Choices" Namespace="Privetec.Web.Controls.Choices" TagPrefix="pwc" %>
+<pwc:ExtendDropDownList ID="ExtendDropDownList1" runat="server" />

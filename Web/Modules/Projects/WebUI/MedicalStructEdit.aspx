@@ -1,0 +1,25 @@
+<%@ Page Language="C#" AutoEventWireup="true"
+    Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_MedicalStructEdit" %>
+
+<%@ Register Src="~/Modules/Projects/Controls/MedicalStructEdit.ascx" TagName="MedicalStructEdit"
+    TagPrefix="uc4" %>
+
+<html xmlns="http://www.w3.org/1999/xhtml" >
+<head runat="server"><title></title></head>
+<body>
+<form id="form1" runat="server">
+   
+    <div>
+    <asp:Panel ID="Pnl" runat="server" Style="z-index: 100; left: 0px;position: absolute; top: 0px">
+    <asp:WebPartManager ID="WebPartManager1" runat="server">
+        </asp:WebPartManager>
+        <asp:WebPartZone ID="WebPartZone1" runat="server">
+            <ZoneTemplate>
+            <uc4:MedicalStructEdit ID="MedicalStructEdit1" runat="server"></uc4:MedicalStructEdit>
+        </ZoneTemplate>
+        </asp:WebPartZone>
+        </asp:Panel>
+    </div>
+    </form>
+</body>
+</html>

@@ -1,0 +1,22 @@
+<%@ Page Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_PatientEdit" %>
+<%@ Register Src="../Controls/PatientEdit.ascx" TagName="PatientEdit" TagPrefix="uc1" %>
+<html xmlns="http://www.w3.org/1999/xhtml" >
+<head id="Head1" runat="server">
+    <title></title>
+</head>
+<body>
+    <form id="form1" runat="server">
+    <div>
+    <asp:Panel ID="PnlPopUp" runat="server" Style="z-index: 100; left: 0px;position: absolute; top: 0px">
+    <asp:WebPartManager ID="WebPartManager1" runat="server">
+        </asp:WebPartManager>
+        <asp:WebPartZone ID="WebPartZone1" runat="server">
+            <ZoneTemplate>
+        <uc1:PatientEdit ID="PatientEdit1" runat="server" />
+    </ZoneTemplate>
+        </asp:WebPartZone>
+        </asp:Panel>
+    </div>
+    </form>
+</body>
+</html>

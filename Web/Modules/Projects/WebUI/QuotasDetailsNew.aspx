@@ -1,0 +1,28 @@
+<%@ Page Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_QuotasDetailsNew" %>
+
+<%@ Register Src="~/Modules/Projects/Controls/QuotasDetailsNew.ascx" TagName="QuotasDetailsNew"
+    TagPrefix="uc1" %>
+
+<html xmlns="http://www.w3.org/1999/xhtml" >
+<head id="Head1" runat="server">
+    <title></title>
+     <script language="javascript" src="../../../Scripts/FormatControl.js"></script>
+</head>
+<body>
+    <form id="form1" runat="server">
+   
+    <div>
+    <asp:Panel ID="Pnl" Style="z-index: 100; left: 0px;position: absolute; top: 0px" runat="server">
+    <asp:WebPartManager ID="WebPartManager1" runat="server">
+    </asp:WebPartManager>
+        <asp:WebPartZone ID="WebPartZone1" runat="server">
+            <ZoneTemplate>
+            <uc1:QuotasDetailsNew id="QuotasDetailsNew1" runat="server">
+            </uc1:QuotasDetailsNew>
+        </ZoneTemplate>
+        </asp:WebPartZone>
+        </asp:Panel>
+    </div>
+    </form>
+</body>
+</html>

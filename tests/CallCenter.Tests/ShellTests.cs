@@ -1,0 +1,203 @@
+using System.Collections.Generic;
+using System.Net;
+using System.Text.RegularExpressions;
+using Xunit;
+
+namespace CallCenter.Tests
+{
+    /// <summary>The site shell: module chooser, module masters and their menus, toolbox, log out,
+    /// themes, error page, message popups.</summary>
+    public class ShellTests
+    {
+        static void Click(Site site, string button)
+        {
+            var name = site.Name(button);
+            site.Post(new Dictionary<string, string> { { name + ".x", "5" }, { name + ".y", "5" } });
+        }
+
+        static string ErrorText(Site site)
+        {
+            return WebUtility.HtmlDecode(Regex.Match(site.Html, "<textarea[^>]*>(.*?)</textarea>", RegexOptions.Singleline).Groups[1].Value);
+        }
+
+        [Theory]
+        [InlineData("ImgBtnParameters", "/Modules/Commun/WebUI/DefaultParameter.aspx", "Modules/Commun/WebUI/Referenciel.aspx")]
+        [InlineData("ImgBtnAdministration", "/Modules/Commun/WebUI/DefaultAdmin.aspx", "Modules/Users/WebUI/User.aspx")]
+        [InlineData("ImgBtnProjects", "/Modules/Projects/WebUI/DefaultProjects.aspx", "Modules/Projects/WebUI/Actions.aspx")]
+        [InlineData("ImgBtnCallCenter", "/Modules/Projects/WebUI/DefaultCallCenter.aspx", "Modules/Projects/WebUI/PatientManagement.aspx")]
+        [InlineData("ImgBtnEditions", "/Modules/Editions/WebUI/DefaultEditions.aspx", "Modules/Editions/WebUI/NbInclusionPatient.aspx")]
+        [InlineData("ImgBtnInterfaces", "/Modules/Interfaces/WebUI/DefaultInterfaces.aspx", "Modules/Interfaces/WebUI/PlanificationTasks.aspx")]
+        public void ModuleButtonOpensItsHomePageWithItsMenu(string button, string home, string screen)
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                Click(site, button);
+                Assert.EndsWith(home, site.Url.AbsolutePath);
+                Assert.Contains("href=\"/CallCenter/" + screen + "\"", site.Html);
+                site.Get(screen);
+                Assert.EndsWith(screen, site.Url.AbsolutePath);
+            }
+        }
+
+        [Fact]
+        public void MenuKeepsOnlyTheAuthorisedTreatments()
+        {
+            var user = Site.CreateUser("Pw#1", ("01", "UPDATE"));
+            Site.Scalar("update BELVONIA_TreatmentAuthorizations set AuthorizationCode='DESABLED' where ProfileCode=@u and TreatmentCode='0102'", ("@u", user));
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                site.Get("Modules/Commun/WebUI/DefaultParameter.aspx");
+                Assert.Contains("href=\"/CallCenter/Modules/Commun/WebUI/Referenciel.aspx\"", site.Html);
+                Assert.DoesNotContain("Modules/Commun/WebUI/Intervening.aspx", site.Html);
+                Assert.DoesNotContain("Modules/Commun/WebUI/Parameter.aspx", site.Html);
+            }
+        }
+
+        [Fact]
+        public void SignInResumesTheLastScreen()
+        {
+            var user = Site.CreateUser("Pw#1", ("03", "UPDATE"));
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                Click(site, "ImgBtnHomeDeconnexion");
+            }
+            Site.Scalar("update BELVONIA_Users set LastTreatmentCode='0302' where UserName=@u", ("@u", user));
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                Assert.EndsWith("/Modules/Projects/WebUI/Actions.aspx", site.Url.AbsolutePath);
+            }
+        }
+
+        [Fact]
+        public void LastScreenNoLongerAuthorisedLandsOnTheModuleChooser()
+        {
+            var user = Site.CreateUser("Pw#1", ("03", "UPDATE"));
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                Click(site, "ImgBtnHomeDeconnexion");
+            }
+            Site.Scalar("update BELVONIA_Users set LastTreatmentCode='0201' where UserName=@u", ("@u", user));
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                Assert.EndsWith("/CallCenter/Default.aspx", site.Url.AbsolutePath);
+                Assert.Contains("ImgBtnProjects", site.Html);
+            }
+        }
+
+        [Fact]
+        public void HomeMasterLogOutRecordsTheLogout()
+        {
+            var user = Site.CreateUser("Pw#1", ("01", "UPDATE"));
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                Assert.Equal(true, System.Convert.ToBoolean(Site.Scalar("select IsConnected from BELVONIA_Users where UserName=@u", ("@u", user))));
+                Click(site, "ImgBtnHomeDeconnexion");
+                Assert.EndsWith("/Modules/Users/WebUI/Login.aspx", site.Url.AbsolutePath);
+                Assert.Equal(false, System.Convert.ToBoolean(Site.Scalar("select IsConnected from BELVONIA_Users where UserName=@u", ("@u", user))));
+                Assert.Equal(1L, System.Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Users where UserName=@u and LastLogoutDate > now() - interval 1 minute", ("@u", user))));
+            }
+        }
+
+        [Fact]
+        public void HeaderLogOutSignsOut()
+        {
+            var user = Site.CreateUser("Pw#1", ("02", "UPDATE"));
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                site.Get("Modules/Commun/WebUI/DefaultAdmin.aspx");
+                Click(site, "ImgBtnLogout");
+                Assert.EndsWith("/Modules/Users/WebUI/Login.aspx", site.Url.AbsolutePath);
+                Assert.Equal(false, System.Convert.ToBoolean(Site.Scalar("select IsConnected from BELVONIA_Users where UserName=@u", ("@u", user))));
+                site.Get("Default.aspx");
+                Assert.EndsWith("/Modules/Users/WebUI/Login.aspx", site.Url.AbsolutePath);
+            }
+        }
+
+        [Fact]
+        public void HeaderToolboxHomeAndTheme()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Projects/WebUI/DefaultProjects.aspx");
+                Click(site, "ImgBtnHome");
+                Assert.EndsWith("/CallCenter/Default.aspx", site.Url.AbsolutePath);
+                site.Get("Modules/Interfaces/WebUI/DefaultInterfaces.aspx");
+                Click(site, "ImgBtnTheme");
+                Assert.EndsWith("/Modules/Users/WebUI/UserTheme.aspx", site.Url.AbsolutePath);
+            }
+        }
+
+        [Fact]
+        public void ProfileThemeStylesThePages()
+        {
+            var user = Site.CreateUser("Pw#1", ("01", "UPDATE"));
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                Assert.Contains("App_Themes/BLUE_FR/", site.Html);
+                Site.Scalar("update BELVONIA_Users set ThemeCode='GREEN', LanguageCode='EN' where UserName=@u", ("@u", user));
+                site.Get("Modules/Commun/WebUI/DefaultParameter.aspx");
+                site.Get("Modules/Commun/WebUI/DefaultParameter.aspx");
+                Assert.Contains("App_Themes/GREEN_EN/green.css", site.Html);
+                Assert.Contains("/App_Themes/GREEN_EN/Images/ImgTreatment/", site.Html);
+            }
+        }
+
+        [Fact]
+        public void PageThatThrowsLandsOnTheErrorPageWithALoggedCode()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var last = System.Convert.ToInt64(Site.Scalar("select Value from Privetec_Counters where KeyWord='ERRORCODE'"));
+                site.Get("Modules/Messages/WebUI/MessageRequiredQuestionsAlert.aspx?Width=wide&Height=10");
+                Assert.Contains("System.FormatException", ErrorText(site));
+                var code = (last + 1).ToString();
+                Assert.Contains("FormatException", (string)Site.Scalar("select Description from Privetec_MailErrors where ErrorCode=@c", ("@c", code)));
+                site.Get("Error/MedicallError.aspx?ErrorCode=" + code);
+                Assert.Contains("System.FormatException", ErrorText(site));
+            }
+        }
+
+        [Fact]
+        public void ErrorPageMailLinkPointsToTheLoggedError()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Messages/WebUI/MessageRequiredQuestionsAlert.aspx?Width=wide&Height=10");
+                Click(site, "ImgBtnMail");
+                var code = Regex.Match(site.Html, "MedicallError.aspx\\?ErrorCode=(\\d+)").Groups[1].Value;
+                Assert.NotEqual("", code);
+                Assert.Equal(1L, System.Convert.ToInt64(Site.Scalar("select count(*) from Privetec_MailErrors where ErrorCode=@c", ("@c", code))));
+            }
+        }
+
+        [Fact]
+        public void MessagePopupsShowTheSessionMessageAndClose()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Messages/WebUI/MessageAlert.aspx");
+                Assert.Contains("LblMessage", site.Html);
+                Click(site, "ImgBtnValidate");
+                Assert.Contains("window.close();", site.Html);
+                site.Get("Modules/Messages/WebUI/MessageConfirmation.aspx");
+                Click(site, "ImgBtnValidate");
+                Assert.Contains("window.opener.location=window.opener.location;", site.Html);
+                site.Get("Modules/Messages/WebUI/MessageRequiredQuestionsAlert.aspx?Width=420&Height=230");
+                Assert.Matches("PnlConfirmation\" style=\"[^\"]*height:230px;width:420px", site.Html);
+            }
+        }
+    }
+}
