@@ -45,7 +45,7 @@ http {
   }
 }
 CONF
-  mkdir -p "$RUN/root"
+  mkdir -p "$RUN/root" "$WEB/Upload/Temp" "$WEB/Upload/Doc"
   MONO_IOMAP=all nohup fastcgi-mono-server4 /applications=/CallCenter:"$WEB" \
     /socket=tcp:127.0.0.1:$((PORT + 1)) /printlog=true /loglevels=Standard >"$RUN/mono.log" 2>&1 &
   echo $! >"$RUN/mono.pid"

@@ -38,8 +38,9 @@ namespace CallCenter.Tests
         static void CreateProject(Site site, string code, string product, string manager)
         {
             site.Get(New);
+            // Choosing the product posts back and fills code and label from it; they are typed after.
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProductCode") }, { site.Name("DrpProductCode"), product } });
             var values = Click(site, "ImgBtnSave");
-            values[site.Name("DrpProductCode")] = product;
             values[site.Name("TxtProjectCode")] = code;
             values[site.Name("TxtProjectLabel")] = "Projet " + code;
             values[site.Name("DrpManager")] = manager;
@@ -52,9 +53,7 @@ namespace CallCenter.Tests
             values[site.Name("TxtAPHMailDeputy")] = "chef@example.org";
             foreach (Match m in Regex.Matches(site.Html, "name=\"([^\"]*Txt\\w*Quantity)\""))
                 values[m.Groups[1].Value] = "3";
-            System.IO.File.WriteAllText("/tmp/projects1/t0.html", site.Html);
             site.Post(values);
-            System.IO.File.WriteAllText("/tmp/projects1/t1.html", site.Html);
         }
 
         static string NewProject(Site site)
