@@ -43,14 +43,15 @@ BEGIN
 END //
 
 -- Modes: All; IsConnected: the connected users; ProjectHelper: @UserName carries a ProjectCode,
--- the users who are helpers on that project.
+-- the users who may help on that project (not disabled on it; ProjectHelperManagement offers them).
 CREATE PROCEDURE BELVONIA_UsersList(IN Mode VARCHAR(50), IN UserName VARCHAR(100))
 BEGIN
   IF Mode = 'IsConnected' THEN
     SELECT v.* FROM BELVONIA_UsersView v WHERE v.IsConnected = 1 ORDER BY v.UserName;
   ELSEIF Mode = 'ProjectHelper' THEN
     SELECT v.* FROM BELVONIA_UsersView v
-    WHERE v.InterveningKey IN (SELECT h.HelperKey FROM BELVONIA_ProjectHelpers h WHERE h.ProjectCode = UserName)
+    WHERE NOT EXISTS (SELECT 1 FROM BELVONIA_ProjectAuthorizations a WHERE a.ProjectCode = UserName
+                      AND a.UserName = v.UserName AND a.AuthorizationCode = 'DESABLED')
     ORDER BY v.UserName;
   ELSE
     SELECT v.* FROM BELVONIA_UsersView v ORDER BY v.UserName;

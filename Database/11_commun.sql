@@ -54,13 +54,13 @@ END //
 
 -- ------------------------------------------------------------ references (French and English labels)
 -- @Mode is a mode followed by the culture (AllFR, AllKeyEN, AllKeyToExportFR, AllEffectKeyFR...):
--- All = every keyword, the others one keyword. Label is the label in that culture.
+-- All and AllKeyToExport = every keyword, the others one keyword. Label is the label in that culture.
 CREATE PROCEDURE Privetec_ReferencesList(IN Mode VARCHAR(50), IN KeyWord VARCHAR(50), IN Code VARCHAR(255))
 BEGIN
   SELECT r.KeyWord, r.Code, CASE WHEN RIGHT(Mode, 2) = 'EN' THEN r.LabelEn ELSE r.LabelFr END AS Label,
          r.LabelFr, r.LabelEn, r.CreatedDate, r.CreatedBy, r.ModifiedDate, r.ModifiedBy, r.LastUpdate
   FROM Privetec_References r
-  WHERE LEFT(Mode, 3) = 'All' AND (Mode IN ('AllFR', 'AllEN', 'All') OR r.KeyWord = KeyWord)
+  WHERE LEFT(Mode, 3) = 'All' AND (Mode IN ('AllFR', 'AllEN', 'All') OR Mode LIKE 'AllKeyToExport%' OR r.KeyWord = KeyWord)
   ORDER BY r.KeyWord, r.Code;
 END //
 
@@ -472,10 +472,48 @@ BEGIN
     SELECT 'FormDataDetails' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataDetails f
     WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value OR CONCAT(f.ProjectCode, '-', f.FormCode, '-', f.SequenceArea) = Value;
   END IF;
-  -- QUESTIONAIRECODE: project-form ("P1-F2") filled in for patients.
+  -- FORMPROJECTCODE: a project whose forms hold questions; FORMDATAPROJECTCODE: one whose forms were
+  -- filled in for patients (ProjectHeader's generation of follow-ups and form headers).
+  IF OldValue = 'FORMPROJECTCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDetails d WHERE d.ProjectCode = Value) THEN
+    SELECT 'FormDetails' AS TAB, d.FormCode AS Code, d.QuestionCode AS Label FROM BELVONIA_FormDetails d WHERE d.ProjectCode = Value;
+  END IF;
+  IF OldValue = 'FORMDATAPROJECTCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDataHeaders f WHERE f.ProjectCode = Value) THEN
+    SELECT 'FormDataHeaders' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f WHERE f.ProjectCode = Value;
+  END IF;
+  -- ACTOR: project-role-actor ("P1-2-D1") who takes care of patients of the project (doctor 2,
+  -- educator 3, coordinator 4, structure 6) or received quotas (doctor).
+  IF OldValue = 'ACTOR' AND EXISTS (SELECT 1 FROM BELVONIA_PatientResponsibilities r WHERE CONCAT_WS('-', r.ProjectCode, '2', r.DoctorKey) = Value
+       OR CONCAT_WS('-', r.ProjectCode, '3', r.EducatorKey) = Value OR CONCAT_WS('-', r.ProjectCode, '4', r.CoordinatorKey) = Value
+       OR CONCAT_WS('-', r.ProjectCode, '6', r.StructCode) = Value) THEN
+    SELECT 'PatientResponsibilities' AS TAB, r.PatientCode AS Code, r.ProjectCode AS Label FROM BELVONIA_PatientResponsibilities r
+    WHERE CONCAT_WS('-', r.ProjectCode, '2', r.DoctorKey) = Value OR CONCAT_WS('-', r.ProjectCode, '3', r.EducatorKey) = Value
+       OR CONCAT_WS('-', r.ProjectCode, '4', r.CoordinatorKey) = Value OR CONCAT_WS('-', r.ProjectCode, '6', r.StructCode) = Value;
+  END IF;
+  IF OldValue = 'ACTOR' AND EXISTS (SELECT 1 FROM BELVONIA_QuotasHeaders h WHERE CONCAT_WS('-', h.ProjectCode, '2', h.InterveningKey) = Value) THEN
+    SELECT 'QuotasHeaders' AS TAB, h.InterveningKey AS Code, h.ProjectCode AS Label FROM BELVONIA_QuotasHeaders h
+    WHERE CONCAT_WS('-', h.ProjectCode, '2', h.InterveningKey) = Value;
+  END IF;
+  -- QUESTIONAIRECODE: project-form ("P1-F2") filled in for patients; TAB names the treatment
+  -- that fills forms in (0403 call centre), whose label the form's dependency list shows.
   IF OldValue = 'QUESTIONAIRECODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDataHeaders f WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value) THEN
+    SELECT '0403' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f
+    WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value;
+  END IF;
+  -- FORMPROJECTFORMCODE: project-form ("P1-F2") whose form header was generated from its action;
+  -- ACTION and FORMDATAPROJECTFORMCODE: project-form of an action whose form was filled in for
+  -- patients (the action plan's delete and generation of follow-ups and forms).
+  IF OldValue = 'FORMPROJECTFORMCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormHeaders h WHERE CONCAT(h.ProjectCode, '-', h.FormCode) = Value) THEN
+    SELECT 'FormHeaders' AS TAB, h.FormCode AS Code, h.FormLabel AS Label FROM BELVONIA_FormHeaders h WHERE CONCAT(h.ProjectCode, '-', h.FormCode) = Value;
+  END IF;
+  IF OldValue IN ('ACTION', 'FORMDATAPROJECTFORMCODE') AND EXISTS (SELECT 1 FROM BELVONIA_FormDataHeaders f WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value) THEN
     SELECT 'FormDataHeaders' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f
     WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value;
+  END IF;
+  -- THERAPEUTICCLASS1THERAPEUTICCLASS2: class1-class2 ("C1-C2") given to products.
+  IF OldValue = 'THERAPEUTICCLASS1THERAPEUTICCLASS2' AND EXISTS (SELECT 1 FROM BELVONIA_Products p
+       WHERE CONCAT(p.TherapeuticClass1Code, '-', p.TherapeuticClass2Code) = Value) THEN
+    SELECT 'Products' AS TAB, p.ProductCode AS Code, p.ProductLabel AS Label FROM BELVONIA_Products p
+    WHERE CONCAT(p.TherapeuticClass1Code, '-', p.TherapeuticClass2Code) = Value;
   END IF;
 END //
 

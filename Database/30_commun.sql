@@ -42,3 +42,7 @@ INSERT IGNORE INTO Privetec_References (KeyWord, Code, LabelFr, LabelEn, Created
   ('REFERENCE', 'FOLLOWUPSTATUS', 'Statuts de suivi', 'Follow-up statuses', NOW(), 'admin', NOW(), 'admin', NOW()),
   ('INTERVENINGTYPE', '01', 'Interne', 'Internal', NOW(), 'admin', NOW(), 'admin', NOW()),
   ('INTERVENINGTYPE', '02', 'Externe', 'External', NOW(), 'admin', NOW(), 'admin', NOW());
+
+-- The intervening screens show the address and make a work place for the doctors, function '01'.
+INSERT IGNORE INTO Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) VALUES
+  ('FUNCTION', '01', 'Médecin', NOW(), 'admin', NOW(), 'admin', NOW());

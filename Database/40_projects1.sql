@@ -137,14 +137,15 @@ BEGIN
   END IF;
 END //
 
--- Insert: one actor; AllStructForDoctor: the structures where the doctor works join the project.
+-- Insert: one actor; AllStructForDoctor: the structures where the doctor works join the project
+-- (role 6, medical structure).
 CREATE OR REPLACE PROCEDURE BELVONIA_ProjectActorsInsert(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50),
   IN ProjectCode VARCHAR(50), IN actor VARCHAR(50), IN Role VARCHAR(50), IN CreatedDate DATETIME, IN CreatedBy VARCHAR(50),
   IN ModifiedDate DATETIME, IN ModifiedBy VARCHAR(50), IN LastUpdate DATETIME)
 BEGIN
   IF Mode = 'AllStructForDoctor' THEN
     INSERT INTO BELVONIA_ProjectActors (ProjectCode, Actor, Role, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate)
-    SELECT DISTINCT ProjectCode, w.FieldCode, Role, NOW(), CreatedBy, NOW(), ModifiedBy, NOW()
+    SELECT DISTINCT ProjectCode, w.FieldCode, '6', NOW(), CreatedBy, NOW(), ModifiedBy, NOW()
     FROM BELVONIA_WorkPlaces w
     WHERE w.InterveningKey = actor AND w.FieldName = 'MEDICALSTRUCT'
       AND NOT EXISTS (SELECT 1 FROM BELVONIA_ProjectActors a WHERE a.ProjectCode = ProjectCode AND a.Actor = w.FieldCode);
@@ -365,6 +366,9 @@ BEGIN
   LIMIT Top;
 END //
 
+-- A flag code as the boolean the grids bind (an expression would come back as a number).
+CREATE OR REPLACE FUNCTION BELVONIA_IsOne(p VARCHAR(10)) RETURNS BOOLEAN DETERMINISTIC RETURN IFNULL(p, '0') = '1' //
+
 -- Mode is the scope followed by the culture (FR/EN): ActionBelvonia (the action), Project,
 -- Intervening (source, first source or destination), Patient.
 CREATE OR REPLACE PROCEDURE BELVONIA_VisibilityFollowUps(IN Mode VARCHAR(50), IN ReferencementFlag VARCHAR(50),
@@ -380,7 +384,7 @@ BEGIN
          IF(Lang = 'FR', f.FollowupStatus_FR, f.FollowupStatus_EN) AS FollowupStatus,
          DATE_FORMAT(f.LastUpdate, IF(Lang = 'FR', '%d/%m/%Y', '%m/%d/%Y')) AS LastUpdateLabel,
          f.SourceInformation, f.InitialSourceInformation, f.RetardNumber,
-         (IFNULL(f.EchantillonFlagCode,'0') = '1') AS EchantillonFlag,
+         BELVONIA_IsOne(f.EchantillonFlagCode) AS EchantillonFlag,
          IF(IFNULL(f.EchantillonFlagCode,'0') = '1', IF(Lang = 'FR', 'Oui', 'Yes'), IF(Lang = 'FR', 'Non', 'No')) AS EchantillonFlagLabel
   FROM BELVONIA_FollowUps f
   WHERE f.ProjectCode = ProjectCode

@@ -225,7 +225,7 @@ BEGIN
   WHERE Mode = 'All'
      OR (Mode = 'InterveningKey' AND w.InterveningKey = InterveningKey)
      OR (Mode = 'DistinctDoctor' AND w.AdrCode = (SELECT MIN(x.AdrCode) FROM BELVONIA_WorkPlaces x WHERE x.InterveningKey = w.InterveningKey))
-     OR (Mode = 'StructOfProject' AND w.InterveningKey = InterveningKey)
+     OR (Mode = 'StructOfProject' AND w.InterveningKey IN (SELECT a.Actor FROM BELVONIA_ProjectActors a WHERE a.ProjectCode = InterveningKey AND a.Role = '2'))
      OR (Mode = 'ChoicedSector' AND w.InterveningKey = InterveningKey)
   ORDER BY w.InterveningKey, w.FieldCode;
 END //
@@ -268,14 +268,22 @@ BEGIN
            a.TimingDeadLineCode, a.RoleSourceCode, a.RoleDestinationCode, a.TimingFrequencyCode, a.ActivityFlagCode, a.EchantillonFlagCode,
            a.CreatedDate, a.CreatedBy, a.ModifiedDate, a.ModifiedBy, a.LastUpdate
     FROM BELVONIA_Actions a
-    WHERE a.ProjectCode = ProjectCode AND (Mode = 'ProjectCode' OR (Mode = 'FormAction' AND IFNULL(a.FormCode, '') <> ''))
+    WHERE a.ProjectCode = ProjectCode AND (Mode = 'ProjectCode' OR (Mode = 'FormAction' AND IFNULL(a.ActivityFlagCode, '1') = '1'))
     ORDER BY a.SequenceAction;
   END IF;
 END //
 
--- ActionCode / FormCode: that action; MaxSequence, MaxAction, MaxFormCode: the project's action holding the highest of these.
+-- ActionCode / FormCode: that action; MaxAction, MaxFormCode: the project's action holding the highest of these;
+-- MaxSequence: the sequence the project's next action takes (highest + 1, 1 for the first one).
 CREATE OR REPLACE PROCEDURE BELVONIA_ActionsGet(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50), IN ProjectCode VARCHAR(50), IN ActionCode VARCHAR(50))
 BEGIN
+  IF Mode = 'MaxSequence' THEN
+    SELECT NULL AS GenerationTypeCode, NULL AS ActionCode, ProjectCode AS ProjectCode, NULL AS ActionLabel, NULL AS Comment,
+           (SELECT IFNULL(MAX(x.SequenceAction), 0) + 1 FROM BELVONIA_Actions x WHERE x.ProjectCode = ProjectCode) AS SequenceAction,
+           NULL AS FormCode, NULL AS TimingFrequencyCode, NULL AS ActivityFlagCode, NULL AS EchantillonFlagCode, NULL AS TimingModeCode,
+           NULL AS TimingDeadLineCode, NULL AS RoleSourceCode, NULL AS RoleDestinationCode,
+           NULL AS CreatedDate, NULL AS ModifiedDate, NULL AS LastUpdate, NULL AS CreatedBy, NULL AS ModifiedBy;
+  ELSE
   SELECT a.GenerationTypeCode, a.ActionCode, a.ProjectCode, a.ActionLabel, a.Comment, a.SequenceAction, a.FormCode, a.TimingFrequencyCode,
          a.ActivityFlagCode, a.EchantillonFlagCode, a.TimingModeCode, a.TimingDeadLineCode, a.RoleSourceCode, a.RoleDestinationCode,
          a.CreatedDate, a.ModifiedDate, a.LastUpdate, a.CreatedBy, a.ModifiedBy
@@ -286,6 +294,7 @@ BEGIN
   ORDER BY CASE Mode WHEN 'MaxSequence' THEN a.SequenceAction ELSE 0 END DESC,
            CASE Mode WHEN 'MaxAction' THEN a.ActionCode WHEN 'MaxFormCode' THEN a.FormCode ELSE '' END DESC
   LIMIT 1;
+  END IF;
 END //
 
 CREATE OR REPLACE PROCEDURE BELVONIA_ActionsCount(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50), IN ProjectCode VARCHAR(50),
@@ -412,3 +421,18 @@ INSERT IGNORE INTO Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, Cre
   ('STRUCTTYPE', 'ST01', 'Hôpital', NOW(), 'admin', NOW(), 'admin', NOW()),
   ('STRUCTTYPE', 'ST02', 'Clinique', NOW(), 'admin', NOW(), 'admin', NOW()),
   ('STRUCTTYPE', 'ST03', 'Cabinet', NOW(), 'admin', NOW(), 'admin', NOW());
+
+-- Timing modes of the action plan: references whose keyword is the project's timing frequency
+-- (FREQUENCYTIMING 1 days, 2 weeks, 3 months), read by ActionsList("TimingModeCode") and
+-- ReferencesGetLabel(mode, frequency). Ordered codes: an action may be deleted only when no later
+-- mode follows it.
+INSERT IGNORE INTO Privetec_References (KeyWord, Code, LabelFr, LabelEn, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) VALUES
+  ('1', '1', 'Début', 'Start', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('1', '2', 'Suivi', 'Follow-up', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('1', '3', 'Fin', 'End', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('2', '1', 'Début', 'Start', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('2', '2', 'Suivi', 'Follow-up', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('2', '3', 'Fin', 'End', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('3', '1', 'Début', 'Start', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('3', '2', 'Suivi', 'Follow-up', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('3', '3', 'Fin', 'End', NOW(), 'admin', NOW(), 'admin', NOW());

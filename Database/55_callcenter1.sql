@@ -668,18 +668,38 @@ END //
 
 -- PatientCode: the patient's; Actif: the active ones; Distinct* and other list modes: the
 -- project's (filtered by the keys given).
+-- The report selection's lists (Editions) take every project: DistinctProject, DistinctCordinator,
+-- DistinctEducator (one row per project / coordinator / educator), DistinctProjectOutQuotas (per
+-- project, leaving out the projects without samples, ProportioningType 3), DistinctProjectEducator,
+-- DistinctProjectCordinator (per pair, of the coordinator / educator given); DistinctCordinatorEducator:
+-- per pair, of the project given.
 CREATE OR REPLACE PROCEDURE BELVONIA_PatientResponsibilitiesList(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50), IN ProjectCode VARCHAR(50),
   IN PatientCode VARCHAR(50), IN DoctorKey VARCHAR(50), IN StructCode VARCHAR(50), IN EducatorKey VARCHAR(50), IN CoordinatorKey VARCHAR(50))
 BEGIN
+  DECLARE v_all INT DEFAULT Mode IN ('DistinctProject', 'DistinctCordinator', 'DistinctEducator', 'DistinctProjectOutQuotas',
+    'DistinctProjectEducator', 'DistinctProjectCordinator');
+  DECLARE v_distinct INT DEFAULT v_all OR Mode = 'DistinctCordinatorEducator';
   DROP TEMPORARY TABLE IF EXISTS tmp_Resp;
-  CREATE TEMPORARY TABLE tmp_Resp AS SELECT r.* FROM BELVONIA_PatientResponsibilities r
-  WHERE r.ProjectCode = ProjectCode
+  CREATE TEMPORARY TABLE tmp_Resp AS SELECT x.* FROM (
+  SELECT r.*, ROW_NUMBER() OVER (PARTITION BY CASE Mode
+      WHEN 'DistinctProject' THEN r.ProjectCode WHEN 'DistinctProjectOutQuotas' THEN r.ProjectCode
+      WHEN 'DistinctCordinator' THEN r.CoordinatorKey WHEN 'DistinctEducator' THEN r.EducatorKey
+      WHEN 'DistinctCordinatorEducator' THEN CONCAT(IFNULL(r.CoordinatorKey, ''), '|', IFNULL(r.EducatorKey, ''))
+      WHEN 'DistinctProjectEducator' THEN CONCAT(r.ProjectCode, '|', IFNULL(r.EducatorKey, ''))
+      WHEN 'DistinctProjectCordinator' THEN CONCAT(r.ProjectCode, '|', IFNULL(r.CoordinatorKey, ''))
+      END ORDER BY r.ProjectCode, r.PatientCode) AS RowNumber
+  FROM BELVONIA_PatientResponsibilities r LEFT JOIN BELVONIA_Projects p ON p.ProjectCode = r.ProjectCode
+  WHERE (r.ProjectCode = ProjectCode OR v_all)
+    AND (Mode <> 'DistinctProjectOutQuotas' OR IFNULL(p.ProportioningType, '') <> '3')
+    AND (Mode <> 'DistinctCordinator' OR IFNULL(r.CoordinatorKey, '') <> '')
+    AND (Mode <> 'DistinctEducator' OR IFNULL(r.EducatorKey, '') <> '')
     AND (Mode <> 'PatientCode' OR r.PatientCode = PatientCode)
     AND (Mode <> 'Actif' OR r.ActivityFlagCode = '1')
     AND (IFNULL(DoctorKey, '') = '' OR r.DoctorKey = DoctorKey)
     AND (IFNULL(StructCode, '') = '' OR r.StructCode = StructCode)
     AND (IFNULL(EducatorKey, '') = '' OR r.EducatorKey = EducatorKey)
-    AND (IFNULL(CoordinatorKey, '') = '' OR r.CoordinatorKey = CoordinatorKey);
+    AND (IFNULL(CoordinatorKey, '') = '' OR r.CoordinatorKey = CoordinatorKey)) x
+  WHERE x.RowNumber = 1 OR NOT v_distinct;
   CALL BELVONIA_PatientResponsibilitiesOut();
 END //
 

@@ -325,11 +325,8 @@ END //
 
 DELIMITER ;
 
--- Report titles of the exports (SIMEDITION <treatment>01, read by each report's export) and the
--- selection list types (TYPELISTEDIT) of the selection popup.
-INSERT IGNORE INTO Privetec_References (KeyWord, Code, LabelFr, LabelEn, CreatedDate, CreatedBy)
-  SELECT 'SIMEDITION', CONCAT(Code, '01'), LabelFr, LabelEn, NOW(), 'admin'
-    FROM Privetec_References WHERE KeyWord = 'MNUTREAT' AND Code LIKE '05%';
+-- The selection list types (TYPELISTEDIT) of the selection popup. (The report titles of the exports,
+-- SIMEDITION <treatment>01, are seeded with the treatments in 90_seed.sql.)
 INSERT IGNORE INTO Privetec_References (KeyWord, Code, LabelFr, LabelEn, CreatedDate, CreatedBy) VALUES
   ('TYPELISTEDIT', '01', 'Projets', 'Projects', NOW(), 'admin'),
   ('TYPELISTEDIT', '02', 'Coordinateurs', 'Coordinators', NOW(), 'admin'),

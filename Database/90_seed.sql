@@ -63,7 +63,13 @@ FROM seed_treatments s;
 -- ------------------------------------------------------------ references (labels FR / EN)
 INSERT INTO Privetec_References (KeyWord, Code, LabelFr, LabelEn, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate)
 SELECT k.KeyWord, s.TreatmentCode, s.LabelFr, s.LabelEn, @now, 'admin', @now, 'admin', @now
-FROM seed_treatments s JOIN (SELECT 'MNUTREAT' AS KeyWord UNION ALL SELECT 'TREATMENT' UNION ALL SELECT 'SIMEDITION') k;
+FROM seed_treatments s JOIN (SELECT 'MNUTREAT' AS KeyWord UNION ALL SELECT 'TREATMENT') k;
+
+-- Export titles: every list's export reads SIMEDITION <treatment code>01 (a missing title leaves the
+-- export option page without its session title). IGNORE: a module's file may have seeded its own.
+INSERT IGNORE INTO Privetec_References (KeyWord, Code, LabelFr, LabelEn, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate)
+SELECT 'SIMEDITION', CONCAT(s.TreatmentCode, '01'), s.LabelFr, s.LabelEn, @now, 'admin', @now, 'admin', @now
+FROM seed_treatments s;
 
 INSERT INTO Privetec_References (KeyWord, Code, LabelFr, LabelEn, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate)
 SELECT v.KeyWord, v.Code, v.LabelFr, v.LabelEn, @now, 'admin', @now, 'admin', @now FROM (

@@ -58,22 +58,13 @@ namespace Privetec.ApplicationBlocks.Data
         }
 
         /// <summary>
-        /// Returns an open reader; closing it closes its connection.
+        /// Returns a reader over the results, read in full first: the providers call this for
+        /// inserts and never close the reader, so it must not hold a connection open.
         /// </summary>
         public static IDataReader ExecuteReader(string connectionString, CommandType commandType, string commandText, params SqlParameter[] commandParameters)
         {
-            MySqlConnection connection = new MySqlConnection(connectionString);
-            try
-            {
-                connection.Open();
-                MySqlCommand command = PrepareCommand(connection, commandType, commandText, commandParameters);
-                return command.ExecuteReader(CommandBehavior.CloseConnection);
-            }
-            catch
-            {
-                connection.Dispose();
-                throw;
-            }
+            DataSet ds = ExecuteDataset(connectionString, commandType, commandText, commandParameters);
+            return ds.Tables.Count > 0 ? ds.CreateDataReader() : new DataTable().CreateDataReader();
         }
 
         public static object ExecuteScalar(string connectionString, CommandType commandType, string commandText, params SqlParameter[] commandParameters)

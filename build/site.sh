@@ -15,6 +15,7 @@ start_db() {
     (mysqld_safe --bind-address=127.0.0.1 >"$RUN/mariadb.log" 2>&1 &)
     for i in $(seq 60); do mariadb -uroot -e 'select 1' >/dev/null 2>&1 && break; sleep 1; done
   fi
+  mariadb -uroot -e 'SET GLOBAL max_connections = 1000'
   bash "$here/Database/load.sh"
 }
 
@@ -60,7 +61,11 @@ CONF
 
 stop_web() {
   [ -f "$RUN/nginx.pid" ] && kill "$(cat "$RUN/nginx.pid")" 2>/dev/null || true
-  [ -f "$RUN/mono.pid" ] && kill "$(cat "$RUN/mono.pid")" 2>/dev/null || true
+  if [ -f "$RUN/mono.pid" ]; then
+    pid=$(cat "$RUN/mono.pid")
+    kill "$pid" 2>/dev/null || true
+    for i in $(seq 30); do kill -0 "$pid" 2>/dev/null || break; sleep 1; done
+  fi
   rm -f "$RUN/nginx.pid" "$RUN/mono.pid"
 }
 

@@ -21,7 +21,7 @@ namespace Modules.Projects.WebUI
         {
             // Taken from the Messages resources on every load, postbacks included, so the title
             // follows the request culture.
-            this.Page.Title = Messages.PageTitle_LblNewAction;
+            this.Page.Title = Resources.Messages.PageTitle_LblNewAction;
         }
     }
 }

@@ -18,7 +18,7 @@ namespace Modules.Projects.WebUI
         protected WebPartConnection ConnexionStatic1;
         protected WebPartConnection WebPartConnection1;
         protected WebPartManager WebPartManager1;
-        protected global::ASP.modules_projects_controls_projectcodelist_ascx ProjectCodeList1;
+        protected global::Modules.Projects.Controls.Modules_Projects_Controls_ProjectCodeList ProjectCodeList1;
         protected WebPartZone WebPartZone1;
         protected global::Modules.Projects.Controls.Modules_Documents_Controls_DocumentList DocumentList1;
         protected WebPartZone WebPartZone2;

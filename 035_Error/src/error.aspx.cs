@@ -79,7 +79,7 @@ namespace Error
 
 				string URLLink="mailto:" + strMailAdr +
 									"?CC= &BCC= &Subject=" + strSubject + 
-									"&Body=http://" + strMailServer + Session["SitePath"].ToString() + "/Error/MedicallError.aspx?ErrorCode=" + errorcode + "" ;
+									"&Body=http://" + strMailServer + "/" + Session["SitePath"].ToString() + "/Error/MedicallError.aspx?ErrorCode=" + errorcode + "" ;
 
 				Anthem.Manager.AddScriptForClientSideEval(string.Format("window.open (\"" + URLLink + " \");"));
 			}

@@ -108,7 +108,7 @@ namespace Modules.Projects.Controls
         {
             // A page size of 0 means no page size was stored; FillEdit and GetIndex multiply by
             // it.
-            get { if (Session["E_RowByPage"] != null) { return Convert.ToInt32(Session["e_RowByPage"]); } return 0; }
+            get { if (Session["E_RowByPage"] != null) { return Convert.ToInt32(Session["E_RowByPage"]); } return 0; }
             set { Session["E_RowByPage"] = value; }
         }
         public Int32 NumPage

@@ -21,8 +21,28 @@ using Objects.Users;
 
 namespace Modules.Projects.Controls
 {
+    using Commun = Objects.Commun.Commun;
     public partial class Modules_Documents_Controls_DocumentList : System.Web.UI.UserControl, IPartageDocumant
     {
+        protected global::Anthem.Panel PnlDocumentMenu;
+        protected global::Anthem.ImageButton ImgBtnExport;
+        protected global::Anthem.ImageButton ImgBtnDebut;
+        protected global::Anthem.ImageButton ImgBtnPrevPage;
+        protected global::Anthem.ImageButton ImgBtnPrés;
+        protected global::Anthem.ImageButton ImgBtnSuiv;
+        protected global::Anthem.ImageButton ImgBtnNextPage;
+        protected global::Anthem.ImageButton ImgBtnFin;
+        protected global::Anthem.Label LblStatus;
+        protected global::Anthem.Label LblNbrItem;
+        protected global::Anthem.RadioButtonList RbtnDocType;
+        protected global::skmMenu.Menu MDocuments;
+        protected global::Anthem.Panel PnlFilter;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterPatient;
+        protected global::Anthem.ImageButton ImgBtnFilter1;
+        protected global::AnthemExtensions.FilterTextBox TxtFilterDoc;
+        protected global::Anthem.ImageButton ImgBtnFilter2;
+        protected global::AnthemExtensions.GridView GVDocuments;
+        protected ProfileCommon Profile { get { return (ProfileCommon)Context.Profile; } }
         #region Properties
         public List<Document> CurrentViewList
         {

@@ -41,6 +41,15 @@ namespace Anthem
         public bool UpdateAfterCallBack { get; set; }
         public bool AutoUpdateAfterCallBack { get; set; }
         public bool EnabledDuringCallBack { get; set; }
+
+        // Mono draws a disabled list with the aspNetDisabled class only; the browser must get the
+        // disabled attribute, as ASP.NET draws it, so that a locked list cannot be changed.
+        protected override void AddAttributesToRender(System.Web.UI.HtmlTextWriter writer)
+        {
+            base.AddAttributesToRender(writer);
+            if (!IsEnabled)
+                writer.AddAttribute(System.Web.UI.HtmlTextWriterAttribute.Disabled, "disabled");
+        }
     }
 
     public class FileUpload : System.Web.UI.WebControls.FileUpload

@@ -23,7 +23,7 @@ namespace CallCenter.Tests
             foreach (var pa in patients)
             {
                 n++;
-                Site.Scalar("insert into BELVONIA_Patients (ProjectCode, PatientCode, Name, FirstName, InscriptionDate) values (@p, @a, @a, 'Pat', @d)",
+                Site.Scalar("insert into BELVONIA_Patients (ProjectCode, PatientCode, Name, FirstName, InscriptionDate, BirthDate, BeginTreatementDate, DateEndOfProgramm) values (@p, @a, @a, 'Pat', @d, '1960-01-01', @d, '2040-01-01')",
                     ("@p", k + "P" + pa.project), ("@a", k + "A" + n), ("@d", pa.inscription));
                 Site.Scalar("insert into BELVONIA_PatientResponsibilities (ProjectCode, PatientCode, ResponsibilitieKey, CoordinatorKey) values (@p, @a, '1', @c)",
                     ("@p", k + "P" + pa.project), ("@a", k + "A" + n), ("@c", k + "C"));
@@ -46,6 +46,8 @@ namespace CallCenter.Tests
             var site = new Site();
             site.SignIn();
             site.Get(Pages + page);
+            // As a user: choosing the selection posts back (and shows its stored period), then the period is typed.
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpSelection") }, { site.Name("DrpSelection"), selection } });
             site.Post(new Dictionary<string, string> {
                 { site.Name("DrpSelection"), selection }, { site.Name("DTPBeginDate\\$txtDate"), begin },
                 { site.Name("DTPEndDate\\$txtDate"), end }, { site.Name("BtnExecute"), "x" } });
@@ -64,7 +66,7 @@ namespace CallCenter.Tests
             }
         }
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void ReportShowsTheRowsOfItsSelectionAndPeriod()
         {
             var k = Data((1, "2025-03-10"), (2, "2025-03-11"), (2, "2025-06-01"));
@@ -78,7 +80,7 @@ namespace CallCenter.Tests
             }
         }
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void InclusionCountTakesBothBoundDaysOfThePeriod()
         {
             var k = Data((1, "2025-05-01 08:00"), (1, "2025-05-31 18:30"), (1, "2025-06-01 00:00"), (1, "2025-04-30 23:59"));
@@ -90,7 +92,7 @@ namespace CallCenter.Tests
             }
         }
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void ListExportToExcelWritesTheHandedRows()
         {
             var k = Data((1, "2025-02-02"));
@@ -107,6 +109,219 @@ namespace CallCenter.Tests
                 var sheet = site.Get(WebUtility.UrlEncode(file).Replace("%2F", "/").Replace("+", "%20"));
                 Assert.Contains(k + "A1", sheet);
                 Assert.Contains("<table", sheet);
+            }
+        }
+
+        // ---------------------------------------------------------------- selection popup
+
+        const string SelectionPage = Pages + "Selection.aspx?EditionNumTreat=";
+
+        /// <summary>Clicks a button of the selection popup, its type list and title kept as shown.</summary>
+        static void Click(Site site, string title, string button, params (string id, string value)[] values)
+        {
+            var form = new Dictionary<string, string> { { site.Name("DrpSelectionType"), "01" }, { site.Name("TxtTitle"), title } };
+            foreach (var v in values) form[site.Name(v.id)] = v.value;
+            form[site.Name(button) + ".x"] = "1"; form[site.Name(button) + ".y"] = "1";
+            site.Post(form);
+        }
+
+        static string Options(Site site, string list)
+        {
+            return Regex.Match(site.Html, "<select name=\"[^\"]*\\$" + list + "\".*?</select>", RegexOptions.Singleline).Value;
+        }
+
+        [Fact]
+        public void SelectionPopupCreatesASelectionThatTheReportOffers()
+        {
+            var k = Data((1, "2025-03-10"), (1, "2025-03-11"));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(SelectionPage + "0511&SelectionCode=0");
+                Assert.Contains(k + "P1", Options(site, "LstSelection"));
+                Click(site, "", "ImgBtnSelectGauche", ("LstSelection", k + "P1"));
+                Assert.Contains(k + "P1", Options(site, "LstProject"));
+                // the project's coordinator follows, once for its two patients
+                Assert.Single(Regex.Matches(Options(site, "LstCordinator"), "value=\"" + k + "C\""));
+                Click(site, "T" + k, "ImgBtnSave");
+                Assert.Contains("window.close", site.Html);
+                var code = (string)Site.Scalar("select SelectionCode from BELVONIA_EditSelectionHeaders where EditionCode = '0511' and SelectionLabel = @t and CreatedBy = 'admin'", ("@t", "T" + k));
+                Assert.Equal(k + "P1", Site.Scalar("select group_concat(Code) from BELVONIA_EditSelectionDetails where EditionCode = '0511' and SelectionCode = @s and SelectionListTypeCode = '01'", ("@s", code)));
+                site.Get(Pages + "DetailNbreInclusions.aspx");
+                Assert.Contains("value=\"" + code + "\">T" + k + " / admin<", site.Html);
+            }
+        }
+
+        [Fact]
+        public void SelectionPopupEditReplacesTheItemsOfTheSelection()
+        {
+            var k = Data((1, "2025-03-10"), (2, "2025-03-11"));
+            Selection("0511", k, k + "P1");
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(SelectionPage + "0511&SelectionCode=" + k);
+                Assert.Contains("value=\"" + k + "\"", site.Html);   // its title, shown for editing
+                Assert.Contains(k + "P1", Options(site, "LstProject"));
+                Click(site, k, "ImgBtnSelectGauche", ("LstSelection", k + "P2"));
+                Click(site, k, "ImgBtnSave");
+                Assert.Equal(k + "P2", Site.Scalar("select group_concat(Code) from BELVONIA_EditSelectionDetails where EditionCode = '0511' and SelectionCode = @s and SelectionListTypeCode = '01'", ("@s", k)));
+                Assert.Equal(1L, Site.Scalar("select count(*) from BELVONIA_EditSelectionHeaders where EditionCode = '0511' and SelectionCode = @s", ("@s", k)));
+            }
+        }
+
+        [Fact]
+        public void SelectionSharedWithAUserIsOfferedToHim()
+        {
+            var k = Data((1, "2025-03-10"));
+            var user = Site.CreateUser("Pw#1", ("05", "UPDATE"));
+            Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName) values (@i, @i, 'Shared')", ("@i", k + "U"));
+            Site.Scalar("update BELVONIA_Users set InterveningKey = @i where UserName = @u", ("@i", k + "U"), ("@u", user));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(SelectionPage + "0511&SelectionCode=0");
+                Click(site, "", "ImgBtnSelectGauche", ("LstSelection", k + "P1"));
+                // a title shows the users' panel
+                site.Post(new Dictionary<string, string> { { site.Name("DrpSelectionType"), "01" }, { site.Name("TxtTitle"), "T" + k }, { "__EVENTTARGET", site.Name("TxtTitle") } });
+                Assert.Contains("value=\"" + user + "\"", Options(site, "LstUsers"));
+                Click(site, "T" + k, "ImgBtnUserSelectGauche", ("LstUsers", user));
+                Assert.Contains("value=\"" + user + "\"", Options(site, "LstAuthorizedUser"));
+                Click(site, "T" + k, "ImgBtnSave");
+            }
+            using (var other = new Site())
+            {
+                other.SignIn(user, "Pw#1");
+                other.Get(Pages + "DetailNbreInclusions.aspx");
+                Assert.Contains(">T" + k + " / admin<", other.Html);
+            }
+        }
+
+        [Fact]
+        public void SelectionTitleAlreadyUsedIsRefused()
+        {
+            var k = Data((1, "2025-03-10"));
+            Selection("0511", k, k + "P1");
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(SelectionPage + "0511&SelectionCode=0");
+                Click(site, "", "ImgBtnSelectGauche", ("LstSelection", k + "P1"));
+                Click(site, k.ToLower(), "ImgBtnSave");
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.DoesNotContain("window.close", site.Html);
+                Assert.Equal(1L, Site.Scalar("select count(*) from BELVONIA_EditSelectionHeaders where EditionCode = '0511' and SelectionLabel = @t", ("@t", k)));
+            }
+        }
+
+        [Fact]
+        public void SampleReportsSelectionLeavesOutProjectsWithoutSamples()
+        {
+            var k = Data((1, "2025-03-10"), (2, "2025-03-10"));
+            Site.Scalar("update BELVONIA_Projects set ProportioningType = '3' where ProjectCode = @p", ("@p", k + "P2"));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(SelectionPage + "0507&SelectionCode=0");
+                Assert.Contains(k + "P1", Options(site, "LstSelection"));
+                Assert.DoesNotContain(k + "P2", Options(site, "LstSelection"));
+            }
+        }
+
+        // ---------------------------------------------------------------- events popup
+
+        [Fact]
+        public void EventsLeftOutInThePopupAreNotCounted()
+        {
+            var k = Data((1, "2025-03-10"));
+            Site.Scalar("insert into Privetec_References (KeyWord, Code, LabelFr, LabelEn) values ('EVENT', @a, @a, @a), ('EVENT', @b, @b, @b)", ("@a", k + "V1"), ("@b", k + "V2"));
+            var n = 0;
+            foreach (var e in new[] { "V1", "V1", "V2" })
+                Site.Scalar("insert into BELVONIA_Events (EventKey, ProjectCode, EventCode, ConcerningKey, CallingKey, EventDate) values (@k, @p, @e, @a, @c, '2025-04-10')",
+                    ("@k", k + "E" + n++), ("@p", k + "P1"), ("@e", k + e), ("@a", k + "A1"), ("@c", k + "C"));
+            Selection("0502", k, k + "P1");
+            using (var site = Run("StatistiqueByEventType.aspx", k, "01/04/2025", "30/04/2025"))
+            {
+                Assert.Contains(k + "V2", site.Html);
+                site.Post(new Dictionary<string, string> { { site.Name("DrpSelection"), k }, { site.Name("EditionHeader1\\$ImgBtnEvent") + ".x", "1" }, { site.Name("EditionHeader1\\$ImgBtnEvent") + ".y", "1" } });
+                Assert.Contains("Events.aspx?EditionNumTreat=0502&SelectionCode=" + k, site.Html);
+                site.Get(Pages + "Events.aspx?EditionNumTreat=0502&SelectionCode=" + k);
+                site.Post(new Dictionary<string, string> { { site.Name("LstSelectedEvent"), k + "V2" }, { site.Name("ImgBtnSelectDroite") + ".x", "1" }, { site.Name("ImgBtnSelectDroite") + ".y", "1" } });
+                Assert.Contains(k + "V2", Options(site, "LstNonSelectedEvent"));
+                site.Post(new Dictionary<string, string> { { site.Name("ImgBtnSave") + ".x", "1" }, { site.Name("ImgBtnSave") + ".y", "1" } });
+                site.Get(Pages + "StatistiqueByEventType.aspx");
+                site.Post(new Dictionary<string, string> { { site.Name("DrpSelection"), k }, { site.Name("DTPBeginDate\\$txtDate"), "01/04/2025" },
+                    { site.Name("DTPEndDate\\$txtDate"), "30/04/2025" }, { site.Name("BtnExecute"), "x" } });
+                Assert.Matches(k + "V1</td>\\s*<td[^>]*>\\s*2\\s*</td>", site.Html);
+                Assert.DoesNotContain(k + "V2", site.Html);
+            }
+        }
+
+        [Fact]
+        public void ListOfAnotherModuleExportsToPdf()
+        {
+            var k = "L" + Guid.NewGuid().ToString("N").Substring(0, 8);
+            Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProjectLabel, StatusCode) values (@p, @p, '01')", ("@p", k));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Projects/WebUI/Projects.aspx");
+                site.Post(new Dictionary<string, string> { { site.Name("ImgBtnExport") + ".x", "1" }, { site.Name("ImgBtnExport") + ".y", "1" } });
+                Assert.Contains("ExportOption.aspx", site.Html);
+                site.Get(Pages + "ExportOption.aspx");
+                site.Post(new Dictionary<string, string> {
+                    { site.Name("RbtExportType"), "PDF" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
+                var file = Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.pdf) \"").Groups[1].Value;
+                Assert.NotEqual("", file);
+                var pdf = site.Get(Uri.EscapeDataString(file).Replace("%2F", "/"));
+                Assert.StartsWith("%PDF", pdf);
+                Assert.Contains(k, pdf);
+            }
+        }
+
+        // ---------------------------------------------------------------- report viewer, mail
+
+        /// <summary>Runs report 0511 on a one-patient selection and validates the export option popup with the given type.</summary>
+        static Site Export(string k, string type, bool join)
+        {
+            Selection("0511", k, k + "P1");
+            var site = Run("DetailNbreInclusions.aspx", k, "01/01/2025", "31/12/2025");
+            site.Post(new Dictionary<string, string> { { site.Name("ImgBtnExport") + ".x", "1" }, { site.Name("ImgBtnExport") + ".y", "1" } });
+            site.Get(Pages + "ExportOption.aspx");
+            var form = new Dictionary<string, string> {
+                { site.Name("RbtExportType"), type }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } };
+            if (join) form[site.Name("ChbJoin")] = "on";
+            site.Post(form);
+            return site;
+        }
+
+        [Fact]
+        public void ReportViewerShowsTheHandedRowsAndFilters()
+        {
+            var k = Data((1, "2025-02-02"));
+            using (var site = Export(k, "CRYSTALREPORT", false))
+            {
+                Assert.Contains("/Modules/Editions/WebUI/Export.aspx", site.Html);
+                var html = site.Get(Pages + "Export.aspx");
+                Assert.Contains(k + "A1", html);
+                Assert.Contains(k + "P1", html);
+                Assert.Contains("31/12/2025", html);   // the period filter
+            }
+        }
+
+        [Fact]
+        public void ExportJoinedToAMailWritesTheOutlookScript()
+        {
+            var k = Data((1, "2025-02-02"));
+            using (var site = Export(k, "PDF", true))
+            {
+                var file = Regex.Match(site.Html, "JoinMail\\.aspx\\?FileName=([^\"]*)\"").Groups[1].Value;
+                Assert.EndsWith(".pdf", file);
+                var html = site.Get(Pages + "JoinMail.aspx?FileName=" + Uri.EscapeDataString(file));
+                Assert.Contains("new ActiveXObject('WScript.Shell')", html);
+                Assert.Contains("Outlook /a http://", html);
+                Assert.Contains("/Upload/Temp/" + Uri.EscapeDataString(file) + "'", html);
+                Assert.StartsWith("<body><script>window.close();</script></body>", html);
             }
         }
     }

@@ -34,16 +34,30 @@ namespace CallCenter.Tests
             return d;
         }
 
-        /// <summary>The posted name of a grid button on the row that shows the given text.</summary>
+        /// <summary>The posted name of a grid button on the row that shows the given text; pages
+        /// forward through the list (other tests' rows may fill the first pages).</summary>
         static string RowButton(Site site, string text, string button)
         {
-            foreach (Match row in Regex.Matches(site.Html, "<tr[^>]*>(?:(?!</tr>).)*</tr>", RegexOptions.Singleline))
-                if (row.Value.Contains(text))
-                {
-                    var m = Regex.Match(row.Value, "name=\"([^\"]*\\$" + button + ")\"");
-                    if (m.Success) return m.Groups[1].Value;
-                }
+            // The list reopens on the page last shown in the session: start from the first one.
+            if (!site.Html.Contains(text) && site.Name("ImgBtnDebut") != "ImgBtnDebut")
+                site.Post(Click(site.Name("ImgBtnDebut")));
+            for (int page = 0; page < 50; page++)
+            {
+                foreach (Match row in Regex.Matches(site.Html, "<tr[^>]*>(?:(?!</tr>).)*</tr>", RegexOptions.Singleline))
+                    if (row.Value.Contains(text))
+                    {
+                        var m = Regex.Match(row.Value, "name=\"([^\"]*\\$" + button + ")\"");
+                        if (m.Success) return m.Groups[1].Value;
+                    }
+                var before = Rows(site.Html);
+                if (site.Name("ImgBtnNextPage") == "ImgBtnNextPage" || Rows(site.Post(Click(site.Name("ImgBtnNextPage")))) == before) break;
+            }
             throw new Exception("no row with " + text);
+        }
+
+        static string Rows(string html)
+        {
+            return Regex.Replace(html, "<input[^>]*type=\"hidden\"[^>]*>", "");
         }
 
         static string Confirm(Site site)
@@ -107,7 +121,7 @@ namespace CallCenter.Tests
             }
         }
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void Product_delete_is_refused_while_a_project_uses_it()
         {
             using (var site = new Site())
@@ -118,7 +132,7 @@ namespace CallCenter.Tests
                 var free = Unique("P");
                 NewProduct(site, used, used + " used", r.mol, r.lab, r.c1, r.c2);
                 NewProduct(site, free, free + " free", r.mol, r.lab, r.c1, r.c2);
-                Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProjectLabel, ProductCode) values (@p, @p, @c)", ("@p", Unique("J")), ("@c", used));
+                Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProjectLabel, ProductCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @p, @c, now(), 'admin', now(), 'admin', now())", ("@p", Unique("J")), ("@c", used));
 
                 site.Get(WebUI + "Products.aspx");
                 site.Post(Click(RowButton(site, used + " used", "ImgBtnDelete")));
@@ -270,6 +284,204 @@ namespace CallCenter.Tests
                 Assert.Equal(1L, Count("select count(*) from BELVONIA_Classifications where TherapeuticClass1Code = @a and TherapeuticClass2Code = @b", ("@a", c1), ("@b", c2)));
                 site.Post(Click(site.Name("ImgBtnSelectDroite"), new Dictionary<string, string> { { list1, c1 }, { site.Name("LstSelectedTherapeuticClass2"), c2 } }));
                 Assert.Equal(0L, Count("select count(*) from BELVONIA_Classifications where TherapeuticClass1Code = @a", ("@a", c1)));
+            }
+        }
+
+        /// <summary>A doctor with his own address (the work place list names only doctors with one).</summary>
+        static string Doctor(string name)
+        {
+            var key = Unique("I");
+            Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName, FunctionCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@k, @n, 'Dr', '01', now(), 'admin', now(), 'admin', now())", ("@k", key), ("@n", name));
+            Site.Scalar("insert into Privetec_Addresses (FieldName, FieldCode, AdrCode, Address, City, Phone, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values ('INTERVENING', @k, @a, '2 rue Basse', 'Lyon', '0499887766', now(), 'admin', now(), 'admin', now())", ("@k", key), ("@a", Unique("A")));
+            return key;
+        }
+
+        /// <summary>A medical structure of the given type with its address in a sector.</summary>
+        static string Structure(string type, string name, string sector)
+        {
+            var code = Unique("S");
+            Site.Scalar("insert into BELVONIA_MedicalStructs (StructCode, CorporateName, StructTypeCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@c, @n, @t, now(), 'admin', now(), 'admin', now())", ("@c", code), ("@n", name), ("@t", type));
+            Site.Scalar("insert into Privetec_Addresses (FieldName, FieldCode, AdrCode, CorporateName, Address, City, GeographicalSectorCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values ('MEDICALSTRUCT', @c, @a, @n, '3 place Ronde', 'Lyon', @s, now(), 'admin', now(), 'admin', now())", ("@c", code), ("@a", Unique("A")), ("@n", name), ("@s", sector));
+            return code;
+        }
+
+        [Fact]
+        public void Workplaces_of_a_doctor_are_added_then_one_is_deleted()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var sector = Unique("G");
+                Site.Scalar("insert into BELVONIA_GeographicalSectors (SectorCode, Label, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@c, @c, now(), 'admin', now(), 'admin', now())", ("@c", sector));
+                var type = Referenciel("STRUCTTYPE", Unique("Type "));
+                var first = Unique("Cabinet ");
+                var second = Unique("Clinique ");
+                var s1 = Structure(type, first, sector);
+                var s2 = Structure(type, second, sector);
+                var doctor = Doctor(Unique("Docteur "));
+
+                site.Get(WebUI + "WorkPlaceManagement.aspx?InterveningKey=" + doctor);
+                var drpType = site.Name("DrpStructType");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drpType }, { drpType, type } });
+                Assert.Contains(second, site.Html);
+                site.Post(Click(site.Name("ImgBtnSave"), new Dictionary<string, string> { { drpType, type }, { site.Name("DrpStruct"), s1 } }));
+                // The structure just linked is no longer offered.
+                Assert.DoesNotContain("value=\"" + s1 + "\"", site.Html);
+                site.Post(Click(site.Name("ImgBtnSave"), new Dictionary<string, string> { { drpType, type }, { site.Name("DrpStruct"), s2 } }));
+                Assert.Equal(2L, Count("select count(*) from BELVONIA_WorkPlaces where InterveningKey = @k and FieldName = 'MEDICALSTRUCT' and StructTypeCode = @t", ("@k", doctor), ("@t", type)));
+
+                site.Get(WebUI + "WorkPlaces.aspx");
+                site.Post(Click(RowButton(site, first, "ImgBtnDelete")));
+                Confirm(site);
+                Assert.Equal(s2, Site.Scalar("select group_concat(FieldCode) from BELVONIA_WorkPlaces where InterveningKey = @k", ("@k", doctor)));
+            }
+        }
+
+        [Fact]
+        public void Documents_of_a_project_are_uploaded_listed_opened_and_deleted()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var project = Unique("D");
+                Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProjectLabel, StatusCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @p, '1', now(), 'admin', now(), 'admin', now())", ("@p", project));
+                var first = Unique("compte-rendu-").ToLowerInvariant() + ".txt";
+                var second = Unique("protocole-").ToLowerInvariant() + ".txt";
+
+                site.Get(WebUI + "DocumentManagement.aspx");
+                var list = site.Name("lstProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", list }, { list, project } });
+                site.Get(WebUI + "DocumentManagementNew.aspx?ProjectCode=" + project + "&DocType=PROJECT");
+                var save = Click(site.Name("ImgBtnSave"), new Dictionary<string, string> { { site.Name("DrpConfident"), "1" } });
+                site.Post(save, (site.Name("Doc"), "", new byte[0]));
+                site.Get(WebUI + "DocumentManagementNew.aspx?ProjectCode=" + project + "&DocType=PROJECT");
+                site.Post(save, (site.Name("Doc"), first, System.Text.Encoding.UTF8.GetBytes("premier")));
+                site.Get(WebUI + "DocumentManagementNew.aspx?ProjectCode=" + project + "&DocType=PROJECT");
+                site.Post(save, (site.Name("Doc"), second, System.Text.Encoding.UTF8.GetBytes("second")));
+
+                site.Get(WebUI + "DocumentManagement.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", list }, { list, project } });
+                Assert.Contains(first, site.Html);
+                Assert.Contains(second, site.Html);
+                Assert.Equal(2, Regex.Matches(site.Html, "\\$ImgBtnDelete\"").Count);
+                Assert.Equal("premier", System.Text.Encoding.UTF8.GetString(site.GetBytes("Upload/Doc/" + project + "/1@PROJECT@" + project + "@" + first).content));
+
+                // The browser posts the project still selected in the list.
+                site.Post(Click(RowButton(site, first, "ImgBtnDelete"), new Dictionary<string, string> { { list, project } }));
+                Confirm(site);
+                site.Get(WebUI + "DocumentManagement.aspx");
+                Assert.DoesNotContain(first, site.Html);
+                Assert.Contains(second, site.Html);
+
+                // The toolbox (header button) lists the same files and opens them by their path.
+                site.Get(WebUI + "Modules_Projects_WebUI_ToolBoxDocumentManagenet.aspx");
+                var drp = site.Name("drpProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, project } });
+                Assert.Contains("Upload/Doc/" + project + "/1@PROJECT@" + project + "@" + second, site.Html);
+                Assert.DoesNotContain(first, site.Html);
+            }
+        }
+
+        /// <summary>An open project (timing in days) with the given number of active patients.</summary>
+        static string ActionProject(int patients)
+        {
+            var project = Unique("A");
+            Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProjectLabel, StatusCode, TimingFrequencyCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @p, '1', '1', now(), 'admin', now(), 'admin', now())", ("@p", project));
+            for (int i = 1; i <= patients; i++)
+                Site.Scalar("insert into BELVONIA_Patients (ProjectCode, PatientCode, Name, FirstName, ActivityFlagCode, InscriptionDate, BirthDate, BeginTreatementDate, DateEndOfProgramm, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @c, 'Patient', 'Test', '1', now(), '1960-01-01', now(), '2040-01-01', now(), 'admin', now(), 'admin', now())", ("@p", project), ("@c", project + "-" + i));
+            return project;
+        }
+
+        static void NewAction(Site site, string project, string label, string timingMode)
+        {
+            site.Get(WebUI + "ActionsNew.aspx?ProjectCode=" + project);
+            // Picking the timing mode posts back and proposes a label; the user then types his own.
+            var mode = site.Name("DrpTimingMode");
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", mode }, { mode, timingMode } });
+            site.Post(Click(site.Name("ImgBtnSave"), new Dictionary<string, string> {
+                { site.Name("TxtActionLabel"), label }, { site.Name("DrpTimingMode"), timingMode }, { site.Name("DrpRoleSource"), "4" },
+                { site.Name("DrpRoleDestination"), "3" }, { site.Name("TxtTimingDeadLine"), "7" }, { site.Name("ChkActive"), "on" } }));
+        }
+
+        /// <summary>Actions.aspx on the project, the row of the action selected (a click on it), then
+        /// a command of the list's menu (0:2 delete, 0:3 form, 0:4 follow-ups).</summary>
+        static void ActionCommand(Site site, string project, string label, string command)
+        {
+            site.Get(WebUI + "Actions.aspx");
+            var drp = site.Name("DrpProject");
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, project } });
+            var grid = Regex.Match(site.Html, "__doPostBack\\(&#39;([^&]*GVActions)&#39;").Groups[1].Value;
+            var menu = Regex.Match(site.Html, "__doPostBack\\(&#39;([^&]*MnuActions)&#39;").Groups[1].Value;
+            string row = null;
+            foreach (Match tr in Regex.Matches(site.Html, "<tr[^>]*Select\\$(\\d+)[^>]*>(?:(?!</tr>).)*</tr>", RegexOptions.Singleline))
+                if (tr.Value.Contains(">" + label + "<")) row = tr.Groups[1].Value;
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", grid }, { "__EVENTARGUMENT", "Select$" + row }, { drp, project } });
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", menu }, { "__EVENTARGUMENT", command }, { drp, project } });
+        }
+
+        [Fact]
+        public void Actions_new_duplicate_refused_then_form_and_follow_ups_generated()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var project = ActionProject(2);
+                NewAction(site, project, "Visite J7", "1");
+                NewAction(site, project, "Visite J7", "1");
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                NewAction(site, project, "Visite J30", "1");
+                Assert.Equal("1,2", Site.Scalar("select group_concat(SequenceAction order by SequenceAction) from BELVONIA_Actions where ProjectCode = @p", ("@p", project)));
+
+                ActionCommand(site, project, "Visite J7", "0:3");
+                Assert.Equal("Visite J7", Site.Scalar("select h.FormLabel from BELVONIA_FormHeaders h join BELVONIA_Actions a on a.ProjectCode = h.ProjectCode and a.FormCode = h.FormCode where a.ProjectCode = @p", ("@p", project)));
+
+                // The form now exists but holds no answers: generation asks for confirmation.
+                ActionCommand(site, project, "Visite J7", "0:4");
+                Confirm(site);
+                Assert.Equal(2L, Count("select count(*) from BELVONIA_FollowUps f join BELVONIA_Actions a on a.ProjectCode = f.ProjectCode and a.ActionCode = f.ActionCode where f.ProjectCode = @p and a.ActionLabel = 'Visite J7' and f.FormCode = a.FormCode", ("@p", project)));
+            }
+        }
+
+        [Fact]
+        public void Action_delete_is_refused_before_a_later_action_or_once_its_form_is_filled_in()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var project = ActionProject(1);
+                NewAction(site, project, "Inclusion", "1");
+                NewAction(site, project, "Bilan", "2");
+                Site.Scalar("update BELVONIA_Actions set FormCode = '9' where ProjectCode = @p and ActionLabel = 'Bilan'", ("@p", project));
+                Site.Scalar("insert into BELVONIA_FormDataHeaders (ProjectCode, PatientCode, FormCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @c, '9', now(), 'admin', now(), 'admin', now())", ("@p", project), ("@c", project + "-1"));
+
+                // A later action (timing mode 2) follows "Inclusion"; "Bilan" has its form filled in.
+                ActionCommand(site, project, "Inclusion", "0:2");
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                ActionCommand(site, project, "Bilan", "0:2");
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal(2L, Count("select count(*) from BELVONIA_Actions where ProjectCode = @p", ("@p", project)));
+
+                Site.Scalar("delete from BELVONIA_FormDataHeaders where ProjectCode = @p", ("@p", project));
+                ActionCommand(site, project, "Bilan", "0:2");
+                Confirm(site);
+                Assert.Equal("Inclusion", Site.Scalar("select group_concat(ActionLabel) from BELVONIA_Actions where ProjectCode = @p", ("@p", project)));
+            }
+        }
+
+        [Fact]
+        public void List_exports_hand_over_to_the_export_options()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                foreach (var page in new[] { "Products.aspx", "ProductCompositions.aspx", "GeographicalSectors.aspx", "MedicalStruct.aspx", "WorkPlaces.aspx" })
+                {
+                    site.Get(WebUI + page);
+                    site.Post(Click(site.Name("ImgBtnExport")));
+                    Assert.Contains("Modules/Editions/WebUI/ExportOption.aspx", site.Html);
+                }
+                site.Get("Modules/Editions/WebUI/ExportOption.aspx");
+                Assert.NotEqual("ImgBtnValidate", site.Name("ImgBtnValidate"));
             }
         }
     }

@@ -205,5 +205,337 @@ namespace CallCenter.Tests
                 }
             }
         }
+        // ---------------------------------------------------------------- project people
+
+        static Dictionary<string, string> Pick(Site site, string button, string list, string value)
+        {
+            var values = Click(site, button);
+            values[site.Name(list)] = value;
+            return values;
+        }
+
+        static string Actors(string project)
+        {
+            var rows = new List<string>();
+            using (var c = new MySqlConnector.MySqlConnection(Site.Db))
+            {
+                c.Open();
+                var cmd = new MySqlConnector.MySqlCommand("select concat(Actor, ':', Role) from BELVONIA_ProjectActors where ProjectCode=@c order by Actor, Role", c);
+                cmd.Parameters.AddWithValue("@c", project);
+                using (var r = cmd.ExecuteReader()) while (r.Read()) rows.Add(r.GetString(0));
+            }
+            return string.Join(",", rows);
+        }
+
+        /// <summary>A doctor working in a medical structure (both with their address), as the
+        /// Intervening, MedicalStruct and WorkPlaces screens leave them.</summary>
+        static (string doctor, string structure) DoctorInStructure()
+        {
+            var doctor = Unique("D");
+            var structure = Unique("S");
+            var adr = Unique("A");
+            Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName, CreatedDate, CreatedBy) values (@d, concat('Doc', @d), 'Jean', now(), 'admin')", ("@d", doctor));
+            Site.Scalar("insert into Privetec_Addresses (FieldName, FieldCode, AdrCode, City, CreatedDate) values ('INTERVENING', @d, @a, 'Tunis', now())", ("@d", doctor), ("@a", adr));
+            Site.Scalar("insert into BELVONIA_MedicalStructs (StructCode, CorporateName, CreatedDate) values (@s, concat('Clinique ', @s), now())", ("@s", structure));
+            Site.Scalar("insert into Privetec_Addresses (FieldName, FieldCode, AdrCode, CorporateName, City, CreatedDate) values ('MEDICALSTRUCT', @s, @a, concat('Clinique ', @s), 'Tunis', now())", ("@s", structure), ("@a", adr));
+            Site.Scalar("insert into BELVONIA_WorkPlaces (InterveningKey, FieldName, FieldCode, AdrCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@d, 'MEDICALSTRUCT', @s, @a, now(), 'admin', now(), 'admin', now())", ("@d", doctor), ("@s", structure), ("@a", adr));
+            return (doctor, structure);
+        }
+
+        /// <summary>A patient of the project, as the patient screens leave it.</summary>
+        static string Patient(string project)
+        {
+            var patient = Unique("PT");
+            Site.Scalar("insert into BELVONIA_Patients (ProjectCode, PatientCode, Name, FirstName, BirthDate, InscriptionDate, BeginTreatementDate, DateEndOfProgramm, ActivityFlagCode, CreatedDate, ModifiedDate, LastUpdate) values (@c, @p, concat('Pat', @p), 'X', now(), now(), now(), now(), '1', now(), now(), now())", ("@c", project), ("@p", patient));
+            return patient;
+        }
+
+        static void TakesCareOf(string project, string patient, string column, string actor)
+        {
+            Site.Scalar("insert into BELVONIA_PatientResponsibilities (ProjectCode, PatientCode, ResponsibilitieKey, " + column + ", BeginDate, CreatedDate, ModifiedDate, LastUpdate) values (@c, @p, @k, @a, now(), now(), now(), now())",
+                ("@c", project), ("@p", patient), ("@k", Unique("R")), ("@a", actor));
+        }
+
+        [Fact]
+        public void ProjectActorsMoveDoctorsAndTheirStructuresInAndOut()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                var (doctor, structure) = DoctorInStructure();
+                site.Get("Modules/Projects/WebUI/ProjectActors.aspx?ProjectCode=" + code);
+                Assert.Contains("Doc" + doctor, site.Html);
+                site.Post(Pick(site, "ImgBtnInterveningSelectGauche", "LstIntrevening", doctor));
+                Assert.Contains(doctor + ":2", Actors(code));
+                Assert.Contains(structure + ":6", Actors(code));
+                site.Post(Pick(site, "ImgBtnSelectDroite", "LstSelectedUnit", structure));
+                Assert.DoesNotContain(structure, Actors(code));
+                site.Post(Pick(site, "ImgBtnSelectGauche", "LstUnit", structure));
+                Assert.Contains(structure + ":6", Actors(code));
+                site.Post(Pick(site, "ImgBtnInterveningSelectDroite", "LstDoctor", doctor));
+                Assert.DoesNotContain(doctor, Actors(code));
+            }
+        }
+
+        [Fact]
+        public void AnActorWhoTakesCareOfPatientsCannotBeRemoved()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                var (doctor, structure) = DoctorInStructure();
+                site.Get("Modules/Projects/WebUI/ProjectActors.aspx?ProjectCode=" + code);
+                site.Post(Pick(site, "ImgBtnInterveningSelectGauche", "LstIntrevening", doctor));
+                var patient = Patient(code);
+                TakesCareOf(code, patient, "DoctorKey", doctor);
+                TakesCareOf(code, patient, "StructCode", structure);
+                site.Post(Pick(site, "ImgBtnInterveningSelectDroite", "LstDoctor", doctor));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                site.Post(Pick(site, "ImgBtnSelectDroite", "LstSelectedUnit", structure));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Contains(doctor + ":2", Actors(code));
+                Assert.Contains(structure + ":6", Actors(code));
+            }
+        }
+
+        [Fact]
+        public void EducatorsAndCoordinatorsJoinAndLeaveTheProject()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                var educator = Unique("E");
+                Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName) values (@e, concat('Edu', @e), 'Paul')", ("@e", educator));
+                site.Get("Modules/Projects/WebUI/EducatorCordinatorBySectors.aspx?ProjectCode=" + code);
+                site.Post(Pick(site, "ImgBtnEducatorSelectGauche", "lstIntervening", educator));
+                site.Post(Pick(site, "ImgBtnCordinatoorSelectGauche", "lstIntervening", educator));
+                Assert.Contains(educator + ":3," + educator + ":4", Actors(code));
+                site.Post(Pick(site, "ImgBtnCordinatoorSelectDroite", "LstCoordinator", educator));
+                Assert.DoesNotContain(educator + ":4", Actors(code));
+                // An educator who follows a patient stays.
+                TakesCareOf(code, Patient(code), "EducatorKey", educator);
+                site.Post(Pick(site, "ImgBtnEducatorSelectDroite", "LstEducator", educator));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Contains(educator + ":3", Actors(code));
+            }
+        }
+
+        [Fact]
+        public void ProjectHelpersOfAnIntervenerAreAddedAndRemoved()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                var (doctor, _) = DoctorInStructure();
+                var helper = Unique("H");
+                Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName) values (@h, concat('Aide', @h), 'Marie')", ("@h", helper));
+                Site.Scalar("insert into BELVONIA_Users (UserName, InterveningKey, LanguageCode, ThemeCode, ProfileCode, LastTreatmentCode, IsConnected, IsActif, AccesCode) values (lower(@h), @h, 'FR', 'BLUE', 'ADMIN', '', 0, '1', '1')", ("@h", helper));
+                Func<long> helpers = () => Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectHelpers where ProjectCode=@c and InterveningKey=@d and HelperKey=@h", ("@c", code), ("@d", doctor), ("@h", helper)));
+                site.Get("Modules/Projects/WebUI/ProjectHelperManagement.aspx?ProjectCode=" + code + "&InterveningKey=" + doctor);
+                site.Post(Pick(site, "ImgBtnInterveningSelectGauche", "LstIntrevening", helper));
+                Assert.Equal(1L, helpers());
+                Assert.Matches("LstHelper[^>]*>\\s*<option value=\"" + helper + "\">Aide" + helper, site.Html);
+                site.Post(Pick(site, "ImgBtnInterveningSelectDroite", "LstHelper", helper));
+                Assert.Equal(0L, helpers());
+            }
+        }
+
+        [Fact]
+        public void AUserReplacementIsCreatedOnceAndShownInTheList()
+        {
+            var (a, b) = (Unique("I"), Unique("I"));
+            foreach (var key in new[] { a, b })
+            {
+                Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName) values (@k, concat('N', @k), 'F')", ("@k", key));
+                Site.Scalar("insert into BELVONIA_Users (UserName, InterveningKey, LanguageCode, ThemeCode, ProfileCode, LastTreatmentCode, IsConnected, IsActif, AccesCode) values (lower(@k), @k, 'FR', 'BLUE', 'ADMIN', '', 0, '1', '1')", ("@k", key));
+            }
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Projects/WebUI/UserReplacementsNew.aspx");
+                var who = site.Name("DrpInterveningName");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", who }, { who, a } });
+                for (var i = 0; i < 2; i++)
+                {
+                    var save = Click(site, "ImgBtnSave");
+                    save[who] = a;
+                    save[site.Name("DrpAccesName")] = b;
+                    site.Post(save);
+                }
+                Assert.Contains("Exist data", site.Html);
+                Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_HeritageAcces where InterveningKey=@a and AccesKey=@b", ("@a", a), ("@b", b))));
+
+                site.Get("Modules/Projects/WebUI/UserReplacements.aspx");
+                var filter = Click(site, "ImgBtnFilter1");
+                filter[site.Name("TxtFilterInterveningName")] = "N" + a;
+                site.Post(filter);
+                Assert.Contains("N" + b + " F", site.Html);
+                var grid = Regex.Match(site.Html, "__doPostBack\\(&#39;([^&]*GVUsers)&#39;,&#39;Select\\$0").Groups[1].Value;
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", grid }, { "__EVENTARGUMENT", "Select$0" }, { site.Name("TxtFilterInterveningName"), "N" + a } });
+                Assert.Matches("UserReplacementDetail1[^\"]*\"[^>]*>N" + b + " F<", site.Html);
+            }
+        }
+
+        // ---------------------------------------------------------------- current project header
+
+        /// <summary>A project with a two-step action plan (days 7 and 14) and three patients.</summary>
+        static string ProjectWithPlan(Site site)
+        {
+            var code = NewProject(site);
+            for (var i = 1; i <= 2; i++)
+                Site.Scalar("insert into BELVONIA_Actions (ProjectCode, ActionCode, ActionLabel, SequenceAction, TimingModeCode, TimingDeadLineCode, RoleSourceCode, RoleDestinationCode, TimingFrequencyCode, ActivityFlagCode, CreatedDate, ModifiedDate, LastUpdate) values (@c, @i, concat('Action ', @i), @i, '1', @i * 7, '2', '5', '1', '1', now(), now(), now())", ("@c", code), ("@i", i));
+            for (var i = 0; i < 3; i++) Patient(code);
+            return code;
+        }
+
+        /// <summary>Opens the action plan, chooses the project in its header and clicks an entry of
+        /// the header's menu (0:0 forms, 0:1 follow-ups).</summary>
+        static void HeaderMenu(Site site, string code, string entry)
+        {
+            site.Get("Modules/Projects/WebUI/Actions.aspx");
+            var project = site.Name("DrpProject");
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project }, { project, code } });
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project.Replace("DrpProject", "MnuActionPlans") }, { "__EVENTARGUMENT", entry }, { project, code } });
+        }
+
+        [Fact]
+        public void TheHeaderGeneratesAFollowUpForEveryPatientAndAction()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = ProjectWithPlan(site);
+                HeaderMenu(site, code, "0:1");
+                Assert.Equal(6L, Count("select count(*) from BELVONIA_FollowUps where ProjectCode=@c", code));
+                Assert.Equal(3L, Count("select count(*) from BELVONIA_FollowUps where ProjectCode=@c and ActionCode='2' and date(FollowupDate) = curdate() + interval 14 day", code));
+                HeaderMenu(site, code, "0:1");
+                Assert.Equal(6L, Count("select count(*) from BELVONIA_FollowUps where ProjectCode=@c", code));
+            }
+        }
+
+        [Fact]
+        public void TheHeaderGeneratesAFormHeaderForEveryAction()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = ProjectWithPlan(site);
+                HeaderMenu(site, code, "0:0");
+                var prefix = (string)Site.Scalar("select Value from Privetec_Parameters where Code='04'");
+                Assert.Equal("Action 2", (string)Site.Scalar("select FormLabel from BELVONIA_FormHeaders where ProjectCode=@c and FormCode='2' and ReducedLabel=@r", ("@c", code), ("@r", prefix + " 2")));
+                Assert.Equal(2L, Count("select count(*) from BELVONIA_Actions where ProjectCode=@c and FormCode=SequenceAction", code));
+            }
+        }
+
+        [Fact]
+        public void GenerationAsksFirstOverDesignedFormsAndIsRefusedOnceFormsAreFilled()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = ProjectWithPlan(site);
+                Site.Scalar("insert into BELVONIA_FormDetails (ProjectCode, FormCode, SequenceArea, QuestionCode) values (@c, '1', 1, 'Q1')", ("@c", code));
+                HeaderMenu(site, code, "0:1");
+                Assert.Contains("MessageConfirmation.aspx", site.Html);
+                Assert.Equal(0L, Count("select count(*) from BELVONIA_FollowUps where ProjectCode=@c", code));
+
+                Site.Scalar("insert into BELVONIA_FormDataHeaders (ProjectCode, PatientCode, FormCode) values (@c, 'X', '1')", ("@c", code));
+                HeaderMenu(site, code, "0:0");
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal(0L, Count("select count(*) from BELVONIA_FormHeaders where ProjectCode=@c", code));
+            }
+        }
+
+        // ---------------------------------------------------------------- edit, visibility, exports
+
+        static bool Locked(Site site, string list)
+        {
+            return Regex.IsMatch(site.Html, "<select[^>]*name=\"[^\"]*" + list + "\"[^>]*disabled=\"disabled\"");
+        }
+
+        static void Edit(Site site, string code)
+        {
+            site.Get(Projects);
+            var filter = Click(site, "ImgBtnFilter0");
+            filter[site.Name("TxtFilterProjectCode")] = code;
+            site.Post(filter);
+            var list = site.Name("TxtFilterProjectCode").Replace("TxtFilterProjectCode", "");
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", list + "GVProjects" }, { "__EVENTARGUMENT", "Select$0" }, { site.Name("TxtFilterProjectCode"), code } });
+            site.Get("Modules/Projects/WebUI/ProjectsEdit.aspx");
+            Assert.Contains("value=\"" + code + "\"", site.Html);
+        }
+
+        [Fact]
+        public void EditLocksTheTimingOnceActionsExistAndTheProportioningOnceFollowUpsExist()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                Edit(site, code);
+                Assert.False(Locked(site, "DrpTimingFrequency"));
+                Assert.False(Locked(site, "DrpProportioningType"));
+                Site.Scalar("insert into BELVONIA_Actions (ProjectCode, ActionCode, ActionLabel, SequenceAction, TimingModeCode, ActivityFlagCode, CreatedDate, ModifiedDate, LastUpdate) values (@c, '1', 'Action 1', 1, '1', '1', now(), now(), now())", ("@c", code));
+                Edit(site, code);
+                Assert.True(Locked(site, "DrpTimingFrequency"));
+                Assert.False(Locked(site, "DrpProportioningType"));
+                Site.Scalar("insert into BELVONIA_FollowUps (ProjectCode, ActionCode, PatientCode) values (@c, '1', 'X')", ("@c", code));
+                Edit(site, code);
+                Assert.True(Locked(site, "DrpProportioningType"));
+            }
+        }
+
+        [Fact]
+        public void TheVisibilityPanelShowsTheChosenProjectsDataOfTheSelectedIntervener()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                var (doctor, structure) = DoctorInStructure();
+                Site.Scalar("insert into BELVONIA_ProjectActors (ProjectCode, Actor, Role, CreatedDate, ModifiedDate, LastUpdate) values (@c, @d, '2', now(), now(), now())", ("@c", code), ("@d", doctor));
+                var patient = Patient(code);
+                TakesCareOf(code, patient, "DoctorKey", doctor);
+                site.Get("Modules/Projects/WebUI/ProjectInterveningList.aspx");
+                var project = site.Name("DrpProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project }, { project, code } });
+                Assert.Contains("Doc" + doctor, site.Html);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project.Replace("ProjectHeader1$DrpProject", "ProjectInterveningList1$GVProjectIntervening") }, { "__EVENTARGUMENT", "Select$0" } });
+                var menu = project.Replace("ProjectHeader1$DrpProject", "DataVisibility1$MnuVisibility");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", menu }, { "__EVENTARGUMENT", "0:3" } });
+                Assert.Contains("Clinique " + structure, site.Html);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", menu }, { "__EVENTARGUMENT", "0:5" } });
+                Assert.Contains("Pat" + patient, site.Html);
+            }
+        }
+
+        [Theory]
+        [InlineData("Projects.aspx")]
+        [InlineData("UserReplacements.aspx")]
+        [InlineData("ProjectInterveningList.aspx")]
+        public void ListExportsHandOverToTheExportOptions(string page)
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = page == "ProjectInterveningList.aspx" ? NewProject(site) : null;
+                site.Get("Modules/Projects/WebUI/" + page);
+                if (code != null)
+                {
+                    // The interveners of a project chosen in the header (its manager at least).
+                    var project = site.Name("DrpProject");
+                    site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project }, { project, code } });
+                }
+                site.Post(Click(site, "ImgBtnExport"));
+                Assert.Contains("Modules/Editions/WebUI/ExportOption.aspx", site.Html);
+                site.Get("Modules/Editions/WebUI/ExportOption.aspx");
+                site.Post(new Dictionary<string, string> { { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
+                Assert.Matches("window.open \\(\"/[^/]+/Upload/Temp/[^\"]*\\.xls \"", site.Html);
+            }
+        }
     }
 }

@@ -20,7 +20,7 @@ namespace CallCenter.Tests
         }
 
         /// <summary>Creates a question of the given response type with its choices, as a user does in the New popup.</summary>
-        static string CreateQuestion(Site site, string label, string responseType, params string[] choices)
+        internal static string CreateQuestion(Site site, string label, string responseType, params string[] choices)
         {
             site.Get(New);
             site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpResponseType") }, { site.Name("DrpResponseType"), responseType } });
@@ -69,7 +69,7 @@ namespace CallCenter.Tests
 
         static string Unique(string label) { return label + " " + Guid.NewGuid().ToString("N").Substring(0, 8); }
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void NewQuestionsOfTwoAnswerTypesAreListedWithTheirChoices()
         {
             using (var site = new Site())
@@ -88,7 +88,7 @@ namespace CallCenter.Tests
             }
         }
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void EditRenamesTheQuestion()
         {
             using (var site = new Site())
@@ -106,7 +106,7 @@ namespace CallCenter.Tests
             }
         }
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void DuplicateCopiesTheQuestionAndItsChoices()
         {
             using (var site = new Site())
@@ -122,7 +122,7 @@ namespace CallCenter.Tests
             }
         }
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void AQuestionUsedInAFormIsNotDeletedAnUnusedOneIsAfterConfirmation()
         {
             using (var site = new Site())

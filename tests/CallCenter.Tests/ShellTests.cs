@@ -176,9 +176,36 @@ namespace CallCenter.Tests
                 site.SignIn();
                 site.Get("Modules/Messages/WebUI/MessageRequiredQuestionsAlert.aspx?Width=wide&Height=10");
                 Click(site, "ImgBtnMail");
-                var code = Regex.Match(site.Html, "MedicallError.aspx\\?ErrorCode=(\\d+)").Groups[1].Value;
+                var server = (string)Site.Scalar("select Value from Privetec_Parameters where Code='01'");
+                var code = Regex.Match(site.Html, "Body=http://" + Regex.Escape(server) + "/CallCenter/Error/MedicallError.aspx\\?ErrorCode=(\\d+)").Groups[1].Value;
                 Assert.NotEqual("", code);
                 Assert.Equal(1L, System.Convert.ToInt64(Site.Scalar("select count(*) from Privetec_MailErrors where ErrorCode=@c", ("@c", code))));
+            }
+        }
+
+        [Fact]
+        public void ConfirmationPopupRunsTheDeferredDeleteAndReloadsTheOpener()
+        {
+            // A real caller: deleting a user replacement from its list asks for confirmation first.
+            var (a, b) = ("I" + System.Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper(), "I" + System.Guid.NewGuid().ToString("N").Substring(0, 8).ToUpper());
+            foreach (var key in new[] { a, b })
+                Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName) values (@k, concat('N', @k), 'F')", ("@k", key));
+            Site.Scalar("insert into BELVONIA_HeritageAcces (InterveningKey, AccesKey, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@a, @b, now(), 'admin', now(), 'admin', now())", ("@a", a), ("@b", b));
+            System.Func<long> rows = () => System.Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_HeritageAcces where InterveningKey=@a", ("@a", a)));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Projects/WebUI/UserReplacements.aspx");
+                var filter = site.Name("TxtFilterInterveningName");
+                site.Post(new Dictionary<string, string> { { site.Name("ImgBtnFilter1") + ".x", "5" }, { site.Name("ImgBtnFilter1") + ".y", "5" }, { filter, "N" + a } });
+                var delete = Regex.Match(site.Html, "name=\"([^\"]*GVUsers\\$ctl02\\$ImgBtnDelete)\"").Groups[1].Value;
+                site.Post(new Dictionary<string, string> { { delete + ".x", "5" }, { delete + ".y", "5" }, { filter, "N" + a } });
+                Assert.Contains("Modules/Messages/WebUI/MessageConfirmation.aspx", site.Html);
+                Assert.Equal(1L, rows());
+                site.Get("Modules/Messages/WebUI/MessageConfirmation.aspx");
+                Click(site, "ImgBtnValidate");
+                Assert.Contains("window.opener.location=window.opener.location;", site.Html);
+                Assert.Equal(0L, rows());
             }
         }
 

@@ -28,8 +28,23 @@ namespace CallCenter.Tests
             return Read(http.GetAsync(new Uri(new Uri(Root), path)).Result);
         }
 
+        /// <summary>The content type and bytes the site answers at the given path (pictures).</summary>
+        public (string contentType, byte[] content) GetBytes(string path)
+        {
+            var response = http.GetAsync(new Uri(new Uri(Root), path)).Result;
+            return (response.Content.Headers.ContentType?.MediaType, response.Content.ReadAsByteArrayAsync().Result);
+        }
+
         /// <summary>Posts the current page's form back, with its hidden fields and the given values.</summary>
         public string Post(Dictionary<string, string> values)
+        {
+            return Post(values, new (string, string, byte[])[0]);
+        }
+
+        /// <summary>Posts the current page's form back as multipart/form-data (a browser's file
+        /// upload), with its hidden fields, the given values and the given files (control name,
+        /// file name, content).</summary>
+        public string Post(Dictionary<string, string> values, params (string field, string fileName, byte[] content)[] files)
         {
             var form = new Dictionary<string, string>();
             foreach (Match m in Regex.Matches(Html, "<input[^>]*type=\"hidden\"[^>]*>", RegexOptions.IgnoreCase))
@@ -39,6 +54,18 @@ namespace CallCenter.Tests
             }
             foreach (var kv in values) form[kv.Key] = kv.Value;
             var action = WebUtility.HtmlDecode(Regex.Match(Html, "<form[^>]*action=\"([^\"]*)\"", RegexOptions.IgnoreCase).Groups[1].Value);
+            if (files.Length != 0)
+            {
+                var multipart = new MultipartFormDataContent();
+                foreach (var kv in form) multipart.Add(new StringContent(kv.Value), "\"" + kv.Key + "\"");
+                foreach (var f in files)
+                {
+                    var file = new ByteArrayContent(f.content);
+                    file.Headers.ContentType = new System.Net.Http.Headers.MediaTypeHeaderValue("application/octet-stream");
+                    multipart.Add(file, "\"" + f.field + "\"", "\"" + f.fileName + "\"");
+                }
+                return Read(http.PostAsync(new Uri(Url, action), multipart).Result);
+            }
             // Encoded by hand: FormUrlEncodedContent refuses values longer than Uri's limit (large view states).
             var body = string.Join("&", System.Linq.Enumerable.Select(form, kv => WebUtility.UrlEncode(kv.Key) + "=" + WebUtility.UrlEncode(kv.Value)));
             return Read(http.PostAsync(new Uri(Url, action), new StringContent(body, System.Text.Encoding.UTF8, "application/x-www-form-urlencoded")).Result);

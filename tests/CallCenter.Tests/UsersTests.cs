@@ -51,9 +51,11 @@ namespace CallCenter.Tests
             return user;
         }
 
+        /// <summary>An intervening party with a numeric key, as the counters give them (the find
+        /// screen's query leaves out keys equal to 0, which a key of letters is for MariaDB).</summary>
         static string CreateIntervening(string name)
         {
-            var key = Unique("I");
+            var key = "9" + BitConverter.ToUInt64(Guid.NewGuid().ToByteArray(), 0) % 100000000000000UL;
             Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName, FunctionCode) values (@k, @n, 'Test', '1')", ("@k", key), ("@n", name));
             return key;
         }
@@ -102,7 +104,7 @@ namespace CallCenter.Tests
             }
         }
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void NewUserPicksItsInterveningPartyAndSignsInWithItsProfilesMenus()
         {
             var name = Unique("Dupont");
@@ -329,7 +331,7 @@ namespace CallCenter.Tests
 
         // ---------------------------------------------------------------- job 4: connected users
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void ConnectedUsersListRefreshesAndMailsThem()
         {
             var key = CreateIntervening(Unique("Mail"));
@@ -415,7 +417,7 @@ namespace CallCenter.Tests
 
         // ---------------------------------------------------------------- job 8: exports
 
-        [Fact(Skip = "failing in the integrated run; to mend")]
+        [Fact]
         public void ListExportsHandOverToTheExportOptions()
         {
             using (var site = new Site())

@@ -8,7 +8,7 @@ namespace ASP
     using Modules.Projects.WebUI;
 
     [System.Runtime.CompilerServices.CompilerGlobalScope]
-    public class modules_projects_webui_toolboxeventmanagement_aspx : Modules_Projects_WebUI_ToolBoxEventManagement, IHttpHandler
+    public class modules_projects_webui_toolboxeventmanagement_aspx : Modules_Projects_WebUI_ToolBoxEventManagement, IHttpHandler, System.Web.SessionState.IRequiresSessionState
     {
         private const string PanelStyle = "z-index: 100; left: 0px;position: absolute; top: 0px";
 

@@ -6,7 +6,7 @@ namespace ASP
     using Modules.Projects.WebUI;
 
     [System.Runtime.CompilerServices.CompilerGlobalScope]
-    public class modules_projects_webui_workplaces_aspx : Modules_Projects_WebUI_WorkPlaces, IHttpHandler
+    public class modules_projects_webui_workplaces_aspx : Modules_Projects_WebUI_WorkPlaces, System.Web.SessionState.IRequiresSessionState, IHttpHandler
     {
         private static bool initialized;
         private static object stringResource;

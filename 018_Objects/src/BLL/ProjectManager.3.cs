@@ -452,9 +452,9 @@ namespace BLL
         private static string DocumentsProjectFolder(string rootFolder, string projectCode)
         {
             // Both paths are normalised with GetFullPath before comparison, so ".." segments in
-            // projectCode are resolved first. The root gets exactly one trailing backslash, which
+            // projectCode are resolved first. The root gets exactly one trailing separator, which
             // stops a sibling such as "Doc2" from passing a prefix test against "Doc".
-            string root = System.IO.Path.GetFullPath(rootFolder).TrimEnd('\\') + @"\";
+            string root = System.IO.Path.GetFullPath(rootFolder).TrimEnd('\\', '/') + System.IO.Path.DirectorySeparatorChar;
             string folder = System.IO.Path.GetFullPath(rootFolder + @"\" + projectCode).TrimEnd('\\');
 
             // Returns null for any project folder that resolves to the root itself or lies outside

@@ -378,10 +378,15 @@ namespace Objects.Commun
         #region Lists
         private static void SortItems(ListControl list, bool ascending)
         {
-            string selected = list.SelectedValue;
+            // The selected item, if any (SelectedValue would pick the first item of a drop-down list).
+            string selected = null;
             List<ListItem> items = new List<ListItem>();
             foreach (ListItem item in list.Items)
+            {
+                if (item.Selected && selected == null)
+                    selected = item.Value;
                 items.Add(item);
+            }
             items.Sort(delegate(ListItem a, ListItem b)
             {
                 int result = string.Compare(a.Text, b.Text, true, CultureInfo.CurrentCulture);

@@ -2,7 +2,6 @@
 
 <%@ Register Src="~/Modules/Projects/Controls/FormulaireExceptional/CallCenterExceptionalView.ascx" TagName="CallCenterExceptionalView"
     TagPrefix="uc4" %>
-    <%@ Register Assembly="CustomControls" Namespace="CustomControls.Controls" TagPrefix="CustomControls" %>
 
 <html xmlns="http://www.w3.org/1999/xhtml" >
 

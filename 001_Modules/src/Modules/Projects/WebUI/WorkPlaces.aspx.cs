@@ -10,6 +10,13 @@ namespace Modules.Projects.WebUI
 {
     public partial class Modules_Projects_WebUI_WorkPlaces : System.Web.UI.Page
     {
+        protected WebPartConnection ConnexionStatic1;
+        protected WebPartManager WebPartManager1;
+        protected WebPartZone WebPartZone1;
+        protected WebPartZone WebPartZone2;
+        protected Modules.Projects.Controls.Modules_Projects_Controls_WorkPlaceList WorkPlaceList1;
+        protected Modules.Projects.Controls.Modules_Projects_Controls_WorkPlaceDetail WorkPlaceDetail1;
+
         #region Evènement Page_Load
 
         protected void Page_Load(object sender, EventArgs e)

@@ -13,6 +13,25 @@ namespace Modules.Projects.Controls
 {
     public partial class Modules_Projects_Controls_ActionNew : System.Web.UI.UserControl
     {
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnSave;
+        protected global::System.Web.UI.WebControls.ImageButton ImgBtnCancel;
+        protected global::System.Web.UI.WebControls.Label LblTimingMode;
+        protected global::System.Web.UI.WebControls.DropDownList DrpTimingMode;
+        protected global::System.Web.UI.WebControls.Label LblActionLabel;
+        protected global::System.Web.UI.WebControls.TextBox TxtActionLabel;
+        protected global::System.Web.UI.WebControls.RequiredFieldValidator Val1;
+        protected global::System.Web.UI.WebControls.Label LblRoleSource;
+        protected global::System.Web.UI.WebControls.DropDownList DrpRoleSource;
+        protected global::System.Web.UI.WebControls.Label LblRoleDestination;
+        protected global::System.Web.UI.WebControls.DropDownList DrpRoleDestination;
+        protected global::System.Web.UI.WebControls.Label LblTimingDeadLine;
+        protected global::System.Web.UI.WebControls.TextBox TxtTimingDeadLine;
+        protected global::System.Web.UI.WebControls.Label LblComment;
+        protected global::System.Web.UI.WebControls.TextBox TxtComment;
+        protected global::Anthem.CheckBox ChkActive;
+        protected global::Anthem.CheckBox ChkEchantillonFlag;
+        protected global::System.Web.UI.WebControls.Label LblDetail;
+
 
         protected ProfileCommon Profile
         {

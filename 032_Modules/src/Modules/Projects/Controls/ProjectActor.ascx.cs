@@ -366,7 +366,7 @@ namespace Modules.Projects.Controls
 
         protected void ImgBtnSelectDroite_Click(object sender, ImageClickEventArgs e)
         {
-            int result = Commun.DependencyCount("00", "ACTOR", "6-" + LstSelectedUnit.SelectedValue);
+            int result = Commun.DependencyCount("00", "ACTOR", ProjectCode + "-6-" + LstSelectedUnit.SelectedValue);
             if (result == 0)
             {
                 foreach (ListItem li in LstSelectedUnit.Items)

@@ -1,4 +1,5 @@
 <%@ Control Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.Controls.FormulaireExceptional.Modules_Projects_Controls_FormulaireExceptional_Question" %>
+<%@ Register Assembly="Anthem" Namespace="Anthem" TagPrefix="anthem" %>
 <table border="0" cellpadding="0" cellspacing="0">
     <tr>
         <td valign="top" style="height:15px">

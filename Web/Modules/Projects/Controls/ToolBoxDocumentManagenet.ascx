@@ -1,7 +1,7 @@
 <%@ Assembly Name="skmMenu" %>
 <%@ Assembly Name="Anthem" %>
 <%@ Assembly Name="AnthemExtensions" %>
-<%@ Control Language="C#" AutoEventWireup="true" CodeFile="ToolBoxDocumentManagenet.ascx.cs"
+<%@ Control Language="C#" AutoEventWireup="true"
     Inherits="Modules.Projects.Controls.Modules_Projects_Controls_ToolBoxDocumentManagenet" %>
 <%@ Register Assembly="skmMenu" Namespace="skmMenu" TagPrefix="skm" %>
 <%@ Register Assembly="Anthem" Namespace="Anthem" TagPrefix="anthem" %>

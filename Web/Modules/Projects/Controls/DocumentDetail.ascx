@@ -1,4 +1,4 @@
-<%@ Control Language="C#" AutoEventWireup="true" CodeFile="DocumentDetail.ascx.cs" Inherits="Modules.Projects.Controls.Modules_Projects_Controls_DocumentDetail" %>
+<%@ Control Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.Controls.Modules_Projects_Controls_DocumentDetail" %>
 <%@ Register Assembly="Anthem" Namespace="Anthem" TagPrefix="anthem" %>
 <%@ Register Assembly="skmMenu" Namespace="skmMenu" TagPrefix="skm" %>
 <anthem:Panel ID="PnlGlobalDetail" runat="server" SkinID="PnlWebPartDetail" Width="173px">

@@ -1,4 +1,4 @@
-<%@ Control Language="C#" AutoEventWireup="true" CodeFile="DocumentNew.ascx.cs" Inherits="Modules.Projects.Controls.Modules_Projects_Controls_DocumentNew" %>
+<%@ Control Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.Controls.Modules_Projects_Controls_DocumentNew" %>
 <asp:Panel ID="PnlNewDocument" runat="server" Height="450px" Visible="true" Width="320px">
     <asp:Panel ID="PnlMenu" runat="server" SkinID="PnlMenu" Height="20px" HorizontalAlign="Left" Width="320px">
         <asp:ImageButton ID="ImgBtnSave" runat="server" SkinID="ImgBtn_mn_save" OnClick="ImgBtnSave_Click" />

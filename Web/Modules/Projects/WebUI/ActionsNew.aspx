@@ -1,4 +1,4 @@
-<%@ Page Language="C#" AutoEventWireup="true" CodeFile="ActionsNew.aspx.cs" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_ActionsNew" %>
+<%@ Page Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_ActionsNew" %>
 <%@ Register Src="~/Modules/Projects/Controls/ActionNew.ascx" TagName="ActionNew" TagPrefix="uc1" %>
 <html xmlns="http://www.w3.org/1999/xhtml" >
 <head runat="server" id="Head1">

@@ -1,4 +1,4 @@
-<%@ Page Language="C#" MasterPageFile="~/Masters/Projects/SingleColumn.master" AutoEventWireup="true" Title="Untitled Page" CodeFile="Modules_Projects_WebUI_Actions.aspx.cs" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_Actions" %>
+<%@ Page Language="C#" MasterPageFile="~/Masters/Projects/SingleColumn.master" AutoEventWireup="true" Title="Untitled Page" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_Actions" %>
     <%@ Register Src="../Controls/ProjectHeader.ascx" TagName="ProjectHeader" TagPrefix="UC2" %>
 <%@ Register Src="../Controls/ActionList.ascx" TagName="ActionList" TagPrefix="UC1" %>
 <%@ Register Src="../Controls/DataVisibility.ascx" TagName="DataVisibility" TagPrefix="UC3" %>

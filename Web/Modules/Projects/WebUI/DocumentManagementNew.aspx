@@ -1,4 +1,4 @@
-<%@ Page Language="C#" AutoEventWireup="true" CodeFile="DocumentManagementNew.aspx.cs" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_DocumentManagementNew" %>
+<%@ Page Language="C#" AutoEventWireup="true" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_DocumentManagementNew" %>
 
 <%@ Register src="../Controls/DocumentNew.ascx" tagname="DocumentNew" tagprefix="uc1" %>
 

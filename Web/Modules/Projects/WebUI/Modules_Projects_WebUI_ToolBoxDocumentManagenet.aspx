@@ -1,4 +1,4 @@
-<%@ Page Language="C#"  AutoEventWireup="true" CodeFile="Modules_Projects_WebUI_ToolBoxDocumentManagenet.aspx.cs" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_ToolBoxDocumentManagenet" %>
+<%@ Page Language="C#"  AutoEventWireup="true" Inherits="Modules.Projects.WebUI.Modules_Projects_WebUI_ToolBoxDocumentManagenet" %>
 <%@ Register Src="../Controls/ToolBoxDocumentManagenet.ascx" TagName="ToolBoxDocumentManagenet"
     TagPrefix="uc1" %>
 <%@ Import Namespace="Resources" %>

@@ -1,0 +1,350 @@
+using System;
+using System.Collections.Generic;
+using System.Text.RegularExpressions;
+using Xunit;
+
+namespace CallCenter.Tests
+{
+    /// <summary>
+    /// Call centre, part 2: follow-ups (list, shift, cancel, send and receive), the events journal
+    /// and the event sheets, through the running site. Each test makes its own project: three
+    /// planned calls (day 0, 7 and 14 after inscription, the educator - the admin's intervening
+    /// party - calling the patient), a doctor, a coordinator and a helper of the admin, and two
+    /// patients whose follow-ups the plan procedure writes, as the patient screens do.
+    /// </summary>
+    public class FollowUpTests
+    {
+        const string Pages = "Modules/Projects/WebUI/";
+        const string Content = "ctl00$ContentPlaceHolder1$";
+
+        static string CreateProject()
+        {
+            var p = "F" + Guid.NewGuid().ToString("N").Substring(0, 8);
+            Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName, Phone, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (concat(@p, 'D'), 'Docteur', @p, '0100', now(), 'admin', now(), 'admin', now()), (concat(@p, 'C'), 'Coord', @p, '', now(), 'admin', now(), 'admin', now()), (concat(@p, 'E'), 'Aide', @p, '', now(), 'admin', now(), 'admin', now())", ("@p", p));
+            Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProductCode, ProjectLabel, ProjectManagerCode, StatusCode, ProportioningType, GivenQuantity, OfferedQuantity, UnitCapacity, LaunchDate, ArchivedFlag, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, '', @p, '1', '1', '2', 0, 2, 1, now() - interval 1 day, 0, now(), 'admin', now(), 'admin', now())", ("@p", p));
+            Site.Scalar("insert into BELVONIA_Actions (ProjectCode, ActionCode, ActionLabel, SequenceAction, FormCode, TimingModeCode, TimingDeadLineCode, RoleSourceCode, RoleDestinationCode, GenerationTypeCode, TimingFrequencyCode, ActivityFlagCode, EchantillonFlagCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, 'A1', 'Appel J0', 1, 'F1', '1', 0, '3', '5', '1', '1', '1', '0', now(), 'admin', now(), 'admin', now()), (@p, 'A2', 'Appel J7', 2, 'F2', '1', 7, '3', '5', '1', '1', '1', '0', now(), 'admin', now(), 'admin', now()), (@p, 'A3', 'Appel J14', 3, 'F3', '1', 14, '3', '5', '1', '1', '1', '0', now(), 'admin', now(), 'admin', now())", ("@p", p));
+            Site.Scalar("insert into BELVONIA_ProjectActors (ProjectCode, Actor, Role, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, concat(@p, 'D'), '2', now(), 'admin', now(), 'admin', now()), (@p, '1', '3', now(), 'admin', now(), 'admin', now()), (@p, concat(@p, 'E'), '3', now(), 'admin', now(), 'admin', now()), (@p, concat(@p, 'C'), '4', now(), 'admin', now(), 'admin', now())", ("@p", p));
+            Site.Scalar("insert into BELVONIA_ProjectHelpers (ProjectCode, InterveningKey, HelperKey, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, '1', concat(@p, 'E'), now(), 'admin', now(), 'admin', now())", ("@p", p));
+            foreach (var n in new[] { "1", "2" })
+            {
+                var c = p + "P" + n;
+                Site.Scalar("insert into BELVONIA_Patients (ProjectCode, PatientCode, Name, FirstName, BirthDate, SexCode, ActivityFlagCode, InscriptionDate, BeginTreatementDate, DateEndOfProgramm, StatusCode, EndOfProgrammFlagCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @c, concat('Nom', @n), 'Test', '1960-02-01', 'F', '1', curdate(), curdate(), '2040-01-01', 'ACTIF', '0', now(), 'admin', now(), 'admin', now())", ("@p", p), ("@c", c), ("@n", n));
+                Site.Scalar("insert into BELVONIA_PatientResponsibilities (ProjectCode, PatientCode, ResponsibilitieKey, ActivityFlagCode, DoctorKey, StructCode, EducatorKey, CoordinatorKey, BeginDate, EndDate, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @c, concat(@c, 'R'), '1', concat(@p, 'D'), '', '1', concat(@p, 'C'), curdate(), null, now(), 'admin', now(), 'admin', now())", ("@p", p), ("@c", c));
+                Site.Scalar("call BELVONIA_FollowUpsManagment('AllActionForOnePatient', '1', @p, '', @c)", ("@p", p), ("@c", c));
+            }
+            return p;
+        }
+
+        static Dictionary<string, string> Click(Site site, string button, Dictionary<string, string> values = null)
+        {
+            var v = values == null ? new Dictionary<string, string>() : new Dictionary<string, string>(values);
+            v[site.Name(button) + ".x"] = "5";
+            v[site.Name(button) + ".y"] = "5";
+            return v;
+        }
+
+        static void Event(Site site, string target, string argument = "")
+        {
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", target }, { "__EVENTARGUMENT", argument } });
+        }
+
+        static Site SignedIn(string page, string project)
+        {
+            var site = new Site();
+            site.SignIn();
+            site.Get(Pages + page);
+            var drp = site.Name("DrpProject");
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, project } });
+            return site;
+        }
+
+        static void Confirm(Site site)
+        {
+            Assert.Contains("MessageConfirmation.aspx", site.Html);
+            site.Get("Modules/Messages/WebUI/MessageConfirmation.aspx");
+            site.Post(Click(site, "ImgBtnValidate"));
+        }
+
+        static string Popup(Site site)
+        {
+            var m = Regex.Match(site.Html, "window.open\\(\"/CallCenter/([^\"]*)\"");
+            Assert.True(m.Success, "no window opened");
+            return m.Groups[1].Value;
+        }
+
+        static DateTime Date(string project, string patient, string action)
+        {
+            return (DateTime)Site.Scalar("select FollowupDate from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and ActionCode=@a", ("@p", project), ("@c", patient), ("@a", action));
+        }
+
+        static string Text(string sql, params (string, object)[] args)
+        {
+            return Convert.ToString(Site.Scalar(sql, args));
+        }
+
+        // ------------------------------------------------------------------ follow-ups
+
+        [Fact]
+        public void FollowUpListShowsTheProjectsFollowUpsAndFiltersByPatient()
+        {
+            var p = CreateProject();
+            using (var site = SignedIn("FollowUp.aspx", p))
+            {
+                Assert.Equal(6, Regex.Matches(site.Html, "GVFollowUpsManagment\\$ctl\\d\\d\\$ImgBtnFormRequest\"").Count);
+                site.Post(Click(site, "ImgBtnFilter1", new Dictionary<string, string> { { site.Name("TxtFilterPatienCode"), p + "P2" } }));
+                Assert.Equal(3, Regex.Matches(site.Html, "GVFollowUpsManagment\\$ctl\\d\\d\\$ImgBtnFormRequest\"").Count);
+                Assert.DoesNotContain(p + "P1", site.Html);
+            }
+        }
+
+        [Fact]
+        public void ShiftFromTheListMovesTheLaterFollowUpsOfThatPatientOnly()
+        {
+            var p = CreateProject();
+            using (var site = SignedIn("FollowUp.aspx", p))
+            {
+                site.Post(Click(site, "ImgBtnFilter1", new Dictionary<string, string> { { site.Name("TxtFilterPatienCode"), p + "P1" } }));
+                Event(site, Content + "FollowUpManagment1$MnuFollowUpsManagment", "0:0");
+                var url = Popup(site);
+                Assert.Contains("FollowUpShift.aspx?FollowupCode=A1%7c" + p + "P1%7c00", url);
+                var a1 = Date(p, p + "P1", "A1");
+                site.Get(url);
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> {
+                    { site.Name("DTPShiftingDate\\$txtDate"), a1.AddDays(3).ToString("dd/MM/yyyy") },
+                    { site.Name("TxtComment"), "Patient absent" }, { site.Name("ChkChiftAll"), "on" } }));
+                Assert.Equal(a1.AddDays(3), Date(p, p + "P1", "A1"));
+                Assert.Equal(a1.AddDays(10), Date(p, p + "P1", "A2"));
+                Assert.Equal(a1.AddDays(17), Date(p, p + "P1", "A3"));
+                Assert.Equal(a1.AddDays(7), Date(p, p + "P2", "A2"));
+                Assert.Equal("0", Text("select EventCode from BELVONIA_Events where ProjectCode=@p and ConcerningKey=@c", ("@p", p), ("@c", p + "P1")));
+            }
+        }
+
+        [Fact]
+        public void ShiftFromTheCallRefusesAnEarlierDateThenMovesTheLaterFollowUps()
+        {
+            var p = CreateProject();
+            var a1 = Date(p, p + "P2", "A1");
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(Pages + "FollowUpShiftFromCallCenter.aspx?FollowupCode=" + Uri.EscapeDataString("A1|" + p + "P2|00") + "&ProjectCode=" + p);
+                var page = site.Html;
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> {
+                    { site.Name("DTPShiftingDate\\$txtDate"), a1.AddDays(-2).ToString("dd/MM/yyyy") }, { site.Name("TxtComment"), "trop tot" } }));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal(a1, Date(p, p + "P2", "A1"));
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> {
+                    { site.Name("DTPShiftingDate\\$txtDate"), a1.AddDays(2).ToString("dd/MM/yyyy") },
+                    { site.Name("TxtComment"), "rappeler" }, { site.Name("ChkChiftAll"), "on" } }));
+                Assert.Equal(a1.AddDays(2), Date(p, p + "P2", "A1"));
+                Assert.Equal(a1.AddDays(9), Date(p, p + "P2", "A2"));
+                Assert.Equal(a1.AddDays(7), Date(p, p + "P1", "A2"));
+            }
+        }
+
+        [Fact]
+        public void CancelNeedsACommentThenCancelsTheFollowUp()
+        {
+            var p = CreateProject();
+            using (var site = SignedIn("FollowUp.aspx", p))
+            {
+                site.Post(Click(site, "ImgBtnFilter1", new Dictionary<string, string> { { site.Name("TxtFilterPatienCode"), p + "P2" } }));
+                Event(site, Content + "FollowUpManagment1$MnuFollowUpsManagment", "0:1");
+                var url = Popup(site);
+                Assert.Contains("FollowUpCancellaton.aspx?", url);
+                site.Get(url);
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> { { site.Name("TxtComment"), "" } }));
+                Assert.Equal("00", Text("select FollowupStatusCode from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and ActionCode='A1'", ("@p", p), ("@c", p + "P2")));
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> { { site.Name("TxtComment"), "Ne souhaite plus" } }));
+                Assert.Equal("02", Text("select FollowupStatusCode from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and ActionCode='A1'", ("@p", p), ("@c", p + "P2")));
+                Assert.Equal("00", Text("select FollowupStatusCode from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and ActionCode='A2'", ("@p", p), ("@c", p + "P2")));
+                Assert.Equal("Ne souhaite plus", Text("select Comment from BELVONIA_Events where ProjectCode=@p and EventCode='2'", ("@p", p)));
+            }
+        }
+
+        [Fact]
+        public void SendReassignsTheTickedFollowUpToAHelperAndReceiveTakesItBack()
+        {
+            var p = CreateProject();
+            const string Send = "FollowUpSend1$";
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(Pages + "FollowUpSend.aspx?ProjectCode=" + p + "&Mode=SEND&InterveningKey=1");
+                var first = Regex.Match(site.Html, "name=\"(" + Regex.Escape(Send) + "GVFollowUpsManagment\\$ctl02\\$ChkFlag)\"").Groups[1].Value;
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> { { Send + "RbtFollowUps", "FUP" }, { Send + "DrpActor", p + "E" }, { first, "on" } }));
+                Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_FollowUps where ProjectCode=@p and SourceKey=@e", ("@p", p), ("@e", p + "E"))));
+                Assert.Equal(5L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_FollowUps where ProjectCode=@p and SourceKey='1'", ("@p", p))));
+                Assert.Equal(p + "E", Text("select ConcerningKey from BELVONIA_Events where ProjectCode=@p and EventCode='10'", ("@p", p)));
+
+                site.Get(Pages + "FollowUpSend.aspx?ProjectCode=" + p + "&Mode=RECIVE&InterveningKey=1");
+                var rows = Regex.Matches(site.Html, "name=\"(" + Regex.Escape(Send) + "GVFollowUpsManagment\\$ctl\\d\\d\\$ChkFlag)\"");
+                Assert.Single(rows);
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> { { Send + "RbtFollowUps", "FUP" }, { Send + "DrpActor", "1" }, { rows[0].Groups[1].Value, "on" } }));
+                Assert.Equal(6L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_FollowUps where ProjectCode=@p and SourceKey='1'", ("@p", p))));
+            }
+        }
+
+        // ------------------------------------------------------------------ events journal
+
+        static Dictionary<string, string> EventValues(string prefix, string project, string comment)
+        {
+            return new Dictionary<string, string> {
+                { prefix + "DrpEvent", "EV1" }, { prefix + "DrpCallingRole", "2" }, { prefix + "DrpCallingActor", project + "D" },
+                { prefix + "DrpConcerningRole", "5" }, { prefix + "DrpConcerningActor", project + "P1" }, { prefix + "DrpCategory", "1" },
+                { prefix + "DTPEventDate$txtDate", DateTime.Today.ToString("dd/MM/yyyy") }, { prefix + "TxtComment", comment } };
+        }
+
+        static void ChooseActors(Site site, string prefix)
+        {
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", prefix + "DrpCallingRole" }, { prefix + "DrpCallingRole", "2" } });
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", prefix + "DrpConcerningRole" }, { prefix + "DrpCallingRole", "2" }, { prefix + "DrpConcerningRole", "5" } });
+        }
+
+        [Fact]
+        public void EventsJournalNewEditCloseAndDelete()
+        {
+            var p = CreateProject();
+            const string List = Content + "EventList1$";
+            using (var site = SignedIn("EventManagement.aspx", p))
+            {
+                Event(site, List + "MEvents", "0:0");
+                site.Get(Popup(site));
+                ChooseActors(site, "EventNew1$");
+                site.Post(Click(site, "ImgBtnSave", EventValues("EventNew1$", p, "Premier appel")));
+                Assert.Equal("MANUEL|00|" + p + "D|" + p + "P1", Text("select concat_ws('|', EventModeCode, StatusCode, CallingKey, ConcerningKey) from BELVONIA_Events where ProjectCode=@p and Comment='Premier appel'", ("@p", p)));
+
+                site.Get(Pages + "EventManagement.aspx");
+                Assert.Contains("Premier appel", site.Html);
+                Event(site, List + "MEvents", "0:1");
+                site.Get(Popup(site));
+                var edit = EventValues("EventEdit1$", p, "Appel rectifie");
+                edit["EventEdit1$DrpConcerningActor"] = p + "P2";
+                site.Post(Click(site, "ImgBtnSave", edit));
+                Assert.Equal(p + "P2", Text("select ConcerningKey from BELVONIA_Events where ProjectCode=@p and Comment='Appel rectifie'", ("@p", p)));
+
+                site.Get(Pages + "EventManagement.aspx");
+                site.Post(new Dictionary<string, string> { { List + "GVEvents$ctl02$ImgBtnClosed.x", "5" }, { List + "GVEvents$ctl02$ImgBtnClosed.y", "5" } });
+                Assert.Equal("01", Text("select StatusCode from BELVONIA_Events where ProjectCode=@p", ("@p", p)));
+                site.Post(new Dictionary<string, string> { { List + "GVEvents$ctl02$ImgBtnMailing.x", "5" }, { List + "GVEvents$ctl02$ImgBtnMailing.y", "5" } });
+                Assert.Contains("mailto:", site.Html);
+
+                Event(site, List + "MEvents", "0:2");
+                Confirm(site);
+                Assert.Equal(0L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Events where ProjectCode=@p", ("@p", p))));
+            }
+        }
+
+        [Fact]
+        public void ToolboxQuickEntryAsksBeforeSavingTheSameEventTwice()
+        {
+            var p = CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(Pages + "EventManagement.aspx");
+                site.Post(Click(site, "ImgBtnEvent"));
+                Assert.Contains("ToolBoxEventManagement.aspx", site.Html);
+                site.Get(Pages + "ToolBoxEventManagement.aspx");
+                const string T = "ToolBoxEventManagement1$";
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", T + "DrpProject" }, { T + "DrpProject", p } });
+                ChooseActors(site, T);
+                var values = EventValues(T, p, "Saisie rapide");
+                values[T + "DrpProject"] = p;
+                site.Post(Click(site, "ImgBtnSave", values));
+                Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Events where ProjectCode=@p", ("@p", p))));
+                site.Post(Click(site, "ImgBtnSave", values));
+                Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Events where ProjectCode=@p", ("@p", p))));
+                Confirm(site);
+                Assert.Equal(2L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Events where ProjectCode=@p and Comment='Saisie rapide'", ("@p", p))));
+            }
+        }
+
+        // ------------------------------------------------------------------ event sheets
+
+        const string Sheet = "EventSheetManagement1$";
+
+        static Dictionary<string, string> SheetValues(string type, string patient, string eventLabel, string end)
+        {
+            var today = DateTime.Today.ToString("dd/MM/yyyy");
+            return new Dictionary<string, string> {
+                { Sheet + "DrpFicheType", type }, { Sheet + "DrpPatient", patient }, { Sheet + "DrpEvent", eventLabel },
+                { Sheet + "TxtComment", "Description " + eventLabel }, { Sheet + "DTPCallDate$txtDate", today },
+                { Sheet + "DTPBeginEventDate$txtDate", DateTime.Today.AddDays(-2).ToString("dd/MM/yyyy") }, { Sheet + "DTPEndEventDate$txtDate", end },
+                { Sheet + "DTPProductBeginEventDate$txtDate", today }, { Sheet + "DTPProductEndEventDate$txtDate", today },
+                { Sheet + "ChkEvolution$1", "EO1" }, { Sheet + "RbtEffect", "24" } };
+        }
+
+        [Fact]
+        public void EffectSheetNewEditValidateAndExport()
+        {
+            var p = CreateProject();
+            const string List = Content + "EventSheetList1$";
+            const string Detail = Content + "EventSheetDetail1$";
+            using (var site = SignedIn("EventFiches.aspx", p))
+            {
+                Event(site, List + "MEventReport", "0:0");
+                site.Get(Popup(site));
+                var values = SheetValues("EFFECT", p + "P1", "Nausées", "");
+                site.Post(new Dictionary<string, string>(values) { { "__EVENTTARGET", Sheet + "DrpFicheType" } });
+                site.Post(Click(site, "ImgBtnSave", values));
+                Assert.Equal("EFFECT|Nausées|00|" + p + "D", Text("select concat_ws('|', FicheTypeCode, EventCode, StatusCode, DoctorCode) from BELVONIA_EventReports where ProjectCode=@p", ("@p", p)));
+                Assert.Equal("EO1", Text("select FieldCode from BELVONIA_EventReportsDetails where ProjectCode=@p and keyWord='EVOLUTION'", ("@p", p)));
+
+                site.Get(Pages + "EventFiches.aspx");
+                Assert.Contains(p + "P1", site.Html);
+                site.Post(new Dictionary<string, string> { { List + "GVEventReport$ctl02$ImgBtnEdit.x", "5" }, { List + "GVEventReport$ctl02$ImgBtnEdit.y", "5" } });
+                var edit = Popup(site);
+                Assert.Contains("Mode=Edit01", edit);
+                site.Get(edit);
+                values[Sheet + "TxtComment"] = "Nausees persistantes";
+                site.Post(Click(site, "ImgBtnSave", values));
+                Assert.Equal("Nausees persistantes", Text("select Description from BELVONIA_EventReports where ProjectCode=@p", ("@p", p)));
+
+                site.Get(edit);
+                site.Post(Click(site, "ImgBtnValidate", values));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal("00", Text("select StatusCode from BELVONIA_EventReports where ProjectCode=@p", ("@p", p)));
+                values[Sheet + "DTPEndEventDate$txtDate"] = DateTime.Today.ToString("dd/MM/yyyy");
+                site.Post(Click(site, "ImgBtnValidate", values));
+                Confirm(site);
+                Assert.Equal("01", Text("select StatusCode from BELVONIA_EventReports where ProjectCode=@p", ("@p", p)));
+                Assert.Equal("3", Text("select EventCode from BELVONIA_Events where ProjectCode=@p and EventModeCode='AUTO'", ("@p", p)));
+
+                site.Get(Pages + "EventFiches.aspx");
+                Event(site, Detail + "MnuDetail", "0:1");
+                Assert.Contains("Nausees persistantes", site.Html);
+                site.Post(new Dictionary<string, string> { { Detail + "ImgBtnExport.x", "5" }, { Detail + "ImgBtnExport.y", "5" } });
+                Assert.Contains("ExportEventSheetOption.aspx", site.Html);
+                site.Get(Pages + "ExportEventSheetOption.aspx");
+                site.Post(Click(site, "ImgBtnValidate", new Dictionary<string, string> { { "ExportEventSheetOption1$RbtExportType", "CRYSTALREPORT" } }));
+                site.Get(Pages + "ExportSheet.aspx");
+                Assert.Contains("Nausees persistantes", site.Html);
+            }
+        }
+
+        [Fact]
+        public void ValidatedStopSheetStopsThePatientAndDropsItsOpenFollowUps()
+        {
+            var p = CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(Pages + "EventFiches.aspx");
+                site.Get(Pages + "EventSheetManagement.aspx?ProjectCode=" + p + "&PatientCode=" + p + "P2&EventCode=" + Uri.EscapeDataString("Arrêt du traitement") + "&Mode=New02");
+                var values = SheetValues("STOP", p + "P2", "Arrêt du traitement", DateTime.Today.ToString("dd/MM/yyyy"));
+                site.Post(Click(site, "ImgBtnSave", values));
+                var report = Text("select ReportCode from BELVONIA_EventReports where ProjectCode=@p and FicheTypeCode='STOP'", ("@p", p));
+                Assert.NotEqual("", report);
+                site.Get(Pages + "EventSheetManagement.aspx?Nature=MANUEL&EventCode=" + Uri.EscapeDataString("Arrêt du traitement") + "&FEITYPE=STOP&ProjectCode=" + p + "&PatientCode=" + p + "P2&ReportCode=" + report + "&Mode=Edit01");
+                site.Post(Click(site, "ImgBtnValidate", values));
+                Confirm(site);
+                Assert.Equal("01", Text("select StatusCode from BELVONIA_EventReports where ProjectCode=@p", ("@p", p)));
+                Assert.Equal("1|0", Text("select concat_ws('|', StopFlagCode, ActivityFlagCode) from BELVONIA_Patients where ProjectCode=@p and PatientCode=@c", ("@p", p), ("@c", p + "P2")));
+                Assert.Equal(0L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c", ("@p", p), ("@c", p + "P2"))));
+                Assert.Equal(3L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c", ("@p", p), ("@c", p + "P1"))));
+            }
+        }
+    }
+}
