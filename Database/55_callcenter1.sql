@@ -85,9 +85,10 @@ BEGIN
 END //
 
 -- Modes <X><culture>: FormCode (the patient's follow-up of form @ActionCode), FollowupCode
--- (@ActionCode = 'Action|Patient|Type'), PatientCode, FirstVisite/LastVisite (first/last by
--- date), NextVisite (first open one), PreviousVisite (last closed one); MaxFollowUpDate (no
--- culture): the last date of the patient's open follow-ups (empty when none).
+-- (@ActionCode = 'Action|Patient|Type'), PatientCode, FirstVisite (first by date), LastVisite (the
+-- last visit done: break and stop dates may not precede it), NextVisite (first open one),
+-- PreviousVisite (last closed one); MaxFollowUpDate (no culture): the last date of the patient's
+-- open follow-ups (empty when none).
 CREATE OR REPLACE PROCEDURE BELVONIA_FollowUpsGet(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50), IN ProjectCode VARCHAR(50),
   IN ActionCode VARCHAR(255), IN PatientCode VARCHAR(50), IN FollowupTypeCode VARCHAR(50))
 BEGIN
@@ -104,7 +105,8 @@ BEGIN
         OR (m = 'FollowupCode' AND f.ActionCode = SUBSTRING_INDEX(ActionCode, '|', 1)
             AND f.PatientCode = SUBSTRING_INDEX(SUBSTRING_INDEX(ActionCode, '|', 2), '|', -1)
             AND f.FollowupTypeCode = SUBSTRING_INDEX(ActionCode, '|', -1) AND f.AssociateTreatmentCode = '00')
-        OR (m IN ('PatientCode', 'FirstVisite', 'LastVisite') AND f.PatientCode = PatientCode AND f.AssociateTreatmentCode = '00')
+        OR (m IN ('PatientCode', 'FirstVisite') AND f.PatientCode = PatientCode AND f.AssociateTreatmentCode = '00')
+        OR (m = 'LastVisite' AND f.PatientCode = PatientCode AND f.FollowupStatusCode = '01' AND f.AssociateTreatmentCode = '00')
         OR (m = 'NextVisite' AND f.PatientCode = PatientCode AND f.FollowupStatusCode = '00' AND f.AssociateTreatmentCode = '00')
         OR (m = 'PreviousVisite' AND f.PatientCode = PatientCode AND f.FollowupStatusCode = '01' AND f.AssociateTreatmentCode = '00'))
       ORDER BY CASE WHEN m IN ('LastVisite', 'PreviousVisite') THEN -DATEDIFF(f.FollowupDate, '2000-01-01') ELSE DATEDIFF(f.FollowupDate, '2000-01-01') END
@@ -416,10 +418,33 @@ BEGIN
 END //
 
 -- QuestionCode / ChoiceCode: the patient's answers to the question (of that choice), every form.
+-- Maladie (event sheets): the patient's diseases, answers of request questions (nature 2) whose code
+-- is a MALADIE referenciel (the sheet details label them from it). Traitement, FicheTraitement<culture>:
+-- the patient's associated treatments, the products retained by the multicriteria search questions
+-- (response type 8), each with the dates of the first and last form that holds it.
 CREATE OR REPLACE PROCEDURE BELVONIA_FormDataChoicesList(IN Mode VARCHAR(50), IN ProjectCode VARCHAR(50), IN PatientCode VARCHAR(50),
   IN FormCode VARCHAR(50), IN SequenceArea INT, IN QuestionCode VARCHAR(50), IN ChoiceCode VARCHAR(50), IN ChoiceValue VARCHAR(1000),
   IN PrecisionValue VARCHAR(1000))
 BEGIN
+  IF Mode = 'Maladie' THEN
+    SELECT c.ChoiceCode, MAX(c.ChoiceValue) AS ChoiceValue
+    FROM BELVONIA_FormDataChoices c
+    JOIN Privetec_Referenciels r ON r.KeyWord = 'MALADIE' AND r.Code = c.ChoiceCode
+    WHERE c.ProjectCode = ProjectCode AND c.PatientCode = PatientCode
+      AND EXISTS (SELECT 1 FROM BELVONIA_Questions q WHERE q.QuestionCode = c.QuestionCode AND q.QuestionNatureCode = '2')
+    GROUP BY c.ChoiceCode
+    ORDER BY ChoiceValue;
+  ELSEIF Mode = 'Traitement' OR Mode LIKE 'FicheTraitement%' THEN
+    SELECT c.ChoiceCode, MAX(c.ChoiceValue) AS ChoiceValue,
+      MIN(COALESCE(h.FormDate, h.CreatedDate, c.CreatedDate, NOW())) AS FormDateBegin,
+      MAX(COALESCE(h.FormDate, h.CreatedDate, c.CreatedDate, NOW())) AS FormDateEnd
+    FROM BELVONIA_FormDataChoices c
+    LEFT JOIN BELVONIA_FormDataHeaders h ON h.ProjectCode = c.ProjectCode AND h.PatientCode = c.PatientCode AND h.FormCode = c.FormCode
+    WHERE c.ProjectCode = ProjectCode AND c.PatientCode = PatientCode
+      AND EXISTS (SELECT 1 FROM BELVONIA_Questions q WHERE q.QuestionCode = c.QuestionCode AND q.ResponseTypeCode = '8')
+    GROUP BY c.ChoiceCode
+    ORDER BY ChoiceValue;
+  ELSE
   SELECT c.ProjectCode, c.PatientCode, c.FormCode, c.SequenceArea, c.QuestionCode, c.ChoiceCode, c.ChoiceValue, c.PrecisionValue,
     IFNULL(c.CreatedDate, NOW()) AS CreatedDate, c.CreatedBy, IFNULL(c.ModifiedDate, NOW()) AS ModifiedDate, c.ModifiedBy,
     IFNULL(c.LastUpdate, NOW()) AS LastUpdate
@@ -427,6 +452,7 @@ BEGIN
   WHERE c.ProjectCode = ProjectCode AND c.PatientCode = PatientCode AND c.QuestionCode = QuestionCode
     AND (Mode <> 'ChoiceCode' OR c.ChoiceCode = ChoiceCode)
   ORDER BY c.FormCode;
+  END IF;
 END //
 
 -- ChoiceCode: answers of the question holding that choice code; FormCode: answers in the form.
@@ -441,13 +467,13 @@ BEGIN
 END //
 
 -- ------------------------------------------------------------ product search
--- All: products whose label (and codes given) match the LIKE patterns.
+-- All: products whose label holds the text typed (and whose codes match the LIKE patterns given).
 CREATE OR REPLACE PROCEDURE BELVONIA_ProductsSearch(IN Mode VARCHAR(50), IN ProductCode VARCHAR(50), IN ProductLabel VARCHAR(255),
   IN TherapeuticClass1Code VARCHAR(50), IN TherapeuticClass2Code VARCHAR(50), IN CompetitorFlagCode VARCHAR(50), IN chimicalCode VARCHAR(255),
   IN LaboratoryCode VARCHAR(50), IN IsNotChoiceFlagCode VARCHAR(50))
 BEGIN
   SELECT p.* FROM BELVONIA_Products p
-  WHERE p.ProductLabel LIKE IF(IFNULL(ProductLabel, '') = '', '%', ProductLabel)
+  WHERE p.ProductLabel LIKE CONCAT('%', IFNULL(ProductLabel, ''), '%')
     AND IFNULL(p.ProductCode, '') LIKE IF(IFNULL(ProductCode, '') = '', '%', ProductCode)
     AND IFNULL(p.TherapeuticClass1Code, '') LIKE IF(IFNULL(TherapeuticClass1Code, '') = '', '%', TherapeuticClass1Code)
     AND IFNULL(p.LaboratoryCode, '') LIKE IF(IFNULL(LaboratoryCode, '') = '', '%', LaboratoryCode)

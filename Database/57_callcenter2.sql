@@ -224,6 +224,24 @@ INSERT IGNORE INTO Privetec_References (KeyWord, Code, LabelFr, LabelEn, Created
   ('EVENTFICHELABEL', '24', 'Oui', 'Yes', NOW(), 'admin', NOW(), 'admin', NOW()),
   ('EVENTFICHELABEL', '25', 'Non', 'No', NOW(), 'admin', NOW(), 'admin', NOW());
 
+-- Types of the automatic journal events (mode AUTO, labelled from these references): the codes the
+-- code writes itself (EventsInsertAuto callers, FollowUpSend's reassignment "10", which the
+-- editions' events choice leaves out).
+INSERT IGNORE INTO Privetec_References (KeyWord, Code, LabelFr, LabelEn, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) VALUES
+  ('EVENT', '0', 'Visite décalée', 'Follow-up shifted', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '1', 'Visite abandonnée après retards', 'Follow-up dropped after delays', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '2', 'Visite annulée', 'Follow-up cancelled', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '3', 'Effet indésirable', 'Adverse effect', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '4', 'Interruption du patient', 'Patient break', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '5', 'Arrêt du patient', 'Patient stop', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '6', 'Reprise du patient', 'Patient return', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '7', 'Echantillons hors visite', 'Samples outside a visit', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '9', 'Visite annulée par l''interruption', 'Follow-up cancelled by the break', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '10', 'Visite transférée', 'Follow-up reassigned', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '11', 'Inscription du patient', 'Patient registration', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '12', 'Echantillons d''une visite rectifiés', 'Samples of a visit corrected', NOW(), 'admin', NOW(), 'admin', NOW()),
+  ('EVENT', '13', 'Fin de programme', 'End of programme', NOW(), 'admin', NOW(), 'admin', NOW());
+
 INSERT IGNORE INTO Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) VALUES
   ('REFERENCIEL', 'EVENT', 'Evénements', NOW(), 'admin', NOW(), 'admin', NOW()),
   ('REFERENCIEL', 'INDESIRABLEEVENT', 'Evénements indésirables', NOW(), 'admin', NOW(), 'admin', NOW()),

@@ -4,12 +4,9 @@ using System.Web.UI;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
-using Objects.BLL;
-using Objects.DAL;
 using System.Data.SqlClient;
 using System.Xml.Xsl;
 using System.Xml.XPath;
-using Telerik.Web.UI;
 using System.Xml.Serialization;
 using Resources;
 

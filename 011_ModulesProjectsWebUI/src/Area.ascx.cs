@@ -6,9 +6,6 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using System.Data.SqlTypes;
 using System.Data.SqlClient;
-using Telerik.Web.UI;
-using Objects.BLL;
-using Objects.DAL;
 using Resources;
 using Objects.Commun;
 

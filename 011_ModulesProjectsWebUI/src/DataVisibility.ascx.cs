@@ -5,10 +5,7 @@ using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using Resources;
-using Objects.BLL;
-using Objects.DAL;
 using System.Data.SqlClient;
-using Objects.Utilities;
 using Objects.Commun;
 using System.Web.SessionState;
 using System.Web.Services;
@@ -17,7 +14,6 @@ using System.Web.Configuration;
 using System.Xml.Xsl;
 using System.Xml.XPath;
 using System.Security.Cryptography;
-using Telerik.Web.UI;
 using System.Net.Security;
 
 

@@ -6,14 +6,9 @@ using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
 using System.Data.SqlClient;
 using Objects.Commun;
-using Objects.BLL;
-using Objects.DAL;
-using Proxy.Core.Channel;
-using Telerik.Web.UI;
 using System.Xml.XPath;
 using System.Xml.Xsl;
 using Profile = System.Web.Profile.ProfileBase;
-using Melrivan.Common;
 using System.Xml.Serialization;
 
 public partial class Masters_CallCenter_Controls_Header : System.Web.UI.UserControl

@@ -6,7 +6,6 @@ using System.Web.UI.HtmlControls;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using Objects.Commun;
-using BLL.Projects;
 using BLL;
 using System.Web.SessionState;
 namespace Modules.Projects.WebUI

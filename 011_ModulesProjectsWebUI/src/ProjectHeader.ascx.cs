@@ -7,12 +7,8 @@ using System.Web.UI.HtmlControls;
 using System.Xml.XPath;
 using System.Data.SqlClient;
 using System.Xml.Xsl;
-using Telerik.Web.UI;
 using Objects.Commun;
-using Objects.BLL;
-using Objects.DAL;
 using Resources;
-using Proxy.Core.Channel;
 using System.Web.Services;
 
 namespace Modules.Projects.WebUI

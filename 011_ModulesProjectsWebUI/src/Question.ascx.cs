@@ -4,8 +4,6 @@ using System.Web.UI;
 using System.Web.UI.WebControls;
 using System.Web.UI.WebControls.WebParts;
 using System.Web.UI.HtmlControls;
-using Objects.BLL;
-using Objects.DAL;
 using System.Data.SqlTypes;
 using Objects.Commun;
 using Resources;

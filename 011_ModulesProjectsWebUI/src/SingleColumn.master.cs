@@ -1,9 +1,6 @@
 using System.Web;
 using System.Web.Profile;
 using Objects.Commun;
-using Objects.BLL;
-using Objects.DAL;
-using System.Windows.Forms;
 using System.Xml.XPath;
 using System.Xml.Xsl;
 

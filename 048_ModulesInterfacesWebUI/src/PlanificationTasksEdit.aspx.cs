@@ -2,13 +2,12 @@
 
 using System;
 using Objects.Commun;
-using Modules.Interfaces.Functions;
-using App.VSProject;
 
 #endregion
 
 namespace Modules.Interfaces.WebUI
 {
+    using Commun = Objects.Commun.Commun;
     ///<summary>
     ///Page:Modifier une tâche de planification
     ///</summary>

@@ -79,6 +79,9 @@ namespace Privetec.Web.Controls
         {
             get
             {
+                // The text box joins the tree first (here and where DateValue sets it), so its text
+                // is kept in its view state and read back even when the box is not posted (disabled).
+                EnsureChildControls();
                 return txtDate.Text;
             }
         }
@@ -102,6 +105,7 @@ namespace Privetec.Web.Controls
             }
             set
             {
+                EnsureChildControls();
                 // Set our underlying TextBox value to our date value.
                 if (value == DateTime.MinValue)
                 {

@@ -16,7 +16,7 @@ namespace CallCenter.Tests
         const string Wizard = "Modules/Projects/WebUI/PatientAdvancedParameter.aspx?ProjectCode=";
         const string WorkList = "Modules/Projects/WebUI/CallCenter.aspx";
 
-        static Dictionary<string, string> Click(Site site, string button)
+        internal static Dictionary<string, string> Click(Site site, string button)
         {
             return new Dictionary<string, string> { { site.Name(button) + ".x", "5" }, { site.Name(button) + ".y", "5" } };
         }
@@ -24,7 +24,7 @@ namespace CallCenter.Tests
         /// <summary>A project with actions A1 (form 1, due at inscription, a sample given) and A2
         /// (form 2, seven days later, the last visit), form 1 asking a number, a text, a required
         /// radio list and a check-box list, each shown (visibility "0", the designer's default).</summary>
-        static string CreateProject()
+        internal static string CreateProject()
         {
             var p = "C" + Guid.NewGuid().ToString("N").Substring(0, 8);
             Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProductCode, ProjectLabel, ProjectManagerCode, StatusCode, ProportioningType, GivenQuantity, OfferedQuantity, UnitCapacity, LaunchDate, ArchivedFlag, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, '', @p, '1', '1', '2', 0, 2, 1, now() - interval 1 day, 0, now(), 'admin', now(), 'admin', now())", ("@p", p));
@@ -52,7 +52,7 @@ namespace CallCenter.Tests
 
         /// <summary>New patient through the wizard: identity, then the care team (doctor, educator
         /// = admin, coordinator, work place). Returns the patient's code.</summary>
-        static string CreatePatient(Site site, string project, string name)
+        internal static string CreatePatient(Site site, string project, string name)
         {
             site.Get(Wizard + project);
             var identity = Click(site, "ImgBtnSaveNew");
@@ -77,13 +77,13 @@ namespace CallCenter.Tests
 
         /// <summary>The work list's grid (the data-visibility panel beside it names the next and
         /// last visits too).</summary>
-        static string Grid(string html)
+        internal static string Grid(string html)
         {
             var start = html.IndexOf("GVFollowUpsManagment");
             return start < 0 ? "" : html.Substring(start, html.IndexOf("</table>", start) - start);
         }
 
-        static void ChooseProject(Site site, string project)
+        internal static void ChooseProject(Site site, string project)
         {
             site.Get(WorkList);
             site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProject") }, { site.Name("DrpProject"), project } });
@@ -152,7 +152,7 @@ namespace CallCenter.Tests
 
         /// <summary>Opens the patient's call of the given visit from the work list (all open calls
         /// when the visit is a later one).</summary>
-        static void OpenCall(Site site, string project, string visit = "Appel J0")
+        internal static void OpenCall(Site site, string project, string visit = "Appel J0")
         {
             ChooseProject(site, project);
             if (visit != "Appel J0")
@@ -165,7 +165,7 @@ namespace CallCenter.Tests
 
         /// <summary>The answers to form 1 as a user gives them: each question kept (its box
         /// ticked), 72, a comment, "Oui" (unless left empty) and "Non"; then the button.</summary>
-        static Dictionary<string, string> Answers(Site site, string button, bool radio = true)
+        internal static Dictionary<string, string> Answers(Site site, string button, bool radio = true)
         {
             var d = Click(site, button);
             for (int i = 0; i < 4; i++)
@@ -180,7 +180,7 @@ namespace CallCenter.Tests
         }
 
         /// <summary>Answers yes in the confirmation pop-up the page opened.</summary>
-        static void Confirm(Site site)
+        internal static void Confirm(Site site)
         {
             site.Get("Modules/Messages/WebUI/MessageConfirmation.aspx");
             site.Post(Click(site, "ImgBtnValidate"));
@@ -193,12 +193,12 @@ namespace CallCenter.Tests
                 ("@p", project), ("@c", patient), ("@s", sequence)) as string;
         }
 
-        static string Status(string project, string patient, string action)
+        internal static string Status(string project, string patient, string action)
         {
             return (string)Site.Scalar("select FollowupStatusCode from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and ActionCode=@a", ("@p", project), ("@c", patient), ("@a", action));
         }
 
-        static object Patient(string column, string project, string patient)
+        internal static object Patient(string column, string project, string patient)
         {
             return Site.Scalar("select " + column + " from BELVONIA_Patients where ProjectCode=@p and PatientCode=@c", ("@p", project), ("@c", patient));
         }

@@ -258,6 +258,23 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void EventsPopupOffersTheAutomaticEventTypesExceptTheReassignment()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(Pages + "Events.aspx?EditionNumTreat=0502&SelectionCode=");
+                var offered = new List<string>();
+                foreach (Match m in Regex.Matches(Options(site, "LstSelectedEvent"), "value=\"([^\"]*)\""))
+                    offered.Add(m.Groups[1].Value);
+                // The journal's automatic events (the code writes them with these codes) can be counted.
+                foreach (var code in new[] { "0", "2", "3", "5", "11", "13" })
+                    Assert.Contains(code, offered);
+                Assert.DoesNotContain("10", offered);
+            }
+        }
+
+        [Fact]
         public void ListOfAnotherModuleExportsToPdf()
         {
             var k = "L" + Guid.NewGuid().ToString("N").Substring(0, 8);

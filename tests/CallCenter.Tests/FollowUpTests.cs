@@ -324,6 +324,53 @@ namespace CallCenter.Tests
             }
         }
 
+        /// <summary>The sheet lists the patient's diseases (answers of a request question over the
+        /// MALADIE referenciel) and associated treatments (products retained by a multicriteria
+        /// search question), not his other answers.</summary>
+        [Fact]
+        public void SheetListsThePatientsDiseasesAndAssociatedTreatments()
+        {
+            var p = CreateProject();
+            var patient = p + "P1";
+            Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label) values ('MALADIE', concat(@p, 'M'), concat('Diabete ', @p))", ("@p", p));
+            Site.Scalar("insert into BELVONIA_Products (ProductCode, ProductLabel) values (concat(@p, 'T1'), concat('Metformine ', @p)), (concat(@p, 'T2'), concat('Insuline ', @p))", ("@p", p));
+            // Question codes are numbers (the library sorts them as such).
+            var q = new Random().Next(1000000000, 2000000000);
+            Site.Scalar("insert into BELVONIA_Questions (ProjectCode, QuestionCode, QuestionLabel, QuestionRequest, ResponseTypeCode, QuestionNatureCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values " +
+                "(@p, @m, 'Maladies', 'select Code, Label from Privetec_Referenciels where KeyWord = ''MALADIE''', '5', '2', now(), 'admin', now(), 'admin', now()), " +
+                "(@p, @t, 'Traitements', '', '8', '1', now(), 'admin', now(), 'admin', now()), (@p, @x, 'Autre', '', '5', '1', now(), 'admin', now(), 'admin', now())",
+                ("@p", p), ("@m", q.ToString()), ("@t", (q + 1).ToString()), ("@x", (q + 2).ToString()));
+            Site.Scalar("insert into BELVONIA_FormDataHeaders (ProjectCode, PatientCode, FormCode, FormDate, StatusCode) values (@p, @c, 'F1', '2026-01-05', '01'), (@p, @c, 'F2', '2026-02-10', '01')", ("@p", p), ("@c", patient));
+            Site.Scalar("insert into BELVONIA_FormDataChoices (ProjectCode, PatientCode, FormCode, SequenceArea, QuestionCode, ChoiceCode, ChoiceValue) values " +
+                "(@p, @c, 'F1', 1, @m, concat(@p, 'M'), concat('Diabete ', @p)), (@p, @c, 'F2', 1, @m, concat(@p, 'M'), concat('Diabete ', @p)), " +
+                "(@p, @c, 'F1', 1, @t, concat(@p, 'T1'), concat('Metformine ', @p)), (@p, @c, 'F2', 1, @t, concat(@p, 'T2'), concat('Insuline ', @p)), " +
+                "(@p, @c, 'F1', 1, @x, concat(@p, 'M'), 'Autre reponse')", ("@p", p), ("@c", patient), ("@m", q.ToString()), ("@t", (q + 1).ToString()), ("@x", (q + 2).ToString()));
+            const string List = Content + "EventSheetList1$";
+            const string Detail = Content + "EventSheetDetail1$";
+            using (var site = SignedIn("EventFiches.aspx", p))
+            {
+                Event(site, List + "MEventReport", "0:0");
+                site.Get(Popup(site));
+                var values = SheetValues("EFFECT", patient, "Nausées", "");
+                site.Post(new Dictionary<string, string>(values) { { "__EVENTTARGET", Sheet + "DrpFicheType" } });
+                site.Post(new Dictionary<string, string>(values) { { "__EVENTTARGET", Sheet + "DrpPatient" } });
+                var diseases = Regex.Match(site.Html, "<select[^>]*LstMaladie\"[^>]*>(.*?)</select>", RegexOptions.Singleline).Groups[1].Value;
+                Assert.Equal(1, Regex.Matches(diseases, "<option").Count);
+                Assert.Contains("value=\"" + p + "M\"", diseases);
+                var treatments = Regex.Match(site.Html, "<table[^>]*GVTreatment.*?</table>", RegexOptions.Singleline).Value;
+                Assert.Contains("Insuline " + p, treatments);
+                Assert.Contains("Metformine " + p, treatments);
+                Assert.DoesNotContain("Autre reponse", site.Html);
+                site.Post(Click(site, "ImgBtnSave", values));
+
+                site.Get(Pages + "EventFiches.aspx");
+                Event(site, Detail + "MnuDetail", "0:2");
+                Assert.Contains("Metformine " + p, site.Html);
+                Event(site, Detail + "MnuDetail", "0:3");
+                Assert.Contains("Diabete " + p, site.Html);
+            }
+        }
+
         [Fact]
         public void ValidatedStopSheetStopsThePatientAndDropsItsOpenFollowUps()
         {

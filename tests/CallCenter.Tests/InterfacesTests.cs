@@ -169,6 +169,37 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void PlannedEventTaskShowsItsEventInTheDetail()
+        {
+            var p = Unique();
+            Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProjectLabel) values (@p, @p)", ("@p", p));
+            Site.Scalar("insert into BELVONIA_Patients (ProjectCode, PatientCode, Name, FirstName) values (@p, @c, 'Patient', 'Test')", ("@p", p), ("@c", p + "A"));
+            Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label) values ('EVENT', @e, @l)", ("@e", p + "V"), ("@l", "Rappel " + p));
+            Site.Scalar("insert into BELVONIA_Events (EventKey, KeyWord, ProjectCode, EventCode, EventModeCode, CallingRoleCode, CallingKey, ConcerningRoleCode, ConcerningKey, EventDate, CategoryCode, Comment, StatusCode, CreatedDate, CreatedBy, LastUpdate) " +
+                "values (@k, 'PATIENT', @p, @e, 'MANUEL', '5', @c, '2', '1', '2026-03-05 10:00', '1', 'Demande de rappel', '00', '2026-03-05', 'admin', '2026-03-05 10:00')",
+                ("@k", p + "E"), ("@p", p), ("@e", p + "V"), ("@c", p + "A"));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(Pages + "PlanificationTasksNew.aspx");
+                site.Post(new Dictionary<string, string> {
+                    { site.Name("DrpProject"), p }, { site.Name("DTPBeginDate\\$txtDate"), "01/03/2026" }, { site.Name("DTPEndDate\\$txtDate"), "31/03/2026" },
+                    { site.Name("ImgBtnSave") + ".x", "5" }, { site.Name("ImgBtnSave") + ".y", "5" } });
+            }
+            Assert.Equal(p + "E", Site.Scalar("select OtherCode from BELVONIA_Tasks where ProjectCode=@p and TaskCode='02'", ("@p", p)));
+            using (var site = TaskList(p))
+            {
+                Event(site, Tasks + "GVTask", "Select$0");
+                var detail = Regex.Replace(Regex.Replace(site.Html, "<[^>]+>", " "), "\\s+", " ");
+                Assert.Contains("05/03/2026", detail);
+                Assert.Contains("Rappel " + p, detail);
+                Assert.Contains(" " + p + "A ", detail);
+                Assert.Contains("Demande de rappel", detail);
+                Assert.Contains("Appel entrant", detail);
+            }
+        }
+
+        [Fact]
         public void MonitoringShowsTheBatchAndSwitchesItsActivity()
         {
             Site.Scalar("update BELVONIA_Batchs set ActivityFlagCode='1', ReturnCode='00' where LunchCode='01'");

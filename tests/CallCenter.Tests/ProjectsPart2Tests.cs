@@ -468,6 +468,129 @@ namespace CallCenter.Tests
             }
         }
 
+        static long OpenFollowUps(string project, string label)
+        {
+            return Count("select count(*) from BELVONIA_FollowUps f join BELVONIA_Actions a on a.ProjectCode = f.ProjectCode and a.ActionCode = f.ActionCode where f.ProjectCode = @p and a.ActionLabel = @l and f.FollowupStatusCode = '00'", ("@p", project), ("@l", label));
+        }
+
+        [Fact]
+        public void Action_edit_from_the_list_saves_refuses_a_taken_label_and_deactivating_drops_its_open_follow_ups()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var project = ActionProject(2);
+                NewAction(site, project, "Visite J7", "1");
+                NewAction(site, project, "Visite J30", "1");
+                ActionCommand(site, project, "Visite J30", "0:3");
+                ActionCommand(site, project, "Visite J30", "0:4");
+                Confirm(site);
+                Assert.Equal(2L, OpenFollowUps(project, "Visite J30"));
+
+                // The list's "Edit" opens the popup on the selected action.
+                ActionCommand(site, project, "Visite J30", "0:1");
+                var popup = Regex.Match(site.Html, "window.open\\(\"/CallCenter/([^\"]*ActionsEdit.aspx[^\"]*)\"").Groups[1].Value;
+                Assert.NotEqual("", popup);
+                Func<string, bool, Dictionary<string, string>> form = (label, active) =>
+                {
+                    var v = Click(site.Name("ImgBtnSave"), new Dictionary<string, string> {
+                        { site.Name("TxtActionLabel"), label }, { site.Name("DrpTimingMode"), "1" }, { site.Name("DrpRoleSource"), "4" },
+                        { site.Name("DrpRoleDestination"), "5" }, { site.Name("TxtTimingDeadLine"), "30" }, { site.Name("TxtComment"), "Un mois" } });
+                    if (active) v[site.Name("ChkActive")] = "on";
+                    return v;
+                };
+                site.Get(popup);
+                Assert.Contains("value=\"Visite J30\"", site.Html);
+                site.Post(form("Visite J7", true));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal(1L, Count("select count(*) from BELVONIA_Actions where ProjectCode = @p and ActionLabel = 'Visite J7'", ("@p", project)));
+
+                site.Get(popup);
+                site.Post(form("Visite M1", false));
+                Assert.Equal("Visite M1|30|5|Un mois|0", Site.Scalar("select concat_ws('|', ActionLabel, TimingDeadLineCode, RoleDestinationCode, Comment, ActivityFlagCode) from BELVONIA_Actions where ProjectCode = @p and SequenceAction = 2", ("@p", project)));
+                Assert.Equal(0L, OpenFollowUps(project, "Visite M1"));
+
+                // Active again: its follow-ups are generated anew and the user is told so.
+                site.Get(popup);
+                site.Post(form("Visite M1", true));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal(2L, OpenFollowUps(project, "Visite M1"));
+            }
+        }
+
+        /// <summary>A project with two active patients and its documents page in the patient view.</summary>
+        static string PatientDocuments(Site site)
+        {
+            var project = ActionProject(2);
+            site.Get(WebUI + "DocumentManagement.aspx");
+            var list = site.Name("lstProject");
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", list }, { list, project } });
+            var type = site.Name("RbtnDocType");
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", type + "$1" }, { type, "PATIENT" }, { list, project } });
+            return project;
+        }
+
+        static void UploadPatientDocument(Site site, string project, string patient, string file, string content)
+        {
+            site.Get(WebUI + "DocumentManagementNew.aspx?ProjectCode=" + project + "&DocType=PATIENT");
+            site.Post(Click(site.Name("ImgBtnSave"), new Dictionary<string, string> { { site.Name("DrpConfident"), "0" }, { site.Name("DrpPatient"), patient } }),
+                (site.Name("Doc"), file, System.Text.Encoding.UTF8.GetBytes(content)));
+        }
+
+        [Fact]
+        public void Documents_of_a_patient_are_uploaded_filtered_by_patient_and_deleted()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var project = PatientDocuments(site);
+                // The menu's "New" opens the upload popup in the patient view, which lists the project's patients.
+                var menu = Regex.Match(site.Html, "__doPostBack\\(&#39;([^&]*MDocuments)&#39;").Groups[1].Value;
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", menu }, { "__EVENTARGUMENT", "0:0" }, { site.Name("lstProject"), project } });
+                Assert.Contains("DocumentManagementNew.aspx?ProjectCode=" + project + "&DocType=PATIENT", site.Html);
+                UploadPatientDocument(site, project, project + "-1", "ordonnance.txt", "patient un");
+                UploadPatientDocument(site, project, project + "-2", "bilan_sanguin.txt", "patient deux");
+                Assert.Equal("patient deux", System.Text.Encoding.UTF8.GetString(site.GetBytes("Upload/Doc/" + project + "/0@PATIENT@" + project + "-2@bilan-sanguin.txt").content));
+
+                site.Get(WebUI + "DocumentManagement.aspx");
+                Assert.Contains(">" + project + "-1<", site.Html);
+                Assert.Contains(">" + project + "-2<", site.Html);
+                site.Post(Click(site.Name("DocumentList1\\$ImgBtnFilter1"), new Dictionary<string, string> {
+                    { site.Name("DocumentList1\\$TxtFilterPatient"), project + "-2" }, { site.Name("lstProject"), project } }));
+                Assert.Contains("bilan-sanguin.txt", site.Html);
+                Assert.DoesNotContain("ordonnance.txt", site.Html);
+
+                site.Get(WebUI + "DocumentManagement.aspx");
+                site.Post(Click(RowButton(site, "ordonnance.txt", "ImgBtnDelete"), new Dictionary<string, string> { { site.Name("lstProject"), project } }));
+                Confirm(site);
+                site.Get(WebUI + "DocumentManagement.aspx");
+                Assert.DoesNotContain("ordonnance.txt", site.Html);
+                Assert.Contains("bilan-sanguin.txt", site.Html);
+                Assert.NotEqual("patient un", System.Text.Encoding.UTF8.GetString(site.GetBytes("Upload/Doc/" + project + "/0@PATIENT@" + project + "-1@ordonnance.txt").content));
+            }
+        }
+
+        [Fact]
+        public void Document_toolbox_opens_a_patients_document_for_download_and_joins_it_to_a_mail()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var project = PatientDocuments(site);
+                UploadPatientDocument(site, project, project + "-1", "compte-rendu.txt", "compte rendu");
+
+                site.Get(WebUI + "Modules_Projects_WebUI_ToolBoxDocumentManagenet.aspx");
+                var drp = site.Name("drpProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, project } });
+                var path = "/CallCenter/Upload/Doc/" + project + "/0@PATIENT@" + project + "-1@compte-rendu.txt";
+                Assert.Contains("window.open('" + path + "')", site.Html);
+                Assert.Equal("compte rendu", System.Text.Encoding.UTF8.GetString(site.GetBytes(path.Substring("/CallCenter/".Length)).content));
+
+                site.Post(Click(RowButton(site, "compte-rendu.txt", "ImgBtnMailing"), new Dictionary<string, string> { { drp, project } }));
+                Assert.Contains("ActiveXObject('WScript.Shell'); w.run ('Outlook /a http://" + Site.Scalar("select Value from Privetec_Parameters where Code = '01'") + path + "')", site.Html);
+            }
+        }
+
         [Fact]
         public void List_exports_hand_over_to_the_export_options()
         {

@@ -158,5 +158,29 @@ namespace CallCenter.Tests
                 Assert.Contains(doctor, site.Html);
             }
         }
+
+        [Fact]
+        public void TheReportViewOfADoctorsQuotasShowsItsTotalAndDeliveries()
+        {
+            var (project, doctor) = CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                Deliver(site, project, doctor, "01/03/2026", "4");
+                Deliver(site, project, doctor, "20/03/2026", "6");
+                Open(site, project);
+                site.Post(Click(site, "QuotasHeaderList1\\$ImgBtnExport"));
+                site.Get("Modules/Projects/WebUI/ExportEventSheetOption.aspx?Mode=Quotas");
+                var validate = Click(site, "ImgBtnValidate");
+                validate[site.Name("RbtExportType")] = "CRYSTALREPORT";
+                site.Post(validate);
+                Assert.Contains("/CallCenter/Modules/Editions/WebUI/ExportQuotas.aspx", site.Html);
+                site.Get("Modules/Editions/WebUI/ExportQuotas.aspx");
+                var report = Regex.Replace(Regex.Replace(site.Html, "<[^>]+>", " "), "\\s+", " ");
+                Assert.Contains(doctor + " Docteur 10 ", report);
+                Assert.Contains("01/03/2026", report);
+                Assert.Contains("20/03/2026", report);
+            }
+        }
     }
 }

@@ -4,7 +4,6 @@ using System.Web;
 using System.Web.Caching;
 using System.Web.Compilation;
 using System.Web.Hosting;
-using System.Web.Instrumentation;
 using System.Web.SessionState;
 using System.Web.UI;
 using System.Web.UI.WebControls;

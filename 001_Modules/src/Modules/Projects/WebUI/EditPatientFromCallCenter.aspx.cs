@@ -12,7 +12,7 @@ namespace Modules.Projects.WebUI
     /// <summary>
     /// EditPatientFromCallCenter page is the edit page of a Patient from the calls center
     /// </summary>
-    public partial class Modules_Projects_WebUI_EditPatientFromCallCenter : System.Web.UI.Page
+    public partial class Modules_Projects_WebUI_EditPatientFromCallCenter : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
     {
         /// <summary>
         /// Sets the title from the Messages resources on each load, giving the pop-up a title in
@@ -21,7 +21,7 @@ namespace Modules.Projects.WebUI
         protected void Page_Load(object sender, EventArgs e)
         {
             // Modify the title according to the current language
-            Page.Title = Messages.PageTitle_LblEditPatient;
+            Page.Title = global::Resources.Messages.PageTitle_LblEditPatient;
         }
     }
 }

@@ -1,0 +1,10 @@
+namespace Modules.Projects.WebUI {
+    public partial class Modules_Projects_WebUI_EditPatientFromCallCenter {
+        protected global::System.Web.UI.HtmlControls.HtmlHead Head1;
+        protected global::System.Web.UI.WebControls.Panel PnlPopUp;
+        protected global::System.Web.UI.WebControls.WebParts.WebPartManager WebPartManager1;
+        protected global::System.Web.UI.WebControls.WebParts.WebPartZone WebPartZone1;
+        protected global::ASP.modules_projects_controls_editpatientfromcallcenter_ascx EditPatientFromCallCenter1;
+        protected global::System.Web.UI.HtmlControls.HtmlForm form1;
+    }
+}
