@@ -35,30 +35,68 @@ namespace CallCenter.Tests
             return (response.Content.Headers.ContentType?.MediaType, response.Content.ReadAsByteArrayAsync().Result);
         }
 
-        /// <summary>Posts the current page's form back, with its hidden fields and the given values.</summary>
+        /// <summary>Posts the current page's form back as a browser does: every input of the form
+        /// (hidden and text fields, text areas, selected options, ticked boxes), with the given
+        /// values in their place (a null value leaves the control out, as an unticked box); a form
+        /// holding a file box goes as multipart with an empty file part.</summary>
         public string Post(Dictionary<string, string> values)
         {
             return Post(values, new (string, string, byte[])[0]);
         }
 
         /// <summary>Posts the current page's form back as multipart/form-data (a browser's file
-        /// upload), with its hidden fields, the given values and the given files (control name,
-        /// file name, content).</summary>
+        /// upload), with its fields, the given values and the given files (control name, file
+        /// name, content); the form's other file boxes go as empty file parts.</summary>
         public string Post(Dictionary<string, string> values, params (string field, string fileName, byte[] content)[] files)
         {
-            var form = new Dictionary<string, string>();
-            foreach (Match m in Regex.Matches(Html, "<input[^>]*type=\"hidden\"[^>]*>", RegexOptions.IgnoreCase))
+            var form = new List<KeyValuePair<string, string>>();
+            var fileBoxes = new List<string>();
+            var html = Regex.Match(Html, "<form.*</form>", RegexOptions.IgnoreCase | RegexOptions.Singleline).Value;
+            foreach (Match m in Regex.Matches(html, "<(input|textarea|select)\\b[^>]*>(?:(?<=<textarea[^>]*>)(.*?)</textarea>|(?<=<select[^>]*>)(.*?)</select>)?", RegexOptions.IgnoreCase | RegexOptions.Singleline))
             {
-                var name = Regex.Match(m.Value, "name=\"([^\"]*)\"").Groups[1].Value;
-                form[name] = WebUtility.HtmlDecode(Regex.Match(m.Value, "value=\"([^\"]*)\"").Groups[1].Value);
+                var tag = m.Value.Substring(0, m.Value.IndexOf('>') + 1);
+                var name = Attribute(tag, "name");
+                if (name == null || Regex.IsMatch(tag, "\\sdisabled\\b", RegexOptions.IgnoreCase)) continue;
+                var kind = m.Groups[1].Value.ToLowerInvariant();
+                if (kind == "textarea")
+                    form.Add(new KeyValuePair<string, string>(name, Regex.Replace(WebUtility.HtmlDecode(m.Groups[2].Value), "^\r?\n", "")));
+                else if (kind == "select")
+                {
+                    var options = Regex.Matches(m.Groups[3].Value, "<option[^>]*>", RegexOptions.IgnoreCase);
+                    var chosen = false;
+                    foreach (Match o in options)
+                        if (Regex.IsMatch(o.Value, "\\sselected\\b", RegexOptions.IgnoreCase))
+                        { form.Add(new KeyValuePair<string, string>(name, Attribute(o.Value, "value") ?? "")); chosen = true; }
+                    if (!chosen && options.Count > 0 && !Regex.IsMatch(tag, "\\smultiple\\b", RegexOptions.IgnoreCase))
+                        form.Add(new KeyValuePair<string, string>(name, Attribute(options[0].Value, "value") ?? ""));
+                }
+                else
+                {
+                    var type = (Attribute(tag, "type") ?? "text").ToLowerInvariant();
+                    if (type == "file") fileBoxes.Add(name);
+                    else if (type == "checkbox" || type == "radio")
+                    {
+                        if (Regex.IsMatch(tag, "\\schecked\\b", RegexOptions.IgnoreCase))
+                            form.Add(new KeyValuePair<string, string>(name, Attribute(tag, "value") ?? "on"));
+                    }
+                    else if (type != "submit" && type != "image" && type != "button" && type != "reset")
+                        form.Add(new KeyValuePair<string, string>(name, Attribute(tag, "value") ?? ""));
+                }
             }
-            foreach (var kv in values) form[kv.Key] = kv.Value;
+            foreach (var kv in values)
+            {
+                form.RemoveAll(f => f.Key == kv.Key);
+                if (kv.Value != null) form.Add(kv);
+            }
             var action = WebUtility.HtmlDecode(Regex.Match(Html, "<form[^>]*action=\"([^\"]*)\"", RegexOptions.IgnoreCase).Groups[1].Value);
-            if (files.Length != 0)
+            if (files.Length != 0 || fileBoxes.Count != 0)
             {
                 var multipart = new MultipartFormDataContent();
                 foreach (var kv in form) multipart.Add(new StringContent(kv.Value), "\"" + kv.Key + "\"");
-                foreach (var f in files)
+                var parts = new List<(string field, string fileName, byte[] content)>(files);
+                foreach (var box in fileBoxes)
+                    if (!parts.Exists(f => f.field == box)) parts.Add((box, "", new byte[0]));
+                foreach (var f in parts)
                 {
                     var file = new ByteArrayContent(f.content);
                     file.Headers.ContentType = new System.Net.Http.Headers.MediaTypeHeaderValue("application/octet-stream");
@@ -69,6 +107,12 @@ namespace CallCenter.Tests
             // Encoded by hand: FormUrlEncodedContent refuses values longer than Uri's limit (large view states).
             var body = string.Join("&", System.Linq.Enumerable.Select(form, kv => WebUtility.UrlEncode(kv.Key) + "=" + WebUtility.UrlEncode(kv.Value)));
             return Read(http.PostAsync(new Uri(Url, action), new StringContent(body, System.Text.Encoding.UTF8, "application/x-www-form-urlencoded")).Result);
+        }
+
+        static string Attribute(string tag, string name)
+        {
+            var m = Regex.Match(tag, "\\s" + name + "\\s*=\\s*(?:\"([^\"]*)\"|'([^']*)')", RegexOptions.IgnoreCase);
+            return m.Success ? WebUtility.HtmlDecode(m.Groups[1].Success ? m.Groups[1].Value : m.Groups[2].Value) : null;
         }
 
         public void SignIn(string user = "admin", string password = "Admin#2026")
