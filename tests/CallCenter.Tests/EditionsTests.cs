@@ -160,6 +160,11 @@ namespace CallCenter.Tests
             using (var site = new Site())
             {
                 site.SignIn();
+                // from the report, as a user: choose the selection, then its button
+                site.Get(Pages + "DetailNbreInclusions.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpSelection") }, { site.Name("DrpSelection"), k } });
+                site.Post(new Dictionary<string, string> { { site.Name("ImgBtnSelection") + ".x", "1" }, { site.Name("ImgBtnSelection") + ".y", "1" } });
+                Assert.Contains("Selection.aspx?EditionNumTreat=0511&SelectionCode=" + k, site.Html);
                 site.Get(SelectionPage + "0511&SelectionCode=" + k);
                 Assert.Contains("value=\"" + k + "\"", site.Html);   // its title, shown for editing
                 Assert.Contains(k + "P1", Options(site, "LstProject"));

@@ -144,10 +144,10 @@ using BLL;
                 }
                 set
                 {
-                    // Same rule as EditionNumTreat: the cached header is rebuilt only when a
-                    // previous code exists and differs. The rebuild uses the treatment number
-                    // currently in session.
-                    if (Session["SelectionCode"] != null && Session["SelectionCode"].ToString() != value)
+                    // The cached header is rebuilt whenever the code changes, the first choice of
+                    // a session included: the report read it at page load, before any choice, and
+                    // cached it empty. The rebuild uses the treatment number currently in session.
+                    if (SelectionCode != value)
                     {
                         Session["Objesh"] = new EditSelectionHeader("SelectionCode", EditionNumTreat, value,
                                             Page.User.Identity.Name, Profile.Culture);
