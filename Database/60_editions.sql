@@ -196,17 +196,17 @@ BEGIN
     INSERT INTO tmp_EditionRows (ProjectCode, ProjectLabel, PatientCode, PatientInformation, CoordinatorKey, Coordinator,
                                  EducatorKey, Educator, DoctorKey, Doctor, Label, Source, Destination, InitialDate, RowDate,
                                  IsV0, VisiteType)
-    SELECT f.ProjectCode, pr.ProjectLabel, f.PatientCode, f.PatientInformation, rs.CoordinatorKey, f.InitialSourceInformation,
-           rs.EducatorKey, f.DestinationInformation, rs.DoctorKey, rs.Doctor, f.FollowupLabel, f.SourceInformation,
+    SELECT f.ProjectCode, pr.ProjectLabel, f.PatientCode, f.PatientInformation, rs.CoordinatorKey, rs.Coordinator,
+           rs.EducatorKey, rs.Educator, rs.DoctorKey, rs.Doctor, f.FollowupLabel, f.SourceInformation,
            f.DestinationInformation, f.InitialFollowupDate, f.FollowupDate,
            (a.SequenceAction = (SELECT MIN(a2.SequenceAction) FROM BELVONIA_Actions a2 WHERE a2.ProjectCode = f.ProjectCode)),
-           IF(v_en, vt.LabelEn, vt.LabelFr)
+           vt.Label
       FROM BELVONIA_FollowUps f
       JOIN BELVONIA_Projects pr ON pr.ProjectCode = f.ProjectCode
       LEFT JOIN BELVONIA_Actions a ON a.ProjectCode = f.ProjectCode AND a.ActionCode = f.ActionCode
       LEFT JOIN tmp_EditionResp rs ON rs.ProjectCode = f.ProjectCode AND rs.PatientCode = f.PatientCode
       LEFT JOIN BELVONIA_FormDataHeaders fh ON fh.ProjectCode = f.ProjectCode AND fh.PatientCode = f.PatientCode AND fh.FormCode = f.FormCode
-      LEFT JOIN Privetec_References vt ON vt.KeyWord = 'VISITETYPE' AND vt.Code = fh.VisiteTypeCode
+      LEFT JOIN Privetec_Referenciels vt ON vt.KeyWord = 'VISITETYPE' AND vt.Code = fh.VisiteTypeCode
      WHERE (Mode <> '0505' AND f.FollowupStatusCode = '01' AND f.FollowupDate >= v_begin AND f.FollowupDate < v_end)
         OR (Mode = '0505' AND f.FollowupStatusCode = '00' AND DATE(f.FollowupDate) = DATE(v_begin));
   ELSEIF Mode IN ('0502', '0506', '0510') THEN

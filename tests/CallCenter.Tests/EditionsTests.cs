@@ -112,6 +112,28 @@ namespace CallCenter.Tests
             }
         }
 
+        [Fact]
+        public void VisitReportNamesTheCareTeamAndTheVisitType()
+        {
+            var k = Data((1, "2025-03-10"));
+            Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName) values (@e, @e, 'Educ')", ("@e", k + "D"));
+            Site.Scalar("update BELVONIA_PatientResponsibilities set EducatorKey = @e where ProjectCode = @p", ("@e", k + "D"), ("@p", k + "P1"));
+            Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label) values ('VISITETYPE', @t, @l)", ("@t", k), ("@l", k + "T"));
+            Site.Scalar("insert into BELVONIA_FormDataHeaders (ProjectCode, PatientCode, FormCode, VisiteTypeCode) values (@p, @a, 'F1', @t)", ("@p", k + "P1"), ("@a", k + "A1"), ("@t", k));
+            // done by the patient's call: its initial caller and destination are the patient
+            Site.Scalar("insert into BELVONIA_FollowUps (ProjectCode, ActionCode, PatientCode, FormCode, FollowupLabel, FollowupStatusCode, FollowupDate, InitialSourceInformation, DestinationInformation) values (@p, 'A1', @a, 'F1', 'V1', '01', '2025-04-10', @a, @a)",
+                ("@p", k + "P1"), ("@a", k + "A1"));
+            Selection("0504", k, k + "P1");
+            using (var site = Run("NbALLEffectedVisite.aspx", k, "01/04/2025", "30/04/2025"))
+            {
+                var row = Regex.Match(site.Html, k + "P1</td>.*?</tr>", RegexOptions.Singleline).Value;
+                Assert.Contains(">" + k + "C Coord<", row);
+                Assert.Contains(">" + k + "D Educ<", row);
+                Assert.Contains(">" + k + "T<", row);
+                Assert.DoesNotContain(k + "A1", row);
+            }
+        }
+
         // ---------------------------------------------------------------- selection popup
 
         const string SelectionPage = Pages + "Selection.aspx?EditionNumTreat=";
