@@ -467,15 +467,23 @@ BEGIN
 END //
 
 -- ------------------------------------------------------------ product search
--- All: products whose label holds the text typed (and whose codes match the LIKE patterns given).
+-- All: products whose label, or the name of one of its molecules (chimicalCode), holds the text typed, whose
+-- therapeutic class 1 or 2 is named with the class text typed, and whose codes match the LIKE patterns given
+-- (CompetitorFlagCode '0': internal products).
 CREATE OR REPLACE PROCEDURE BELVONIA_ProductsSearch(IN Mode VARCHAR(50), IN ProductCode VARCHAR(50), IN ProductLabel VARCHAR(255),
   IN TherapeuticClass1Code VARCHAR(50), IN TherapeuticClass2Code VARCHAR(50), IN CompetitorFlagCode VARCHAR(50), IN chimicalCode VARCHAR(255),
   IN LaboratoryCode VARCHAR(50), IN IsNotChoiceFlagCode VARCHAR(50))
 BEGIN
   SELECT p.* FROM BELVONIA_Products p
-  WHERE p.ProductLabel LIKE CONCAT('%', IFNULL(ProductLabel, ''), '%')
+  LEFT JOIN Privetec_Referenciels t1 ON t1.KeyWord = 'THERAPEUTICCLASS1' AND t1.Code = p.TherapeuticClass1Code
+  LEFT JOIN Privetec_Referenciels t2 ON t2.KeyWord = 'THERAPEUTICCLASS2' AND t2.Code = p.TherapeuticClass2Code
+  WHERE (p.ProductLabel LIKE CONCAT('%', IFNULL(ProductLabel, ''), '%')
+         OR EXISTS (SELECT 1 FROM Privetec_Referenciels m WHERE m.KeyWord = 'MOLECULE' AND m.Label LIKE CONCAT('%', IFNULL(chimicalCode, ''), '%')
+                     AND (m.Code = p.ChimicalCode OR m.Code IN (SELECT c.ChimicalCode FROM BELVONIA_ProductCompositions c WHERE c.ProductCode = p.ProductCode))))
     AND IFNULL(p.ProductCode, '') LIKE IF(IFNULL(ProductCode, '') = '', '%', ProductCode)
-    AND IFNULL(p.TherapeuticClass1Code, '') LIKE IF(IFNULL(TherapeuticClass1Code, '') = '', '%', TherapeuticClass1Code)
+    AND (IFNULL(t1.Label, '') LIKE CONCAT('%', IFNULL(TherapeuticClass1Code, ''), '%')
+         OR IFNULL(t2.Label, '') LIKE CONCAT('%', IFNULL(TherapeuticClass2Code, ''), '%'))
+    AND IFNULL(p.CompetitorFlagCode, '') LIKE IF(IFNULL(CompetitorFlagCode, '') = '', '%', CompetitorFlagCode)
     AND IFNULL(p.LaboratoryCode, '') LIKE IF(IFNULL(LaboratoryCode, '') = '', '%', LaboratoryCode)
   ORDER BY p.ProductLabel;
 END //

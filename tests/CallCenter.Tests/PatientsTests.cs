@@ -335,7 +335,10 @@ namespace CallCenter.Tests
         {
             var project = CallCenterTests.CreateProject();
             var product = "P" + project;
-            Site.Scalar("insert into BELVONIA_Products (ProductCode, ProductLabel, LaboratoryCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@c, @l, '', now(), 'admin', now(), 'admin', now())", ("@c", product), ("@l", "Sirop " + project));
+            Site.Scalar("insert into BELVONIA_Products (ProductCode, ProductLabel, LaboratoryCode, CompetitorFlagCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@c, @l, '', '0', now(), 'admin', now(), 'admin', now())", ("@c", product), ("@l", "Sirop " + project));
+            // a competitor's product, found by its therapeutic class 2 or its molecule (named, as typed)
+            Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label) values ('THERAPEUTICCLASS2', @c, @t), ('MOLECULE', @c, @m)", ("@c", "C" + project), ("@t", "Classe " + project), ("@m", "Mol " + project));
+            Site.Scalar("insert into BELVONIA_Products (ProductCode, ProductLabel, TherapeuticClass2Code, ChimicalCode, CompetitorFlagCode) values (@c, @l, @k, @k, '1')", ("@c", "C" + product), ("@l", "Gel " + project), ("@k", "C" + project));
             // a fifth question of form 1, answered by a product search (response type 8)
             var question = (1000000000 + (Guid.NewGuid().GetHashCode() & 0x3FFFFFFF) % 1000000000).ToString();
             Site.Scalar("insert into BELVONIA_Questions (ProjectCode, QuestionCode, QuestionLabel, QuestionRequest, ResponseTypeCode, QuestionNatureCode, SelectedCode, DefaultSelectedCode, QuestionDispositionCode, DisplayedResponseNumber, QuestionTypeCode, AssociatedTreatmentCode, RequiredResponseCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @q, 'Traitement en cours', '', '8', '1', '1', '1', '1', 2, '1', '00', '0', now(), 'admin', now(), 'admin', now())", ("@p", project), ("@q", question));
@@ -349,8 +352,14 @@ namespace CallCenter.Tests
                 var search = Regex.Match(WebUtility.HtmlDecode(site.Html), "MulticriteriaSearch\\.aspx\\?[^\"'\\\\]*").Value;
                 Assert.Contains("QuestionCode=" + question, search);
                 site.Get("Modules/Projects/WebUI/" + search);
-                site.Post(With(Click(site, "BtnSearch"), (site.Name("TxtProductLabel"), project)));
+                site.Post(With(Click(site, "BtnSearch"), (site.Name("TxtProductLabel"), ""), (site.Name("TxtTherapeuticClass"), "Classe " + project)));
+                Assert.Contains("value=\"C" + product + "\"", site.Html);
+                Assert.DoesNotContain("value=\"" + product + "\"", site.Html);
+                site.Post(With(Click(site, "BtnSearch"), (site.Name("TxtProductLabel"), "Mol " + project), (site.Name("TxtTherapeuticClass"), "")));
+                Assert.Contains("value=\"C" + product + "\"", site.Html);
+                site.Post(With(Click(site, "BtnSearch"), (site.Name("TxtProductLabel"), project), (site.Name("ChkInternalProduct"), "on")));
                 Assert.Contains("value=\"" + product + "\"", site.Html);
+                Assert.DoesNotContain("value=\"C" + product + "\"", site.Html);
                 site.Post(With(Click(site, "ImgBtnSelectDroite"), (site.Name("LstSearchResult"), product)));
                 site.Post(Click(site, "ImgBtnSave"));
                 Assert.Equal(product, Site.Scalar("select group_concat(ResultCode) from BELVONIA_MulticriteriaSearchResults where ProjectCode=@p and PatientCode=@c and QuestionCode=@q", ("@p", project), ("@c", patient), ("@q", question)));
