@@ -77,7 +77,11 @@ namespace SignIn
         {
             if (!enablePasswordReset)
                 throw new NotSupportedException("Password reset is not enabled.");
-            string password = Membership.GeneratePassword(Math.Max(GeneratedPasswordLength, minRequiredPasswordLength), minRequiredNonAlphanumericCharacters);
+            // As ASP.NET's generator does, and Mono's does not: no text the sign-in form's request
+            // validation refuses ('<' before a letter, '!', '/' or '?', and "&#").
+            string password;
+            do password = Membership.GeneratePassword(Math.Max(GeneratedPasswordLength, minRequiredPasswordLength), minRequiredNonAlphanumericCharacters);
+            while (System.Text.RegularExpressions.Regex.IsMatch(password, "<[a-zA-Z!/?]|&#"));
             if (!SetPassword(username, password))
                 throw new ProviderException("The user '" + username + "' was not found.");
             return password;

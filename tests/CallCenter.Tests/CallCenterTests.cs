@@ -246,6 +246,10 @@ namespace CallCenter.Tests
                 Assert.Equal(2.0, Convert.ToDouble(Site.Scalar("select sum(OfferedQuantity) from BELVONIA_QuotasPatients where ProjectCode=@p and PatientCode=@c and FormCode='1' and DoctorKey='EDTD1'", ("@p", project), ("@c", patient))));
                 Assert.Equal(2.0, Convert.ToDouble(Patient("TotalOfferedQuantity", project, patient)));
                 Assert.Equal("OPENED", Patient("StatusCode", project, patient));
+                // the call's form is planned for the export, with its launch and type labels in the task list
+                site.Get("Modules/Interfaces/WebUI/PlanificationTasks.aspx");
+                site.Post(new Dictionary<string, string> { { site.Name("TxtFilterProjectCode"), project }, { site.Name("ImgBtnFilter2") + ".x", "5" }, { site.Name("ImgBtnFilter2") + ".y", "5" } });
+                Assert.Matches("Export des données</td><td[^>]*>Formulaire</td><td[^>]*>" + project + "<", System.Net.WebUtility.HtmlDecode(site.Html));
             }
         }
 

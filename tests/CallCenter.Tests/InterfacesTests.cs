@@ -71,12 +71,23 @@ namespace CallCenter.Tests
         [Fact]
         public void InterfacesHomeOffersPlanningAndMonitoring()
         {
+            var user = Site.CreateUser("Pw#1", ("06", "UPDATE"));
             using (var site = new Site())
             {
-                site.SignIn();
+                site.SignIn(user, "Pw#1");
                 site.Get(Pages + "DefaultInterfaces.aspx");
                 Assert.Contains("href=\"/CallCenter/Modules/Interfaces/WebUI/PlanificationTasks.aspx\"", site.Html);
                 Assert.Contains("href=\"/CallCenter/Modules/Interfaces/WebUI/SuiviTasks.aspx\"", site.Html);
+                // the module footer names the module, the screen, the user and the rights, and records the screen
+                site.Get(Pages + "SuiviTasks.aspx");
+                Assert.Contains("Interfaces : Suivi des tâches", WebUtility.HtmlDecode(site.Html));
+                Assert.Contains("Administrateur Admin : Mise à jour", WebUtility.HtmlDecode(site.Html));
+                site.Post(new Dictionary<string, string> { { "ctl00$Header1$ImgBtnLogout.x", "5" }, { "ctl00$Header1$ImgBtnLogout.y", "5" } });
+            }
+            using (var site = new Site())
+            {
+                site.SignIn(user, "Pw#1");
+                Assert.EndsWith("/Modules/Interfaces/WebUI/SuiviTasks.aspx", site.Url.AbsolutePath);
             }
         }
 
@@ -209,7 +220,7 @@ namespace CallCenter.Tests
                 site.Get(Pages + "SuiviTasks.aspx");
                 Assert.Contains("Terminé sans erreur", WebUtility.HtmlDecode(site.Html));
                 Assert.Matches("<input[^>]*SuiviTasks1\\$ChkLunchActivity\"[^>]*checked", site.Html);
-                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", Suivi + "ChkLunchActivity" } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", Suivi + "ChkLunchActivity" }, { Suivi + "ChkLunchActivity", null } });
                 Assert.Equal("0", Site.Scalar("select ActivityFlagCode from BELVONIA_Batchs where LunchCode='01'"));
                 site.Post(new Dictionary<string, string> { { "__EVENTTARGET", Suivi + "ChkLunchActivity" }, { Suivi + "ChkLunchActivity", "on" } });
                 Assert.Equal("1", Site.Scalar("select ActivityFlagCode from BELVONIA_Batchs where LunchCode='01'"));

@@ -234,18 +234,24 @@ namespace CallCenter.Tests
         public void ResetPasswordReplacesTheUsersPassword()
         {
             var user = CreateUserOf(CreateProfile(), "Pw#1");
+            string password;
             using (var site = new Site())
             {
                 site.SignIn();
                 SelectUserInList(site, user);
                 site.Post(Event(List + "MUsers", "0:3"));
                 site.Get("Modules/Messages/WebUI/MessageConfirmation.aspx");
+                Assert.Contains(user, site.Html);
                 site.Post(Click("MessageConfirmation1$ImgBtnValidate"));
+                site.Get("Modules/Messages/WebUI/MessageAlert.aspx");
+                password = System.Net.WebUtility.HtmlDecode(Regex.Match(site.Html, "LblMessage\"[^>]*>[^<]*: ([^<]*)<").Groups[1].Value);
             }
             using (var site = new Site())
             {
                 site.SignIn(user, "Pw#1");
                 Assert.Contains("Login.aspx", site.Url.AbsolutePath);
+                site.SignIn(user, password);
+                Assert.EndsWith("/Default.aspx", site.Url.AbsolutePath);
             }
         }
 

@@ -885,7 +885,9 @@ namespace Objects.Commun
         {
             Objects.Interfaces.Task task = new Objects.Interfaces.Task();
             task.LunchCode = lunchCode;
+            task.LunchLabel = BLL.CommunManager.ReferencesGetLabel("KeyCode", lunchCode, "LUNCHMODE", Profile.Culture);
             task.TaskCode = taskCode;
+            task.TaskLabel = BLL.CommunManager.ReferencesGetLabel("KeyCode", taskCode, "TASKTYPE", Profile.Culture);
             task.ProjectCode = projectCode;
             task.OtherCode = otherCode;
             task.OriginalLastUpdate = DateTime.Now;

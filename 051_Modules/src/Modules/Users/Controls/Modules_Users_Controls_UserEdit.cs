@@ -537,7 +537,7 @@ namespace Modules.Users.Controls {
             if ((this.CurrentViewList.Count > index)) {
                 Objects.Users.User user = new Objects.Users.User();
                 user = this.CurrentViewList[index];
-                BLL.UserManager.ResetPassword(user.UserName);
+                BLL.MessageManager.Alert("MsgNewPassword", System.Web.HttpUtility.HtmlEncode(BLL.UserManager.ResetPassword(user.UserName)));
             }
         }
         

@@ -223,7 +223,7 @@ public partial class Modules_Users_Controls_UserList : UserControl, Objects.User
 
     private void ResetPassword()
     {
-        UserManager.ResetPassword(UserName);
+        MessageManager.Alert("MsgNewPassword", HttpUtility.HtmlEncode(UserManager.ResetPassword(UserName)));
     }
 
     private void FillMenu()
