@@ -496,7 +496,7 @@ namespace CallCenter.Tests
                     var v = Click(site.Name("ImgBtnSave"), new Dictionary<string, string> {
                         { site.Name("TxtActionLabel"), label }, { site.Name("DrpTimingMode"), "1" }, { site.Name("DrpRoleSource"), "4" },
                         { site.Name("DrpRoleDestination"), "5" }, { site.Name("TxtTimingDeadLine"), "30" }, { site.Name("TxtComment"), "Un mois" } });
-                    if (active) v[site.Name("ChkActive")] = "on";
+                    v[site.Name("ChkActive")] = active ? "on" : null;
                     return v;
                 };
                 site.Get(popup);

@@ -28,6 +28,7 @@ namespace CallCenter.Tests
             {
                 var values = Click(site, "ImgBtnSaveNewChoice");
                 values[site.Name("TxtNewChoice")] = choice;
+                values[site.Name("lstChoice")] = null; // a list box with no choice selected posts nothing
                 site.Post(values);
             }
             var save = Click(site, "ImgBtnSave");

@@ -48,6 +48,7 @@ namespace CallCenter.Tests
             {
                 var add = Click(site, "ImgBtnSelectGauche");
                 add[site.Name("lstAvailabelQuestion")] = q;
+                add[site.Name("lstQuestion")] = null; // list boxes with nothing selected post nothing
                 site.Post(add);
             }
             var save = Click(site, "ImgBtnSave");
@@ -108,6 +109,7 @@ namespace CallCenter.Tests
                 site.Get("Modules/Projects/WebUI/AreaRank.aspx");
                 var up = Click(site, "ImgBtnHaut");
                 up[site.Name("lstLeftArea")] = "2";
+                up[site.Name("lstRightArea")] = null;
                 site.Post(up);
                 var save = Click(site, "ImgBtnSave");
                 save[site.Name("lstLeftArea")] = "2";
