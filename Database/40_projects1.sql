@@ -381,7 +381,7 @@ BEGIN
          DATE_FORMAT(f.FollowupDate, IF(Lang = 'FR', '%d/%m/%Y', '%m/%d/%Y')) AS FollowupDateLabel,
          f.FollowupLabel, f.DestinationInformation, f.PatientInformation,
          IF(Lang = 'FR', f.SourceRole_FR, f.SourceRole_EN) AS SourceRole,
-         IF(Lang = 'FR', f.FollowupStatus_FR, f.FollowupStatus_EN) AS FollowupStatus,
+         f.FollowupStatusCode, IF(Lang = 'FR', f.FollowupStatus_FR, f.FollowupStatus_EN) AS FollowupStatus,
          DATE_FORMAT(f.LastUpdate, IF(Lang = 'FR', '%d/%m/%Y', '%m/%d/%Y')) AS LastUpdateLabel,
          f.SourceInformation, f.InitialSourceInformation, f.RetardNumber,
          BELVONIA_IsOne(f.EchantillonFlagCode) AS EchantillonFlag,

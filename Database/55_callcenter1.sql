@@ -284,8 +284,8 @@ END //
 -- source and destination taken from the patient's care team by the action's roles.
 -- OneActionForAllPateint: one action, every active patient; AllActionForOnePatient (and its
 -- spelling AllActionForOnePateint): every action, one patient. UpdateEndOfProgram /
--- UpdateEndOfProgramPatient: a patient with no open follow-up left ends the programme; one with
--- open follow-ups again is no longer ended.
+-- UpdateEndOfProgramPatient: an ended patient with open follow-ups again is no longer ended; its
+-- end of programme goes back to 01/01/2040, the "no end" date a new patient is given.
 CREATE OR REPLACE PROCEDURE BELVONIA_FollowUpsManagment(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50), IN ProjectCode VARCHAR(50),
   IN ActionCode VARCHAR(50), IN PatientCode VARCHAR(50))
 BEGIN
@@ -325,7 +325,7 @@ BEGIN
     JOIN (SELECT t3.ActionCode, t3.PatientCode, BELVONIA_RoleKey(t3.ProjectCode, t3.PatientCode, t3.RoleDestinationCode, t3.FollowupDate) AS k FROM tmp_Plan t3) d
       ON d.ActionCode = t.ActionCode AND d.PatientCode = t.PatientCode;
   ELSEIF Mode IN ('UpdateEndOfProgram', 'UpdateEndOfProgramPatient') THEN
-    UPDATE BELVONIA_Patients p SET p.EndOfProgrammFlagCode = '0', p.DateEndOfProgramm = NULL,
+    UPDATE BELVONIA_Patients p SET p.EndOfProgrammFlagCode = '0', p.DateEndOfProgramm = '2040-01-01',
       p.StatusCode = IF(p.StatusCode = 'ENDED', 'ACTIF', p.StatusCode)
     WHERE p.ProjectCode = ProjectCode AND (Mode = 'UpdateEndOfProgram' OR p.PatientCode = PatientCode)
       AND IFNULL(p.EndOfProgrammFlagCode, '0') = '1'

@@ -426,6 +426,7 @@ namespace CallCenter.Tests
             {
                 site.SignIn();
                 var project = ActionProject(2);
+                Site.Scalar("update BELVONIA_Patients set EndOfProgrammFlagCode = '1', StatusCode = 'ENDED', DateEndOfProgramm = '2026-11-01' where PatientCode = @c", ("@c", project + "-2"));
                 NewAction(site, project, "Visite J7", "1");
                 NewAction(site, project, "Visite J7", "1");
                 Assert.Contains("MessageAlert.aspx", site.Html);
@@ -439,6 +440,18 @@ namespace CallCenter.Tests
                 ActionCommand(site, project, "Visite J7", "0:4");
                 Confirm(site);
                 Assert.Equal(2L, Count("select count(*) from BELVONIA_FollowUps f join BELVONIA_Actions a on a.ProjectCode = f.ProjectCode and a.ActionCode = f.ActionCode where f.ProjectCode = @p and a.ActionLabel = 'Visite J7' and f.FormCode = a.FormCode", ("@p", project)));
+                // The ended patient has an open follow-up again: its end of programme goes back to "none".
+                Assert.Equal("0|2040-01-01", Site.Scalar("select concat(EndOfProgrammFlagCode, '|', date(DateEndOfProgramm)) from BELVONIA_Patients where PatientCode = @c", ("@c", project + "-2")));
+
+                // The visibility panel of the page lists the follow-ups with their status, and the patients.
+                site.Get(WebUI + "Actions.aspx");
+                var drp = site.Name("DrpProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, project } });
+                var visibility = drp.Replace("ProjectHeader1$DrpProject", "DataVisibility1$MnuVisibility");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", visibility }, { "__EVENTARGUMENT", "0:10" } });
+                Assert.Equal(2, Regex.Matches(site.Html, ">Patient Test</td><td[^>]*>Ouvert</td>").Count);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", visibility }, { "__EVENTARGUMENT", "0:5" } });
+                Assert.Contains(">" + project + "-2<", site.Html);
             }
         }
 
