@@ -71,7 +71,7 @@ namespace CallCenter.Tests
         static string Unique(string label) { return label + " " + Guid.NewGuid().ToString("N").Substring(0, 8); }
 
         [Fact]
-        public void NewQuestionsOfTwoAnswerTypesAreListedWithTheirChoices()
+        public void NewQuestionsOfThreeAnswerTypesAreListedWithTheirChoices()
         {
             using (var site = new Site())
             {
@@ -80,6 +80,9 @@ namespace CallCenter.Tests
                 var date = Unique("Date de naissance");
                 var listCode = CreateQuestion(site, list, "5", "Rouge", "Vert");
                 var dateCode = CreateQuestion(site, date, "4");
+                // A dosage question: its one answer takes a frequency from the FREQUENCYTYPE list.
+                var dosageCode = CreateQuestion(site, Unique("Posologie"), "7");
+                Assert.Equal("1|1", Site.Scalar("select concat(PrecisionFlagCode, '|', DefaultPrecisionValue) from BELVONIA_QuestionChoices where QuestionCode=@q", ("@q", dosageCode)));
                 Assert.Equal("Rouge|Vert", Site.Scalar("select group_concat(ChoiceLabel order by SequenceChoice separator '|') from BELVONIA_QuestionChoices where QuestionCode=@q", ("@q", listCode)));
                 Assert.Equal("4", Site.Scalar("select ResponseTypeCode from BELVONIA_Questions where QuestionCode=@q", ("@q", dateCode)));
                 Filter(site, list);
