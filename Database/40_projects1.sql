@@ -6,6 +6,8 @@
 DELIMITER //
 
 -- Project columns as the BLL reads them (ProjectManager.ProjectsList/ProjectsGet/ArchiveList).
+-- AllHaveQuotas (the quotas page): projects that give samples, i.e. whose proportioning type is
+-- not 3 (replicated: no quantities, no quotas).
 CREATE OR REPLACE PROCEDURE BELVONIA_ProjectsList(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50),
   IN ProjectCode VARCHAR(50), IN ProductCode VARCHAR(50), IN ProfileCode VARCHAR(50))
 BEGIN
@@ -17,7 +19,7 @@ BEGIN
   WHERE IFNULL(p.ArchivedFlag,0) = 0
     AND (Mode IN ('All','ALL')
       OR (Mode = 'Closed' AND p.StatusCode = '0')
-      OR (Mode = 'AllHaveQuotas' AND EXISTS (SELECT 1 FROM BELVONIA_QuotasHeaders q WHERE q.ProjectCode = p.ProjectCode))
+      OR (Mode = 'AllHaveQuotas' AND p.ProportioningType <> '3')
       OR (Mode = 'Authorization' AND EXISTS (SELECT 1 FROM BELVONIA_ProjectAuthorizations a JOIN BELVONIA_Users u ON u.UserName = a.UserName
                                               WHERE a.ProjectCode = p.ProjectCode AND u.InterveningKey = InterveningKey)))
   ORDER BY p.ProjectCode;

@@ -94,6 +94,12 @@ namespace CallCenter.Tests
             using (var site = new Site())
             {
                 site.SignIn();
+                // Before its first delivery the project is offered, and the menu's New opens the popup.
+                site.Get(Quotas);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProject") }, { site.Name("DrpProject"), project } });
+                Assert.Contains("<option selected=\"selected\" value=\"" + project + "\">", site.Html);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("ImgBtnFilter0").Replace("QuotasHeaderList1$ImgBtnFilter0", "QuotasDetailList1$MnuQuotasDetail") }, { "__EVENTARGUMENT", "0:0" } });
+                Assert.Contains("QuotasDetailsNew.aspx?ProjectCode=" + project, site.Html);
                 Deliver(site, project, doctor, "01/03/2026", "5");
                 Deliver(site, project, doctor, "15/03/2026", "7");
                 Assert.Equal("5,7", Deliveries(project));
