@@ -36,7 +36,8 @@ namespace CallCenter.Tests
         }
 
         /// <summary>Posts the current page's form back as a browser does: every input of the form
-        /// (hidden and text fields, text areas, selected options, ticked boxes), with the given
+        /// (hidden and text fields, text areas, selected options (a drop-down's first one when none
+        /// is, a list box none), ticked boxes), with the given
         /// values in their place (a null value leaves the control out, as an unticked box); a form
         /// holding a file box goes as multipart with an empty file part.</summary>
         public string Post(Dictionary<string, string> values)
@@ -67,7 +68,7 @@ namespace CallCenter.Tests
                     foreach (Match o in options)
                         if (Regex.IsMatch(o.Value, "\\sselected\\b", RegexOptions.IgnoreCase))
                         { form.Add(new KeyValuePair<string, string>(name, Attribute(o.Value, "value") ?? "")); chosen = true; }
-                    if (!chosen && options.Count > 0 && !Regex.IsMatch(tag, "\\smultiple\\b", RegexOptions.IgnoreCase))
+                    if (!chosen && options.Count > 0 && !Regex.IsMatch(tag, "\\smultiple\\b|\\ssize=\"([2-9]|\\d{2,})\"", RegexOptions.IgnoreCase))
                         form.Add(new KeyValuePair<string, string>(name, Attribute(options[0].Value, "value") ?? ""));
                 }
                 else
