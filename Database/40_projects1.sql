@@ -372,14 +372,15 @@ END //
 CREATE OR REPLACE FUNCTION BELVONIA_IsOne(p VARCHAR(10)) RETURNS BOOLEAN DETERMINISTIC RETURN IFNULL(p, '0') = '1' //
 
 -- Mode is the scope followed by the culture (FR/EN): ActionBelvonia (the action), Project,
--- Intervening (source, first source or destination), Patient.
+-- Intervening (source, first source or destination), Patient. The raw date, form, last update and
+-- sample flag are the tab's sort expressions.
 CREATE OR REPLACE PROCEDURE BELVONIA_VisibilityFollowUps(IN Mode VARCHAR(50), IN ReferencementFlag VARCHAR(50),
   IN UserKey VARCHAR(50), IN Top INT, IN ProjectCode VARCHAR(50), IN PatientCode VARCHAR(50),
   IN InterveningKey VARCHAR(50), IN InterveningRole VARCHAR(50), IN ActionCode VARCHAR(50))
 BEGIN
   DECLARE Lang VARCHAR(2) DEFAULT RIGHT(Mode, 2);
   DECLARE Scope VARCHAR(50) DEFAULT LEFT(Mode, CHAR_LENGTH(Mode) - 2);
-  SELECT f.ProjectCode, f.ActionCode, f.PatientCode,
+  SELECT f.ProjectCode, f.ActionCode, f.PatientCode, f.FollowupDate, f.FormCode, f.LastUpdate, f.EchantillonFlagCode,
          DATE_FORMAT(f.FollowupDate, IF(Lang = 'FR', '%d/%m/%Y', '%m/%d/%Y')) AS FollowupDateLabel,
          f.FollowupLabel, f.DestinationInformation, f.PatientInformation,
          IF(Lang = 'FR', f.SourceRole_FR, f.SourceRole_EN) AS SourceRole,

@@ -450,6 +450,9 @@ namespace CallCenter.Tests
                 var visibility = drp.Replace("ProjectHeader1$DrpProject", "DataVisibility1$MnuVisibility");
                 site.Post(new Dictionary<string, string> { { "__EVENTTARGET", visibility }, { "__EVENTARGUMENT", "0:10" } });
                 Assert.Equal(2, Regex.Matches(site.Html, ">Patient Test</td><td[^>]*>Ouvert</td>").Count);
+                var follows = Regex.Match(site.Html, "__doPostBack\\(&#39;([^&]*GVFollows)&#39;,&#39;Sort\\$FollowupDate").Groups[1].Value;
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", follows }, { "__EVENTARGUMENT", "Sort$FollowupDate" } });
+                Assert.Equal(2, Regex.Matches(site.Html, ">Patient Test</td><td[^>]*>Ouvert</td>").Count);
                 site.Post(new Dictionary<string, string> { { "__EVENTTARGET", visibility }, { "__EVENTARGUMENT", "0:5" } });
                 Assert.Contains(">" + project + "-2<", site.Html);
             }
