@@ -39,6 +39,7 @@ http {
     root $RUN/root;
     location /CallCenter/ {
       fastcgi_pass 127.0.0.1:$((PORT + 1));
+      fastcgi_index Default.aspx;
       include /etc/nginx/fastcgi_params;
       fastcgi_param PATH_INFO "";
       fastcgi_param SCRIPT_FILENAME $WEB\$fastcgi_script_name;

@@ -43,11 +43,18 @@ namespace Error
 			//Traitement des événements de Page_Load
 			protected void Page_Load(object sender, EventArgs e)
 			{
+				// The error is logged once; the mail postback keeps its code.
+				if (IsPostBack)
+				{
+					errorcode = (string)ViewState["ErrorCode"];
+					return;
+				}
 				TxtError.Text = Handler.GetExceptionForUser();
 
                 Objects.Commun.MailError objCodeError = new Objects.Commun.MailError();
 
                 errorcode = BLL.CommunManager.CountersAllocNum("ERRORCODE").ToString();
+                ViewState["ErrorCode"] = errorcode;
                 objCodeError.ErrorCode = errorcode;
                 objCodeError.Description = TxtError.Text; 
 

@@ -1,7 +1,10 @@
 // Stand-in for Anthem.NET's Manager, method attributes and callback delegate (assembly Anthem),
-// written from the site's callers. There are no callbacks here: every Anthem control posts the
-// whole page back, so the manager does the plain ASP.NET equivalent of each call.
+// written from the site's callers. Every Anthem control posts the whole page back, so the manager
+// does the plain ASP.NET equivalent of each call. The one callback is to a registered page's
+// [Anthem.Method] (the progress bar's UpdateCounter): Register answers it with the return value.
 using System;
+using System.Globalization;
+using System.Reflection;
 using System.Web;
 using System.Web.UI;
 
@@ -54,9 +57,25 @@ namespace Anthem
             get { return null; }
         }
 
-        /// <summary>Nothing to register: pages and controls take part in postbacks as they are.</summary>
+        /// <summary>Answers a callback to one of the control's [Anthem.Method] methods (form fields
+        /// Anthem_CallBackMethod and Anthem_CallBackArgument0, 1, ...) with its return value as
+        /// text. Otherwise nothing to register: pages and controls take part in postbacks as they are.</summary>
         public static void Register(Control control)
         {
+            HttpContext context = HttpContext.Current;
+            string name = context.Request.Form["Anthem_CallBackMethod"];
+            MethodInfo method = name == null ? null : control.GetType().GetMethod(name);
+            if (method == null || !method.IsDefined(typeof(MethodAttribute), true))
+                return;
+            ParameterInfo[] parameters = method.GetParameters();
+            object[] args = new object[parameters.Length];
+            for (int i = 0; i < args.Length; i++)
+                args[i] = Convert.ChangeType(context.Request.Form["Anthem_CallBackArgument" + i], parameters[i].ParameterType, CultureInfo.InvariantCulture);
+            object value = method.Invoke(control, args);
+            context.Response.Clear();
+            context.Response.ContentType = "text/plain";
+            context.Response.Write(Convert.ToString(value, CultureInfo.InvariantCulture));
+            context.Response.End();
         }
 
         /// <summary>Runs the script in the browser when the page that answers this request loads.</summary>

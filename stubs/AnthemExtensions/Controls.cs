@@ -1,7 +1,9 @@
 // Stand-in for the AnthemExtensions controls (assembly AnthemExtensions), written from the site's
 // callers: its pages, their compiled classes, markup and theme skins. Each control is the
 // matching Anthem control (see stubs/Anthem) and posts the page back where the original would
-// call back. Callback settings are kept and have no further effect.
+// call back. Callback settings are kept and have no further effect, but for the ProgressBar,
+// which calls its page's UpdateCounter back (see Anthem.Manager.Register).
+using System.Globalization;
 using System.Web.UI;
 using System.Web.UI.WebControls;
 
@@ -103,10 +105,9 @@ namespace AnthemExtensions
         }
     }
 
-    /// <summary>
-    /// A progress bar that the original advanced by calling the page back every CallBackInterval
-    /// milliseconds. There are no callbacks here: the bar is drawn as its box and does not move.
-    /// </summary>
+    /// <summary>A bar BarWidth pixels wide, filled in BackGroundColor: every CallBackInterval
+    /// milliseconds it calls the page's UpdateCounter back with its counter and draws the answer,
+    /// times Multiplier, until the bar is full.</summary>
     public class ProgressBar : WebControl
     {
         public ProgressBar()
@@ -119,6 +120,17 @@ namespace AnthemExtensions
         public int CallBackInterval { get; set; }
         public int Multiplier { get; set; }
         public bool AutoUpdateAfterCallBack { get; set; }
+
+        protected override void RenderContents(HtmlTextWriter writer)
+        {
+            writer.Write(string.Format(CultureInfo.InvariantCulture,
+                "<div style=\"width:{1}px;height:12px;border:1px solid #808080\"><div id=\"{0}_Bar\" style=\"width:0px;height:100%;background-color:{2}\"></div></div>"
+                + "<script type=\"text/javascript\">(function(){{var counter=0;function step(){{var r=new XMLHttpRequest();r.open('POST',location.href,true);"
+                + "r.setRequestHeader('Content-Type','application/x-www-form-urlencoded');r.onload=function(){{counter=parseInt(r.responseText,10);"
+                + "var width=Math.min(counter*{3},{1});document.getElementById('{0}_Bar').style.width=width+'px';if(width<{1})setTimeout(step,{4});}};"
+                + "r.send('Anthem_CallBackMethod=UpdateCounter&Anthem_CallBackArgument0='+counter);}}setTimeout(step,{4});}})();</script>",
+                ClientID, BarWidth, BackGroundColor, Multiplier, CallBackInterval));
+        }
     }
 
     /// <summary>Registration of a page or control for the extensions' client script.</summary>

@@ -102,6 +102,8 @@ namespace CallCenter.Tests
                 Assert.EndsWith("/Modules/Users/WebUI/Login.aspx", site.Url.AbsolutePath);
                 Assert.Equal(false, System.Convert.ToBoolean(Site.Scalar("select IsConnected from BELVONIA_Users where UserName=@u", ("@u", user))));
                 Assert.Equal(1L, System.Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Users where UserName=@u and LastLogoutDate > now() - interval 1 minute", ("@u", user))));
+                site.Get("Default.aspx");
+                Assert.EndsWith("/Modules/Users/WebUI/Login.aspx", site.Url.AbsolutePath);
             }
         }
 
@@ -132,7 +134,8 @@ namespace CallCenter.Tests
                 Assert.EndsWith("/CallCenter/Default.aspx", site.Url.AbsolutePath);
                 site.Get("Modules/Interfaces/WebUI/DefaultInterfaces.aspx");
                 Click(site, "ImgBtnTheme");
-                Assert.EndsWith("/Modules/Users/WebUI/UserTheme.aspx", site.Url.AbsolutePath);
+                Assert.EndsWith("/Modules/Interfaces/WebUI/DefaultInterfaces.aspx", site.Url.AbsolutePath);
+                Assert.Contains("window.open('/CallCenter/Modules/Users/WebUI/UserTheme.aspx','Option','left=300,top=250,width=347,height=176", site.Html);
             }
         }
 
@@ -174,12 +177,30 @@ namespace CallCenter.Tests
             using (var site = new Site())
             {
                 site.SignIn();
+                var last = System.Convert.ToInt64(Site.Scalar("select Value from Privetec_Counters where KeyWord='ERRORCODE'"));
                 site.Get("Modules/Messages/WebUI/MessageRequiredQuestionsAlert.aspx?Width=wide&Height=10");
                 Click(site, "ImgBtnMail");
                 var server = (string)Site.Scalar("select Value from Privetec_Parameters where Code='01'");
                 var code = Regex.Match(site.Html, "Body=http://" + Regex.Escape(server) + "/CallCenter/Error/MedicallError.aspx\\?ErrorCode=(\\d+)").Groups[1].Value;
-                Assert.NotEqual("", code);
+                Assert.Equal((last + 1).ToString(), code);
                 Assert.Equal(1L, System.Convert.ToInt64(Site.Scalar("select count(*) from Privetec_MailErrors where ErrorCode=@c", ("@c", code))));
+                site.Get("Error/MedicallError.aspx?ErrorCode=" + code);
+                Assert.Contains("System.FormatException", ErrorText(site));
+            }
+        }
+
+        [Fact]
+        public void DefaultAdminProgressBarAdvancesThroughUpdateCounter()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Commun/WebUI/DefaultAdmin.aspx");
+                Assert.Contains("<div style=\"width:150px;height:12px;border:1px solid #808080\"><div id=\"ctl00_Cph1_ProgressBar1_Bar\" style=\"width:0px;height:100%;background-color:yellow\">", site.Html);
+                Assert.Contains("Math.min(counter*3,150)", site.Html);
+                Assert.Contains("setTimeout(step,200)", site.Html);
+                site.Post(new Dictionary<string, string> { { "Anthem_CallBackMethod", "UpdateCounter" }, { "Anthem_CallBackArgument0", "4" } });
+                Assert.Equal("5", site.Html);
             }
         }
 

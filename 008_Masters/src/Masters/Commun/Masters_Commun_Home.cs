@@ -346,8 +346,8 @@ namespace Masters.Commun {
                 BLL.UserManager.UsersConnectionUpdate(_user);
             }
              
-            // Only sends the browser to the sign-in page. The session and the authentication
-            // cookie are not cleared here.
+            FormsAuthentication.SignOut();
+            this.Session.Abandon();
             Response.Redirect("~/Modules/Users/WebUI/Login.aspx");
         }
     }

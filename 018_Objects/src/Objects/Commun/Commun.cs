@@ -1039,7 +1039,7 @@ namespace Objects.Commun
             switch (tool)
             {
                 case "Theme":
-                    context.Response.Redirect(root + "/Modules/Users/WebUI/UserTheme.aspx");
+                    OpenWindow(root + "/Modules/Users/WebUI/UserTheme.aspx", "Option", "left=300,top=250,width=347,height=176,toolbar=0,status=0,directories=0,menubar=0,location=0,scrollbars=0,resizable=0");
                     break;
                 case "Mail":
                     OpenApplication("mailto:" + BLL.CommunManager.ParametersGet("Code", "02").Value);
