@@ -421,76 +421,80 @@ END //
 -- ------------------------------------------------------------ dependencies
 -- @OldValue names what is checked (a referential keyword or an entity: INTERVENINGKEY,
 -- PRODUCTCODE, STRUCTCODE, SECTORCODE, PROFILE...), @Value its code. One result set per kind of
--- row that uses it (TAB = the kind, Code, Label); none when nothing uses it.
+-- row that uses it (TAB = the treatment, i.e. screen, holding those rows, Code, Label); none when
+-- nothing uses it.
 CREATE PROCEDURE Privetec_Dependency(IN Mode VARCHAR(50), IN OldValue VARCHAR(100), IN Value VARCHAR(255))
 BEGIN
   IF OldValue IN ('FUNCTION', 'SPECIALITY') AND EXISTS (SELECT 1 FROM Privetec_Intervening i
        WHERE (OldValue = 'FUNCTION' AND i.FunctionCode = Value) OR (OldValue = 'SPECIALITY' AND i.SpecialityCode = Value)) THEN
-    SELECT 'Intervening' AS TAB, i.InterveningKey AS Code, CONCAT_WS(' ', i.Name, i.FirstName) AS Label FROM Privetec_Intervening i
+    SELECT '0102' AS TAB, i.InterveningKey AS Code, CONCAT_WS(' ', i.Name, i.FirstName) AS Label FROM Privetec_Intervening i
     WHERE (OldValue = 'FUNCTION' AND i.FunctionCode = Value) OR (OldValue = 'SPECIALITY' AND i.SpecialityCode = Value);
   END IF;
   IF OldValue = 'STRUCTTYPE' AND EXISTS (SELECT 1 FROM BELVONIA_MedicalStructs m WHERE m.StructTypeCode = Value) THEN
-    SELECT 'MedicalStructs' AS TAB, m.StructCode AS Code, m.CorporateName AS Label FROM BELVONIA_MedicalStructs m WHERE m.StructTypeCode = Value;
+    SELECT '0104' AS TAB, m.StructCode AS Code, m.CorporateName AS Label FROM BELVONIA_MedicalStructs m WHERE m.StructTypeCode = Value;
   END IF;
   IF OldValue IN ('THERAPEUTICCLASS1', 'THERAPEUTICCLASS2', 'MOLECULE', 'LABORATORY') AND EXISTS (SELECT 1 FROM BELVONIA_Products p
        WHERE (OldValue = 'THERAPEUTICCLASS1' AND p.TherapeuticClass1Code = Value) OR (OldValue = 'THERAPEUTICCLASS2' AND p.TherapeuticClass2Code = Value)
           OR (OldValue = 'MOLECULE' AND p.ChimicalCode = Value) OR (OldValue = 'LABORATORY' AND p.LaboratoryCode = Value)) THEN
-    SELECT 'Products' AS TAB, p.ProductCode AS Code, p.ProductLabel AS Label FROM BELVONIA_Products p
+    SELECT '0106' AS TAB, p.ProductCode AS Code, p.ProductLabel AS Label FROM BELVONIA_Products p
     WHERE (OldValue = 'THERAPEUTICCLASS1' AND p.TherapeuticClass1Code = Value) OR (OldValue = 'THERAPEUTICCLASS2' AND p.TherapeuticClass2Code = Value)
        OR (OldValue = 'MOLECULE' AND p.ChimicalCode = Value) OR (OldValue = 'LABORATORY' AND p.LaboratoryCode = Value);
   END IF;
   IF OldValue = 'PROFILE' AND EXISTS (SELECT 1 FROM BELVONIA_Users u WHERE u.ProfileCode = Value) THEN
-    SELECT 'Users' AS TAB, u.UserName AS Code, u.UserName AS Label FROM BELVONIA_Users u WHERE u.ProfileCode = Value;
+    SELECT '0204' AS TAB, u.UserName AS Code, u.UserName AS Label FROM BELVONIA_Users u WHERE u.ProfileCode = Value;
   END IF;
   IF OldValue = 'INTERVENINGKEY' AND EXISTS (SELECT 1 FROM BELVONIA_Users u WHERE u.InterveningKey = Value) THEN
-    SELECT 'Users' AS TAB, u.UserName AS Code, u.UserName AS Label FROM BELVONIA_Users u WHERE u.InterveningKey = Value;
+    SELECT '0204' AS TAB, u.UserName AS Code, u.UserName AS Label FROM BELVONIA_Users u WHERE u.InterveningKey = Value;
   END IF;
   IF OldValue IN ('INTERVENINGKEY', 'STRUCTCODE') AND EXISTS (SELECT 1 FROM BELVONIA_ProjectActors pa WHERE pa.Actor = Value) THEN
-    SELECT 'ProjectActors' AS TAB, pa.ProjectCode AS Code, p.ProjectLabel AS Label FROM BELVONIA_ProjectActors pa
+    SELECT '0401' AS TAB, pa.ProjectCode AS Code, p.ProjectLabel AS Label FROM BELVONIA_ProjectActors pa
     LEFT JOIN BELVONIA_Projects p ON p.ProjectCode = pa.ProjectCode WHERE pa.Actor = Value;
   END IF;
   IF OldValue = 'STRUCTCODE' AND EXISTS (SELECT 1 FROM BELVONIA_WorkPlaces w WHERE w.FieldName = 'MEDICALSTRUCT' AND w.FieldCode = Value) THEN
-    SELECT 'WorkPlaces' AS TAB, w.InterveningKey AS Code, CONCAT_WS(' ', i.Name, i.FirstName) AS Label FROM BELVONIA_WorkPlaces w
+    SELECT '0105' AS TAB, w.InterveningKey AS Code, CONCAT_WS(' ', i.Name, i.FirstName) AS Label FROM BELVONIA_WorkPlaces w
     LEFT JOIN Privetec_Intervening i ON i.InterveningKey = w.InterveningKey WHERE w.FieldName = 'MEDICALSTRUCT' AND w.FieldCode = Value;
   END IF;
   IF OldValue = 'PRODUCTCODE' AND EXISTS (SELECT 1 FROM BELVONIA_Projects p WHERE p.ProductCode = Value) THEN
-    SELECT 'Projects' AS TAB, p.ProjectCode AS Code, p.ProjectLabel AS Label FROM BELVONIA_Projects p WHERE p.ProductCode = Value;
+    SELECT '0301' AS TAB, p.ProjectCode AS Code, p.ProjectLabel AS Label FROM BELVONIA_Projects p WHERE p.ProductCode = Value;
   END IF;
+  -- SECTORCODE: addresses of intervening parties, medical structures and patients, one screen each.
   IF OldValue = 'SECTORCODE' AND EXISTS (SELECT 1 FROM Privetec_Addresses a WHERE a.GeographicalSectorCode = Value) THEN
-    SELECT 'Addresses' AS TAB, a.FieldCode AS Code, a.FieldName AS Label FROM Privetec_Addresses a WHERE a.GeographicalSectorCode = Value;
+    SELECT '0102' AS TAB, a.FieldCode AS Code, a.FieldName AS Label FROM Privetec_Addresses a WHERE a.GeographicalSectorCode = Value AND a.FieldName = 'INTERVENING';
+    SELECT '0104' AS TAB, a.FieldCode AS Code, a.FieldName AS Label FROM Privetec_Addresses a WHERE a.GeographicalSectorCode = Value AND a.FieldName = 'MEDICALSTRUCT';
+    SELECT '0402' AS TAB, a.FieldCode AS Code, a.FieldName AS Label FROM Privetec_Addresses a WHERE a.GeographicalSectorCode = Value AND a.FieldName = 'PATIENT';
   END IF;
   IF OldValue = 'PATIENT' AND EXISTS (SELECT 1 FROM BELVONIA_FormDataHeaders f WHERE CONCAT(f.ProjectCode, '-', f.PatientCode) = Value) THEN
-    SELECT 'FormDataHeaders' AS TAB, f.FormCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f
+    SELECT '0403' AS TAB, f.FormCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f
     WHERE CONCAT(f.ProjectCode, '-', f.PatientCode) = Value;
   END IF;
   IF OldValue = 'QUESTIONCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDetails d WHERE d.QuestionCode = Value) THEN
-    SELECT 'FormDetails' AS TAB, d.FormCode AS Code, d.ProjectCode AS Label FROM BELVONIA_FormDetails d WHERE d.QuestionCode = Value;
+    SELECT '0303' AS TAB, d.FormCode AS Code, d.ProjectCode AS Label FROM BELVONIA_FormDetails d WHERE d.QuestionCode = Value;
   END IF;
   -- FORMCODE: project-form ("P1-F2") or project-form-area ("P1-F2-3") with answers captured.
   IF OldValue = 'FORMCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDataDetails f
        WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value OR CONCAT(f.ProjectCode, '-', f.FormCode, '-', f.SequenceArea) = Value) THEN
-    SELECT 'FormDataDetails' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataDetails f
+    SELECT '0403' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataDetails f
     WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value OR CONCAT(f.ProjectCode, '-', f.FormCode, '-', f.SequenceArea) = Value;
   END IF;
   -- FORMPROJECTCODE: a project whose forms hold questions; FORMDATAPROJECTCODE: one whose forms were
   -- filled in for patients (ProjectHeader's generation of follow-ups and form headers).
   IF OldValue = 'FORMPROJECTCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDetails d WHERE d.ProjectCode = Value) THEN
-    SELECT 'FormDetails' AS TAB, d.FormCode AS Code, d.QuestionCode AS Label FROM BELVONIA_FormDetails d WHERE d.ProjectCode = Value;
+    SELECT '0303' AS TAB, d.FormCode AS Code, d.QuestionCode AS Label FROM BELVONIA_FormDetails d WHERE d.ProjectCode = Value;
   END IF;
   IF OldValue = 'FORMDATAPROJECTCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDataHeaders f WHERE f.ProjectCode = Value) THEN
-    SELECT 'FormDataHeaders' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f WHERE f.ProjectCode = Value;
+    SELECT '0403' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f WHERE f.ProjectCode = Value;
   END IF;
   -- ACTOR: project-role-actor ("P1-2-D1") who takes care of patients of the project (doctor 2,
   -- educator 3, coordinator 4, structure 6) or received quotas (doctor).
   IF OldValue = 'ACTOR' AND EXISTS (SELECT 1 FROM BELVONIA_PatientResponsibilities r WHERE CONCAT_WS('-', r.ProjectCode, '2', r.DoctorKey) = Value
        OR CONCAT_WS('-', r.ProjectCode, '3', r.EducatorKey) = Value OR CONCAT_WS('-', r.ProjectCode, '4', r.CoordinatorKey) = Value
        OR CONCAT_WS('-', r.ProjectCode, '6', r.StructCode) = Value) THEN
-    SELECT 'PatientResponsibilities' AS TAB, r.PatientCode AS Code, r.ProjectCode AS Label FROM BELVONIA_PatientResponsibilities r
+    SELECT '0402' AS TAB, r.PatientCode AS Code, r.ProjectCode AS Label FROM BELVONIA_PatientResponsibilities r
     WHERE CONCAT_WS('-', r.ProjectCode, '2', r.DoctorKey) = Value OR CONCAT_WS('-', r.ProjectCode, '3', r.EducatorKey) = Value
        OR CONCAT_WS('-', r.ProjectCode, '4', r.CoordinatorKey) = Value OR CONCAT_WS('-', r.ProjectCode, '6', r.StructCode) = Value;
   END IF;
   IF OldValue = 'ACTOR' AND EXISTS (SELECT 1 FROM BELVONIA_QuotasHeaders h WHERE CONCAT_WS('-', h.ProjectCode, '2', h.InterveningKey) = Value) THEN
-    SELECT 'QuotasHeaders' AS TAB, h.InterveningKey AS Code, h.ProjectCode AS Label FROM BELVONIA_QuotasHeaders h
+    SELECT '0407' AS TAB, h.InterveningKey AS Code, h.ProjectCode AS Label FROM BELVONIA_QuotasHeaders h
     WHERE CONCAT_WS('-', h.ProjectCode, '2', h.InterveningKey) = Value;
   END IF;
   -- QUESTIONAIRECODE: project-form ("P1-F2") filled in for patients; TAB names the treatment
@@ -503,17 +507,60 @@ BEGIN
   -- ACTION and FORMDATAPROJECTFORMCODE: project-form of an action whose form was filled in for
   -- patients (the action plan's delete and generation of follow-ups and forms).
   IF OldValue = 'FORMPROJECTFORMCODE' AND EXISTS (SELECT 1 FROM BELVONIA_FormHeaders h WHERE CONCAT(h.ProjectCode, '-', h.FormCode) = Value) THEN
-    SELECT 'FormHeaders' AS TAB, h.FormCode AS Code, h.FormLabel AS Label FROM BELVONIA_FormHeaders h WHERE CONCAT(h.ProjectCode, '-', h.FormCode) = Value;
+    SELECT '0303' AS TAB, h.FormCode AS Code, h.FormLabel AS Label FROM BELVONIA_FormHeaders h WHERE CONCAT(h.ProjectCode, '-', h.FormCode) = Value;
   END IF;
   IF OldValue IN ('ACTION', 'FORMDATAPROJECTFORMCODE') AND EXISTS (SELECT 1 FROM BELVONIA_FormDataHeaders f WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value) THEN
-    SELECT 'FormDataHeaders' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f
+    SELECT '0403' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f
     WHERE CONCAT(f.ProjectCode, '-', f.FormCode) = Value;
   END IF;
   -- THERAPEUTICCLASS1THERAPEUTICCLASS2: class1-class2 ("C1-C2") given to products.
   IF OldValue = 'THERAPEUTICCLASS1THERAPEUTICCLASS2' AND EXISTS (SELECT 1 FROM BELVONIA_Products p
        WHERE CONCAT(p.TherapeuticClass1Code, '-', p.TherapeuticClass2Code) = Value) THEN
-    SELECT 'Products' AS TAB, p.ProductCode AS Code, p.ProductLabel AS Label FROM BELVONIA_Products p
+    SELECT '0106' AS TAB, p.ProductCode AS Code, p.ProductLabel AS Label FROM BELVONIA_Products p
     WHERE CONCAT(p.TherapeuticClass1Code, '-', p.TherapeuticClass2Code) = Value;
+  END IF;
+  -- Referenciel values held by other rows: family situation of patients, visit type of visits,
+  -- dosage unit and product format of projects, event of the events entered by hand (AUTO ones
+  -- take references), evolution, gravity and disease of event sheets; undesirable events and
+  -- effects are held by their label (patient's stop reason, event sheet's event).
+  IF OldValue = 'SITUATION' AND EXISTS (SELECT 1 FROM BELVONIA_Patients p WHERE p.FamilySituationCode = Value) THEN
+    SELECT '0402' AS TAB, p.PatientCode AS Code, CONCAT_WS(' ', p.Name, p.FirstName) AS Label FROM BELVONIA_Patients p WHERE p.FamilySituationCode = Value;
+  END IF;
+  IF OldValue = 'VISITETYPE' AND EXISTS (SELECT 1 FROM BELVONIA_FormDataHeaders f WHERE f.VisiteTypeCode = Value) THEN
+    SELECT '0403' AS TAB, f.PatientCode AS Code, f.FormCode AS Label FROM BELVONIA_FormDataHeaders f WHERE f.VisiteTypeCode = Value;
+  END IF;
+  IF OldValue IN ('PROPORTIONINGUNIT', 'FORMATPRODUCT') AND EXISTS (SELECT 1 FROM BELVONIA_Projects p
+       WHERE (OldValue = 'PROPORTIONINGUNIT' AND p.ProportioningUnit = Value) OR (OldValue = 'FORMATPRODUCT' AND p.FormatProduct = Value)) THEN
+    SELECT '0301' AS TAB, p.ProjectCode AS Code, p.ProjectLabel AS Label FROM BELVONIA_Projects p
+    WHERE (OldValue = 'PROPORTIONINGUNIT' AND p.ProportioningUnit = Value) OR (OldValue = 'FORMATPRODUCT' AND p.FormatProduct = Value);
+  END IF;
+  IF OldValue = 'EVENT' AND EXISTS (SELECT 1 FROM BELVONIA_Events e WHERE IFNULL(e.EventModeCode, '') <> 'AUTO' AND e.EventCode = Value) THEN
+    SELECT '0406' AS TAB, e.EventKey AS Code, e.ProjectCode AS Label FROM BELVONIA_Events e WHERE IFNULL(e.EventModeCode, '') <> 'AUTO' AND e.EventCode = Value;
+  END IF;
+  IF OldValue IN ('EVOLUTION', 'GRAVITE', 'MALADIE') AND EXISTS (SELECT 1 FROM BELVONIA_EventReportsDetails d WHERE d.keyWord = OldValue AND d.FieldCode = Value) THEN
+    SELECT '0405' AS TAB, d.ReportCode AS Code, d.PatientCode AS Label FROM BELVONIA_EventReportsDetails d WHERE d.keyWord = OldValue AND d.FieldCode = Value;
+  END IF;
+  IF OldValue = 'INDESIRABLEEVENT' AND EXISTS (SELECT 1 FROM BELVONIA_Patients p
+       JOIN Privetec_Referenciels r ON r.KeyWord = OldValue AND r.Code = Value AND r.Label = p.StopCode) THEN
+    SELECT '0402' AS TAB, p.PatientCode AS Code, CONCAT_WS(' ', p.Name, p.FirstName) AS Label FROM BELVONIA_Patients p
+    JOIN Privetec_Referenciels r ON r.KeyWord = OldValue AND r.Code = Value AND r.Label = p.StopCode;
+  END IF;
+  IF OldValue IN ('INDESIRABLEEVENT', 'INDESIRABLEEFFECT') AND EXISTS (SELECT 1 FROM BELVONIA_EventReports e
+       JOIN Privetec_Referenciels r ON r.KeyWord = OldValue AND r.Code = Value AND r.Label = e.EventCode) THEN
+    SELECT '0405' AS TAB, e.ReportCode AS Code, e.PatientCode AS Label FROM BELVONIA_EventReports e
+    JOIN Privetec_Referenciels r ON r.KeyWord = OldValue AND r.Code = Value AND r.Label = e.EventCode;
+  END IF;
+  -- Structure type of work places, molecule of product compositions, therapeutic classes of classifications.
+  IF OldValue = 'STRUCTTYPE' AND EXISTS (SELECT 1 FROM BELVONIA_WorkPlaces w WHERE w.StructTypeCode = Value) THEN
+    SELECT '0105' AS TAB, w.InterveningKey AS Code, w.FieldCode AS Label FROM BELVONIA_WorkPlaces w WHERE w.StructTypeCode = Value;
+  END IF;
+  IF OldValue = 'MOLECULE' AND EXISTS (SELECT 1 FROM BELVONIA_ProductCompositions c WHERE c.ChimicalCode = Value) THEN
+    SELECT '0107' AS TAB, c.ProductCode AS Code, c.ChimicalCode AS Label FROM BELVONIA_ProductCompositions c WHERE c.ChimicalCode = Value;
+  END IF;
+  IF OldValue IN ('THERAPEUTICCLASS1', 'THERAPEUTICCLASS2') AND EXISTS (SELECT 1 FROM BELVONIA_Classifications c
+       WHERE (OldValue = 'THERAPEUTICCLASS1' AND c.TherapeuticClass1Code = Value) OR (OldValue = 'THERAPEUTICCLASS2' AND c.TherapeuticClass2Code = Value)) THEN
+    SELECT '0304' AS TAB, c.TherapeuticClass1Code AS Code, c.TherapeuticClass2Code AS Label FROM BELVONIA_Classifications c
+    WHERE (OldValue = 'THERAPEUTICCLASS1' AND c.TherapeuticClass1Code = Value) OR (OldValue = 'THERAPEUTICCLASS2' AND c.TherapeuticClass2Code = Value);
   END IF;
 END //
 

@@ -126,6 +126,7 @@ INSERT INTO Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, CreatedBy,
 SELECT v.KeyWord, v.Code, v.Label, @now, 'admin', @now, 'admin', @now FROM (
   SELECT 'PROFILE' AS KeyWord, 'ADMIN' AS Code, 'Administrateur' AS Label
   UNION ALL SELECT 'TITLE', 'PROFILE', 'Profil'
+  UNION ALL SELECT 'REFERENCIEL', 'REFERENCIEL', 'Référentiels'
   UNION ALL SELECT 'REFERENCIEL', 'PROFILE', 'Profils'
   UNION ALL SELECT 'REFERENCIEL', 'FUNCTION', 'Fonctions'
   UNION ALL SELECT 'REFERENCIEL', 'SPECIALITY', 'Spécialités'

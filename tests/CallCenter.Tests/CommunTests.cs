@@ -233,29 +233,70 @@ namespace CallCenter.Tests
             Assert.Equal(0L, Count("select count(*) from Privetec_Intervening where InterveningKey = @k", ("@k", free)));
         }
 
-        // ---------------------------------------------------------------- job 3: referenciel delete
-
         [Fact]
-        public void ReferencielDeleteIsRefusedWhileAnInterveningPartyUsesTheValue()
+        public void NewPartyFromTheFindScreenComesBackInTheSearch()
         {
-            var used = Unique("S");
-            var free = Unique("S");
-            foreach (var code in new[] { used, free })
-                Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, ModifiedDate, LastUpdate) values ('SPECIALITY', @c, @c, now(), now(), now())", ("@c", code));
-            CreateIntervening(Unique("Spec"), "1", used);
+            const string Find = "InterveningFind1$", New = "InterveningNew1$";
+            var name = Unique("Find");
             using (var site = new Site())
             {
                 site.SignIn();
-                foreach (var code in new[] { used, free })
+                site.Get("Modules/Commun/WebUI/InterveningFind.aspx");
+                site.Post(Click(Find + "ImgBtnSearch", (Find + "TxtFindName", name)));
+                site.Post(Click(Find + "ImgBtnNew"));
+                site.Post(Click(New + "ImgBtnSave", (New + "TxtName", name), (New + "TxtFirstName", "Test"), (New + "DrpType", "01"), (New + "DrpFunction", "1")));
+                Assert.EndsWith("Modules/Commun/WebUI/InterveningFind.aspx", site.Url.AbsolutePath);
+                Assert.Contains(">" + name + "<", site.Html);
+            }
+        }
+
+        [Fact]
+        public void TreatmentEditNextMovesToTheNextRowOnTheSecondPage()
+        {
+            const string Module = "ctl00$Cph1$TreatmentKeyWordList1$lstRef", List = "ctl00$Cph2$TreatmentList1$";
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Commun/WebUI/Treatment.aspx");
+                site.Post(Event(Module, "", (Module, "05")));
+                site.Post(Click(List + "ImgBtnNextPage", (Module, "05")));
+                site.Post(Event(List + "GVTreatments", "Select$0", (Module, "05")));
+                site.Post(Event(List + "MTreatments", "0:0", (Module, "05")));
+                var code = System.Text.RegularExpressions.Regex.Match(site.Html, "TreatmentEdit.aspx\\?CodeTreat=(\\d+)").Groups[1].Value;
+                site.Get("Modules/Commun/WebUI/TreatmentEdit.aspx?CodeTreat=" + code);
+                Func<string> label = () => System.Net.WebUtility.HtmlDecode(System.Text.RegularExpressions.Regex.Match(site.Html, "value=\"([^\"]*)\"[^>]*TxtTretmentLabel").Groups[1].Value);
+                Assert.Equal(Site.Scalar("select LabelFr from Privetec_References where KeyWord = 'TREATMENT' and Code = @c", ("@c", code)), label());
+                site.Post(Click("TreatmentEdit1$ImgBtnSuiv"));
+                Assert.Equal(1L, Count("select count(*) from Privetec_References where KeyWord = 'TREATMENT' and Code like '05%' and Code <> @c and LabelFr = @l", ("@c", code), ("@l", label())));
+            }
+        }
+
+        // ---------------------------------------------------------------- job 3: referenciel delete
+
+        [Fact]
+        public void ReferencielDeleteIsRefusedWhileAnInterveningPartyOrAPatientUsesTheValue()
+        {
+            var used = Unique("S");
+            var free = Unique("S");
+            var situation = Unique("F");
+            foreach (var code in new[] { used, free })
+                Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, ModifiedDate, LastUpdate) values ('SPECIALITY', @c, @c, now(), now(), now())", ("@c", code));
+            Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, ModifiedDate, LastUpdate) values ('SITUATION', @c, @c, now(), now(), now())", ("@c", situation));
+            CreateIntervening(Unique("Spec"), "1", used);
+            Site.Scalar("insert into BELVONIA_Patients (ProjectCode, PatientCode, Name, FamilySituationCode) values ('P', @c, 'Pat', @c)", ("@c", situation));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                foreach (var (keyWord, code) in new[] { ("SPECIALITY", used), ("SITUATION", situation), ("SPECIALITY", free) })
                 {
                     site.Get("Modules/Commun/WebUI/Referenciel.aspx");
                     var lst = site.Name("lstRef");
                     const string List = "ctl00$Cph2$ReferencielList1$";
-                    site.Post(Event(lst, "", (lst, "SPECIALITY")));
-                    site.Post(Click(List + "ImgBtnFilter1", (lst, "SPECIALITY"), (List + "TxtFilterLabel", code)));
-                    site.Post(Event(List + "GVReferenciels", "Select$0", (lst, "SPECIALITY")));
-                    site.Post(Event(List + "MReferenciels", "0:2", (lst, "SPECIALITY")));
-                    if (code == used)
+                    site.Post(Event(lst, "", (lst, keyWord)));
+                    site.Post(Click(List + "ImgBtnFilter1", (lst, keyWord), (List + "TxtFilterLabel", code)));
+                    site.Post(Event(List + "GVReferenciels", "Select$0", (lst, keyWord)));
+                    site.Post(Event(List + "MReferenciels", "0:2", (lst, keyWord)));
+                    if (code != free)
                     {
                         Assert.DoesNotContain("MessageConfirmation.aspx", site.Html);
                         site.Get("Modules/Messages/WebUI/MessageAlert.aspx");
@@ -269,7 +310,45 @@ namespace CallCenter.Tests
                 }
             }
             Assert.Equal(1L, Count("select count(*) from Privetec_Referenciels where KeyWord = 'SPECIALITY' and Code = @c", ("@c", used)));
+            Assert.Equal(1L, Count("select count(*) from Privetec_Referenciels where KeyWord = 'SITUATION' and Code = @c", ("@c", situation)));
             Assert.Equal(0L, Count("select count(*) from Privetec_Referenciels where KeyWord = 'SPECIALITY' and Code = @c", ("@c", free)));
+        }
+
+        [Fact]
+        public void NewKeywordIsMadeFromTheReferencielMenu()
+        {
+            var code = Unique("K");
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Commun/WebUI/Referenciel.aspx");
+                var lst = site.Name("lstRef");
+                site.Post(Event(lst, "", (lst, "REFERENCIEL")));
+                site.Post(Event("ctl00$Cph2$ReferencielList1$MReferenciels", "0:0", (lst, "REFERENCIEL")));
+                Assert.Contains("Modules/Commun/WebUI/ReferentielNewHeader.aspx", site.Html);
+                site.Get("Modules/Commun/WebUI/ReferentielNewHeader.aspx");
+                site.Post(Click("ReferentielNewHeader1$ImgBtnSave", ("ReferentielNewHeader1$TxtCode", code), ("ReferentielNewHeader1$TxtLabel", code)));
+            }
+            Assert.Equal(1L, Count("select count(*) from Privetec_Referenciels where KeyWord = 'REFERENCIEL' and Code = @c", ("@c", code)));
+            Site.Scalar("delete from Privetec_Referenciels where KeyWord = 'REFERENCIEL' and Code = @c", ("@c", code));
+        }
+
+        // ---------------------------------------------------------------- dependencies view
+
+        [Fact]
+        public void DependenciesNameTheScreenHoldingTheRows()
+        {
+            var name = Unique("Dep");
+            var key = CreateIntervening(name);
+            var user = Site.CreateUser("Pw#1");
+            Site.Scalar("update BELVONIA_Users set InterveningKey = @k where UserName = @u", ("@k", key), ("@u", user));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                SelectIntervening(site, name);
+                site.Post(Event("ctl00$ContentPlaceHolder1$InterveningDetail1$MnuDetail", "0:1", (Interv + "TxtFilterName", name)));
+                Assert.Contains("-" + Site.Scalar("select LabelFr from Privetec_References where KeyWord = 'TREATMENT' and Code = '0204'") + "<", site.Html);
+            }
         }
 
         // ---------------------------------------------------------------- job 7: addresses
@@ -404,6 +483,11 @@ namespace CallCenter.Tests
                 site.Get("Modules/Commun/WebUI/" + page);
                 site.Post(Click(button));
                 Assert.Contains("Modules/Editions/WebUI/ExportOption.aspx", site.Html);
+                // The file is named after the screen's title.
+                site.Get("Modules/Editions/WebUI/ExportOption.aspx");
+                site.Post(Click(site.Name("ImgBtnValidate"), (site.Name("RbtExportType"), "EXCEL")));
+                var label = Site.Scalar("select r.LabelFr from Privetec_Treatments t join Privetec_References r on r.KeyWord = 'MNUTREAT' and r.Code = t.TreatmentCode where t.Url = @u", ("@u", "Commun/WebUI/" + page));
+                Assert.Contains("/Upload/Temp/admin_" + label + ".xls", site.Html);
             }
         }
 

@@ -9,7 +9,7 @@ namespace Masters.Administration {
     /// <summary>
     /// Code-behind of ~/Masters/Administration/RightDoubleColumn.master, which was not shipped: the controls its compiled master assigns.
     /// </summary>
-    public class Masters_Administration_RightDoubleColumn : System.Web.UI.MasterPage {
+    public class Masters_Administration_RightDoubleColumn : global::Masters.Parameters.Masters_Parameters_Master {
         
         protected global::System.Web.UI.HtmlControls.HtmlHead Head1;
         

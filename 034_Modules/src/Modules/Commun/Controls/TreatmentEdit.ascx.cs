@@ -393,7 +393,7 @@ namespace Modules.Commun.Controls
 
         protected void ImgBtnSuiv_Click(object sender, ImageClickEventArgs e)
         {
-            int i = Objects.Commun.Commun.GetIndex((int)Session["TreatmentCurrentPageIndex"], RowByPage, (int)Session["TreatmentCurrentPageIndex"]);
+            int i = Objects.Commun.Commun.GetIndex((int)Session["TreatmentCurrentPageIndex"], RowByPage, (int)Session["TreatmentCurrentIndex"]);
             // Moving forward needs both a following item in the whole list and a following row on
             // the current page. The last row of a page does not cross to the next page.
             if ((i < (CurrentViewList.Count - 1)) && ((int)Session["TreatmentCurrentIndex"] < (RowByPage - 1)))

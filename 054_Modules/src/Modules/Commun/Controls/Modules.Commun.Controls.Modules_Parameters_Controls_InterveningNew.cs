@@ -187,9 +187,10 @@ namespace Modules.Commun.Controls
                 return false;
             }
             System.Uri uri;
-            // The string must parse and come out relative; an absolute URI such as one with a
+            // The string must parse as relative (on Mono a path from the root would parse as an
+            // absolute file URI if absolute were allowed); an absolute URI such as one with a
             // scheme is refused.
-            return System.Uri.TryCreate(url, System.UriKind.RelativeOrAbsolute, out uri) && !uri.IsAbsoluteUri;
+            return System.Uri.TryCreate(url, System.UriKind.Relative, out uri);
         }
 
         /// <summary>
