@@ -403,7 +403,7 @@ namespace Modules.Projects.Controls
                 P = CurrentViewList[index];
                 // Both branches save the same fields; this one also reads the uploaded image into
                 // Logo, and an unaccepted extension stops the save before any field is changed.
-                if (Upload.PostedFile != null)
+                if (Upload.PostedFile != null && Upload.PostedFile.ContentLength != 0)
                 {
                     //Lecture de l'image
                     // Get size of uploaded file

@@ -35,7 +35,7 @@ namespace CallCenter.Tests
         }
 
         /// <summary>Fills and saves the ProjectsNew popup as a user does.</summary>
-        static void CreateProject(Site site, string code, string product, string manager)
+        static void CreateProject(Site site, string code, string product, string manager, byte[] logo = null)
         {
             site.Get(New);
             // Choosing the product posts back and fills code and label from it; they are typed after.
@@ -53,7 +53,8 @@ namespace CallCenter.Tests
             values[site.Name("TxtAPHMailDeputy")] = "chef@example.org";
             foreach (Match m in Regex.Matches(site.Html, "name=\"([^\"]*Txt\\w*Quantity)\""))
                 values[m.Groups[1].Value] = "3";
-            site.Post(values);
+            if (logo == null) site.Post(values);
+            else site.Post(values, (site.Name("Upload"), "logo.png", logo));
         }
 
         static string NewProject(Site site)
@@ -96,15 +97,20 @@ namespace CallCenter.Tests
             using (var site = new Site())
             {
                 site.SignIn();
-                var (product, manager) = ProductAndManager();
-                var code = Unique("P");
-                CreateProject(site, code, product, manager);
-                Assert.Equal(manager, (string)Site.Scalar("select ProjectManagerCode from BELVONIA_Projects where ProjectCode=@c and StatusCode='1'", ("@c", code)));
-                Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectActors where ProjectCode=@c and Actor=@m and Role='1'", ("@c", code), ("@m", manager))));
-                Assert.Equal(Count("select count(*) from BELVONIA_Users where InterveningKey<>@c", manager),
-                    Count("select count(*) from BELVONIA_ProjectAuthorizations where ProjectCode=@c and AuthorizationCode='DESABLED'", code));
-                foreach (var u in new[] { u1, u2 })
-                    Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectAuthorizations where ProjectCode=@c and UserName=@u", ("@c", code), ("@u", u))));
+                // Without a picture (the browser's empty file part) and with one.
+                foreach (var logo in new[] { null, new byte[] { 137, 80, 78, 71 } })
+                {
+                    var (product, manager) = ProductAndManager();
+                    var code = Unique("P");
+                    CreateProject(site, code, product, manager, logo);
+                    Assert.Equal(manager, (string)Site.Scalar("select ProjectManagerCode from BELVONIA_Projects where ProjectCode=@c and StatusCode='1'", ("@c", code)));
+                    Assert.Equal(logo == null ? 0L : 4L, Count("select length(Logo) from BELVONIA_Projects where ProjectCode=@c", code));
+                    Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectActors where ProjectCode=@c and Actor=@m and Role='1'", ("@c", code), ("@m", manager))));
+                    Assert.Equal(Count("select count(*) from BELVONIA_Users where InterveningKey<>@c", manager),
+                        Count("select count(*) from BELVONIA_ProjectAuthorizations where ProjectCode=@c and AuthorizationCode='DESABLED'", code));
+                    foreach (var u in new[] { u1, u2 })
+                        Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectAuthorizations where ProjectCode=@c and UserName=@u", ("@c", code), ("@u", u))));
+                }
             }
         }
 
@@ -136,8 +142,34 @@ namespace CallCenter.Tests
                 var code = NewProject(site);
                 CloseOrReopen(site, code);
                 Assert.Equal("0", Status(code));
+                // admin is disabled on the project (not its manager): reopening is refused.
                 CloseOrReopen(site, code);
-                Assert.Equal("1", Status(code));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal("0", Status(code));
+                var manager = Site.CreateUser("Pw#1", ("03", "UPDATE"));
+                Site.Scalar("update BELVONIA_Users set InterveningKey=(select ProjectManagerCode from BELVONIA_Projects where ProjectCode=@c) where UserName=@u", ("@c", code), ("@u", manager));
+                using (var own = new Site())
+                {
+                    own.SignIn(manager, "Pw#1");
+                    CloseOrReopen(own, code);
+                    Assert.Equal("1", Status(code));
+                    // The row's close button closes (after confirming) and reopens.
+                    foreach (var status in new[] { "0", "1" })
+                    {
+                        own.Get(Projects);
+                        var filter = Click(own, "ImgBtnFilter0");
+                        filter[own.Name("TxtFilterProjectCode")] = code;
+                        own.Post(filter);
+                        var button = Regex.Match(own.Html, "name=\"([^\"]*ImgBtnClosed)\"").Groups[1].Value;
+                        own.Post(new Dictionary<string, string> { { button + ".x", "5" }, { button + ".y", "5" }, { own.Name("TxtFilterProjectCode"), code } });
+                        if (own.Html.Contains("MessageConfirmation.aspx"))
+                        {
+                            own.Get("Modules/Messages/WebUI/MessageConfirmation.aspx");
+                            own.Post(Click(own, "ImgBtnValidate"));
+                        }
+                        Assert.Equal(status, Status(code));
+                    }
+                }
             }
         }
 
@@ -476,6 +508,17 @@ namespace CallCenter.Tests
             {
                 site.SignIn();
                 var code = NewProject(site);
+                // Saved without a picture (the browser's empty file part), then with one.
+                foreach (var logo in new[] { null, new byte[] { 137, 80, 78, 71 } })
+                {
+                    Edit(site, code);
+                    var save = Click(site, "ImgBtnSave");
+                    save[site.Name("TxtProjectLabel")] = "Renamed " + logo?.Length;
+                    if (logo == null) site.Post(save);
+                    else site.Post(save, (site.Name("Upload"), "logo.png", logo));
+                    Assert.Equal("Renamed " + logo?.Length, (string)Site.Scalar("select ProjectLabel from BELVONIA_Projects where ProjectCode=@c", ("@c", code)));
+                    Assert.Equal(logo == null ? 0L : 4L, Count("select length(Logo) from BELVONIA_Projects where ProjectCode=@c", code));
+                }
                 Edit(site, code);
                 Assert.False(Locked(site, "DrpTimingFrequency"));
                 Assert.False(Locked(site, "DrpProportioningType"));

@@ -303,7 +303,7 @@ namespace BLL
             {
                 foreach (DataRow dr in ds.Tables[0].Rows)
                 {
-                    if (dr["Count"].ToString() == "0") isThere = false;
+                    if (dr["Count"].ToString() != "0") isThere = false;
                 }
             }
             ds.Clear();
@@ -421,8 +421,8 @@ namespace BLL
             UsersProvider.Instance.ProjectAuthorizationsDelete(mode, objAuthorization.InterveningKey, objAuthorization.ProjectCode);
         }
         /// <summary>
-        /// As CommunManager's counts: true unless the Count returned is "0". Mode "InterveningKey"
-        /// counts the signed-in user's rights on the project.
+        /// Mode "InterveningKey" counts the signed-in user's rows on the project (DESABLED or VISU:
+        /// the manager has none); true, the user may change the project, when the Count is "0".
         /// </summary>
         public static bool ProjectAuthorizationsCount(string mode, string interveningKey, string projectCode)
         {
@@ -433,7 +433,7 @@ namespace BLL
             {
                 foreach (DataRow dr in ds.Tables[0].Rows)
                 {
-                    if (dr["Count"].ToString() == "0") isThere = false;
+                    if (dr["Count"].ToString() != "0") isThere = false;
                 }
             }
             ds.Clear();

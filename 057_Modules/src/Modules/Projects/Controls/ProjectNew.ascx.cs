@@ -271,9 +271,9 @@ namespace Modules.Projects.Controls
             string[] path;
             string extension = "";
             Project e = new Project();
-            // When a file was posted, its bytes become the logo; otherwise the else branch stores
-            // an empty byte array so the logo is never null.
-            if (Upload.PostedFile != null)
+            // When a file was posted, its bytes become the logo; otherwise (no file part, or the
+            // empty one a browser sends) the else branch stores an empty byte array.
+            if (Upload.PostedFile != null && Upload.PostedFile.ContentLength != 0)
             {
                 //GET FILE LENGTH
                 int FileLength = Upload.PostedFile.ContentLength;
@@ -293,8 +293,7 @@ namespace Modules.Projects.Controls
                     MessageManager.AlertMsg(Resources.Messages.MsgConfirmSaveImage);
                     return;
                 }
-                // The buffer is sized from the posted content length, so an empty upload gives a
-                // zero-length logo.
+                // The buffer is sized from the posted content length.
                 byte[] Image = new byte[FileLength];
                 Upload.PostedFile.InputStream.Read(Image, 0, FileLength);
                 e.Logo = Image;
@@ -365,6 +364,7 @@ namespace Modules.Projects.Controls
                 // The insert runs before the manager role is written because InsertProjectManager
                 // reads the project back from storage.
                 ProjectManager.ProjectsInsert("Insert", e);
+                InsertProjectAuthorization(e);
                 InsertProjectManager(e.ProjectCode);
                 ImgProject.ImageUrl = "~/Modules/Commun/WebUI/ParameterPhoto.aspx?NumTraitement=ImgProject&ProjectCode=" + e.ProjectCode + "&ProductCode=" + e.ProductCode;
                 ImgProject.Visible = true;
