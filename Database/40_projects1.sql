@@ -114,7 +114,9 @@ BEGIN
 END //
 
 -- Roles: 1 manager, 3/4 educator/coordinator, others as the screens give them. Actors that are
--- medical structures are the codes of BELVONIA_MedicalStructs.
+-- medical structures are the codes of BELVONIA_MedicalStructs. In the Distinct modes @actor is a
+-- sector (ProjectInterveningList; '%' or empty: all): the actors with an address or a work place
+-- in it.
 CREATE OR REPLACE PROCEDURE BELVONIA_ProjectActorsList(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50),
   IN ProjectCode VARCHAR(50), IN actor VARCHAR(50), IN Role VARCHAR(50))
 BEGIN
@@ -126,6 +128,9 @@ BEGIN
       AND (Mode = 'DistinctProject'
         OR (Mode = 'DistinctMedicalStruct' AND EXISTS (SELECT 1 FROM BELVONIA_MedicalStructs m WHERE m.StructCode = a.Actor))
         OR (Mode = 'DistinctNotMedicalStruct' AND NOT EXISTS (SELECT 1 FROM BELVONIA_MedicalStructs m WHERE m.StructCode = a.Actor)))
+      AND (IFNULL(actor,'') IN ('', '%') OR EXISTS (SELECT 1 FROM Privetec_Addresses ad WHERE ad.GeographicalSectorCode = actor
+        AND (ad.FieldCode = a.Actor OR EXISTS (SELECT 1 FROM BELVONIA_WorkPlaces w WHERE w.InterveningKey = a.Actor
+          AND w.FieldName = ad.FieldName AND w.FieldCode = ad.FieldCode AND w.AdrCode = ad.AdrCode))))
     GROUP BY a.ProjectCode, a.Actor ORDER BY a.Actor;
   ELSE
     SELECT a.ProjectCode, a.Actor, a.Role, a.CreatedDate, a.CreatedBy, a.ModifiedDate, a.ModifiedBy, a.LastUpdate

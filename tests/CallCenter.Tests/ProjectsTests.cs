@@ -556,6 +556,39 @@ namespace CallCenter.Tests
             }
         }
 
+        [Fact]
+        public void TheInterveningListShowsTheDoctorsOfTheChosenSector()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                var doctors = new List<(string doctor, string sector)>();
+                for (int i = 0; i < 2; i++)
+                {
+                    var (doctor, structure) = DoctorInStructure();
+                    var sector = Unique("G");
+                    Site.Scalar("insert into BELVONIA_GeographicalSectors (SectorCode, Label) values (@g, concat('Secteur ', @g))", ("@g", sector));
+                    Site.Scalar("update Privetec_Addresses set GeographicalSectorCode=@g where FieldCode=@s", ("@g", sector), ("@s", structure));
+                    Site.Scalar("insert into BELVONIA_ProjectActors (ProjectCode, Actor, Role, CreatedDate, ModifiedDate, LastUpdate) values (@c, @d, '2', now(), now(), now())", ("@c", code), ("@d", doctor));
+                    var patient = Patient(code);
+                    Site.Scalar("insert into BELVONIA_PatientResponsibilities (ProjectCode, PatientCode, ResponsibilitieKey, DoctorKey, StructCode, BeginDate, CreatedDate, ModifiedDate, LastUpdate) values (@c, @p, @p, @d, @s, now(), now(), now(), now())",
+                        ("@c", code), ("@p", patient), ("@d", doctor), ("@s", structure));
+                    doctors.Add((doctor, sector));
+                }
+                site.Get("Modules/Projects/WebUI/ProjectInterveningList.aspx");
+                var project = site.Name("DrpProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project }, { project, code } });
+                foreach (var (doctor, sector) in doctors)
+                {
+                    var drp = site.Name("DrpGeographicalSector");
+                    site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, sector } });
+                    foreach (var other in doctors)
+                        Assert.Equal(other.doctor == doctor, site.Html.Contains("Doc" + other.doctor));
+                }
+            }
+        }
+
         [Theory]
         [InlineData("Projects.aspx")]
         [InlineData("UserReplacements.aspx")]
