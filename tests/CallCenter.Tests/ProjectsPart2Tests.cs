@@ -168,6 +168,29 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void A_click_on_the_second_row_of_the_product_and_composition_lists_shows_its_detail()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var r = ProductReferences();
+                var prefix = Unique("L");
+                var codes = new[] { Unique("P"), Unique("P") };
+                foreach (var code in codes) NewProduct(site, code, prefix + " " + code, r.mol, r.lab, r.c1, r.c2);
+                foreach (var (page, filterBox, filterButton, grid, detail) in new[] {
+                    ("Products.aspx", "TxtFilterProductLabel", "ImgBtnFilter1", "GVProducts", "Product code : </span>"),
+                    ("ProductCompositions.aspx", "TxtFilterProductCode", "ImgBtnFilter1", "GVProductComposition", "Product : </span>" + prefix + " ") })
+                {
+                    site.Get(WebUI + page);
+                    site.Post(Click(site.Name(filterButton), new Dictionary<string, string> { { site.Name(filterBox), prefix } }));
+                    var row = ProjectsTests.ClickRow(site, grid, 1);
+                    var code = row.Contains(codes[1]) ? codes[1] : codes[0];
+                    Assert.Matches(detail + code + "<", site.Html);
+                }
+            }
+        }
+
+        [Fact]
         public void Product_compositions_new_duplicate_refused_and_delete()
         {
             using (var site = new Site())

@@ -85,6 +85,15 @@ namespace CallCenter.Tests
             }
         }
 
+        /// <summary>Clicks data row n of the grid as a browser does (the row's onclick postback);
+        /// returns the row's text.</summary>
+        internal static string ClickRow(Site site, string grid, int n)
+        {
+            var row = Regex.Matches(site.Html, "<tr[^>]*onclick=\"[^\"]*__doPostBack\\(&#39;([^&]*\\$" + grid + ")&#39;,&#39;(Select\\$\\d+)&#39;\\)[^\"]*\"[^>]*>(.*?)</tr>", RegexOptions.Singleline)[n];
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", row.Groups[1].Value }, { "__EVENTARGUMENT", row.Groups[2].Value } });
+            return Regex.Replace(row.Groups[3].Value, "<[^>]*>", " ");
+        }
+
         static string Status(string code) { return (string)Site.Scalar("select StatusCode from BELVONIA_Projects where ProjectCode=@c", ("@c", code)); }
         static long Archived(string code) { return Count("select ArchivedFlag from BELVONIA_Projects where ProjectCode=@c", code); }
 
@@ -379,8 +388,8 @@ namespace CallCenter.Tests
         [Fact]
         public void AUserReplacementIsCreatedOnceAndShownInTheList()
         {
-            var (a, b) = (Unique("I"), Unique("I"));
-            foreach (var key in new[] { a, b })
+            var (a, b, c) = (Unique("I"), Unique("I"), Unique("I"));
+            foreach (var key in new[] { a, b, c })
             {
                 Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName) values (@k, concat('N', @k), 'F')", ("@k", key));
                 Site.Scalar("insert into BELVONIA_Users (UserName, InterveningKey, LanguageCode, ThemeCode, ProfileCode, LastTreatmentCode, IsConnected, IsActif, AccesCode) values (lower(@k), @k, 'FR', 'BLUE', 'ADMIN', '', 0, '1', '1')", ("@k", key));
@@ -400,15 +409,24 @@ namespace CallCenter.Tests
                 }
                 Assert.Contains("Exist data", site.Html);
                 Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_HeritageAcces where InterveningKey=@a and AccesKey=@b", ("@a", a), ("@b", b))));
+                // A second replacement of the same user, for a second row.
+                var second = Click(site, "ImgBtnSave");
+                second[who] = a;
+                second[site.Name("DrpAccesName")] = c;
+                site.Post(second);
 
                 site.Get("Modules/Projects/WebUI/UserReplacements.aspx");
                 var filter = Click(site, "ImgBtnFilter1");
                 filter[site.Name("TxtFilterInterveningName")] = "N" + a;
                 site.Post(filter);
                 Assert.Contains("N" + b + " F", site.Html);
-                var grid = Regex.Match(site.Html, "__doPostBack\\(&#39;([^&]*GVUsers)&#39;,&#39;Select\\$0").Groups[1].Value;
-                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", grid }, { "__EVENTARGUMENT", "Select$0" }, { site.Name("TxtFilterInterveningName"), "N" + a } });
-                Assert.Matches("UserReplacementDetail1[^\"]*\"[^>]*>N" + b + " F<", site.Html);
+                Assert.Matches("<input[^>]*\\$ImgBtnEdit\"[^>]*title=\"Modifier", site.Html);
+                // A click on either row shows it in the detail.
+                foreach (var n in new[] { 1, 0 })
+                {
+                    var replacing = ClickRow(site, "GVUsers", n).Contains("N" + b + " F") ? b : c;
+                    Assert.Matches("UserReplacementDetail1_lstData_ctl00_LblDataAccesName_0\"[^>]*>N" + replacing + " F<", site.Html);
+                }
             }
         }
 

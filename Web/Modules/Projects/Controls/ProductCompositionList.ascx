@@ -38,7 +38,7 @@
 </table>
 </anthem:Panel>
 <anthemext:GridView ID="GVProductComposition" runat="server" AllowPaging="True" AllowSorting="True"
-    DataKeyNames="ProductCode,ChimicalCode,ProductLabel,ChimicalLabel" Width="797px" AutoGenerateColumns="False" AutoUpdateAfterCallBack="true"
+    DataKeyNames="ProductCode,ChimicalCode,ProductLabel,ChimicalLabel" Width="797px" AutoGenerateColumns="False" AutoUpdateAfterCallBack="true" RowClickEvent="Select"
     OnRowDataBound="GVProductComposition_RowDataBound" OnSorting="GVProductComposition_Sorting"
     OnSelectedIndexChanging="GVProductComposition_SelectedIndexChanging">
     <Columns>

@@ -42,7 +42,7 @@
     </tr>
 </table>
 <anthemext:GridView ID="GVProducts" runat="server" AllowPaging="True" AllowSorting="True"
-    DataKeyNames="ProductCode,ProductLabel" Width="797px" AutoGenerateColumns="False" AutoUpdateAfterCallBack="true"
+    DataKeyNames="ProductCode,ProductLabel" Width="797px" AutoGenerateColumns="False" AutoUpdateAfterCallBack="true" RowClickEvent="Select"
     OnRowDataBound="GVProducts_RowDataBound" OnSorting="GVProducts_Sorting"
     OnSelectedIndexChanging="GVProducts_SelectedIndexChanging" OnSelectedIndexChanged="GVProducts_SelectedIndexChanged">
     <Columns>

@@ -39,16 +39,16 @@
     </table>
 </anthem:Panel>
 <anthemext:GridView ID="GVUsers" runat="server" SkinID="GridView" AutoGenerateColumns="false" AllowPaging="true" AllowSorting="true"
-    DataKeyNames="InterveningKey,AccesKey,InterveningName,AccesName" Width="797px" AutoUpdateAfterCallBack="true"
+    DataKeyNames="InterveningKey,AccesKey,InterveningName,AccesName" Width="797px" AutoUpdateAfterCallBack="true" RowClickEvent="Select"
     OnRowDataBound="GVUsers_RowDataBound" OnSorting="GVUsers_Sorting" OnSelectedIndexChanging="GVUsers_SelectedIndexChanging"
     OnSelectedIndexChanged="GVUsers_SelectedIndexChanged">
     <PagerSettings Visible="false" />
     <Columns>
         <asp:TemplateField ItemStyle-Width="15px">
-            <ItemTemplate><anthem:ImageButton ID="ImgBtnDelete" runat="server" SkinID="ImgBtnDelete" OnClick="Row_Deleting" /></ItemTemplate>
+            <ItemTemplate><anthem:ImageButton ID="ImgBtnEdit" runat="server" SkinID="ImgBtnEdit" OnClick="Row_Editing" /></ItemTemplate>
         </asp:TemplateField>
         <asp:TemplateField ItemStyle-Width="15px">
-            <ItemTemplate><anthem:ImageButton ID="ImgBtnEdit" runat="server" SkinID="ImgBtnEdit" OnClick="Row_Editing" /></ItemTemplate>
+            <ItemTemplate><anthem:ImageButton ID="ImgBtnDelete" runat="server" SkinID="ImgBtnDelete" OnClick="Row_Deleting" /></ItemTemplate>
         </asp:TemplateField>
         <asp:BoundField DataField="InterveningKey" Visible="false" />
         <asp:BoundField DataField="AccesKey" Visible="false" />

@@ -214,7 +214,7 @@ namespace Modules.Projects.Controls
             ImgBtnPrés.ToolTip = Resources.Commun.ImgBtnBack;
             ImgBtnExport.ToolTip = Resources.Commun.ImgBtnExport;
 
-            // The edit column is hidden by default and shown only when the user holds an UPDATE
+            // The delete column is hidden by default and shown only when the user holds an UPDATE
             // right for this treatment.
             GVUsers.Columns[1].Visible = false;
             List<Objects.Users.TreatmentAuthorization> objLstTreatmentAuthorization = new List<Objects.Users.TreatmentAuthorization>();
