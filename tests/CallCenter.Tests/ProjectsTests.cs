@@ -85,11 +85,11 @@ namespace CallCenter.Tests
             }
         }
 
-        /// <summary>Clicks data row n of the grid as a browser does (the row's onclick postback);
-        /// returns the row's text.</summary>
+        /// <summary>Clicks (or double-clicks, as the grid asks) data row n of the grid as a browser
+        /// does (the row's postback); returns the row's text.</summary>
         internal static string ClickRow(Site site, string grid, int n)
         {
-            var row = Regex.Matches(site.Html, "<tr[^>]*onclick=\"[^\"]*__doPostBack\\(&#39;([^&]*\\$" + grid + ")&#39;,&#39;(Select\\$\\d+)&#39;\\)[^\"]*\"[^>]*>(.*?)</tr>", RegexOptions.Singleline)[n];
+            var row = Regex.Matches(site.Html, "<tr[^>]*on(?:dbl)?click=\"[^\"]*__doPostBack\\(&#39;([^&]*\\$" + grid + ")&#39;,&#39;(Select\\$\\d+)&#39;\\)[^\"]*\"[^>]*>(.*?)</tr>", RegexOptions.Singleline)[n];
             site.Post(new Dictionary<string, string> { { "__EVENTTARGET", row.Groups[1].Value }, { "__EVENTARGUMENT", row.Groups[2].Value } });
             return Regex.Replace(row.Groups[3].Value, "<[^>]*>", " ");
         }
@@ -603,6 +603,29 @@ namespace CallCenter.Tests
                     site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, sector } });
                     foreach (var other in doctors)
                         Assert.Equal(other.doctor == doctor, site.Html.Contains("Doc" + other.doctor));
+                }
+            }
+        }
+
+        [Fact]
+        public void TheWorkPlaceDetailFollowsTheWorkPlaceChosen()
+        {
+            var (doctor, first) = DoctorInStructure();
+            var (other, second) = DoctorInStructure();
+            Site.Scalar("update BELVONIA_WorkPlaces set InterveningKey=@d where InterveningKey=@o", ("@d", doctor), ("@o", other));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Projects/WebUI/WorkPlaces.aspx");
+                var filter = Click(site, "ImgBtnFilter1");
+                filter[site.Name("TxtFilterInterveningName")] = "Doc" + doctor;
+                site.Post(filter);
+                foreach (var n in new[] { 1, 0 })
+                {
+                    var structure = ClickRow(site, "GVWorkPlaces", n).Contains("Clinique " + first) ? first : second;
+                    var detail = site.Html.Substring(site.Html.IndexOf("WorkPlaceDetail1"));
+                    Assert.Contains("Clinique " + structure, detail);
+                    Assert.DoesNotContain("Clinique " + (structure == first ? second : first), detail);
                 }
             }
         }

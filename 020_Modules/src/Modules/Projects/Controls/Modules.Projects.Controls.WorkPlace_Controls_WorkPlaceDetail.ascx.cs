@@ -181,10 +181,9 @@ namespace Modules.Projects.Controls {
         [System.Web.UI.WebControls.WebParts.ConnectionConsumer("FournisseurConsommateur")]
         public void Consommation(Objects.Projects.IPartageWorkPlace c)
         {
-            // The session keys are only rewritten when the intervening key changes. If the
-            // provider sends the same InterveningKey with a different AdrCode, the old AdrCode
-            // stays in session.
-            if (InterveningKey != c.InterveningKey)
+            // The session keys are rewritten when the intervening key or the address changes (a
+            // doctor's second work place has the same key and its own AdrCode).
+            if (InterveningKey != c.InterveningKey || AdrCode != c.AdrCode)
             {
                 InterveningKey = c.InterveningKey;
                 AdrCode = c.AdrCode;
