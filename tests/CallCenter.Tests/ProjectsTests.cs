@@ -630,6 +630,27 @@ namespace CallCenter.Tests
             }
         }
 
+        [Fact]
+        public void TheKeyWordSearchOfANewQuestionListsTheReferencesAndAClickedRowTakesItsBoxState()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Projects/WebUI/QuestionLibraryNew.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpResponseType") }, { site.Name("DrpResponseType"), "5" } });
+                site.Post(Click(site, "ImgBtnKeyWordSearch"));
+                // Every box ticked, then a click on the second row, whose box the page shows unticked.
+                var all = Regex.Match(site.Html, "name=\"([^\"]*GVResults\\$ctl01\\$chkSelectAll)\"").Groups[1].Value;
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", all }, { all, "on" } });
+                var first = Regex.Match(site.Html, "GVResults_ctl02_chkSelect_0\"[^>]*/></td><td[^>]*>([^<]*)<").Groups[1].Value;
+                var second = ClickRow(site, "GVResults", 1).Trim();
+                site.Post(Click(site, "ImgBtnSaveSerachKeyWord"));
+                var choices = Regex.Match(site.Html, "lstChoice\"[^>]*>(.*?)</select>", RegexOptions.Singleline).Groups[1].Value;
+                Assert.Contains(">" + first + "</option>", choices);
+                Assert.DoesNotContain(">" + second + "</option>", choices);
+            }
+        }
+
         [Theory]
         [InlineData("Projects.aspx")]
         [InlineData("UserReplacements.aspx")]

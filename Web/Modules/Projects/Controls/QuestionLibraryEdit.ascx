@@ -79,11 +79,11 @@
         <anthem:ImageButton ID="ImgBtnCancelSerachKeyWord" runat="server" SkinID="ImgBtnCancel" OnClick="ImgBtnCancelSerachKeyWord_Click" />
         <div id="div2" style="overflow: auto; width: 440px; height: 0px">
         <ae:GridView ID="GVResults" runat="server" AutoGenerateColumns="false" Width="420px" AllowSorting="true"
-            OnSelectedIndexChanging="GVResults_SelectedIndexChanging" OnSorting="GVResults_Sorting" OnRowDataBound="GVResults_RowDataBound">
+            DataKeyNames="ChoiceCode" RowClickEvent="Select" OnSelectedIndexChanging="GVResults_SelectedIndexChanging" OnSorting="GVResults_Sorting" OnRowDataBound="GVResults_RowDataBound">
             <Columns>
                 <asp:TemplateField>
-                    <HeaderTemplate><asp:CheckBox ID="chkSelectAll" runat="server" AutoPostBack="true" OnCheckedChanged="chkSelectAll_CheckedChanged" /></HeaderTemplate>
-                    <ItemTemplate><asp:CheckBox ID="chkSelect" runat="server" AutoPostBack="true" OnCheckedChanged="chkSelect_OnCheckedChanged" /></ItemTemplate>
+                    <HeaderTemplate><ae:CheckBox ID="chkSelectAll" runat="server" AutoPostBack="true" OnCheckedChanged="chkSelectAll_CheckedChanged" /></HeaderTemplate>
+                    <ItemTemplate><ae:CheckBox ID="chkSelect" runat="server" AutoPostBack="true" OnCheckedChanged="chkSelect_OnCheckedChanged" /></ItemTemplate>
                     <ItemStyle Width="20px" />
                 </asp:TemplateField>
                 <asp:BoundField DataField="ChoiceLabel" SortExpression="ChoiceLabel" />
