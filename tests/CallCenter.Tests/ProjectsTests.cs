@@ -600,6 +600,7 @@ namespace CallCenter.Tests
                 foreach (var (doctor, sector) in doctors)
                 {
                     var drp = site.Name("DrpGeographicalSector");
+                    Assert.Contains("<option value=\"" + sector + "\">Secteur " + sector + "<", site.Html);
                     site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, sector } });
                     foreach (var other in doctors)
                         Assert.Equal(other.doctor == doctor, site.Html.Contains("Doc" + other.doctor));
