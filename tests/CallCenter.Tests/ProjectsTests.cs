@@ -35,7 +35,7 @@ namespace CallCenter.Tests
         }
 
         /// <summary>Fills and saves the ProjectsNew popup as a user does.</summary>
-        static void CreateProject(Site site, string code, string product, string manager)
+        static void CreateProject(Site site, string code, string product, string manager, byte[] logo = null)
         {
             site.Get(New);
             // Choosing the product posts back and fills code and label from it; they are typed after.
@@ -53,7 +53,8 @@ namespace CallCenter.Tests
             values[site.Name("TxtAPHMailDeputy")] = "chef@example.org";
             foreach (Match m in Regex.Matches(site.Html, "name=\"([^\"]*Txt\\w*Quantity)\""))
                 values[m.Groups[1].Value] = "3";
-            site.Post(values);
+            if (logo == null) site.Post(values);
+            else site.Post(values, (site.Name("Upload"), "logo.png", logo));
         }
 
         static string NewProject(Site site)
@@ -84,6 +85,15 @@ namespace CallCenter.Tests
             }
         }
 
+        /// <summary>Clicks (or double-clicks, as the grid asks) data row n of the grid as a browser
+        /// does (the row's postback); returns the row's text.</summary>
+        internal static string ClickRow(Site site, string grid, int n)
+        {
+            var row = Regex.Matches(site.Html, "<tr[^>]*on(?:dbl)?click=\"[^\"]*__doPostBack\\(&#39;([^&]*\\$" + grid + ")&#39;,&#39;(Select\\$\\d+)&#39;\\)[^\"]*\"[^>]*>(.*?)</tr>", RegexOptions.Singleline)[n];
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", row.Groups[1].Value }, { "__EVENTARGUMENT", row.Groups[2].Value } });
+            return Regex.Replace(row.Groups[3].Value, "<[^>]*>", " ");
+        }
+
         static string Status(string code) { return (string)Site.Scalar("select StatusCode from BELVONIA_Projects where ProjectCode=@c", ("@c", code)); }
         static long Archived(string code) { return Count("select ArchivedFlag from BELVONIA_Projects where ProjectCode=@c", code); }
 
@@ -96,15 +106,20 @@ namespace CallCenter.Tests
             using (var site = new Site())
             {
                 site.SignIn();
-                var (product, manager) = ProductAndManager();
-                var code = Unique("P");
-                CreateProject(site, code, product, manager);
-                Assert.Equal(manager, (string)Site.Scalar("select ProjectManagerCode from BELVONIA_Projects where ProjectCode=@c and StatusCode='1'", ("@c", code)));
-                Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectActors where ProjectCode=@c and Actor=@m and Role='1'", ("@c", code), ("@m", manager))));
-                Assert.Equal(Count("select count(*) from BELVONIA_Users where InterveningKey<>@c", manager),
-                    Count("select count(*) from BELVONIA_ProjectAuthorizations where ProjectCode=@c and AuthorizationCode='DESABLED'", code));
-                foreach (var u in new[] { u1, u2 })
-                    Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectAuthorizations where ProjectCode=@c and UserName=@u", ("@c", code), ("@u", u))));
+                // Without a picture (the browser's empty file part) and with one.
+                foreach (var logo in new[] { null, new byte[] { 137, 80, 78, 71 } })
+                {
+                    var (product, manager) = ProductAndManager();
+                    var code = Unique("P");
+                    CreateProject(site, code, product, manager, logo);
+                    Assert.Equal(manager, (string)Site.Scalar("select ProjectManagerCode from BELVONIA_Projects where ProjectCode=@c and StatusCode='1'", ("@c", code)));
+                    Assert.Equal(logo == null ? 0L : 4L, Count("select length(Logo) from BELVONIA_Projects where ProjectCode=@c", code));
+                    Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectActors where ProjectCode=@c and Actor=@m and Role='1'", ("@c", code), ("@m", manager))));
+                    Assert.Equal(Count("select count(*) from BELVONIA_Users where InterveningKey<>@c", manager),
+                        Count("select count(*) from BELVONIA_ProjectAuthorizations where ProjectCode=@c and AuthorizationCode='DESABLED'", code));
+                    foreach (var u in new[] { u1, u2 })
+                        Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectAuthorizations where ProjectCode=@c and UserName=@u", ("@c", code), ("@u", u))));
+                }
             }
         }
 
@@ -136,8 +151,34 @@ namespace CallCenter.Tests
                 var code = NewProject(site);
                 CloseOrReopen(site, code);
                 Assert.Equal("0", Status(code));
+                // admin is disabled on the project (not its manager): reopening is refused.
                 CloseOrReopen(site, code);
-                Assert.Equal("1", Status(code));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal("0", Status(code));
+                var manager = Site.CreateUser("Pw#1", ("03", "UPDATE"));
+                Site.Scalar("update BELVONIA_Users set InterveningKey=(select ProjectManagerCode from BELVONIA_Projects where ProjectCode=@c) where UserName=@u", ("@c", code), ("@u", manager));
+                using (var own = new Site())
+                {
+                    own.SignIn(manager, "Pw#1");
+                    CloseOrReopen(own, code);
+                    Assert.Equal("1", Status(code));
+                    // The row's close button closes (after confirming) and reopens.
+                    foreach (var status in new[] { "0", "1" })
+                    {
+                        own.Get(Projects);
+                        var filter = Click(own, "ImgBtnFilter0");
+                        filter[own.Name("TxtFilterProjectCode")] = code;
+                        own.Post(filter);
+                        var button = Regex.Match(own.Html, "name=\"([^\"]*ImgBtnClosed)\"").Groups[1].Value;
+                        own.Post(new Dictionary<string, string> { { button + ".x", "5" }, { button + ".y", "5" }, { own.Name("TxtFilterProjectCode"), code } });
+                        if (own.Html.Contains("MessageConfirmation.aspx"))
+                        {
+                            own.Get("Modules/Messages/WebUI/MessageConfirmation.aspx");
+                            own.Post(Click(own, "ImgBtnValidate"));
+                        }
+                        Assert.Equal(status, Status(code));
+                    }
+                }
             }
         }
 
@@ -347,8 +388,8 @@ namespace CallCenter.Tests
         [Fact]
         public void AUserReplacementIsCreatedOnceAndShownInTheList()
         {
-            var (a, b) = (Unique("I"), Unique("I"));
-            foreach (var key in new[] { a, b })
+            var (a, b, c) = (Unique("I"), Unique("I"), Unique("I"));
+            foreach (var key in new[] { a, b, c })
             {
                 Site.Scalar("insert into Privetec_Intervening (InterveningKey, Name, FirstName) values (@k, concat('N', @k), 'F')", ("@k", key));
                 Site.Scalar("insert into BELVONIA_Users (UserName, InterveningKey, LanguageCode, ThemeCode, ProfileCode, LastTreatmentCode, IsConnected, IsActif, AccesCode) values (lower(@k), @k, 'FR', 'BLUE', 'ADMIN', '', 0, '1', '1')", ("@k", key));
@@ -368,15 +409,24 @@ namespace CallCenter.Tests
                 }
                 Assert.Contains("Exist data", site.Html);
                 Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_HeritageAcces where InterveningKey=@a and AccesKey=@b", ("@a", a), ("@b", b))));
+                // A second replacement of the same user, for a second row.
+                var second = Click(site, "ImgBtnSave");
+                second[who] = a;
+                second[site.Name("DrpAccesName")] = c;
+                site.Post(second);
 
                 site.Get("Modules/Projects/WebUI/UserReplacements.aspx");
                 var filter = Click(site, "ImgBtnFilter1");
                 filter[site.Name("TxtFilterInterveningName")] = "N" + a;
                 site.Post(filter);
                 Assert.Contains("N" + b + " F", site.Html);
-                var grid = Regex.Match(site.Html, "__doPostBack\\(&#39;([^&]*GVUsers)&#39;,&#39;Select\\$0").Groups[1].Value;
-                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", grid }, { "__EVENTARGUMENT", "Select$0" }, { site.Name("TxtFilterInterveningName"), "N" + a } });
-                Assert.Matches("UserReplacementDetail1[^\"]*\"[^>]*>N" + b + " F<", site.Html);
+                Assert.Matches("<input[^>]*\\$ImgBtnEdit\"[^>]*title=\"Modifier", site.Html);
+                // A click on either row shows it in the detail.
+                foreach (var n in new[] { 1, 0 })
+                {
+                    var replacing = ClickRow(site, "GVUsers", n).Contains("N" + b + " F") ? b : c;
+                    Assert.Matches("UserReplacementDetail1_lstData_ctl00_LblDataAccesName_0\"[^>]*>N" + replacing + " F<", site.Html);
+                }
             }
         }
 
@@ -476,6 +526,17 @@ namespace CallCenter.Tests
             {
                 site.SignIn();
                 var code = NewProject(site);
+                // Saved without a picture (the browser's empty file part), then with one.
+                foreach (var logo in new[] { null, new byte[] { 137, 80, 78, 71 } })
+                {
+                    Edit(site, code);
+                    var save = Click(site, "ImgBtnSave");
+                    save[site.Name("TxtProjectLabel")] = "Renamed " + logo?.Length;
+                    if (logo == null) site.Post(save);
+                    else site.Post(save, (site.Name("Upload"), "logo.png", logo));
+                    Assert.Equal("Renamed " + logo?.Length, (string)Site.Scalar("select ProjectLabel from BELVONIA_Projects where ProjectCode=@c", ("@c", code)));
+                    Assert.Equal(logo == null ? 0L : 4L, Count("select length(Logo) from BELVONIA_Projects where ProjectCode=@c", code));
+                }
                 Edit(site, code);
                 Assert.False(Locked(site, "DrpTimingFrequency"));
                 Assert.False(Locked(site, "DrpProportioningType"));
@@ -510,6 +571,84 @@ namespace CallCenter.Tests
                 Assert.Contains("Clinique " + structure, site.Html);
                 site.Post(new Dictionary<string, string> { { "__EVENTTARGET", menu }, { "__EVENTARGUMENT", "0:5" } });
                 Assert.Contains("Pat" + patient, site.Html);
+            }
+        }
+
+        [Fact]
+        public void TheInterveningListShowsTheDoctorsOfTheChosenSector()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                var doctors = new List<(string doctor, string sector)>();
+                for (int i = 0; i < 2; i++)
+                {
+                    var (doctor, structure) = DoctorInStructure();
+                    var sector = Unique("G");
+                    Site.Scalar("insert into BELVONIA_GeographicalSectors (SectorCode, Label) values (@g, concat('Secteur ', @g))", ("@g", sector));
+                    Site.Scalar("update Privetec_Addresses set GeographicalSectorCode=@g where FieldCode=@s", ("@g", sector), ("@s", structure));
+                    Site.Scalar("insert into BELVONIA_ProjectActors (ProjectCode, Actor, Role, CreatedDate, ModifiedDate, LastUpdate) values (@c, @d, '2', now(), now(), now())", ("@c", code), ("@d", doctor));
+                    var patient = Patient(code);
+                    Site.Scalar("insert into BELVONIA_PatientResponsibilities (ProjectCode, PatientCode, ResponsibilitieKey, DoctorKey, StructCode, BeginDate, CreatedDate, ModifiedDate, LastUpdate) values (@c, @p, @p, @d, @s, now(), now(), now(), now())",
+                        ("@c", code), ("@p", patient), ("@d", doctor), ("@s", structure));
+                    doctors.Add((doctor, sector));
+                }
+                site.Get("Modules/Projects/WebUI/ProjectInterveningList.aspx");
+                var project = site.Name("DrpProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project }, { project, code } });
+                foreach (var (doctor, sector) in doctors)
+                {
+                    var drp = site.Name("DrpGeographicalSector");
+                    Assert.Contains("<option value=\"" + sector + "\">Secteur " + sector + "<", site.Html);
+                    site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, sector } });
+                    foreach (var other in doctors)
+                        Assert.Equal(other.doctor == doctor, site.Html.Contains("Doc" + other.doctor));
+                }
+            }
+        }
+
+        [Fact]
+        public void TheWorkPlaceDetailFollowsTheWorkPlaceChosen()
+        {
+            var (doctor, first) = DoctorInStructure();
+            var (other, second) = DoctorInStructure();
+            Site.Scalar("update BELVONIA_WorkPlaces set InterveningKey=@d where InterveningKey=@o", ("@d", doctor), ("@o", other));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Projects/WebUI/WorkPlaces.aspx");
+                var filter = Click(site, "ImgBtnFilter1");
+                filter[site.Name("TxtFilterInterveningName")] = "Doc" + doctor;
+                site.Post(filter);
+                foreach (var n in new[] { 1, 0 })
+                {
+                    var structure = ClickRow(site, "GVWorkPlaces", n).Contains("Clinique " + first) ? first : second;
+                    var detail = site.Html.Substring(site.Html.IndexOf("WorkPlaceDetail1"));
+                    Assert.Contains("Clinique " + structure, detail);
+                    Assert.DoesNotContain("Clinique " + (structure == first ? second : first), detail);
+                }
+            }
+        }
+
+        [Fact]
+        public void TheKeyWordSearchOfANewQuestionListsTheReferencesAndAClickedRowTakesItsBoxState()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Projects/WebUI/QuestionLibraryNew.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpResponseType") }, { site.Name("DrpResponseType"), "5" } });
+                site.Post(Click(site, "ImgBtnKeyWordSearch"));
+                // Every box ticked, then a click on the second row, whose box the page shows unticked.
+                var all = Regex.Match(site.Html, "name=\"([^\"]*GVResults\\$ctl01\\$chkSelectAll)\"").Groups[1].Value;
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", all }, { all, "on" } });
+                var first = Regex.Match(site.Html, "GVResults_ctl02_chkSelect_0\"[^>]*/></td><td[^>]*>([^<]*)<").Groups[1].Value;
+                var second = ClickRow(site, "GVResults", 1).Trim();
+                site.Post(Click(site, "ImgBtnSaveSerachKeyWord"));
+                var choices = Regex.Match(site.Html, "lstChoice\"[^>]*>(.*?)</select>", RegexOptions.Singleline).Groups[1].Value;
+                Assert.Contains(">" + first + "</option>", choices);
+                Assert.DoesNotContain(">" + second + "</option>", choices);
             }
         }
 
