@@ -515,6 +515,12 @@ BEGIN
     SELECT 'Products' AS TAB, p.ProductCode AS Code, p.ProductLabel AS Label FROM BELVONIA_Products p
     WHERE CONCAT(p.TherapeuticClass1Code, '-', p.TherapeuticClass2Code) = Value;
   END IF;
+  -- FEI: the undesirable events (referenciel INDESIRABLEEVENT, the patient's stop reasons) are
+  -- the ones a stop event sheet (FEI type STOP) reports.
+  IF OldValue = 'FEI' AND EXISTS (SELECT 1 FROM Privetec_Referenciels r WHERE r.KeyWord = 'INDESIRABLEEVENT' AND r.Code = Value) THEN
+    SELECT 'Referenciels' AS TAB, r.Code AS Code, r.Label AS Label FROM Privetec_Referenciels r
+    WHERE r.KeyWord = 'INDESIRABLEEVENT' AND r.Code = Value;
+  END IF;
 END //
 
 DELIMITER ;
