@@ -821,14 +821,16 @@ BEGIN
   WHERE q.ProjectCode = ProjectCode AND q.PatientCode = PatientCode AND (Mode = 'PatientCode' OR q.FormCode = FormCode);
 END //
 
--- The quota batch. '01' (after a visit is validated, projects whose samples are given at the
--- visit): the visit's follow-up marked for a sample (EchantillonFlagCode '1') gives the project's
--- offered quantity to the patient, once per form. Every mode then recounts what the patient
+-- The quota batch. '01' and '05' (after a visit is validated; '05' for offered and replicated
+-- projects): the visit's follow-up marked for a sample (EchantillonFlagCode '1') gives the project's
+-- offered quantity to the patient, once per form. '05' then computes what the patients (the one
+-- given, or all of the project) need at their next open follow-up: the offered quantity when that
+-- follow-up is marked for a sample (report 0509). Every mode then recounts what the patient
 -- (when given) was offered and, for the doctor, the quota header.
 CREATE OR REPLACE PROCEDURE BELVONIA_BatchTreatments(IN Mode VARCHAR(50), IN ProjectCode VARCHAR(50), IN PatientCode VARCHAR(50),
   IN FormCode VARCHAR(50), IN FollowUpDate DATETIME, IN DoctorKey VARCHAR(50), IN UserKey VARCHAR(50))
 BEGIN
-  IF Mode = '01' AND IFNULL(FormCode, '') <> '' THEN
+  IF Mode IN ('01', '05') AND IFNULL(FormCode, '') <> '' THEN
     INSERT INTO BELVONIA_QuotasPatients (ProjectCode, PatientCode, DoctorKey, FormCode, OfferedQuantity, QuotasDate, Comment,
       IsOutVisiteFlagCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate)
     SELECT f.ProjectCode, f.PatientCode, IFNULL(DoctorKey, ''), f.FormCode, IFNULL(p.OfferedQuantity, 0), IFNULL(FollowUpDate, NOW()), '',
@@ -838,6 +840,14 @@ BEGIN
       AND IFNULL(f.EchantillonFlagCode, '0') = '1'
       AND NOT EXISTS (SELECT 1 FROM BELVONIA_QuotasPatients q WHERE q.ProjectCode = f.ProjectCode AND q.PatientCode = f.PatientCode AND q.FormCode = f.FormCode)
     LIMIT 1;
+  END IF;
+  IF Mode = '05' THEN
+    UPDATE BELVONIA_Patients pa JOIN BELVONIA_Projects p ON p.ProjectCode = pa.ProjectCode
+    SET pa.NeededOfferedQuantity = IF(EXISTS (SELECT 1 FROM BELVONIA_FollowUps f WHERE f.ProjectCode = pa.ProjectCode
+        AND f.PatientCode = pa.PatientCode AND f.FollowupStatusCode = '00' AND IFNULL(f.EchantillonFlagCode, '0') = '1'
+        AND f.FollowupDate = (SELECT MIN(f2.FollowupDate) FROM BELVONIA_FollowUps f2 WHERE f2.ProjectCode = pa.ProjectCode
+          AND f2.PatientCode = pa.PatientCode AND f2.FollowupStatusCode = '00')), p.OfferedQuantity, 0)
+    WHERE pa.ProjectCode = ProjectCode AND (IFNULL(PatientCode, '') = '' OR pa.PatientCode = PatientCode);
   END IF;
   UPDATE BELVONIA_Patients pa SET pa.TotalOfferedQuantity = (SELECT IFNULL(SUM(q.OfferedQuantity), 0) FROM BELVONIA_QuotasPatients q
       WHERE q.ProjectCode = pa.ProjectCode AND q.PatientCode = pa.PatientCode)

@@ -59,11 +59,13 @@ namespace Objects.Projects
         {
             Fixe = 0,
             Variable = 1,
-            BalancedArms = Fixe,
-            Horizontal = Fixe,
-            ASSIETTE_COUT = Fixe,
-            Deddie = Fixe,
-            ENVELOPPE = Variable
+            // Types the form controls name that no project here has (a header only ever holds
+            // Fixe, for offered projects, or Variable): their branches are never taken.
+            BalancedArms = 2,
+            Horizontal = 3,
+            ASSIETTE_COUT = 4,
+            Deddie = 5,
+            ENVELOPPE = 6
         }
         #endregion
 
