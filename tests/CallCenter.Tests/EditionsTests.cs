@@ -81,6 +81,27 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void ComputedSamplesShowWhatThePatientNeedsAtItsNextVisitOnceAVisitIsValidated()
+        {
+            var project = CallCenterTests.CreateProject("1");
+            Site.Scalar("update BELVONIA_Actions set EchantillonFlagCode = '1' where ProjectCode = @p", ("@p", project));
+            Selection("0509", project, project);
+            using (var site = new Site())
+            {
+                site.SignIn();
+                CallCenterTests.CreatePatient(site, project, "Simon" + project);
+                CallCenterTests.OpenCall(site, project);
+                site.Post(CallCenterTests.Answers(site, "ImgBtnValidate"));
+                CallCenterTests.Confirm(site);
+            }
+            using (var site = Run("EchantillonsCalculeByDoctor.aspx", project, DateTime.Today.ToString("dd/MM/yyyy"), DateTime.Today.AddDays(30).ToString("dd/MM/yyyy")))
+            {
+                var grid = Regex.Replace(Regex.Match(site.Html, "<table[^>]*GVEdition.*?</table>", RegexOptions.Singleline).Value, "(<[^>]*>|&nbsp;|\\s)+", " ");
+                Assert.Contains("Simon" + project + " Test Appel J7 " + DateTime.Today.AddDays(7).ToString("dd/MM/yyyy") + " 2 ", grid);
+            }
+        }
+
+        [Fact]
         public void InclusionCountTakesBothBoundDaysOfThePeriod()
         {
             var k = Data((1, "2025-05-01 08:00"), (1, "2025-05-31 18:30"), (1, "2025-06-01 00:00"), (1, "2025-04-30 23:59"));
