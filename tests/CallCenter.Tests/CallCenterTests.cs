@@ -23,8 +23,8 @@ namespace CallCenter.Tests
 
         /// <summary>A project (given, unless another proportioning type is named) with actions A1
         /// (form 1, due at inscription, a sample given) and A2 (form 2, seven days later, the last
-        /// visit), form 1 asking a number, a text, a required radio list and a check-box list, each
-        /// shown (visibility "0", the designer's default).</summary>
+        /// visit), form 1 asking a number, a text, a required radio list, a check-box list and a
+        /// date, each shown (visibility "0", the designer's default).</summary>
         internal static string CreateProject(string proportioning = "2")
         {
             var p = "C" + Guid.NewGuid().ToString("N").Substring(0, 8);
@@ -32,7 +32,7 @@ namespace CallCenter.Tests
             Site.Scalar("insert into BELVONIA_Actions (ProjectCode, ActionCode, ActionLabel, SequenceAction, FormCode, TimingModeCode, TimingDeadLineCode, RoleSourceCode, RoleDestinationCode, GenerationTypeCode, TimingFrequencyCode, ActivityFlagCode, EchantillonFlagCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, 'A1', 'Appel J0', 1, '1', '1', 0, '3', '5', '1', '1', '1', '1', now(), 'admin', now(), 'admin', now()), (@p, 'A2', 'Appel J7', 2, '2', '1', 7, '3', '5', '1', '1', '1', '0', now(), 'admin', now(), 'admin', now())", ("@p", p));
             Site.Scalar("insert into BELVONIA_FormHeaders values (@p, '1', 'Visite J0', 'V0', now(), 'admin', now(), 'admin', now()), (@p, '2', 'Visite J7', 'V7', now(), 'admin', now(), 'admin', now())", ("@p", p));
             Site.Scalar("insert into BELVONIA_FormAreas values (@p, '1', 1, 'Etat', '3', '1', 1, now(), 'admin', now(), 'admin', now())", ("@p", p));
-            var q = new[] { ("1", "1", "0"), ("2", "1", "0"), ("5", "2", "1"), ("5", "3", "0") };
+            var q = new[] { ("1", "1", "0"), ("2", "1", "0"), ("5", "2", "1"), ("5", "3", "0"), ("4", "1", "0") };
             for (int i = 0; i < q.Length; i++)
             {
                 // Question codes are numbers (the library sorts them as Int32): a unique one per question.
@@ -165,17 +165,18 @@ namespace CallCenter.Tests
         }
 
         /// <summary>The answers to form 1 as a user gives them: each question kept (its box
-        /// ticked), 72, a comment, "Oui" (unless left empty) and "Non"; then the button.</summary>
+        /// ticked), 72, a comment, "Oui" (unless left empty), "Non" and a date; then the button.</summary>
         internal static Dictionary<string, string> Answers(Site site, string button, bool radio = true)
         {
             var d = Click(site, button);
-            for (int i = 0; i < 4; i++)
+            for (int i = 0; i < 5; i++)
                 d[site.Name(Answer + i + "\\$ChkSelected")] = "on";
             d[site.Name(Answer + "0\\$Choice_0\\$ExtendTextBox1\\$TxtResponse")] = "72";
             d[site.Name(Answer + "1\\$Choice_0\\$ExtendTextBox1\\$TxtResponse")] = "Rappel demain";
             if (radio)
                 d[site.Name(Answer + "2\\$Choice_0\\$ExtendRadioButtonList1\\$RbtnExtend0")] = "RbtnExtend0";
             d[site.Name(Answer + "3\\$Choice_0\\$ExtendCheckBoxList1\\$ChkExtend1")] = "on";
+            d[site.Name(Answer + "4\\$Choice_0\\$ExtendCalendar1\\$TxtResponse")] = "03/04/2026";
             d[site.Name("DrpType")] = "01";
             return d;
         }
@@ -215,15 +216,17 @@ namespace CallCenter.Tests
                 OpenCall(site, project);
                 site.Post(Answers(site, "ImgBtnSave"));
                 Assert.Equal("01", Site.Scalar("select StatusCode from BELVONIA_FormDataHeaders where ProjectCode=@p and PatientCode=@c and FormCode='1'", ("@p", project), ("@c", patient)));
-                Assert.Equal(4L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_FormDataDetails where ProjectCode=@p and PatientCode=@c", ("@p", project), ("@c", patient))));
+                Assert.Equal(5L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_FormDataDetails where ProjectCode=@p and PatientCode=@c", ("@p", project), ("@c", patient))));
                 Assert.Equal("72", Value(project, patient, 1));
                 Assert.Equal("Rappel demain", Value(project, patient, 2));
                 Assert.Equal("Oui", Value(project, patient, 3));
                 Assert.Equal("Non", Value(project, patient, 4));
+                Assert.Equal("03/04/2026", Value(project, patient, 5));
                 Assert.Equal("00", Status(project, patient, "A1"));
                 // the saved answers come back in the form
                 OpenCall(site, project);
                 Assert.Contains("value=\"Rappel demain\"", site.Html);
+                Assert.Contains("value=\"03/04/2026\"", site.Html);
             }
         }
 
@@ -320,6 +323,7 @@ namespace CallCenter.Tests
                 site.Post(Answers(site, "ImgBtnSave"));
                 Assert.Equal("Rappel demain", Value(project, patient, 2));
                 Assert.Equal("Oui", Value(project, patient, 3));
+                Assert.Equal("03/04/2026", Value(project, patient, 5));
                 Assert.Equal("01", Site.Scalar("select VisiteTypeCode from BELVONIA_FormDataHeaders where ProjectCode=@p and PatientCode=@c and FormCode='1'", ("@p", project), ("@c", patient)));
                 Assert.Null(Value(project, other, 2));
             }

@@ -38,10 +38,12 @@ namespace Modules.Projects.Controls.Questionnaires
             {
                 ExtendCalendar1.GetExtendListItem(i);
 
-                // The date text is stored as typed, without parsing; checking it is left to the
-                // calendar, which has MsgInvalidDate.
+                // The date text is stored as typed, without parsing, as both the default value and
+                // the answer value; checking it is left to the calendar, which has MsgInvalidDate.
                 QuestionData[i].DefaultValue = ExtendCalendar1.ExtendListItem[i].Text;
+                QuestionData[i].ChoiceValue = QuestionData[i].DefaultValue;
                 QuestionData[i].DefaultPrecisionValue = ExtendCalendar1.ExtendListItem[i].PrecisionValue;
+                QuestionData[i].PrecisionValue = ExtendCalendar1.ExtendListItem[i].PrecisionValue;
             }
 
         }
