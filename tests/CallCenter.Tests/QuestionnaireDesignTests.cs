@@ -48,6 +48,8 @@ namespace CallCenter.Tests
             {
                 var add = Click(site, "ImgBtnSelectGauche");
                 add[site.Name("lstAvailabelQuestion")] = q;
+                // a list box with nothing chosen posts nothing (a browser sends no first option)
+                add[site.Name("lstQuestion")] = null;
                 site.Post(add);
             }
             var save = Click(site, "ImgBtnSave");
@@ -77,6 +79,8 @@ namespace CallCenter.Tests
 
                 Assert.Equal("1:1:" + colour + ",1:2:" + date + ",2:1:" + smoker + ",2:2:" + remark,
                     Site.Scalar("select group_concat(concat(SequenceArea, ':', SequenceQuestion, ':', QuestionCode) order by SequenceArea, SequenceQuestion) from BELVONIA_FormDetails where ProjectCode=@p and FormCode='1'", ("@p", project)));
+                // stored as shown (the designer's default), which the call's check of required answers counts
+                Assert.Equal("0", Site.Scalar("select group_concat(distinct QuestionVisibilityCode) from BELVONIA_FormDetails where ProjectCode=@p", ("@p", project)));
                 Open(site, project, "1");
                 var html = site.Html;
                 var order = new[] { ">Identite<", "Couleur", "ExtendDropDownList1$DrpExtend", "Date de visite", "ExtendCalendar1$TxtResponse",
