@@ -375,12 +375,13 @@ namespace CallCenter.Tests
         public void ValidatedStopSheetStopsThePatientAndDropsItsOpenFollowUps()
         {
             var p = CreateProject();
-            using (var site = new Site())
+            using (var site = SignedIn("EventFiches.aspx", p))
             {
-                site.SignIn();
-                site.Get(Pages + "EventFiches.aspx");
-                site.Get(Pages + "EventSheetManagement.aspx?ProjectCode=" + p + "&PatientCode=" + p + "P2&EventCode=" + Uri.EscapeDataString("Arrêt du traitement") + "&Mode=New02");
+                // a new sheet from the list's menu: the stop type offers the stop reasons
+                Event(site, Content + "EventSheetList1$MEventReport", "0:0");
+                site.Get(Popup(site));
                 var values = SheetValues("STOP", p + "P2", "Arrêt du traitement", DateTime.Today.ToString("dd/MM/yyyy"));
+                site.Post(new Dictionary<string, string>(values) { { "__EVENTTARGET", Sheet + "DrpFicheType" } });
                 site.Post(Click(site, "ImgBtnSave", values));
                 var report = Text("select ReportCode from BELVONIA_EventReports where ProjectCode=@p and FicheTypeCode='STOP'", ("@p", p));
                 Assert.NotEqual("", report);

@@ -137,6 +137,8 @@ namespace CallCenter.Tests
                 site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("chkStopFlag") }, { site.Name("chkStopFlag"), "on" } });
                 var reason = Regex.Match(site.Html, "name=\"[^\"]*DrpStopLabel\"[^>]*>\\s*<option[^>]*value=\"([^\"]*)\"").Groups[1].Value;
                 TickAndSave(site, "chkStopFlag", true, ("DTPStopDate\\$txtDate", Today), ("DrpStopLabel", reason));
+                // the stop reason opens its stop sheet
+                Assert.Contains("EventSheetManagement.aspx?ProjectCode=" + project + "&PatientCode=" + patient + "&EventCode=", site.Html);
                 Assert.Equal("STOPED", CallCenterTests.Patient("StatusCode", project, patient));
                 Assert.Equal("1", CallCenterTests.Patient("StopFlagCode", project, patient));
                 Assert.Null(OpenFollowUps(project, patient));
