@@ -162,7 +162,7 @@ CREATE TABLE BELVONIA_Patients (
   ProjectCode VARCHAR(50) NOT NULL, PatientCode VARCHAR(50) NOT NULL, Name VARCHAR(100), FirstName VARCHAR(100),
   BirthDate DATETIME, FamilySituationCode VARCHAR(50), SexCode VARCHAR(50), HospitalizationDate DATETIME, DeseaseDate DATETIME,
   ActivityFlagCode VARCHAR(50), ConfidentialData VARCHAR(1000), InscriptionDate DATETIME, SignFlagCode VARCHAR(50),
-  BreakFlagCode VARCHAR(50), BreakDate DATETIME, BreakSubject VARCHAR(1000), BeginTreatementDate DATETIME,
+  BreakFlagCode VARCHAR(50) DEFAULT '0', BreakDate DATETIME, BreakSubject VARCHAR(1000), BeginTreatementDate DATETIME,
   SecurityFlagCode VARCHAR(50), StopFlagCode VARCHAR(50) DEFAULT '0', StopDate DATETIME, StopCode VARCHAR(50), LastValidateFormCode VARCHAR(50),
   LastPrescriptionQuantity INT NOT NULL DEFAULT 0, TotalPrescriptionQuantity INT NOT NULL DEFAULT 0, TotalOfferedQuantity INT NOT NULL DEFAULT 0,
   NextOfferedQuantity INT NOT NULL DEFAULT 0, NeededOfferedQuantity INT NOT NULL DEFAULT 0, ReturnDate DATETIME, StatusCode VARCHAR(50),
