@@ -174,7 +174,8 @@ namespace Objects.Projects
                 if (ChoiceCode == myString)
                     return true;
             }
-            return false;
+            // Otherwise a choice links to the sheet as the stop reason of the same code does.
+            return Objects.Commun.Commun.IsLinkedToFEI(ChoiceCode);
         }
 
     }
