@@ -562,6 +562,12 @@ BEGIN
     SELECT '0304' AS TAB, c.TherapeuticClass1Code AS Code, c.TherapeuticClass2Code AS Label FROM BELVONIA_Classifications c
     WHERE (OldValue = 'THERAPEUTICCLASS1' AND c.TherapeuticClass1Code = Value) OR (OldValue = 'THERAPEUTICCLASS2' AND c.TherapeuticClass2Code = Value);
   END IF;
+  -- FEI: the undesirable events (referenciel INDESIRABLEEVENT, the patient's stop reasons) are
+  -- the ones a stop event sheet (FEI type STOP) reports.
+  IF OldValue = 'FEI' AND EXISTS (SELECT 1 FROM Privetec_Referenciels r WHERE r.KeyWord = 'INDESIRABLEEVENT' AND r.Code = Value) THEN
+    SELECT '0101' AS TAB, r.Code AS Code, r.Label AS Label FROM Privetec_Referenciels r
+    WHERE r.KeyWord = 'INDESIRABLEEVENT' AND r.Code = Value;
+  END IF;
 END //
 
 DELIMITER ;

@@ -48,7 +48,6 @@ namespace CallCenter.Tests
             {
                 var add = Click(site, "ImgBtnSelectGauche");
                 add[site.Name("lstAvailabelQuestion")] = q;
-                add[site.Name("lstQuestion")] = null; // list boxes with nothing selected post nothing
                 site.Post(add);
             }
             var save = Click(site, "ImgBtnSave");
@@ -78,6 +77,8 @@ namespace CallCenter.Tests
 
                 Assert.Equal("1:1:" + colour + ",1:2:" + date + ",2:1:" + smoker + ",2:2:" + remark,
                     Site.Scalar("select group_concat(concat(SequenceArea, ':', SequenceQuestion, ':', QuestionCode) order by SequenceArea, SequenceQuestion) from BELVONIA_FormDetails where ProjectCode=@p and FormCode='1'", ("@p", project)));
+                // stored as shown (the designer's default), which the call's check of required answers counts
+                Assert.Equal("0", Site.Scalar("select group_concat(distinct QuestionVisibilityCode) from BELVONIA_FormDetails where ProjectCode=@p", ("@p", project)));
                 Open(site, project, "1");
                 var html = site.Html;
                 var order = new[] { ">Identite<", "Couleur", "ExtendDropDownList1$DrpExtend", "Date de visite", "ExtendCalendar1$TxtResponse",
@@ -109,7 +110,6 @@ namespace CallCenter.Tests
                 site.Get("Modules/Projects/WebUI/AreaRank.aspx");
                 var up = Click(site, "ImgBtnHaut");
                 up[site.Name("lstLeftArea")] = "2";
-                up[site.Name("lstRightArea")] = null;
                 site.Post(up);
                 var save = Click(site, "ImgBtnSave");
                 save[site.Name("lstLeftArea")] = "2";
