@@ -118,11 +118,13 @@ END //
 
 -- Culture modes (suffix FR|EN): FUP (open follow-ups due by @FollowupDate), OPENEDFUP (open),
 -- CLOSEDFUP, CANCELEDFUP, SAVEDFUP (open with a saved, not validated, form) - for @SourceKey,
--- @DestinationKey ('%' = all), @PatientCode ('%' = all); ProjectCode (@SourceKey '' or '%' = all);
+-- @DestinationKey ('%' = all), @PatientCode ('%' = all); ProjectCode (@SourceKey '' or '%' = all, of
+-- @FollowupStatusCode and @FollowupTypeCode, '%' = all);
 -- FollowuPatient / AllFupPatientCode (the patient's); NextVisiteAfterThis (the patient's open ones
 -- after @FollowupDate). DataSet modes: DistinctForm, VisiteSansQuotas, VisiteAvecQuotas (FormCode,
 -- FollowupLabel of the patient); SourceKey (the signed-in user's own key), AllSourceKey
--- (SourceKey, SourceInformation); DestinationKey (of @SourceKey).
+-- (SourceKey, SourceInformation); DestinationKey (of @SourceKey). @TopPercent > 0 keeps that share of
+-- the rows, earliest first.
 CREATE OR REPLACE PROCEDURE BELVONIA_FollowUpsList(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50), IN TopPercent FLOAT,
   IN ProjectCode VARCHAR(50), IN FollowupLabel VARCHAR(255), IN ActionCode VARCHAR(50), IN SourceRoleCode VARCHAR(50),
   IN SourceRole_FR VARCHAR(100), IN SourceRole_EN VARCHAR(100), IN SourceKey VARCHAR(50), IN SourceInformation VARCHAR(255),
@@ -138,7 +140,7 @@ BEGIN
   DECLARE pSource VARCHAR(50) DEFAULT IF(IFNULL(SourceKey, '') = '', '%', SourceKey);
   DECLARE pDest VARCHAR(50) DEFAULT IF(IFNULL(DestinationKey, '') = '', '%', DestinationKey);
   DECLARE pPatient VARCHAR(50) DEFAULT IF(IFNULL(PatientCode, '') = '', '%', PatientCode);
-  DECLARE firstDate DATETIME DEFAULT NULL;
+  DECLARE dropCount INT DEFAULT 0;
   DECLARE sendMode VARCHAR(10) DEFAULT '';
   IF Mode IN ('DistinctForm', 'VisiteSansQuotas', 'VisiteAvecQuotas') THEN
     SELECT f.FormCode, MIN(f.FollowupLabel) AS FollowupLabel FROM BELVONIA_FollowUps f
@@ -171,13 +173,14 @@ BEGIN
               OR (m = 'CANCELEDFUP' AND f.FollowupStatusCode = '02')
               OR (m = 'SAVEDFUP' AND f.FollowupStatusCode = '00' AND EXISTS (SELECT 1 FROM BELVONIA_FormDataHeaders h
                     WHERE h.ProjectCode = f.ProjectCode AND h.PatientCode = f.PatientCode AND h.FormCode = f.FormCode AND h.StatusCode = '01'))))
-        OR (m = 'ProjectCode' AND IFNULL(f.SourceKey, '') LIKE pSource)
+        OR (m = 'ProjectCode' AND IFNULL(f.SourceKey, '') LIKE pSource AND f.FollowupStatusCode LIKE FollowupStatusCode
+            AND f.FollowupTypeCode LIKE FollowupTypeCode)
         OR (m IN ('FollowuPatient', 'AllFupPatientCode') AND f.PatientCode = PatientCode)
         OR (m = 'NextVisiteAfterThis' AND f.PatientCode = PatientCode AND f.FollowupStatusCode = '00' AND f.FollowupDate > FollowupDate))
     ORDER BY f.FollowupDate, f.PatientCode;
     IF IFNULL(TopPercent, 0) > 0 THEN
-      SELECT MIN(t.FollowupDate) INTO firstDate FROM tmp_Fup t;
-      DELETE t FROM tmp_Fup t WHERE t.FollowupDate > firstDate;
+      SELECT COUNT(*) - CEIL(COUNT(*) * LEAST(TopPercent, 100) / 100) INTO dropCount FROM tmp_Fup;
+      DELETE FROM tmp_Fup ORDER BY FollowupDate DESC, PatientCode DESC LIMIT dropCount;
     END IF;
     CALL BELVONIA_FollowUpsFill(cult);
     SELECT * FROM tmp_FupOut ORDER BY FollowupDate, PatientCode;
@@ -583,7 +586,7 @@ CREATE OR REPLACE PROCEDURE BELVONIA_PatientsCount(IN Mode VARCHAR(50), IN Inter
 BEGIN
   DROP TEMPORARY TABLE IF EXISTS tmp_Patients;
   CREATE TEMPORARY TABLE tmp_Patients AS SELECT p.* FROM BELVONIA_Patients p
-  WHERE p.ProjectCode = ProjectCode AND p.Name = Name AND p.FirstName = FirstName;
+  WHERE (IFNULL(ProjectCode, '') = '' OR p.ProjectCode = ProjectCode) AND p.Name = Name AND p.FirstName = FirstName;
   CALL BELVONIA_PatientsOut(ProjectCode);
 END //
 
@@ -852,7 +855,9 @@ END //
 CREATE PROCEDURE IF NOT EXISTS BELVONIA_ProjectHelpersCount(IN Mode VARCHAR(50), IN ProjectCode VARCHAR(50), IN InterveningKey VARCHAR(50),
   IN HelperKey VARCHAR(50))
 BEGIN
-  SELECT COUNT(*) AS `Count` FROM BELVONIA_ProjectHelpers h WHERE h.ProjectCode = ProjectCode AND h.InterveningKey = InterveningKey;
+  -- ExistHelperKey: the helpers of the intervening party given as @HelperKey (the follow-ups' source).
+  SELECT COUNT(*) AS `Count` FROM BELVONIA_ProjectHelpers h WHERE h.ProjectCode = ProjectCode
+    AND h.InterveningKey = IF(Mode = 'ExistHelperKey', HelperKey, InterveningKey);
 END //
 
 CREATE PROCEDURE IF NOT EXISTS BELVONIA_EventsInsert(IN Mode VARCHAR(50), IN InterveningKey VARCHAR(50), IN EventKey VARCHAR(50),

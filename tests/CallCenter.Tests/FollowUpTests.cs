@@ -225,6 +225,7 @@ namespace CallCenter.Tests
                 Assert.Equal(p + "P2", Text("select ConcerningKey from BELVONIA_Events where ProjectCode=@p and Comment='Appel rectifie'", ("@p", p)));
 
                 site.Get(Pages + "EventManagement.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", List + "ChkStatus" }, { List + "ChkStatus", null } });
                 site.Post(new Dictionary<string, string> { { List + "GVEvents$ctl02$ImgBtnClosed.x", "5" }, { List + "GVEvents$ctl02$ImgBtnClosed.y", "5" } });
                 Assert.Equal("01", Text("select StatusCode from BELVONIA_Events where ProjectCode=@p", ("@p", p)));
                 site.Post(new Dictionary<string, string> { { List + "GVEvents$ctl02$ImgBtnMailing.x", "5" }, { List + "GVEvents$ctl02$ImgBtnMailing.y", "5" } });

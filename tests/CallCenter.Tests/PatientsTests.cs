@@ -70,11 +70,10 @@ namespace CallCenter.Tests
         static void TickAndSave(Site site, string box, bool on, params (string id, string value)[] values)
         {
             var name = site.Name(box);
-            var tick = new Dictionary<string, string> { { "__EVENTTARGET", name } };
-            if (on) tick[name] = "on";
+            var tick = new Dictionary<string, string> { { "__EVENTTARGET", name }, { name, on ? "on" : null } };
             site.Post(Shown(site, tick));
             var save = Shown(site, Click(site, "ImgBtnSave"));
-            if (on) save[name] = "on";
+            save[name] = on ? "on" : null;
             foreach (var v in values) save[site.Name(v.id)] = v.value;
             site.Post(save);
         }

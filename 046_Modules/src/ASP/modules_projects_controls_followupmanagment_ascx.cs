@@ -694,7 +694,6 @@ namespace ASP {
             @__ctrl.RowDataBound += this.GVFollowUpsManagment_RowDataBound;
             @__ctrl.SelectedIndexChanging += this.GVFollowUpsManagment_SelectedIndexChanging;
             @__ctrl.Sorting += this.GVFollowUpsManagment_Sorting;
-            ((System.Web.UI.IParserAccessor)(@__ctrl)).AddParsedSubObject(new System.Web.UI.LiteralControl("\n    "));
             @__ctrl.Columns.Add(this.__BuildControl__control39());
             @__ctrl.Columns.Add(this.__BuildControl__control42());
             @__ctrl.Columns.Add(this.__BuildControl__control45());
@@ -708,10 +707,8 @@ namespace ASP {
             @__ctrl.Columns.Add(this.__BuildControl__control57());
             @__ctrl.Columns.Add(this.__BuildControl__control58());
             @__ctrl.Columns.Add(this.__BuildControl__control59());
-            ((System.Web.UI.IParserAccessor)(@__ctrl)).AddParsedSubObject(new System.Web.UI.LiteralControl("\n    "));
             @__ctrl.HeaderStyle.HorizontalAlign = System.Web.UI.WebControls.HorizontalAlign.Left;
             @__ctrl.HeaderStyle.CssClass = "ms-formlabel FixedHeader";
-            ((System.Web.UI.IParserAccessor)(@__ctrl)).AddParsedSubObject(new System.Web.UI.LiteralControl("\n"));
             return @__ctrl;
         }
 

@@ -925,7 +925,6 @@ namespace ASP {
             @__ctrl.RowDataBound += this.GVEvents_RowDataBound;
             @__ctrl.SelectedIndexChanging += this.GVEvents_SelectedIndexChanging;
             @__ctrl.Sorting += this.GVEvents_Sorting;
-            ((System.Web.UI.IParserAccessor)(@__ctrl)).AddParsedSubObject(new System.Web.UI.LiteralControl("\n        "));
             @__ctrl.Columns.Add(this.__BuildControl__control57());
             @__ctrl.Columns.Add(this.__BuildControl__control60());
             @__ctrl.Columns.Add(this.__BuildControl__control63());
@@ -938,10 +937,8 @@ namespace ASP {
             @__ctrl.Columns.Add(this.__BuildControl__control72());
             @__ctrl.Columns.Add(this.__BuildControl__control73());
             @__ctrl.Columns.Add(this.__BuildControl__control74());
-            ((System.Web.UI.IParserAccessor)(@__ctrl)).AddParsedSubObject(new System.Web.UI.LiteralControl("\n        "));
             @__ctrl.HeaderStyle.HorizontalAlign = System.Web.UI.WebControls.HorizontalAlign.Left;
             @__ctrl.HeaderStyle.CssClass = "ms-formlabel FixedHeader";
-            ((System.Web.UI.IParserAccessor)(@__ctrl)).AddParsedSubObject(new System.Web.UI.LiteralControl("\n    "));
             return @__ctrl;
         }
 
