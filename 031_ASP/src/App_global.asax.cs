@@ -24,6 +24,11 @@ namespace ASP {
         private void Application_Start(object sender, System.EventArgs e) {
         }
         
+        // Mono keys the browser's adapters by control type (ASP.NET by type name).
+        private void Application_BeginRequest(object sender, System.EventArgs e) {
+            this.Request.Browser.Adapters[typeof(System.Web.UI.WebControls.TextBox)] = typeof(MultiLineTextBoxAdapter);
+        }
+
         private void Application_End(object sender, System.EventArgs e) {
         }
         

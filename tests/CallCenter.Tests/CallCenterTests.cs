@@ -54,15 +54,7 @@ namespace CallCenter.Tests
         /// = admin, coordinator, work place). Returns the patient's code.</summary>
         internal static string CreatePatient(Site site, string project, string name)
         {
-            site.Get(Wizard + project);
-            var identity = Click(site, "ImgBtnSaveNew");
-            identity[site.Name("TxtName")] = name;
-            identity[site.Name("TxtFirstName")] = "Test";
-            identity[site.Name("DTPBirthDate\\$txtDate")] = "01/02/1960";
-            identity[site.Name("DrpSexe")] = "F";
-            identity[site.Name("DTPInscriptionDate\\$txtDate")] = DateTime.Today.ToString("dd/MM/yyyy");
-            identity[site.Name("DTPBeginTreatementDate\\$txtDate")] = DateTime.Today.ToString("dd/MM/yyyy");
-            site.Post(identity);
+            NewIdentity(site, project, name);
             site.Post(new Dictionary<string, string> { { "__EVENTTARGET", "PatientAdvancedParameter1$MnuPatientAdvancedParameter" }, { "__EVENTARGUMENT", "1" } });
             site.Post(Click(site, "ImgBtnNewResponsqbilitie"));
             var team = new Dictionary<string, string> { { site.Name("DrpDoctorName"), "EDTD1" }, { site.Name("DrpEducatorName"), "1" }, { site.Name("DrpCoordinatorName"), "EDTC1" } };
@@ -73,6 +65,20 @@ namespace CallCenter.Tests
             save[site.Name("TxtBeginDate")] = DateTime.Today.ToString("dd/MM/yyyy");
             site.Post(save);
             return (string)Site.Scalar("select PatientCode from BELVONIA_Patients where ProjectCode=@p and Name=@n", ("@p", project), ("@n", name));
+        }
+
+        /// <summary>The wizard's first step: the patient's identity, saved.</summary>
+        static void NewIdentity(Site site, string project, string name)
+        {
+            site.Get(Wizard + project);
+            var identity = Click(site, "ImgBtnSaveNew");
+            identity[site.Name("TxtName")] = name;
+            identity[site.Name("TxtFirstName")] = "Test";
+            identity[site.Name("DTPBirthDate\\$txtDate")] = "01/02/1960";
+            identity[site.Name("DrpSexe")] = "F";
+            identity[site.Name("DTPInscriptionDate\\$txtDate")] = DateTime.Today.ToString("dd/MM/yyyy");
+            identity[site.Name("DTPBeginTreatementDate\\$txtDate")] = DateTime.Today.ToString("dd/MM/yyyy");
+            site.Post(identity);
         }
 
         /// <summary>The work list's grid (the data-visibility panel beside it names the next and
@@ -102,6 +108,14 @@ namespace CallCenter.Tests
                 // one open call per action, from the educator to the patient, J7 seven days after J0
                 Assert.Equal(2L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and FollowupStatusCode='00' and SourceKey='1' and DestinationKey=@c", ("@p", project), ("@c", patient))));
                 Assert.Equal(7L, Convert.ToInt64(Site.Scalar("select datediff(max(FollowupDate), min(FollowupDate)) from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c", ("@p", project), ("@c", patient))));
+
+                // the same name in another project asks first
+                var other = CreateProject();
+                NewIdentity(site, other, "Durand" + project);
+                Assert.Contains("MessageConfirmation.aspx", site.Html);
+                Assert.Equal(0L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Patients where ProjectCode=@p", ("@p", other))));
+                Confirm(site);
+                Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Patients where ProjectCode=@p and Name=@n", ("@p", other), ("@n", "Durand" + project))));
             }
         }
 

@@ -149,10 +149,11 @@ namespace CallCenter.Tests
             var p = CreateProject();
             using (var site = SignedIn("FollowUp.aspx", p))
             {
-                site.Post(Click(site, "ImgBtnFilter1", new Dictionary<string, string> { { site.Name("TxtFilterPatienCode"), p + "P2" } }));
+                // the second row (A1 of P2) after a post-back that does not reload the list
+                Event(site, Content + "FollowUpManagment1$GVFollowUpsManagment", "Select$1");
                 Event(site, Content + "FollowUpManagment1$MnuFollowUpsManagment", "0:1");
                 var url = Popup(site);
-                Assert.Contains("FollowUpCancellaton.aspx?", url);
+                Assert.Contains("FollowUpCancellaton.aspx?FollowupCode=A1%7c" + p + "P2%7c00", url);
                 site.Get(url);
                 site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> { { site.Name("TxtComment"), "" } }));
                 Assert.Equal("00", Text("select FollowupStatusCode from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and ActionCode='A1'", ("@p", p), ("@c", p + "P2")));
@@ -160,6 +161,12 @@ namespace CallCenter.Tests
                 Assert.Equal("02", Text("select FollowupStatusCode from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and ActionCode='A1'", ("@p", p), ("@c", p + "P2")));
                 Assert.Equal("00", Text("select FollowupStatusCode from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and ActionCode='A2'", ("@p", p), ("@c", p + "P2")));
                 Assert.Equal("Ne souhaite plus", Text("select Comment from BELVONIA_Events where ProjectCode=@p and EventCode='2'", ("@p", p)));
+
+                // opened only (the default) leaves the cancelled one out; Top 50 keeps half the rest
+                site.Get(Pages + "FollowUp.aspx");
+                Assert.Equal(5, Regex.Matches(site.Html, "Select\\$").Count);
+                site.Post(Click(site, "ImgBtnFilterTop", new Dictionary<string, string> { { site.Name("TxtFilterTop"), "50" } }));
+                Assert.Equal(3, Regex.Matches(site.Html, "Select\\$").Count);
             }
         }
 
@@ -178,7 +185,13 @@ namespace CallCenter.Tests
                 Assert.Equal(5L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_FollowUps where ProjectCode=@p and SourceKey='1'", ("@p", p))));
                 Assert.Equal(p + "E", Text("select ConcerningKey from BELVONIA_Events where ProjectCode=@p and EventCode='10'", ("@p", p)));
 
-                site.Get(Pages + "FollowUpSend.aspx?ProjectCode=" + p + "&Mode=RECIVE&InterveningKey=1");
+                // "Receive from" in the work list's header: the admin has a helper on this project
+                site.Get(Pages + "CallCenter.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProject") }, { site.Name("DrpProject"), p } });
+                Event(site, Content + "CallCenterHeader1$MnuCallCenterHeader", "0:0");
+                var receive = Popup(site);
+                Assert.Equal(Pages + "FollowUpSend.aspx?ProjectCode=" + p + "&Mode=RECIVE&InterveningKey=1", receive);
+                site.Get(receive);
                 var rows = Regex.Matches(site.Html, "name=\"(" + Regex.Escape(Send) + "GVFollowUpsManagment\\$ctl\\d\\d\\$ChkFlag)\"");
                 Assert.Single(rows);
                 site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> { { Send + "RbtFollowUps", "FUP" }, { Send + "DrpActor", "1" }, { rows[0].Groups[1].Value, "on" } }));
@@ -259,6 +272,13 @@ namespace CallCenter.Tests
                 Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Events where ProjectCode=@p", ("@p", p))));
                 Confirm(site);
                 Assert.Equal(2L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_Events where ProjectCode=@p and Comment='Saisie rapide'", ("@p", p))));
+
+                // the list keeps its rows over the role post-backs; mail on the second row
+                site.Get(Pages + "ToolBoxEventManagement.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", T + "DrpProject" }, { T + "DrpProject", p } });
+                ChooseActors(site, T);
+                site.Post(new Dictionary<string, string> { { T + "GVEvents$ctl03$ImgBtnMailing.x", "5" }, { T + "GVEvents$ctl03$ImgBtnMailing.y", "5" } });
+                Assert.Contains("mailto:", site.Html);
             }
         }
 

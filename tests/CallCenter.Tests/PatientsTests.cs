@@ -54,9 +54,9 @@ namespace CallCenter.Tests
             foreach (Match m in Regex.Matches(site.Html, "<input[^>]*type=\"text\"[^>]*>"))
                 if (!m.Value.Contains("disabled=\"disabled\""))
                     form[Regex.Match(m.Value, "name=\"([^\"]*)\"").Groups[1].Value] = WebUtility.HtmlDecode(Regex.Match(m.Value, "value=\"([^\"]*)\"").Groups[1].Value);
-            foreach (Match m in Regex.Matches(site.Html, "<textarea[^>]*name=\"([^\"]*)\"[^>]*>([^<]*)</textarea>"))
+            foreach (Match m in Regex.Matches(site.Html, "<textarea(?:[^>\"]|\"[^\"]*\")*name=\"([^\"]*)\"(?:[^>\"]|\"[^\"]*\")*>([^<]*)</textarea>"))
                 if (!m.Value.Contains("disabled=\"disabled\""))
-                    form[m.Groups[1].Value] = WebUtility.HtmlDecode(m.Groups[2].Value.TrimStart('\r', '\n'));
+                    form[m.Groups[1].Value] = WebUtility.HtmlDecode(Regex.Replace(m.Groups[2].Value, "^\r?\n", ""));
             foreach (Match m in Regex.Matches(site.Html, "<select[^>]*name=\"([^\"]*)\"[^>]*>(.*?)</select>", RegexOptions.Singleline))
             {
                 var chosen = Regex.Match(m.Groups[2].Value, "<option selected=\"selected\" value=\"([^\"]*)\"");
@@ -121,6 +121,8 @@ namespace CallCenter.Tests
                 Assert.Equal("A2", OpenFollowUps(project, patient));
                 Assert.Equal("02", CallCenterTests.Status(project, patient, "A1"));
                 Assert.Equal(1L, Events(project, patient, "6"));
+                // the note, posted back as shown, is kept as it was
+                Assert.Equal("Appeler le soir", CallCenterTests.Patient("ConfidentialData", project, patient));
             }
         }
 
