@@ -46,33 +46,13 @@ namespace CallCenter.Tests
             return WebUtility.HtmlDecode(Regex.Match(site.Html, "window\\.open\\([\"']/[^/]+/([^\"']*)[\"']").Groups[1].Value);
         }
 
-        /// <summary>What a browser posts besides the hidden fields: the text boxes, text areas and
-        /// chosen options of the page as shown, then the given values.</summary>
-        static Dictionary<string, string> Shown(Site site, Dictionary<string, string> values)
-        {
-            var form = new Dictionary<string, string>();
-            foreach (Match m in Regex.Matches(site.Html, "<input[^>]*type=\"text\"[^>]*>"))
-                if (!m.Value.Contains("disabled=\"disabled\""))
-                    form[Regex.Match(m.Value, "name=\"([^\"]*)\"").Groups[1].Value] = WebUtility.HtmlDecode(Regex.Match(m.Value, "value=\"([^\"]*)\"").Groups[1].Value);
-            foreach (Match m in Regex.Matches(site.Html, "<textarea(?:[^>\"]|\"[^\"]*\")*name=\"([^\"]*)\"(?:[^>\"]|\"[^\"]*\")*>([^<]*)</textarea>"))
-                if (!m.Value.Contains("disabled=\"disabled\""))
-                    form[m.Groups[1].Value] = WebUtility.HtmlDecode(Regex.Replace(m.Groups[2].Value, "^\r?\n", ""));
-            foreach (Match m in Regex.Matches(site.Html, "<select[^>]*name=\"([^\"]*)\"[^>]*>(.*?)</select>", RegexOptions.Singleline))
-            {
-                var chosen = Regex.Match(m.Groups[2].Value, "<option selected=\"selected\" value=\"([^\"]*)\"");
-                if (chosen.Success && !m.Value.Contains("disabled=\"disabled\"")) form[m.Groups[1].Value] = WebUtility.HtmlDecode(chosen.Groups[1].Value);
-            }
-            foreach (var kv in values) form[kv.Key] = kv.Value;
-            return form;
-        }
-
         /// <summary>Ticks the box (its automatic post-back), then saves with the given values.</summary>
         static void TickAndSave(Site site, string box, bool on, params (string id, string value)[] values)
         {
             var name = site.Name(box);
             var tick = new Dictionary<string, string> { { "__EVENTTARGET", name }, { name, on ? "on" : null } };
-            site.Post(Shown(site, tick));
-            var save = Shown(site, Click(site, "ImgBtnSave"));
+            site.Post(tick);
+            var save = Click(site, "ImgBtnSave");
             save[name] = on ? "on" : null;
             foreach (var v in values) save[site.Name(v.id)] = v.value;
             site.Post(save);

@@ -56,20 +56,6 @@ namespace CallCenter.Tests
             site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("ImgBtnFilter0").Replace("ImgBtnFilter0", "GVQuotasHeader") }, { "__EVENTARGUMENT", "Select$0" } });
         }
 
-        /// <summary>The values the page shows in its text boxes and lists, posted back as they are.</summary>
-        static Dictionary<string, string> Shown(string html)
-        {
-            var values = new Dictionary<string, string>();
-            foreach (Match m in Regex.Matches(html, "<input[^>]*type=\"text\"[^>]*>"))
-                values[Regex.Match(m.Value, "name=\"([^\"]*)\"").Groups[1].Value] = System.Net.WebUtility.HtmlDecode(Regex.Match(m.Value, "value=\"([^\"]*)\"").Groups[1].Value);
-            foreach (Match m in Regex.Matches(html, "<select[^>]*name=\"([^\"]*)\"[^>]*>(.*?)</select>", RegexOptions.Singleline))
-            {
-                var option = Regex.Match(m.Groups[2].Value, "<option selected=\"selected\" value=\"([^\"]*)\"");
-                if (option.Success) values[m.Groups[1].Value] = System.Net.WebUtility.HtmlDecode(option.Groups[1].Value);
-            }
-            return values;
-        }
-
         static string Deliveries(string project)
         {
             return (string)Site.Scalar("select group_concat(LivredQuantity order by LivredDate) from BELVONIA_QuotasDetails where ProjectCode=@p", ("@p", project));
@@ -126,8 +112,7 @@ namespace CallCenter.Tests
                 Open(site, project);
                 DetailMenu(site, "1", "0:1");
                 site.Get("Modules/Projects/WebUI/QuotasDetailsEdit.aspx?ProjectCode=" + project + "&InterveningKey=" + doctor);
-                var save = Shown(site.Html);
-                foreach (var kv in Click(site, "ImgBtnSave")) save[kv.Key] = kv.Value;
+                var save = Click(site, "ImgBtnSave");
                 save[site.Name("TxtQte")] = "10";
                 site.Post(save);
                 Assert.Equal("5,10", Deliveries(project));

@@ -53,9 +53,10 @@ namespace CallCenter.Tests
             var form = new List<KeyValuePair<string, string>>();
             var fileBoxes = new List<string>();
             var html = Regex.Match(Html, "<form.*</form>", RegexOptions.IgnoreCase | RegexOptions.Singleline).Value;
-            foreach (Match m in Regex.Matches(html, "<(input|textarea|select)\\b[^>]*>(?:(?<=<textarea[^>]*>)(.*?)</textarea>|(?<=<select[^>]*>)(.*?)</select>)?", RegexOptions.IgnoreCase | RegexOptions.Singleline))
+            // A tag runs to the first '>' outside a quoted attribute value.
+            foreach (Match m in Regex.Matches(html, "(?<tag><(input|textarea|select)\\b(?:[^>\"']|\"[^\"]*\"|'[^']*')*>)(?:(?<=<textarea\\b(?:[^>\"']|\"[^\"]*\"|'[^']*')*>)(.*?)</textarea>|(?<=<select\\b(?:[^>\"']|\"[^\"]*\"|'[^']*')*>)(.*?)</select>)?", RegexOptions.IgnoreCase | RegexOptions.Singleline))
             {
-                var tag = m.Value.Substring(0, m.Value.IndexOf('>') + 1);
+                var tag = m.Groups["tag"].Value;
                 var name = Attribute(tag, "name");
                 if (name == null || Regex.IsMatch(tag, "\\sdisabled\\b", RegexOptions.IgnoreCase)) continue;
                 var kind = m.Groups[1].Value.ToLowerInvariant();
