@@ -303,7 +303,7 @@ namespace BLL
             {
                 foreach (DataRow dr in ds.Tables[0].Rows)
                 {
-                    if (dr["Count"].ToString() != "0") isThere = false;
+                    if (dr["Count"].ToString() == "0") isThere = false;
                 }
             }
             ds.Clear();
