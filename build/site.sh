@@ -40,6 +40,7 @@ http {
     location /CallCenter/ {
       fastcgi_pass 127.0.0.1:$((PORT + 1));
       fastcgi_index Default.aspx;
+      charset utf-8;
       include /etc/nginx/fastcgi_params;
       fastcgi_param PATH_INFO "";
       fastcgi_param SCRIPT_FILENAME $WEB\$fastcgi_script_name;

@@ -13,6 +13,7 @@ namespace CallCenter.Tests
                 site.Get("");
                 Assert.Contains("Login.aspx", site.Url.AbsolutePath);
                 Assert.Contains("Login1", site.Html);
+                Assert.Equal("utf-8", site.CharSet);
                 site.Post(new Dictionary<string, string> {
                     { site.Name("UserName"), "admin" }, { site.Name("Password"), "Admin#2026" }, { site.Name("LoginButton"), "Log In" } });
                 Assert.EndsWith("/CallCenter/", site.Url.AbsolutePath);

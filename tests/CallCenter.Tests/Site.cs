@@ -16,6 +16,8 @@ namespace CallCenter.Tests
         readonly HttpClient http;
         public string Html { get; private set; }
         public Uri Url { get; private set; }
+        /// <summary>The charset the last page was served with (a browser reads its text in it).</summary>
+        public string CharSet { get; private set; }
 
         public Site()
         {
@@ -134,6 +136,7 @@ namespace CallCenter.Tests
         string Read(HttpResponseMessage response)
         {
             Url = response.RequestMessage.RequestUri;
+            CharSet = response.Content.Headers.ContentType?.CharSet;
             Html = response.Content.ReadAsStringAsync().Result;
             return Html;
         }
