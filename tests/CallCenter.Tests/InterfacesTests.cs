@@ -284,7 +284,7 @@ namespace CallCenter.Tests
                 site.Post(new Dictionary<string, string> {
                     { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
                 var file = Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value;
-                Assert.NotEqual("", file);
+                Assert.StartsWith("Upload/Temp/admin_Planification", file);
                 var sheet = site.Get(WebUtility.UrlEncode(file).Replace("%2F", "/").Replace("+", "%20"));
                 Assert.Contains(p + "|A01|F01", sheet);
 
