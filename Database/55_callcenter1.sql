@@ -180,10 +180,10 @@ BEGIN
     ORDER BY f.FollowupDate, f.PatientCode;
     IF IFNULL(TopPercent, 0) > 0 THEN
       SELECT COUNT(*) - CEIL(COUNT(*) * LEAST(TopPercent, 100) / 100) INTO dropCount FROM tmp_Fup;
-      DELETE FROM tmp_Fup ORDER BY FollowupDate DESC, PatientCode DESC LIMIT dropCount;
+      DELETE FROM tmp_Fup ORDER BY tmp_Fup.FollowupDate DESC, tmp_Fup.PatientCode DESC LIMIT dropCount;
     END IF;
     CALL BELVONIA_FollowUpsFill(cult);
-    SELECT * FROM tmp_FupOut ORDER BY FollowupDate, PatientCode;
+    SELECT * FROM tmp_FupOut ORDER BY tmp_FupOut.FollowupDate, tmp_FupOut.PatientCode;
   END IF;
 END //
 

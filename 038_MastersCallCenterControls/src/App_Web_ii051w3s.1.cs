@@ -375,7 +375,8 @@ namespace ASP {
         [global::System.Diagnostics.DebuggerNonUserCodeAttribute()]
         private void @__BuildControlTree(global::ASP.masters_callcenter_controls_header_ascx @__ctrl) {
             System.Web.UI.IParserAccessor @__parser = ((System.Web.UI.IParserAccessor)(@__ctrl));
-            @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"    <tr>
+            @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"<table border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
+    <tr>
         <td>
             <table background=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Theme/Fond_Milieu.jpg""  border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
                 <tr>

@@ -937,9 +937,8 @@ namespace Modules.Projects.Controls
         /// </summary>
         private void PositionnerPnlQuantity()
         {
-            // Only proportioning type code "2" shows the quantity panel; every other code,
-            // including none, hides it.
-            if (DrpProportioningType.SelectedValue != "2")
+            // A replicated project (type code "3") hides the quantity panel, as FillEdit does.
+            if (DrpProportioningType.SelectedValue == "3")
             {
                 PnlQuantity.Visible = false;
             }

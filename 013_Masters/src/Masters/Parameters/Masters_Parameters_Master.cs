@@ -4,8 +4,8 @@ namespace Masters.Parameters
 {
     /// <summary>
     /// Code-behind of the Parameters masters (~/Masters/Parameters/*Column.master), which was not
-    /// shipped, and base of the Administration ones and of the Interfaces master: titles the page
-    /// from the module and the treatment, as the Projects masters do.
+    /// shipped, and base of the Administration ones, of the Interfaces master and of the call-centre
+    /// ones: titles the page from the module and the treatment, as the Projects masters do.
     /// </summary>
     public class Masters_Parameters_Master : System.Web.UI.MasterPage
     {

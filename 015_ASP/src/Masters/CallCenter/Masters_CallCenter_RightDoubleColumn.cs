@@ -9,7 +9,7 @@ namespace Masters.CallCenter {
     /// <summary>
     /// Code-behind of ~/Masters/CallCenter/RightDoubleColumn.master, which was not shipped: the controls its compiled master assigns.
     /// </summary>
-    public class Masters_CallCenter_RightDoubleColumn : System.Web.UI.MasterPage {
+    public class Masters_CallCenter_RightDoubleColumn : Masters.Parameters.Masters_Parameters_Master {
         
         protected global::System.Web.UI.HtmlControls.HtmlHead Head1;
         

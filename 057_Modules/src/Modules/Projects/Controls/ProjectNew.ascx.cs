@@ -630,9 +630,9 @@ namespace Modules.Projects.Controls
 
         private void PositionnerPnlQuantity()
         {
-            // Only proportioning type code "2" shows the quantity panel; every other code hides
-            // it, and Save then stores zero for both given and offered quantity.
-            if (DrpProportioningType.SelectedValue != "2")
+            // A replicated project (type code "3") hides the quantity panel, and Save then stores
+            // zero for both given and offered quantity.
+            if (DrpProportioningType.SelectedValue == "3")
             {
                 PnlQuantity.Visible = false;
                 return;
