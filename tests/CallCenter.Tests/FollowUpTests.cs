@@ -109,10 +109,19 @@ namespace CallCenter.Tests
                 Assert.Contains("FollowUpShift.aspx?FollowupCode=A1%7c" + p + "P1%7c00", url);
                 var a1 = Date(p, p + "P1", "A1");
                 site.Get(url);
+                // alone, A1 may not pass the patient's next visit (A2, a1 + 7); before it, it moves alone
                 site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> {
-                    { site.Name("DTPShiftingDate\\$txtDate"), a1.AddDays(3).ToString("dd/MM/yyyy") },
+                    { site.Name("DTPShiftingDate\\$txtDate"), a1.AddDays(8).ToString("dd/MM/yyyy") }, { site.Name("TxtComment"), "Patient absent" } }));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal(a1, Date(p, p + "P1", "A1"));
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> {
+                    { site.Name("DTPShiftingDate\\$txtDate"), a1.AddDays(1).ToString("dd/MM/yyyy") }, { site.Name("TxtComment"), "Patient absent" } }));
+                Assert.Equal(a1.AddDays(1), Date(p, p + "P1", "A1"));
+                Assert.Equal(a1.AddDays(7), Date(p, p + "P1", "A2"));
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> {
+                    { site.Name("DTPShiftingDate\\$txtDate"), a1.AddDays(4).ToString("dd/MM/yyyy") },
                     { site.Name("TxtComment"), "Patient absent" }, { site.Name("ChkChiftAll"), "on" } }));
-                Assert.Equal(a1.AddDays(3), Date(p, p + "P1", "A1"));
+                Assert.Equal(a1.AddDays(4), Date(p, p + "P1", "A1"));
                 Assert.Equal(a1.AddDays(10), Date(p, p + "P1", "A2"));
                 Assert.Equal(a1.AddDays(17), Date(p, p + "P1", "A3"));
                 Assert.Equal(a1.AddDays(7), Date(p, p + "P2", "A2"));
@@ -132,6 +141,11 @@ namespace CallCenter.Tests
                 var page = site.Html;
                 site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> {
                     { site.Name("DTPShiftingDate\\$txtDate"), a1.AddDays(-2).ToString("dd/MM/yyyy") }, { site.Name("TxtComment"), "trop tot" } }));
+                Assert.Contains("MessageAlert.aspx", site.Html);
+                Assert.Equal(a1, Date(p, p + "P2", "A1"));
+                // nor, alone, past the patient's next visit (A2, a1 + 7)
+                site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> {
+                    { site.Name("DTPShiftingDate\\$txtDate"), a1.AddDays(8).ToString("dd/MM/yyyy") }, { site.Name("TxtComment"), "plus tard" } }));
                 Assert.Contains("MessageAlert.aspx", site.Html);
                 Assert.Equal(a1, Date(p, p + "P2", "A1"));
                 site.Post(Click(site, "ImgBtnSave", new Dictionary<string, string> {
@@ -162,11 +176,16 @@ namespace CallCenter.Tests
                 Assert.Equal("00", Text("select FollowupStatusCode from BELVONIA_FollowUps where ProjectCode=@p and PatientCode=@c and ActionCode='A2'", ("@p", p), ("@c", p + "P2")));
                 Assert.Equal("Ne souhaite plus", Text("select Comment from BELVONIA_Events where ProjectCode=@p and EventCode='2'", ("@p", p)));
 
-                // opened only (the default) leaves the cancelled one out; Top 50 keeps half the rest
+                // opened only (the default) leaves the cancelled one out; Top 50 keeps the earliest half of the rest
                 site.Get(Pages + "FollowUp.aspx");
                 Assert.Equal(5, Regex.Matches(site.Html, "Select\\$").Count);
                 site.Post(Click(site, "ImgBtnFilterTop", new Dictionary<string, string> { { site.Name("TxtFilterTop"), "50" } }));
                 Assert.Equal(3, Regex.Matches(site.Html, "Select\\$").Count);
+                var kept = "";
+                foreach (Match m in Regex.Matches(site.Html, ">(\\d\\d/\\d\\d/\\d{4})</td><td[^>]*>" + p + "(P\\d)<"))
+                    kept += m.Groups[1].Value + " " + m.Groups[2].Value + ", ";
+                var d0 = Date(p, p + "P1", "A1");
+                Assert.Equal(string.Format("{0:dd/MM/yyyy} P1, {1:dd/MM/yyyy} P1, {1:dd/MM/yyyy} P2, ", d0, d0.AddDays(7)), kept);
             }
         }
 
