@@ -24,11 +24,12 @@ namespace CallCenter.Tests
         /// <summary>A project (given, unless another proportioning type is named) with actions A1
         /// (form 1, due at inscription, a sample given) and A2 (form 2, seven days later, the last
         /// visit), form 1 asking a number, a text, a required radio list, a check-box list and a
-        /// date, each shown (visibility "0", the designer's default).</summary>
-        internal static string CreateProject(string proportioning = "2")
+        /// date, each shown (visibility "0", the designer's default). A project already made
+        /// (through ProjectsNew) gets only the rest.</summary>
+        internal static string CreateProject(string proportioning = "2", string made = null)
         {
-            var p = "C" + Guid.NewGuid().ToString("N").Substring(0, 8);
-            Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProductCode, ProjectLabel, ProjectManagerCode, StatusCode, ProportioningType, GivenQuantity, OfferedQuantity, UnitCapacity, LaunchDate, ArchivedFlag, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, '', @p, '1', '1', @t, 0, 2, 1, now() - interval 1 day, 0, now(), 'admin', now(), 'admin', now())", ("@p", p), ("@t", proportioning));
+            var p = made ?? "C" + Guid.NewGuid().ToString("N").Substring(0, 8);
+            if (made == null) Site.Scalar("insert into BELVONIA_Projects (ProjectCode, ProductCode, ProjectLabel, ProjectManagerCode, StatusCode, ProportioningType, GivenQuantity, OfferedQuantity, UnitCapacity, LaunchDate, ArchivedFlag, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, '', @p, '1', '1', @t, 0, 2, 1, now() - interval 1 day, 0, now(), 'admin', now(), 'admin', now())", ("@p", p), ("@t", proportioning));
             Site.Scalar("insert into BELVONIA_Actions (ProjectCode, ActionCode, ActionLabel, SequenceAction, FormCode, TimingModeCode, TimingDeadLineCode, RoleSourceCode, RoleDestinationCode, GenerationTypeCode, TimingFrequencyCode, ActivityFlagCode, EchantillonFlagCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, 'A1', 'Appel J0', 1, '1', '1', 0, '3', '5', '1', '1', '1', '1', now(), 'admin', now(), 'admin', now()), (@p, 'A2', 'Appel J7', 2, '2', '1', 7, '3', '5', '1', '1', '1', '0', now(), 'admin', now(), 'admin', now())", ("@p", p));
             Site.Scalar("insert into BELVONIA_FormHeaders values (@p, '1', 'Visite J0', 'V0', now(), 'admin', now(), 'admin', now()), (@p, '2', 'Visite J7', 'V7', now(), 'admin', now(), 'admin', now())", ("@p", p));
             Site.Scalar("insert into BELVONIA_FormAreas values (@p, '1', 1, 'Etat', '3', '1', 1, now(), 'admin', now(), 'admin', now())", ("@p", p));

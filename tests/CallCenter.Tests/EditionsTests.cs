@@ -83,12 +83,14 @@ namespace CallCenter.Tests
         [Fact]
         public void ComputedSamplesShowWhatThePatientNeedsAtItsNextVisitOnceAVisitIsValidated()
         {
-            var project = CallCenterTests.CreateProject("1");
-            Site.Scalar("update BELVONIA_Actions set EchantillonFlagCode = '1' where ProjectCode = @p", ("@p", project));
-            Selection("0509", project, project);
+            string project;
             using (var site = new Site())
             {
                 site.SignIn();
+                // offered (given 4, offered 3) through ProjectsNew, its visits as the call-centre tests design them
+                project = CallCenterTests.CreateProject(made: ProjectsTests.NewProject(site));
+                Site.Scalar("update BELVONIA_Actions set EchantillonFlagCode = '1' where ProjectCode = @p", ("@p", project));
+                Selection("0509", project, project);
                 CallCenterTests.CreatePatient(site, project, "Simon" + project);
                 CallCenterTests.OpenCall(site, project);
                 site.Post(CallCenterTests.Answers(site, "ImgBtnValidate"));
@@ -97,7 +99,7 @@ namespace CallCenter.Tests
             using (var site = Run("EchantillonsCalculeByDoctor.aspx", project, DateTime.Today.ToString("dd/MM/yyyy"), DateTime.Today.AddDays(30).ToString("dd/MM/yyyy")))
             {
                 var grid = Regex.Replace(Regex.Match(site.Html, "<table[^>]*GVEdition.*?</table>", RegexOptions.Singleline).Value, "(<[^>]*>|&nbsp;|\\s)+", " ");
-                Assert.Contains("Simon" + project + " Test Appel J7 " + DateTime.Today.AddDays(7).ToString("dd/MM/yyyy") + " 2 ", grid);
+                Assert.Contains("Simon" + project + " Test Appel J7 " + DateTime.Today.AddDays(7).ToString("dd/MM/yyyy") + " 3 ", grid);
             }
         }
 

@@ -40,24 +40,25 @@ namespace CallCenter.Tests
             site.Get(New);
             // Choosing the product posts back and fills code and label from it; they are typed after.
             site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProductCode") }, { site.Name("DrpProductCode"), product } });
+            // An offered project: choosing the type posts back and shows its quantities.
+            site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProportioningType") }, { site.Name("DrpProportioningType"), "1" } });
             var values = Click(site, "ImgBtnSave");
             values[site.Name("TxtProjectCode")] = code;
             values[site.Name("TxtProjectLabel")] = "Projet " + code;
             values[site.Name("DrpManager")] = manager;
             values[site.Name("DrpTimingFrequency")] = "1";
-            values[site.Name("TxtProjectCode").Replace("TxtProjectCode", "DTPLaunchDate$txtDate")] = "01/02/2027";
+            values[site.Name("TxtProjectCode").Replace("TxtProjectCode", "DTPLaunchDate$txtDate")] = DateTime.Today.ToString("dd/MM/yyyy");
             values[site.Name("TxtUnitCapacity")] = "10";
             values[site.Name("DrpProprtioningUnit")] = "EMPTY";
             values[site.Name("DrpFormatProduct")] = "EMPTY";
-            values[site.Name("DrpProportioningType")] = "1";
             values[site.Name("TxtAPHMailDeputy")] = "chef@example.org";
-            foreach (Match m in Regex.Matches(site.Html, "name=\"([^\"]*Txt\\w*Quantity)\""))
-                values[m.Groups[1].Value] = "3";
+            values[site.Name("TxtGivenQuantity")] = "4";
+            values[site.Name("TxtOfferedQuantity")] = "3";
             if (logo == null) site.Post(values);
             else site.Post(values, (site.Name("Upload"), "logo.png", logo));
         }
 
-        static string NewProject(Site site)
+        internal static string NewProject(Site site)
         {
             var (product, manager) = ProductAndManager();
             var code = Unique("P");
@@ -94,6 +95,7 @@ namespace CallCenter.Tests
             return Regex.Replace(row.Groups[3].Value, "<[^>]*>", " ");
         }
 
+        static string Quantities(string code) { return (string)Site.Scalar("select concat_ws(' ', ProportioningType, GivenQuantity, OfferedQuantity, UnitCapacity) from BELVONIA_Projects where ProjectCode=@c", ("@c", code)); }
         static string Status(string code) { return (string)Site.Scalar("select StatusCode from BELVONIA_Projects where ProjectCode=@c", ("@c", code)); }
         static long Archived(string code) { return Count("select ArchivedFlag from BELVONIA_Projects where ProjectCode=@c", code); }
 
@@ -114,6 +116,7 @@ namespace CallCenter.Tests
                     CreateProject(site, code, product, manager, logo);
                     Assert.Equal(manager, (string)Site.Scalar("select ProjectManagerCode from BELVONIA_Projects where ProjectCode=@c and StatusCode='1'", ("@c", code)));
                     Assert.Equal(logo == null ? 0L : 4L, Count("select length(Logo) from BELVONIA_Projects where ProjectCode=@c", code));
+                    Assert.Equal("1 4 3 10", Quantities(code));
                     Assert.Equal(1L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_ProjectActors where ProjectCode=@c and Actor=@m and Role='1'", ("@c", code), ("@m", manager))));
                     Assert.Equal(Count("select count(*) from BELVONIA_Users where InterveningKey<>@c", manager),
                         Count("select count(*) from BELVONIA_ProjectAuthorizations where ProjectCode=@c and AuthorizationCode='DESABLED'", code));
@@ -536,6 +539,7 @@ namespace CallCenter.Tests
                     else site.Post(save, (site.Name("Upload"), "logo.png", logo));
                     Assert.Equal("Renamed " + logo?.Length, (string)Site.Scalar("select ProjectLabel from BELVONIA_Projects where ProjectCode=@c", ("@c", code)));
                     Assert.Equal(logo == null ? 0L : 4L, Count("select length(Logo) from BELVONIA_Projects where ProjectCode=@c", code));
+                    Assert.Equal("1 4 3 10", Quantities(code));  // the offered project keeps its quantities
                 }
                 Edit(site, code);
                 Assert.False(Locked(site, "DrpTimingFrequency"));
