@@ -396,19 +396,22 @@ namespace CallCenter.Tests
                 var html = site.Get("Modules/Projects/WebUI/HelpPatient.aspx");
                 Assert.EndsWith("Modules/Projects/WebUI/HelpPatient.aspx", site.Url.AbsolutePath);
                 Assert.Contains("Header1$ImgBtnHome", html);
+                // the header opens its own table in the frame's first cell, so its </table> leaves the frame open
+                Assert.Matches("<td style=\"height:110px;\">\\s*<table[^>]*>\\s*<tr>", html);
                 Assert.DoesNotContain("ContentPlaceHolder1$", html);
             }
         }
 
-        /// <summary>Exports the list shown (Excel) through the export options; returns the file.</summary>
-        static string Export(Site site)
+        /// <summary>Exports the list shown (Excel) through the export options; returns the file,
+        /// named after the screen (the call-centre masters title the page "... : screen").</summary>
+        static string Export(Site site, string screen)
         {
             site.Post(Click(site, "ImgBtnExport"));
             Assert.Contains("Modules/Editions/WebUI/ExportOption.aspx", site.Html);
             site.Get("Modules/Editions/WebUI/ExportOption.aspx");
             site.Post(new Dictionary<string, string> { { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
             var file = Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value;
-            Assert.NotEqual("", file);
+            Assert.Equal("Upload/Temp/admin_" + screen + ".xls", file);
             return site.Get(WebUtility.UrlEncode(file).Replace("%2F", "/").Replace("+", "%20"));
         }
 
@@ -422,9 +425,9 @@ namespace CallCenter.Tests
                 var patient = CallCenterTests.CreatePatient(site, project, "Lefevre" + project);
                 site.Get(Patients);
                 site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProject") }, { site.Name("DrpProject"), project } });
-                Assert.Contains("<td>" + patient + "</td>", Export(site));
+                Assert.Contains("<td>" + patient + "</td>", Export(site, "Patients"));
                 CallCenterTests.ChooseProject(site, project);
-                var sheet = Export(site);
+                var sheet = Export(site, "Centre d'appels");
                 Assert.Contains(patient, sheet);
                 Assert.Contains("Appel J0", sheet);
             }
