@@ -29,14 +29,23 @@ namespace CallCenter.Tests
         [InlineData("ImgBtnInterfaces", "/Modules/Interfaces/WebUI/DefaultInterfaces.aspx", "Modules/Interfaces/WebUI/PlanificationTasks.aspx")]
         public void ModuleButtonOpensItsHomePageWithItsMenu(string button, string home, string screen)
         {
+            var user = Site.CreateUser("Pw#1", ("01", "UPDATE"), ("02", "UPDATE"), ("03", "UPDATE"), ("04", "UPDATE"), ("05", "UPDATE"), ("06", "UPDATE"));
             using (var site = new Site())
             {
-                site.SignIn();
+                site.SignIn(user, "Pw#1");
                 Click(site, button);
                 Assert.EndsWith(home, site.Url.AbsolutePath);
                 Assert.Contains("href=\"/CallCenter/" + screen + "\"", site.Html);
                 site.Get(screen);
                 Assert.EndsWith(screen, site.Url.AbsolutePath);
+                // a browser then asks for the page's pictures (and their hover pictures): a missing
+                // one answers with the error page, which logs a mail error
+                foreach (Match m in Regex.Matches(WebUtility.HtmlDecode(site.Html), "(?:src=|url\\()\\\\?['\"]?([^'\"\\s>)\\\\]+\\.(?:gif|bmp))", RegexOptions.IgnoreCase))
+                {
+                    var picture = new System.Uri(site.Url, m.Groups[1].Value).AbsoluteUri;
+                    if (picture.StartsWith(Site.Root)) site.GetBytes(picture);
+                }
+                Assert.Equal(0L, System.Convert.ToInt64(Site.Scalar("select count(*) from Privetec_MailErrors where Description like @u", ("@u", "%User : " + user + "%"))));
             }
         }
 
