@@ -23,7 +23,7 @@ Namespace ASP
             ' table instead of a small list, so it does not switch storage while the constructor
             ' fills it. Adding or removing a registration without updating the number costs only a
             ' resize, not correctness.
-            Me.__controlSkins = New System.Collections.Specialized.HybridDictionary(243)
+            Me.__controlSkins = New System.Collections.Specialized.HybridDictionary(243, True)
             ' The two paths are application-relative ("~") and name the GREEN_EN folder literally,
             ' so renaming the theme folder means editing them too. Nothing here checks that the
             ' files exist. ASP.NET writes one link element per path into the page head, which

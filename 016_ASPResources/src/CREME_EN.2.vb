@@ -16,7 +16,7 @@ Namespace Global.ASP
             ' one per line). It is only a sizing hint, so a mismatch after adding or removing
             ' entries costs some resizing and nothing else. A size this large also makes
             ' HybridDictionary start as a hashtable rather than a small list.
-            __controlSkins = New System.Collections.Specialized.HybridDictionary(243)
+            __controlSkins = New System.Collections.Specialized.HybridDictionary(243, True)
             ' The theme links exactly these two stylesheets, in this order. A new .css file added
             ' to the theme folder needs its own entry here before this class will link it. Because
             ' the sheets load in array order, a rule in the second sheet beats a rule of equal

@@ -19,7 +19,7 @@ Namespace ASP
             ' The 243 is a size hint only, one slot per skin entry registered below. Because that
             ' is far above the small-list cutover of HybridDictionary, the table starts as a hash
             ' table. Adding entries later only makes it grow; it never makes a lookup fail.
-            Me.__controlSkins = New System.Collections.Specialized.HybridDictionary(243)
+            Me.__controlSkins = New System.Collections.Specialized.HybridDictionary(243, True)
             ' The stylesheets are listed in order, and the second comes after the first. At equal
             ' specificity, rules in the second file win over rules in the first. The paths are
             ' relative to the application root and name the theme folder. Renaming the folder or

@@ -15,7 +15,7 @@ Namespace ASP
             ' so lookups stay fast from the first request. Adding or removing entries without
             ' changing the number does not break anything, because the table still grows or stays
             ' partly empty; it only stops matching the count.
-            Me.__controlSkins = New System.Collections.Specialized.HybridDictionary(243)
+            Me.__controlSkins = New System.Collections.Specialized.HybridDictionary(243, True)
             ' The page theme emits one link element per entry in this array, in array order.
             ' Blue.css therefore loads before Privetec.Web.Controls.Choices.css, and under the CSS
             ' cascade the second file wins any rule of equal specificity. Swapping the two entries

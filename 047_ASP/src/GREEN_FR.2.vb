@@ -23,7 +23,7 @@ Namespace ASP
             ' hash table and never goes through its small-list stage. If skins are added or
             ' removed without changing this number, lookups still work; the table just resizes or
             ' is oversized.
-            Me.__controlSkins = New System.Collections.Specialized.HybridDictionary(243)
+            Me.__controlSkins = New System.Collections.Specialized.HybridDictionary(243, True)
             ' Both paths start with "~/", so they resolve against the application root and still
             ' work when the site runs under a virtual directory. The sheets are linked in array
             ' order, so when two rules have equal specificity the second file overrides the first.

@@ -28,7 +28,7 @@ Partial Public Class BLUE_EN
         ' costs resizing, not correctness. Keep it in step when entries are added or removed. A
         ' hint this large makes HybridDictionary start as a hash table instead of a list, so
         ' lookups by key stay constant-time for all entries.
-        __controlSkins = New System.Collections.Specialized.HybridDictionary(243)
+        __controlSkins = New System.Collections.Specialized.HybridDictionary(243, True)
         ' The paths begin with ~ so they resolve from the application root, whichever folder the
         ' requesting page sits in. Renaming the theme folder or either file without changing these
         ' strings leaves the page linking to a file that does not exist. ASP.NET raises an error
