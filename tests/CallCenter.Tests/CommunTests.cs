@@ -259,6 +259,8 @@ namespace CallCenter.Tests
                 site.SignIn();
                 site.Get("Modules/Commun/WebUI/Treatment.aspx");
                 site.Post(Event(Module, "", (Module, "05")));
+                // the next-page button shows its skin's image (SkinID "ImgBtnPAgeSuiv" of skin "ImgBtnPageSuiv")
+                Assert.Matches("name=\"" + System.Text.RegularExpressions.Regex.Escape(List + "ImgBtnNextPage") + "\"[^>]*src=\"[^\"]*/Img_mn_page_suivant.gif\"", site.Html);
                 site.Post(Click(List + "ImgBtnNextPage", (Module, "05")));
                 site.Post(Event(List + "GVTreatments", "Select$0", (Module, "05")));
                 site.Post(Event(List + "MTreatments", "0:0", (Module, "05")));
