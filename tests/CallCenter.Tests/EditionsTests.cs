@@ -154,6 +154,13 @@ namespace CallCenter.Tests
                 Assert.Contains(">" + k + "D Educ<", row);
                 Assert.Contains(">" + k + "T<", row);
                 Assert.DoesNotContain(k + "A1", row);
+                // its Excel export heads each column with its own heading, the report header above
+                site.Post(new Dictionary<string, string> { { site.Name("ImgBtnExport") + ".x", "1" }, { site.Name("ImgBtnExport") + ".y", "1" } });
+                site.Get(Pages + "ExportOption.aspx");
+                site.Post(new Dictionary<string, string> {
+                    { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
+                var sheet = site.Get(WebUtility.UrlEncode(Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value).Replace("%2F", "/").Replace("+", "%20"));
+                Assert.Matches("<tr><th>Projet</th><th>Coordinateur/ateur</th><th>Educateur/rice</th><th>[^<]*</th><th>Visite \\(V\\)</th><th>Type de visite</th><th>Nombre de visites</th></tr><tr><td>" + k + "P1</td><td>" + k + "C Coord</td><td>" + k + "D Educ</td><td>[^<]*</td><td>V1</td><td>" + k + "T</td><td>1</td></tr>", sheet);
             }
         }
 

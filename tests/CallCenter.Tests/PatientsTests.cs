@@ -404,9 +404,9 @@ namespace CallCenter.Tests
 
         /// <summary>Exports the list shown (Excel) through the export options; returns the file,
         /// named after the screen (the call-centre masters title the page "... : screen").</summary>
-        static string Export(Site site, string screen)
+        static string Export(Site site, string screen, string button = "ImgBtnExport")
         {
-            site.Post(Click(site, "ImgBtnExport"));
+            site.Post(Click(site, button));
             Assert.Contains("Modules/Editions/WebUI/ExportOption.aspx", site.Html);
             site.Get("Modules/Editions/WebUI/ExportOption.aspx");
             site.Post(new Dictionary<string, string> { { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
@@ -430,6 +430,24 @@ namespace CallCenter.Tests
                 var sheet = Export(site, "Centre d'appels");
                 Assert.Contains(patient, sheet);
                 Assert.Contains("Appel J0", sheet);
+                // each heading stands over its own data: the follow-ups (opened only, then all, filtered by patient code) and the patient's quotas
+                site.Get("Modules/Projects/WebUI/FollowUp.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProject") }, { site.Name("DrpProject"), project } });
+                sheet = Export(site, "Suivis");
+                Assert.Contains("<tr><th>Followup date</th><th>Patient code</th><th>Followup label</th><th>Status</th><th>Role destination label</th><th>Will be executed by</th><th>User initial</th><th>Source role</th></tr>", sheet);
+                Assert.Contains("<td>" + patient + "</td><td>Appel J0</td><td>Ouvert</td><td>Lefevre" + project + " Test</td><td>Administrateur Admin</td><td>Administrateur Admin</td><td>Educateur</td></tr>", sheet);
+                site.Get("Modules/Projects/WebUI/FollowUp.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("ChkStatus") }, { site.Name("ChkStatus"), null } });
+                site.Post(With(Click(site, "ImgBtnFilter1"), (site.Name("TxtFilterPatienCode"), patient)));
+                sheet = Export(site, "Suivis");
+                Assert.Contains("<th>Status</th><th>Role destination label</th><th>Executed at</th><th>Execution</th><th>User initial</th><th>Source role</th></tr><tr><td></td><td>" + patient + "</td><td></td>", sheet);
+                Assert.Contains("<td>Appel J7</td><td>Ouvert</td><td>Lefevre" + project + " Test</td><td></td><td>Administrateur Admin</td><td>Administrateur Admin</td><td>Educateur</td></tr>", sheet);
+                OpenQuotas(site, project, patient);
+                TickAndSave(site, "chkFlag", true, ("DrpQcm", "00"), ("TxtOfferedQuantityOutOfVisite", "3"), ("TxtComment", "Boite oubliee"));
+                site.Get(Patients);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProject").Replace("ProjectHeader1$DrpProject", "DataVisibility1$MnuVisibility") }, { "__EVENTARGUMENT", "0:8" } });
+                sheet = Export(site, "Patients", "DataVisibility1\\$ImgBtnExport");
+                Assert.Matches("<th>Echantillon</th><th>Livred date</th></tr><tr><td>[^<]*</td><td>Out of visite</td><td>[^<]*</td><td>" + Today + "</td></tr>", sheet);
             }
         }
     }

@@ -575,6 +575,18 @@ namespace CallCenter.Tests
                 Assert.Contains("Clinique " + structure, site.Html);
                 site.Post(new Dictionary<string, string> { { "__EVENTTARGET", menu }, { "__EVENTARGUMENT", "0:5" } });
                 Assert.Contains("Pat" + patient, site.Html);
+                // exported with the sector and address filters typed, each filter under its own heading
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", menu }, { "__EVENTARGUMENT", "0:3" } });
+                var filter = Click(site, "ImgBtnMedicalStructFilter1");
+                filter[site.Name("TxtMedicalStructFilterSector")] = "*";
+                filter[site.Name("TxtMedicalStructFilterAddressComplete")] = "*Tunis";
+                site.Post(filter);
+                site.Post(Click(site, "DataVisibility1\\$ImgBtnExport"));
+                site.Get("Modules/Editions/WebUI/ExportOption.aspx");
+                site.Post(new Dictionary<string, string> { { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
+                var sheet = site.Get(Uri.EscapeDataString(Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value).Replace("%2F", "/"));
+                Assert.Contains("<th>Adr</th></tr><tr><td></td><td></td><td></td><td>*</td><td>*Tunis</td></tr>", sheet);
+                Assert.Matches("<tr><td>Clinique " + structure + "</td><td>[^<]*</td><td>[^<]*</td><td>[^<]*</td><td>[^<]*Tunis</td></tr>", sheet);
             }
         }
 

@@ -604,21 +604,21 @@ namespace Modules.Editions.Controls
         {
             Objects.Users.User usr = BLL.UserManager.UsersGet("Username", this.Page.User.Identity.Name, Profile.Culture);
             List<Objects.Editions.EditionFilter> objEditionFilter = new List<Objects.Editions.EditionFilter>();
-            objEditionFilter.Add(new Objects.Editions.EditionFilter(Resources.Editions.LblPredefinieSelection, "", Objects.Editions.ExportDataType.String));
-            objEditionFilter.Add(new Objects.Editions.EditionFilter(Objesh.SelectionLabel, "", Objects.Editions.ExportDataType.String));
-            objEditionFilter.Add(new Objects.Editions.EditionFilter(Resources.Editions.LblBeginPeriode, "", Objects.Editions.ExportDataType.String));
+            objEditionFilter.Add(new Objects.Editions.EditionFilter(Resources.Editions.LblPredefinieSelection, "", Objects.Editions.ExportDataType.String, false));
+            objEditionFilter.Add(new Objects.Editions.EditionFilter(Objesh.SelectionLabel, "", Objects.Editions.ExportDataType.String, false));
+            objEditionFilter.Add(new Objects.Editions.EditionFilter(Resources.Editions.LblBeginPeriode, "", Objects.Editions.ExportDataType.String, false));
             // The default begin date prints as blank rather than as a real date.
             if (BeginPeriod != Convert.ToDateTime("01/01/1999"))
-                objEditionFilter.Add(new Objects.Editions.EditionFilter(BeginPeriod.ToShortDateString(), "", Objects.Editions.ExportDataType.String));
+                objEditionFilter.Add(new Objects.Editions.EditionFilter(BeginPeriod.ToShortDateString(), "", Objects.Editions.ExportDataType.String, false));
             else
-                objEditionFilter.Add(new Objects.Editions.EditionFilter("", "", Objects.Editions.ExportDataType.String));
-            objEditionFilter.Add(new Objects.Editions.EditionFilter(Resources.Editions.LblEndingPeriode, "", Objects.Editions.ExportDataType.String));
+                objEditionFilter.Add(new Objects.Editions.EditionFilter("", "", Objects.Editions.ExportDataType.String, false));
+            objEditionFilter.Add(new Objects.Editions.EditionFilter(Resources.Editions.LblEndingPeriode, "", Objects.Editions.ExportDataType.String, false));
             if (EndPeriod != Convert.ToDateTime("01/01/2040"))
-                objEditionFilter.Add(new Objects.Editions.EditionFilter(EndPeriod.ToShortDateString(), "", Objects.Editions.ExportDataType.String));
+                objEditionFilter.Add(new Objects.Editions.EditionFilter(EndPeriod.ToShortDateString(), "", Objects.Editions.ExportDataType.String, false));
             else
-                objEditionFilter.Add(new Objects.Editions.EditionFilter("", "", Objects.Editions.ExportDataType.String));
+                objEditionFilter.Add(new Objects.Editions.EditionFilter("", "", Objects.Editions.ExportDataType.String, false));
 
-            objEditionFilter.Add(new Objects.Editions.EditionFilter(usr.InterveningName, "", Objects.Editions.ExportDataType.String));
+            objEditionFilter.Add(new Objects.Editions.EditionFilter(usr.InterveningName, "", Objects.Editions.ExportDataType.String, false));
 
             objEditionFilter.Add(new Objects.Editions.EditionFilter(GVEdition.Columns[0].HeaderText, TxtFilterProject.Text));
             objEditionFilter.Add(new Objects.Editions.EditionFilter(GVEdition.Columns[1].HeaderText, TxtFilterCoordinator.Text));

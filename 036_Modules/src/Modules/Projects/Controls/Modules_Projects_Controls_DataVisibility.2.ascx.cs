@@ -24,7 +24,7 @@ namespace Modules.Projects.Controls {
                 // The type argument tells the report how to treat the filter text. Entries without
                 // one use the default type of the EditionFilter constructor.
                 listFilter.Add(new Objects.Editions.EditionFilter(this.GVQuotasPatients.Columns[2].HeaderText, this.TxtFilterQuotasOfferedQuantityLabel.Text, Objects.Editions.ExportDataType.Float));
-                listFilter.Add(new Objects.Editions.EditionFilter(this.GVQuotasPatients.Columns[3].HeaderText, this.TxtFilterQuotasFollowUpDateLabel.Text, Objects.Editions.ExportDataType.Date));
+                listFilter.Add(new Objects.Editions.EditionFilter(this.GVQuotasPatients.Columns[4].HeaderText, this.TxtFilterQuotasFollowUpDateLabel.Text, Objects.Editions.ExportDataType.Date));
             }
 
             if (PnlVisibilityIntervenings.Visible == true)
@@ -42,8 +42,8 @@ namespace Modules.Projects.Controls {
                 listFilter.Add(new Objects.Editions.EditionFilter(this.GVMedicalStruct.Columns[0].HeaderText, TxtMedicalStructFilterCorporateName.Text));
                 listFilter.Add(new Objects.Editions.EditionFilter(this.GVMedicalStruct.Columns[1].HeaderText, TxtMedicalStructFilterStructType.Text));
                 listFilter.Add(new Objects.Editions.EditionFilter(this.GVMedicalStruct.Columns[2].HeaderText, TxtMedicalStructFilterPhone.Text));
-                listFilter.Add(new Objects.Editions.EditionFilter(this.GVMedicalStruct.Columns[3].HeaderText, TxtMedicalStructFilterAddressComplete.Text));
-                listFilter.Add(new Objects.Editions.EditionFilter(this.GVMedicalStruct.Columns[4].HeaderText, TxtMedicalStructFilterSector.Text));
+                listFilter.Add(new Objects.Editions.EditionFilter(this.GVMedicalStruct.Columns[3].HeaderText, TxtMedicalStructFilterSector.Text));
+                listFilter.Add(new Objects.Editions.EditionFilter(this.GVMedicalStruct.Columns[4].HeaderText, TxtMedicalStructFilterAddressComplete.Text));
             }
 
             if (PnlVisibilitySectors.Visible == true)

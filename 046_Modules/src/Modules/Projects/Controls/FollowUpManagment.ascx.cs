@@ -894,30 +894,28 @@ namespace Modules.Projects.Controls
             objProject = ProjectManager.ProjectsGet("ProjectCode", ProjectCode, "", Profile.Culture);
 
             List<EditionFilter> lstFilter = new List<EditionFilter>();
-            // The filter list shifts its column headers by one and skips index 8 in opened-only
-            // mode. It is kept in step with the report layout chosen in GetPath.
             if (!ChkStatus.Checked)
             {
                 lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[3].HeaderText, TxtFilterDate.Text, ExportDataType.Date));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[4].HeaderText, FilterTextpatient.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[5].HeaderText, FilterTextLabel.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[6].HeaderText, FilterTextStatus.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[7].HeaderText, FilterTextDestination.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[8].HeaderText, TxtFilterModifiedDate.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[9].HeaderText, TxtFilterlSourceInformation.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[10].HeaderText, TxtFilterInitialSourceInformation.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[11].HeaderText, FilterTextSourceRole.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[4].HeaderText, TxtFilterPatienCode.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[6].HeaderText, FilterTextLabel.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[7].HeaderText, FilterTextStatus.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[8].HeaderText, FilterTextDestination.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[9].HeaderText, TxtFilterModifiedDate.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[10].HeaderText, TxtFilterlSourceInformation.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[11].HeaderText, TxtFilterInitialSourceInformation.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[12].HeaderText, FilterTextSourceRole.Text));
             }
             else
             {
                 lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[3].HeaderText, TxtFilterDate.Text, ExportDataType.Date));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[4].HeaderText, FilterTextpatient.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[5].HeaderText, FilterTextLabel.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[6].HeaderText, FilterTextStatus.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[7].HeaderText, FilterTextDestination.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[9].HeaderText, TxtFilterlSourceInformation.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[10].HeaderText, TxtFilterInitialSourceInformation.Text));
-                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[11].HeaderText, FilterTextSourceRole.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[4].HeaderText, TxtFilterPatienCode.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[6].HeaderText, FilterTextLabel.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[7].HeaderText, FilterTextStatus.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[8].HeaderText, FilterTextDestination.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[10].HeaderText, TxtFilterlSourceInformation.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[11].HeaderText, TxtFilterInitialSourceInformation.Text));
+                lstFilter.Add(new EditionFilter(GVFollowUpsManagment.Columns[12].HeaderText, FilterTextSourceRole.Text));
             }
             return lstFilter;
         }

@@ -532,9 +532,8 @@ Commun.MEDICALSTRUCTTREAT, Page.User.Identity.Name, Profile.Culture);
                 datas.DataField2 = obj.StructTypeLabel;
                 datas.DataField3 = obj.GeographicalSectorLabel;
 
-                // DataField5 is skipped here, and DataField6 carries the address.
                 datas.DataField4 = obj.Phone;
-                datas.DataField6 = obj.AddressComplete;
+                datas.DataField5 = obj.AddressComplete;
                 datas.DataField10 = Profile.Theme;
                 lstValue.Add(datas);
             }
