@@ -1,7 +1,8 @@
 // Stand-in for skmMenu.Menu (assembly skmMenu), with only the members the site uses. The menu
-// renders its items as links in nested lists: an item with a CommandName posts back to the menu
-// and raises MenuItemClick with that CommandName, an item with a Url links to it. The items are
-// kept in view state, so a menu built on the first request is there again on postbacks.
+// renders its items as links in nested lists, a sub-list shown over the page while the mouse is on
+// its item: an item with a CommandName posts back to the menu and raises MenuItemClick with that
+// CommandName, an item with a Url links to it. The items are kept in view state, so a menu built on
+// the first request is there again on postbacks.
 using System;
 using System.Globalization;
 using System.Web;
@@ -75,8 +76,8 @@ namespace skmMenu
         }
 
         /// <summary>
-        /// Folds the sub-menus of the named menu back after a click. Here sub-items are rendered as
-        /// plain nested lists that are always open, so there is nothing to fold.
+        /// Folds the sub-menus of the named menu back after a click. Here a sub-list closes as soon
+        /// as the mouse leaves its item, so there is nothing to fold.
         /// </summary>
         public void ExpandCollapseMenu(string menuId)
         {
@@ -150,18 +151,15 @@ namespace skmMenu
 
         private void RenderList(HtmlTextWriter writer, MenuItemCollection list, string path, int depth, bool enabled)
         {
-            bool any = false;
-            foreach (MenuItem item in list)
-            {
-                any |= item.Visible;
-            }
-            if (!any)
+            if (!AnyVisible(list))
             {
                 return;
             }
             string style = "list-style:none;margin:0;padding:0";
             if (depth > 0)
             {
+                // hidden until its item's mouse-over; below a top item of a horizontal menu, else beside its item
+                style += ";display:none;position:absolute;white-space:nowrap;" + (depth == 1 && Layout == MenuLayout.Horizontal ? "top:100%;left:0" : "top:0;left:100%");
                 if (zIndex != 0)
                 {
                     style += ";z-index:" + zIndex.ToString(CultureInfo.InvariantCulture);
@@ -198,6 +196,13 @@ namespace skmMenu
             if (!item.Width.IsEmpty)
             {
                 style += ";width:" + item.Width.ToString(CultureInfo.InvariantCulture);
+            }
+            if (AnyVisible(item.SubItems))
+            {
+                // the sub-list is the item's last child (see RenderList), placed against the item
+                style += ";position:relative";
+                writer.AddAttribute("onmouseover", "this.lastChild.style.display='block'");
+                writer.AddAttribute("onmouseout", "this.lastChild.style.display='none'");
             }
             writer.AddAttribute(HtmlTextWriterAttribute.Style, style);
             writer.RenderBeginTag(HtmlTextWriterTag.Li);
@@ -244,6 +249,18 @@ namespace skmMenu
 
             RenderList(writer, item.SubItems, path, depth + 1, enabled);
             writer.RenderEndTag();
+        }
+
+        private static bool AnyVisible(MenuItemCollection list)
+        {
+            foreach (MenuItem item in list)
+            {
+                if (item.Visible)
+                {
+                    return true;
+                }
+            }
+            return false;
         }
     }
 }

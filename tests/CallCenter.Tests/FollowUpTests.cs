@@ -241,6 +241,8 @@ namespace CallCenter.Tests
             const string List = Content + "EventList1$";
             using (var site = SignedIn("EventManagement.aspx", p))
             {
+                // the menu's sub-items drop down over the page: served hidden, shown by their item's mouse-over
+                Assert.True(Regex.IsMatch(site.Html, "<li onmouseover=\"this.lastChild.style.display=&#39;block&#39;\" onmouseout=\"this.lastChild.style.display=&#39;none&#39;\"[^>]*>(?:(?!<li).)*<ul style=\"[^\"]*display:none;position:absolute[^\"]*\">\\s*<li[^>]*><a [^>]*MEvents&#39;,&#39;0:0&#39;", RegexOptions.Singleline), "the menu's sub-list is not a drop-down");
                 Event(site, List + "MEvents", "0:0");
                 site.Get(Popup(site));
                 ChooseActors(site, "EventNew1$");
