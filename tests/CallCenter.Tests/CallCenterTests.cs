@@ -161,6 +161,9 @@ namespace CallCenter.Tests
                 Assert.Contains("ExtendCheckBoxList1", form);
                 Assert.Contains("ImgBtnValidate", form);
                 Assert.Contains(patient, form);
+                // the form loads the script its questions and zones call, and the site serves it
+                Assert.Contains("src=\"../../../Scripts/FormatControl.js\"", form);
+                Assert.Contains("function EnabledQuestion", site.Get("Scripts/FormatControl.js"));
             }
         }
 

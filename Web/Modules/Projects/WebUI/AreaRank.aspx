@@ -3,6 +3,7 @@
 
 <html xmlns="http://www.w3.org/1999/xhtml" >
 <head runat="server"><title>Untitled Page</title>
+    <script language="javascript" src="../../../Scripts/FormatControl.js"></script>
 </head>
 <body class="ScrollBarColors" onunload="window.opener.location=window.opener.location">
     <form id="form1" runat="server">

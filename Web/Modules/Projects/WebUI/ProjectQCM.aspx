@@ -4,6 +4,7 @@
     TagName="questionnaire" TagPrefix="uc5" %>
 <html xmlns="http://www.w3.org/1999/xhtml">
 <head runat="server">
+    <script language="javascript" src="../../../Scripts/FormatControl.js"></script>
 </head>
 <body style="background-color: #dec0a0" >
     <form id="form1" runat="server">

@@ -4,6 +4,7 @@
 <html xmlns="http://www.w3.org/1999/xhtml" >
 <head id="Head1" runat="server">
     <title></title>
+    <script language="javascript" src="../../../Scripts/FormatControl.js"></script>
     
 </head>
 <body style="">

@@ -3,6 +3,7 @@
 <%@ Register Src="~/Modules/Projects/Controls/QuestionLibraryDetail.ascx" TagName="QuestionLibraryDetail" TagPrefix="uc2" %>
 
 <asp:Content ID="Content1" ContentPlaceHolderID="ContentPlaceHolder1" Runat="Server">
+    <script language="javascript" src="../../../Scripts/FormatControl.js"></script>
 
     <table border="0" cellpadding="0" cellspacing="0" style="width: 974px; height: 446px">
         <tr>
