@@ -3,16 +3,19 @@
 // control. Where Anthem would call back, the control posts the page back: AutoCallBack is
 // AutoPostBack. The other callback settings (UpdateAfterCallBack, AutoUpdateAfterCallBack,
 // EnabledDuringCallBack, ImageUrlDuringCallBack, PreCallBackFunction, EnableCallBack) are kept
-// and have no further effect: after a postback the whole page is drawn again anyway.
+// and have no further effect: after a postback the whole page is drawn again anyway. As a callback
+// leaves the page in place, a control's post does not run the page's unload handler.
 namespace Anthem
 {
     public class Button : System.Web.UI.WebControls.Button
     {
+        protected override void OnPreRender(System.EventArgs e) { base.OnPreRender(e); Manager.PostAsCallBack(this); }
         public bool EnabledDuringCallBack { get; set; }
     }
 
     public class CheckBox : System.Web.UI.WebControls.CheckBox
     {
+        protected override void OnPreRender(System.EventArgs e) { base.OnPreRender(e); if (AutoPostBack) Manager.PostAsCallBack(this); }
         public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
         public bool UpdateAfterCallBack { get; set; }
         public bool AutoUpdateAfterCallBack { get; set; }
@@ -37,6 +40,7 @@ namespace Anthem
 
     public class DropDownList : System.Web.UI.WebControls.DropDownList
     {
+        protected override void OnPreRender(System.EventArgs e) { base.OnPreRender(e); if (AutoPostBack) Manager.PostAsCallBack(this); }
         public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
         public bool UpdateAfterCallBack { get; set; }
         public bool AutoUpdateAfterCallBack { get; set; }
@@ -58,6 +62,7 @@ namespace Anthem
 
     public class GridView : System.Web.UI.WebControls.GridView
     {
+        protected override void OnPreRender(System.EventArgs e) { base.OnPreRender(e); Manager.PostAsCallBack(this); }
         public bool UpdateAfterCallBack { get; set; }
         public bool AutoUpdateAfterCallBack { get; set; }
         public bool EnabledDuringCallBack { get; set; }
@@ -71,6 +76,7 @@ namespace Anthem
 
     public class ImageButton : System.Web.UI.WebControls.ImageButton
     {
+        protected override void OnPreRender(System.EventArgs e) { base.OnPreRender(e); Manager.PostAsCallBack(this); }
         public bool UpdateAfterCallBack { get; set; }
         public bool AutoUpdateAfterCallBack { get; set; }
         public bool EnabledDuringCallBack { get; set; }
@@ -95,6 +101,7 @@ namespace Anthem
 
     public class ListBox : System.Web.UI.WebControls.ListBox
     {
+        protected override void OnPreRender(System.EventArgs e) { base.OnPreRender(e); if (AutoPostBack) Manager.PostAsCallBack(this); }
         public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
         public bool UpdateAfterCallBack { get; set; }
         public bool AutoUpdateAfterCallBack { get; set; }
@@ -116,6 +123,7 @@ namespace Anthem
 
     public class RadioButton : System.Web.UI.WebControls.RadioButton
     {
+        protected override void OnPreRender(System.EventArgs e) { base.OnPreRender(e); if (AutoPostBack) Manager.PostAsCallBack(this); }
         public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
         public bool AutoUpdateAfterCallBack { get; set; }
         public bool EnabledDuringCallBack { get; set; }
@@ -123,6 +131,7 @@ namespace Anthem
 
     public class RadioButtonList : System.Web.UI.WebControls.RadioButtonList
     {
+        protected override void OnPreRender(System.EventArgs e) { base.OnPreRender(e); if (AutoPostBack) Manager.PostAsCallBack(this); }
         public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
         public bool UpdateAfterCallBack { get; set; }
         public bool AutoUpdateAfterCallBack { get; set; }
@@ -135,6 +144,7 @@ namespace Anthem
 
     public class TextBox : System.Web.UI.WebControls.TextBox
     {
+        protected override void OnPreRender(System.EventArgs e) { base.OnPreRender(e); if (AutoPostBack) Manager.PostAsCallBack(this); }
         public bool AutoCallBack { get { return AutoPostBack; } set { AutoPostBack = value; } }
         public bool UpdateAfterCallBack { get; set; }
         public bool AutoUpdateAfterCallBack { get; set; }

@@ -78,6 +78,14 @@ namespace Anthem
             context.Response.End();
         }
 
+        /// <summary>The control posts the page back where Anthem calls back and the page stays: the
+        /// submit clears the page's unload handler, which a callback would not run.</summary>
+        internal static void PostAsCallBack(Control control)
+        {
+            if (control.Page != null)
+                control.Page.ClientScript.RegisterOnSubmitStatement(typeof(Manager), "CallBack", "window.onunload = null;");
+        }
+
         /// <summary>Runs the script in the browser when the page that answers this request loads.</summary>
         public static void AddScriptForClientSideEval(string script)
         {

@@ -142,7 +142,8 @@ namespace Telerik.WebControls
     /// <summary>
     /// A box with a title (Text) and content from its ContentTemplate, instantiated as soon as the
     /// template is given so that the content's controls take part in the whole page cycle. When
-    /// not Expanded the content is hidden. Commands are kept but not shown: there is no dragging.
+    /// not Expanded the content is hidden. The box keeps its height and scrolls what does not fit.
+    /// Commands are kept but not shown: there is no dragging.
     /// </summary>
     [ParseChildren(true)]
     [PersistChildren(false)]
@@ -221,6 +222,12 @@ namespace Telerik.WebControls
         {
             get { return (string)ViewState["OnClientDrop"] ?? ""; }
             set { ViewState["OnClientDrop"] = value; }
+        }
+
+        protected override void AddAttributesToRender(HtmlTextWriter writer)
+        {
+            base.AddAttributesToRender(writer);
+            writer.AddStyleAttribute(HtmlTextWriterStyle.Overflow, "auto");
         }
 
         protected override void RenderContents(HtmlTextWriter writer)

@@ -151,6 +151,8 @@ namespace CallCenter.Tests
                 site.SignIn();
                 var patient = CreatePatient(site, project, "Moreau" + project);
                 ChooseProject(site, project);
+                // the header's menu sits in its own table, which the literal after the menu closes
+                Assert.Matches("PnlCallCenterHeader\"[^>]*>\\s*<table>\\s*<tr>\\s*<td>", site.Html);
                 var row = Regex.Match(site.Html, "name=\"([^\"]*ImgBtnFormRequest)\"").Groups[1].Value;
                 site.Post(new Dictionary<string, string> { { row + ".x", "3" }, { row + ".y", "3" } });
                 var url = Regex.Match(site.Html, "CallCenterView\\.aspx\\?[^\"'\\\\]*").Value;
@@ -161,6 +163,8 @@ namespace CallCenter.Tests
                 Assert.Contains("ExtendCheckBoxList1", form);
                 Assert.Contains("ImgBtnValidate", form);
                 Assert.Contains(patient, form);
+                // a zone keeps its height and scrolls its questions, which lie under the next zone otherwise
+                Assert.Matches("id=\"[^\"]*RadDockableObject1\"[^>]*overflow:auto", form);
                 // the form loads the script its questions and zones call, and the site serves it
                 Assert.Contains("src=\"../../../Scripts/FormatControl.js\"", form);
                 Assert.Contains("function EnabledQuestion", site.Get("Scripts/FormatControl.js"));

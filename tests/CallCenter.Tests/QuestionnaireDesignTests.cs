@@ -43,7 +43,8 @@ namespace CallCenter.Tests
         static void EditArea(Site site, int rank, string title, params string[] questions)
         {
             var edit = "Modules/Projects/WebUI/AreaEdit.aspx?AreaRank=Questionnaire1_RadDockableObject" + rank;
-            site.Get(edit);
+            // a click in the popup stands for a callback: it does not run the unload handler that reloads the opener
+            Assert.Contains("window.onunload = null", site.Get(edit));
             foreach (var q in questions)
             {
                 var add = Click(site, "ImgBtnSelectGauche");
@@ -107,7 +108,7 @@ namespace CallCenter.Tests
                 EditArea(site, 1, "Premier", first);
                 EditArea(site, 2, "Second", second);
 
-                site.Get("Modules/Projects/WebUI/AreaRank.aspx");
+                Assert.Contains("window.onunload = null", site.Get("Modules/Projects/WebUI/AreaRank.aspx"));
                 var up = Click(site, "ImgBtnHaut");
                 up[site.Name("lstLeftArea")] = "2";
                 site.Post(up);

@@ -63,11 +63,12 @@ namespace ASP {
             @__ctrl.HorizontalAlign = System.Web.UI.WebControls.HorizontalAlign.Right;
             @__ctrl.Width = new System.Web.UI.WebControls.Unit(974D, System.Web.UI.WebControls.UnitType.Pixel);
             System.Web.UI.IParserAccessor __parser = ((System.Web.UI.IParserAccessor)(@__ctrl));
-            // This literal is the 341 characters starting at offset 335 of the shared resource
-            // text. The markup it opens is closed by the literal added after the menu, which ends
+            // This literal opens the table, row and cell around the menu (the 341 characters at
+            // offset 335 of the shared resource text, which the site's blank resource does not
+            // hold). The markup it opens is closed by the literal added after the menu, which ends
             // the cell, row and table. Editing one side without the other leaves the table
             // unbalanced.
-            __parser.AddParsedSubObject(this.CreateResourceBasedLiteralControl(335, 341, true));
+            __parser.AddParsedSubObject(new System.Web.UI.LiteralControl("\r\n    <table>\r\n        <tr>\r\n            <td>\r\n"));
             global::skmMenu.Menu __ctrl1;
             __ctrl1 = this.__BuildControlMnuCallCenterHeader();
             __parser.AddParsedSubObject(__ctrl1);
