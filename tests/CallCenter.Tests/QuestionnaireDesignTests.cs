@@ -43,8 +43,12 @@ namespace CallCenter.Tests
         static void EditArea(Site site, int rank, string title, params string[] questions)
         {
             var edit = "Modules/Projects/WebUI/AreaEdit.aspx?AreaRank=Questionnaire1_RadDockableObject" + rank;
+            var html = site.Get(edit);
             // a click in the popup stands for a callback: it does not run the unload handler that reloads the opener
-            Assert.Contains("window.onunload = null", site.Get(edit));
+            Assert.Contains("window.onunload = null", html);
+            // the 70 px title strip closes before the zone's question list, which lies below it
+            var strip = html.IndexOf("HEIGHT: 70px", StringComparison.Ordinal);
+            Assert.True(html.IndexOf("</div>", strip, StringComparison.Ordinal) < html.IndexOf("lstQuestion", strip, StringComparison.Ordinal));
             foreach (var q in questions)
             {
                 var add = Click(site, "ImgBtnSelectGauche");

@@ -1124,10 +1124,11 @@ namespace ASP {
             __parser.AddParsedSubObject(new System.Web.UI.LiteralControl("\r\n        </td>\r\n        <td valign=\"middle\" align=\"left\" style=\"height: 20px;width:190px\">\r\n        "));
             Anthem.DropDownList __ctrl6 = this.__BuildControlDrpCategory();
             __parser.AddParsedSubObject(__ctrl6);
-            // The markup between the category list and the up and down buttons comes from the
-            // resource at offset 271 with length 370. The four resource spans are contiguous:
-            // 0+271=271, 271+370=641, 641+261=902, and 902+285 ends at 1187.
-            __parser.AddParsedSubObject(this.CreateResourceBasedLiteralControl(271, 370, true));
+            // The markup between the category list and the up and down buttons is the resource
+            // at offset 271 with length 370, which the site's blank resource does not hold; here
+            // it closes the cell, row, table and div left open above. The four resource spans are
+            // contiguous: 0+271=271, 271+370=641, 641+261=902, and 902+285 ends at 1187.
+            __parser.AddParsedSubObject(new System.Web.UI.LiteralControl("\r\n        </td>\r\n    </tr>\r\n</table>\r\n</div>\r\n"));
             Anthem.ImageButton __ctrl7 = this.__BuildControlImgBtnHaut();
             __parser.AddParsedSubObject(__ctrl7);
             Anthem.ImageButton __ctrl8 = this.__BuildControlImgBtnBas();
