@@ -486,10 +486,9 @@ namespace CallCenter.Tests
                 site.Post(Click(button));
                 Assert.Contains("Modules/Editions/WebUI/ExportOption.aspx", site.Html);
                 // The file is named after the screen's title.
-                site.Get("Modules/Editions/WebUI/ExportOption.aspx");
-                site.Post(Click(site.Name("ImgBtnValidate"), (site.Name("RbtExportType"), "EXCEL")));
+                var file = site.ExportExcel();
                 var label = Site.Scalar("select r.LabelFr from Privetec_Treatments t join Privetec_References r on r.KeyWord = 'MNUTREAT' and r.Code = t.TreatmentCode where t.Url = @u", ("@u", "Commun/WebUI/" + page));
-                Assert.Contains("/Upload/Temp/admin_" + label + ".xls", site.Html);
+                Assert.Equal("Upload/Temp/admin_" + label + ".xls", file);
             }
         }
 

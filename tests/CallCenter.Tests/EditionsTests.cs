@@ -124,12 +124,9 @@ namespace CallCenter.Tests
             {
                 site.Post(new Dictionary<string, string> { { site.Name("ImgBtnExport") + ".x", "1" }, { site.Name("ImgBtnExport") + ".y", "1" } });
                 Assert.Contains("ExportOption.aspx", site.Html);
-                site.Get(Pages + "ExportOption.aspx");
-                site.Post(new Dictionary<string, string> {
-                    { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
-                var file = Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value;
+                var file = site.ExportExcel();
                 Assert.NotEqual("", file);
-                var sheet = site.Get(WebUtility.UrlEncode(file).Replace("%2F", "/").Replace("+", "%20"));
+                var sheet = site.GetFile(file);
                 Assert.Contains(k + "A1", sheet);
                 Assert.Contains("<table", sheet);
             }
@@ -156,10 +153,7 @@ namespace CallCenter.Tests
                 Assert.DoesNotContain(k + "A1", row);
                 // its Excel export heads each column with its own heading, the report header above
                 site.Post(new Dictionary<string, string> { { site.Name("ImgBtnExport") + ".x", "1" }, { site.Name("ImgBtnExport") + ".y", "1" } });
-                site.Get(Pages + "ExportOption.aspx");
-                site.Post(new Dictionary<string, string> {
-                    { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
-                var sheet = site.Get(WebUtility.UrlEncode(Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value).Replace("%2F", "/").Replace("+", "%20"));
+                var sheet = site.GetFile(site.ExportExcel());
                 Assert.Matches("<tr><th>Projet</th><th>Coordinateur/ateur</th><th>Educateur/rice</th><th>[^<]*</th><th>Visite \\(V\\)</th><th>Type de visite</th><th>Nombre de visites</th></tr><tr><td>" + k + "P1</td><td>" + k + "C Coord</td><td>" + k + "D Educ</td><td>[^<]*</td><td>V1</td><td>" + k + "T</td><td>1</td></tr>", sheet);
             }
         }
@@ -347,7 +341,7 @@ namespace CallCenter.Tests
                     { site.Name("RbtExportType"), "PDF" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
                 var file = Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.pdf) \"").Groups[1].Value;
                 Assert.NotEqual("", file);
-                var pdf = site.Get(Uri.EscapeDataString(file).Replace("%2F", "/"));
+                var pdf = site.GetFile(file);
                 Assert.StartsWith("%PDF", pdf);
                 Assert.Contains(k, pdf);
             }

@@ -280,12 +280,9 @@ namespace CallCenter.Tests
             {
                 Click(site, Tasks + "ImgBtnExport");
                 Assert.Contains("/CallCenter/Modules/Editions/WebUI/ExportOption.aspx", site.Html);
-                site.Get("Modules/Editions/WebUI/ExportOption.aspx");
-                site.Post(new Dictionary<string, string> {
-                    { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
-                var file = Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value;
+                var file = site.ExportExcel();
                 Assert.StartsWith("Upload/Temp/admin_Planification", file);
-                var sheet = site.Get(WebUtility.UrlEncode(file).Replace("%2F", "/").Replace("+", "%20"));
+                var sheet = site.GetFile(file);
                 Assert.Contains(p + "|A01|F01", sheet);
 
                 site.Get(Pages + "SuiviTasks.aspx");

@@ -408,11 +408,9 @@ namespace CallCenter.Tests
         {
             site.Post(Click(site, button));
             Assert.Contains("Modules/Editions/WebUI/ExportOption.aspx", site.Html);
-            site.Get("Modules/Editions/WebUI/ExportOption.aspx");
-            site.Post(new Dictionary<string, string> { { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
-            var file = Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value;
+            var file = site.ExportExcel();
             Assert.Equal("Upload/Temp/admin_" + screen + ".xls", file);
-            return site.Get(WebUtility.UrlEncode(file).Replace("%2F", "/").Replace("+", "%20"));
+            return site.GetFile(file);
         }
 
         [Fact]

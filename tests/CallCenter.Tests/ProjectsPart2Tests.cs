@@ -649,9 +649,7 @@ namespace CallCenter.Tests
                 Structure("ST02", name, "");
                 site.Get(WebUI + "MedicalStruct.aspx");
                 site.Post(Click(site.Name("ImgBtnExport")));
-                site.Get("Modules/Editions/WebUI/ExportOption.aspx");
-                site.Post(Click(site.Name("ImgBtnValidate"), new Dictionary<string, string> { { site.Name("RbtExportType"), "EXCEL" } }));
-                var sheet = site.Get(Uri.EscapeDataString(Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value).Replace("%2F", "/"));
+                var sheet = site.GetFile(site.ExportExcel());
                 Assert.Contains("<th>Adr</th></tr>", sheet);
                 Assert.Matches("<tr><td>" + name + "</td><td>[^<]*</td><td>[^<]*</td><td>[^<]*</td><td>3 place Ronde Lyon</td></tr>", sheet);
             }

@@ -582,9 +582,7 @@ namespace CallCenter.Tests
                 filter[site.Name("TxtMedicalStructFilterAddressComplete")] = "*Tunis";
                 site.Post(filter);
                 site.Post(Click(site, "DataVisibility1\\$ImgBtnExport"));
-                site.Get("Modules/Editions/WebUI/ExportOption.aspx");
-                site.Post(new Dictionary<string, string> { { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
-                var sheet = site.Get(Uri.EscapeDataString(Regex.Match(site.Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value).Replace("%2F", "/"));
+                var sheet = site.GetFile(site.ExportExcel());
                 Assert.Contains("<th>Adr</th></tr><tr><td></td><td></td><td></td><td>*</td><td>*Tunis</td></tr>", sheet);
                 Assert.Matches("<tr><td>Clinique " + structure + "</td><td>[^<]*</td><td>[^<]*</td><td>[^<]*</td><td>[^<]*Tunis</td></tr>", sheet);
             }
@@ -687,9 +685,7 @@ namespace CallCenter.Tests
                 }
                 site.Post(Click(site, "ImgBtnExport"));
                 Assert.Contains("Modules/Editions/WebUI/ExportOption.aspx", site.Html);
-                site.Get("Modules/Editions/WebUI/ExportOption.aspx");
-                site.Post(new Dictionary<string, string> { { site.Name("RbtExportType"), "EXCEL" }, { site.Name("ImgBtnValidate") + ".x", "1" }, { site.Name("ImgBtnValidate") + ".y", "1" } });
-                Assert.Matches("window.open \\(\"/[^/]+/Upload/Temp/[^\"]*\\.xls \"", site.Html);
+                Assert.NotEqual("", site.ExportExcel());
             }
         }
     }

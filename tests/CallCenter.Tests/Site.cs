@@ -141,6 +141,21 @@ namespace CallCenter.Tests
             return Html;
         }
 
+        /// <summary>On the export options that an export button led to, chooses Excel and validates;
+        /// returns the path (Upload/Temp/...) of the sheet that the page then opens.</summary>
+        public string ExportExcel()
+        {
+            Get("Modules/Editions/WebUI/ExportOption.aspx");
+            Post(new Dictionary<string, string> { { Name("RbtExportType"), "EXCEL" }, { Name("ImgBtnValidate") + ".x", "1" }, { Name("ImgBtnValidate") + ".y", "1" } });
+            return Regex.Match(Html, "window.open \\(\"/[^/]+/(Upload/Temp/[^\"]*\\.xls) \"").Groups[1].Value;
+        }
+
+        /// <summary>Fetches a file that the site wrote, by its path from the site's root.</summary>
+        public string GetFile(string path)
+        {
+            return Get(Uri.EscapeDataString(path).Replace("%2F", "/"));
+        }
+
         public static object Scalar(string sql, params (string, object)[] args)
         {
             using (var c = new MySqlConnection(Db))
