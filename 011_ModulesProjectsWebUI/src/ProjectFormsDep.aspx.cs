@@ -11,7 +11,7 @@ namespace Modules.Projects.WebUI
     /// <summary>
     /// Page for editing project form dependencies through the embedded user control.
     /// </summary>
-    public class Modules_Projects_WebUI_ProjectFormsDep : System.Web.UI.Page
+    public partial class Modules_Projects_WebUI_ProjectFormsDep : System.Web.UI.Page
     {
         protected HtmlHead Head1;
         protected WebPartManager WebPartManager1;
