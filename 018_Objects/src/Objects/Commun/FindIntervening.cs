@@ -4,6 +4,7 @@ using System.Data.SqlClient;
 using System.Configuration;
 using System.Collections.Generic;
 using Objects.Users;
+using System.Web;
 using System.Web.UI;
 using System.Web.UI.WebControls;
 
@@ -18,13 +19,29 @@ namespace Objects.Commun
         }
         public struct FindValue
         {
-            public static string Request;
+            public static string Request
+            {
+                get { return SessionValue("FindIntervening.Request", null); }
+                set { HttpContext.Current.Session["FindIntervening.Request"] = value; }
+            }
         }
         public struct FilterValue
         {
-            public static string Name;
-            public static string FirstName;
-            public static string Comment;
+            public static string Name
+            {
+                get { return SessionValue("FindIntervening.FilterName", null); }
+                set { HttpContext.Current.Session["FindIntervening.FilterName"] = value; }
+            }
+            public static string FirstName
+            {
+                get { return SessionValue("FindIntervening.FilterFirstName", null); }
+                set { HttpContext.Current.Session["FindIntervening.FilterFirstName"] = value; }
+            }
+            public static string Comment
+            {
+                get { return SessionValue("FindIntervening.FilterComment", null); }
+                set { HttpContext.Current.Session["FindIntervening.FilterComment"] = value; }
+            }
         }
 
 
@@ -39,13 +56,26 @@ namespace Objects.Commun
         {
             return false;
         }
-        private static string _currentelement = "";
+        private static string SessionValue(string key, string defaultValue)
+        {
+            object value = HttpContext.Current.Session[key];
+            return value == null ? defaultValue : (string)value;
+        }
+        private static string _currentelement
+        {
+            get { return SessionValue("FindIntervening.CurrentElement", ""); }
+            set { HttpContext.Current.Session["FindIntervening.CurrentElement"] = value; }
+        }
         public string CurrentElement
         {
             get { return _currentelement; }
             set { _currentelement = value; }
         }
-    private static string _nextelement = "";
+    private static string _nextelement
+    {
+        get { return SessionValue("FindIntervening.NextElement", ""); }
+        set { HttpContext.Current.Session["FindIntervening.NextElement"] = value; }
+    }
     private bool _accepted;
     private string _comment;
     private string _interveningkey;
