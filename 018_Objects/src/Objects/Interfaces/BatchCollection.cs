@@ -30,10 +30,10 @@ namespace Objects.Interfaces
         {
             int returnValue = 0;
 
-            // The direction is matched against the enum's name, so only the exact text "Ascending"
+            // The direction is matched against the enum's name, so only the exact text "Descending"
             // takes this branch. Any other value, including null or other casing, takes the else
             // branch.
-            if (_sortDirection == System.Web.UI.WebControls.SortDirection.Ascending.ToString())
+            if (_sortDirection == System.Web.UI.WebControls.SortDirection.Descending.ToString())
             {
                 switch (_sortColumn)
                 {
