@@ -40,9 +40,9 @@ namespace Objects.Interfaces
         public int Compare(ReportBatch x, ReportBatch y)
         {
             int result = 0;
-            // Only the exact string "Ascending" selects this branch. Any other value, including
+            // Only the exact string "Descending" selects this branch. Any other value, including
             // null, takes the else branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 // There is no default case, so an unknown column name returns 0 for every pair and
                 // leaves the order unspecified.
