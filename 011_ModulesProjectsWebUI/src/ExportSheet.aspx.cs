@@ -24,10 +24,13 @@ namespace Modules.Projects.WebUI
         protected Panel Panel1;
        
         /// <summary>
-        /// Static, so one report document is shared by every user and request in the application
-        /// domain, and a load for one session replaces the report that others see.
+        /// Held in the session, so the viewer's postbacks show this user's report.
         /// </summary>
-        static Crystal.ReportDocument _etat;
+        Crystal.ReportDocument _etat
+        {
+            get { return (Crystal.ReportDocument)Session["ExportSheet.Report"]; }
+            set { Session["ExportSheet.Report"] = value; }
+        }
 
         protected ProfileCommon Profile
         {

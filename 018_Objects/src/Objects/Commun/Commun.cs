@@ -103,9 +103,17 @@ namespace Objects.Commun
         /// <summary>Position of a command in the action menus (New, Edit, ...).</summary>
         public enum CommandName { Edit = 2 }
 
-        /// <summary>Title and filter text of the current export.</summary>
-        public static string title = "";
-        public static string filter = "";
+        /// <summary>Title and filter text of the current export, held in the user's session.</summary>
+        public static string title
+        {
+            get { return (string)HttpContext.Current.Session["Commun.title"] ?? ""; }
+            set { HttpContext.Current.Session["Commun.title"] = value; }
+        }
+        public static string filter
+        {
+            get { return (string)HttpContext.Current.Session["Commun.filter"] ?? ""; }
+            set { HttpContext.Current.Session["Commun.filter"] = value; }
+        }
         #endregion
 
         #region Context

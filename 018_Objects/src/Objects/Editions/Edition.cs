@@ -13,7 +13,7 @@ namespace Objects.Editions
     /// </summary>
     public class Edition
     {
-        static ReportDocument etat;
+        ReportDocument etat;
 
         /// <summary>
         /// Stores the full set of export settings. The shorter overload leaves Title, FilterLabel,
@@ -47,8 +47,7 @@ namespace Objects.Editions
         {
             try
             {
-                // The static field is shared by all instances, so the previous document is closed
-                // and disposed before a new one replaces it.
+                // The previous document is closed and disposed before a new one replaces it.
                 if (etat != null)
                 {
                     etat.Close();

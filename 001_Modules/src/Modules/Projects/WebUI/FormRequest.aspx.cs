@@ -18,14 +18,12 @@ namespace Modules.Projects.WebUI
     public class Modules_Projects_WebUI_FormRequest : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
     {
         /// <summary>
-        /// These fields are static, so one value is shared by every request in the application
-        /// domain. A parameter that is missing from the query string shows whatever value was set
-        /// last, not an empty string.
+        /// A parameter that is missing from the query string shows an empty string.
         /// </summary>
-        static string _projectCode = "";
-        static string _actionCode = "";
-        static string _patientCode = "";
-        static string _formCode = "";
+        string _projectCode = "";
+        string _actionCode = "";
+        string _patientCode = "";
+        string _formCode = "";
 
         protected void Page_Load(object sender, EventArgs e)
         {

@@ -36,12 +36,11 @@ namespace Modules.Editions.WebUI
 
         #region Private varibale
         /// <summary>
-        /// These lists are static, so they are shared by every request and every user; a menu built
-        /// for one user can be read or cleared by another request running at the same time.
+        /// The entries of the menu built for this request's user.
         /// </summary>
-        public static List<Treatment> _lstStatique = new List<Treatment>();
-        public static List<Treatment> _lstAlert = new List<Treatment>();
-        public static List<Treatment> _lstSheet = new List<Treatment>();
+        public List<Treatment> _lstStatique = new List<Treatment>();
+        public List<Treatment> _lstAlert = new List<Treatment>();
+        public List<Treatment> _lstSheet = new List<Treatment>();
         #endregion
 
         #region Properties
@@ -139,8 +138,6 @@ namespace Modules.Editions.WebUI
         /// </summary>
         private void CreateMenuPrincipale()
         {
-            // Cleared before each build because the static lists would otherwise keep entries from
-            // earlier requests.
             _lstStatique.Clear();
             _lstAlert.Clear();
             _lstSheet.Clear();
