@@ -139,6 +139,33 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void PickedInterveningPartyStaysWhileAnotherUserSearches()
+        {
+            var mine = Unique("Martin");
+            var theirs = Unique("Bernard");
+            CreateIntervening(mine);
+            CreateIntervening(theirs);
+            using (var site = new Site())
+            using (var other = new Site())
+            {
+                site.SignIn();
+                other.SignIn();
+                site.Get("Modules/Users/WebUI/UserNew.aspx");
+                site.Post(Click("UserNew1$ImgBtnFind"));
+                site.Post(Click("InterveningFind1$ImgBtnSearch", ("InterveningFind1$TxtFindName", mine)));
+                var check = Regex.Match(site.Html, "name=\"(InterveningFind1\\$GVResults[^\"]*chkSelect)\"").Groups[1].Value;
+                site.Post(Click("InterveningFind1$ImgBtnAccepted", (check, "on")));
+                Assert.Contains(mine, site.Html);
+                other.Get("Modules/Users/WebUI/UserNew.aspx");
+                other.Post(Click("UserNew1$ImgBtnFind"));
+                other.Post(Click("InterveningFind1$ImgBtnSearch", ("InterveningFind1$TxtFindName", theirs)));
+                site.Get("Modules/Users/WebUI/UserNew.aspx");
+                Assert.Contains(mine, site.Html);
+                Assert.DoesNotContain(theirs, site.Html);
+            }
+        }
+
+        [Fact]
         public void NewUserWithATakenNameIsRefused()
         {
             var taken = CreateUserOf(CreateProfile(), "Pw#1");
