@@ -4,7 +4,7 @@
 -- Every table but the counters carries the audit columns
 -- CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate.
 
--- ---------------------------------------------------------------- common (050)
+-- ---------------------------------------------------------------- common
 CREATE TABLE Privetec_Referenciels (
   KeyWord VARCHAR(50) NOT NULL, Code VARCHAR(50) NOT NULL, Label VARCHAR(255),
   CreatedDate DATETIME, CreatedBy VARCHAR(50), ModifiedDate DATETIME, ModifiedBy VARCHAR(50), LastUpdate DATETIME,
@@ -53,7 +53,7 @@ CREATE TABLE Privetec_Traces (
 
 CREATE TABLE Privetec_TracesArch LIKE Privetec_Traces;
 
--- ---------------------------------------------------------------- users (005)
+-- ---------------------------------------------------------------- users
 CREATE TABLE BELVONIA_Users (
   UserName VARCHAR(100) NOT NULL PRIMARY KEY, InterveningKey VARCHAR(50), LanguageCode VARCHAR(10), ThemeCode VARCHAR(50),
   ProfileCode VARCHAR(50), LastTreatmentCode VARCHAR(50), LastIP VARCHAR(50), Comment VARCHAR(1000), AccesCode VARCHAR(50),
@@ -71,7 +71,7 @@ CREATE TABLE BELVONIA_ProjectAuthorizations (
   CreatedDate DATETIME, CreatedBy VARCHAR(50), ModifiedDate DATETIME, ModifiedBy VARCHAR(50), LastUpdate DATETIME,
   PRIMARY KEY (UserName, ProjectCode));
 
--- ---------------------------------------------------------------- editions (014)
+-- ---------------------------------------------------------------- editions
 CREATE TABLE BELVONIA_EditSelectionHeaders (
   EditionCode VARCHAR(50) NOT NULL, SelectionCode VARCHAR(50) NOT NULL, SelectionTypeCode VARCHAR(50), SelectionLabel VARCHAR(255),
   StartDate VARCHAR(50), EndDate VARCHAR(50), CreatedBy VARCHAR(100) NOT NULL,
@@ -84,7 +84,7 @@ CREATE TABLE BELVONIA_EditSelectionDetails (
   CreatedDate DATETIME, ModifiedDate DATETIME, ModifiedBy VARCHAR(50), LastUpdate DATETIME,
   PRIMARY KEY (EditionCode, SelectionCode, SelectionListTypeCode, Code, CreatedBy));
 
--- ---------------------------------------------------------------- interfaces (003)
+-- ---------------------------------------------------------------- interfaces
 CREATE TABLE BELVONIA_Tasks (
   LunchCode VARCHAR(50) NOT NULL, LunchLabel VARCHAR(255), TaskCode VARCHAR(50) NOT NULL, TaskLabel VARCHAR(255),
   ProjectCode VARCHAR(50) NOT NULL, OtherCode VARCHAR(50) NOT NULL, OriginalLastUpdate DATETIME,
@@ -105,7 +105,7 @@ CREATE TABLE BELVONIA_DataErrors (
   ErrorCode VARCHAR(50) NOT NULL PRIMARY KEY, ErrorLabel VARCHAR(1000), Request LONGTEXT, ErrorCount INT NOT NULL DEFAULT 0, ErrorFlag INT NOT NULL DEFAULT 0,
   CreatedDate DATETIME, CreatedBy VARCHAR(50), ModifiedDate DATETIME, ModifiedBy VARCHAR(50), LastUpdate DATETIME);
 
--- ---------------------------------------------------------------- projects / forms (004)
+-- ---------------------------------------------------------------- projects / forms
 CREATE TABLE BELVONIA_Products (
   ProductCode VARCHAR(50) NOT NULL PRIMARY KEY, ProductLabel VARCHAR(255), TherapeuticClass1Code VARCHAR(50), TherapeuticClass2Code VARCHAR(50),
   CompetitorFlagCode VARCHAR(50), ChimicalCode VARCHAR(50), LaboratoryCode VARCHAR(50), IsNotChoiceFlagCode VARCHAR(50),

@@ -1,4 +1,4 @@
--- Procedures reached by the Users module (issue 5) beyond 10_users.sql: the access-inheritance
+-- Procedures reached by the Users module beyond 10_users.sql: the access-inheritance
 -- rows a new user gets for himself (UserNew.ascx -> ProjectManager.HeritageAccessDelete /
 -- HeritageAccesInsert). Parameter names are the callers' names without '@'; columns are written
 -- with their table alias, because a parameter of the same name would otherwise be read instead.

@@ -1,4 +1,4 @@
--- Procedures of the Projects module, part 1 (issue 6): projects, filing (archive), project
+-- Procedures of the Projects module, part 1: projects, filing (archive), project
 -- actors, project helpers, user replacements (heritage of access). Written from what the
 -- providers (004_PrivetecProviders/src/SqlProjectProvider*.cs) pass and what the BLL reads.
 -- Procedures of other areas that these jobs reach are created only if not there yet

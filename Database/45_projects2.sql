@@ -1,4 +1,4 @@
--- Procedures of the Projects module, part 2 (issue 7): products and compositions, classifications,
+-- Procedures of the Projects module, part 2: products and compositions, classifications,
 -- geographical sectors, medical structures, workplaces, actions (action plan). Written from what
 -- the providers (004_PrivetecProviders/src/SqlProjectProvider*.cs) pass and what the BLL reads.
 -- Procedures other areas reach too (follow-ups, form headers) are created only if not there yet.

@@ -1,4 +1,4 @@
--- Projects, part 3 (issue 8): question library, questionnaire design, form dependencies, quotas.
+-- Projects, part 3: question library, questionnaire design, form dependencies, quotas.
 -- MariaDB procedures of the jobs of this area, written from what their callers pass and read.
 -- Load: mariadb -uroot belvonia < Database/50_projects3.sql
 

@@ -1,4 +1,4 @@
--- Call centre, part 1 (issue 9): due calls, the visit form, exceptional entry, patients, care team,
+-- Call centre, part 1: due calls, the visit form, exceptional entry, patients, care team,
 -- quotas. MariaDB procedures of these jobs, written from what their callers pass and read.
 -- Load: mariadb -uroot belvonia < Database/55_callcenter1.sql
 -- Statuses (reference FOLLOWUPSTATUS): follow-up '00' open, '01' closed, '02' cancelled; planned
@@ -157,7 +157,7 @@ BEGIN
     WHERE f.ProjectCode = ProjectCode AND IFNULL(f.DestinationKey, '') <> '' AND f.SourceKey LIKE pSource;
   ELSE
     IF RIGHT(Mode, 2) IN ('FR', 'EN') THEN SET m = LEFT(Mode, CHAR_LENGTH(Mode) - 2); SET cult = RIGHT(Mode, 2); END IF;
-    -- FollowUpSend (issue 10): <status>SEND lists the source's follow-ups, <status>RECIVE those of its helpers.
+    -- FollowUpSend: <status>SEND lists the source's follow-ups, <status>RECIVE those of its helpers.
     IF m LIKE '%SEND' THEN SET sendMode = 'SEND'; SET m = LEFT(m, CHAR_LENGTH(m) - 4);
     ELSEIF m LIKE '%RECIVE' THEN SET sendMode = 'RECIVE'; SET m = LEFT(m, CHAR_LENGTH(m) - 6); END IF;
     DROP TEMPORARY TABLE IF EXISTS tmp_Fup;

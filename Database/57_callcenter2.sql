@@ -1,4 +1,4 @@
--- Call centre, part 2 (issue 10): the events journal and the event sheets (adverse-event / stop
+-- Call centre, part 2: the events journal and the event sheets (adverse-event / stop
 -- reports). MariaDB procedures of these jobs, written from what their callers pass and read.
 -- (The follow-up procedures and BELVONIA_EventsInsert are in 55_callcenter1.sql.)
 -- Load: mariadb -uroot belvonia < Database/57_callcenter2.sql

@@ -1,5 +1,5 @@
--- Editions (issue 11): saved report selections and the data of the twelve reports (0501-0512).
--- Procedures of 014_PrivetecProviders/src/EditionProvider.cs, parameters as the provider binds them.
+-- Editions: saved report selections and the data of the twelve reports (0501-0512).
+-- Procedures of Privetec/Providers/EditionProvider.cs, parameters as the provider binds them.
 --
 -- A selection (header) belongs to a report (EditionCode) and its creator (CreatedBy); its detail rows
 -- hold the chosen items by list type: 01 projects, 02 coordinators, 03 educators, 06 projects (out of

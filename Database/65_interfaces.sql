@@ -1,5 +1,5 @@
--- Interfaces (issue 12): planned tasks, the export batch that carries them out, data errors.
--- Procedures of 003_PrivetecProviders/src/SqlInterfacesProvider.cs, parameters as the provider binds them.
+-- Interfaces: planned tasks, the export batch that carries them out, data errors.
+-- Procedures of Privetec/Providers/SqlInterfacesProvider.cs, parameters as the provider binds them.
 --
 -- A planned task is one record for the export batch (LunchCode '01') to transfer: TaskCode 01 a
 -- form (BELVONIA_FormDataHeaders), 02 an event (BELVONIA_Events), 03 a visit (BELVONIA_FollowUps).

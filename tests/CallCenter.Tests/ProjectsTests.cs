@@ -6,7 +6,7 @@ using Xunit;
 namespace CallCenter.Tests
 {
     /// <summary>
-    /// Projects (issue 6): new project, close and reopen, filing (archive, restore, purge) and the
+    /// Projects: new project, close and reopen, filing (archive, restore, purge) and the
     /// data-visibility panel, through the running site.
     /// </summary>
     public class ProjectsTests
