@@ -1,7 +1,7 @@
-' The skin builders this theme registers (BLUE_EN_7.vb) but whose bodies were not among the
-' shipped pieces: control267 and 271 to 295. The grid style builders 268 to 270 are in BLUE_EN.5.vb.
-' Written after the same builders of BLUE_FR, whose colours equal this theme's in every builder
-' both themes hold.
+' The skin builders this theme registers (BLUE_EN.SkinTable.vb) but whose bodies were not among
+' the shipped pieces: control267 and 271 to 295. The grid style builders 268 to 270 are in
+' BLUE_EN.AnthemImageButtonsImages.vb. Written after the same builders of BLUE_FR, whose colours
+' equal this theme's in every builder both themes hold.
 Imports System
 Imports System.Web
 Imports System.Web.UI
