@@ -15,7 +15,7 @@ namespace Modules.Editions.WebUI
         #region Variables declaration
 
         #region controls
-        // The controls are declared and built in NbFupEffectedByCordinator.2.aspx.cs.
+        // The controls are declared and built in NbFupEffectedByCordinator.WebParts.aspx.cs.
         #endregion
 
         #endregion
