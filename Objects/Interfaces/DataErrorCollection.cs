@@ -39,27 +39,27 @@ namespace Objects.Interfaces
                     case "ErrorFlag":
                         // ErrorFlag and ErrorCount compare as numbers, so a count of 10 sorts
                         // after 9.
-                        ret = int.Parse(((int)x.ErrorFlag).ToString()).CompareTo(((int)y.ErrorFlag));
+                        ret = int.Parse(x.ErrorFlag.ToString()).CompareTo(y.ErrorFlag);
                         break;
                     case "ErrorCount":
-                        ret = int.Parse(((int)x.ErrorCount).ToString()).CompareTo(((int)y.ErrorCount));
+                        ret = int.Parse(x.ErrorCount.ToString()).CompareTo(y.ErrorCount);
                         break;
                     case "CreatedDate":
                         // The date text round trip in the current culture drops the time below one
                         // second before comparing.
-                        ret = DateTime.Parse(((DateTime)x.CreatedDate).ToString()).CompareTo(((DateTime)y.CreatedDate));
+                        ret = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
                         break;
                     case "CreatedBy":
                         ret = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        ret = DateTime.Parse(((DateTime)x.ModifiedDate).ToString()).CompareTo(((DateTime)y.ModifiedDate));
+                        ret = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
                         break;
                     case "ModifiedBy":
                         ret = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        ret = DateTime.Parse(((DateTime)x.LastUpdate).ToString()).CompareTo(((DateTime)y.LastUpdate));
+                        ret = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
                         break;
                 }
             }
@@ -76,25 +76,25 @@ namespace Objects.Interfaces
                         ret = string.Compare(y.Request, x.Request, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ErrorFlag":
-                        ret = int.Parse(((int)y.ErrorFlag).ToString()).CompareTo(((int)x.ErrorFlag));
+                        ret = int.Parse(y.ErrorFlag.ToString()).CompareTo(x.ErrorFlag);
                         break;
                     case "ErrorCount":
-                        ret = int.Parse(((int)y.ErrorCount).ToString()).CompareTo(((int)x.ErrorCount));
+                        ret = int.Parse(y.ErrorCount.ToString()).CompareTo(x.ErrorCount);
                         break;
                     case "CreatedDate":
-                        ret = DateTime.Parse(((DateTime)y.CreatedDate).ToString()).CompareTo(((DateTime)x.CreatedDate));
+                        ret = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
                         break;
                     case "CreatedBy":
                         ret = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        ret = DateTime.Parse(((DateTime)y.ModifiedDate).ToString()).CompareTo(((DateTime)x.ModifiedDate));
+                        ret = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
                         break;
                     case "ModifiedBy":
                         ret = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        ret = DateTime.Parse(((DateTime)y.LastUpdate).ToString()).CompareTo(((DateTime)x.LastUpdate));
+                        ret = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
                         break;
                 }
             }

@@ -61,7 +61,7 @@ namespace Objects.Projects
             }
             else
             {
-                switch ((string)_sortColumn)
+                switch (_sortColumn)
                 {
 
                     case "InterveningKey":

@@ -58,25 +58,25 @@ namespace Objects.Projects
                       case "BeginDate":
                     // BeginDate is a DateTime value, not nullable, so the cast always succeeds. A
                     // row that was never set holds DateTime.MinValue.
-                    ret = DateTime.Parse(((DateTime)y.BeginDate).ToString()).CompareTo(((DateTime)x.BeginDate));
+                    ret = DateTime.Parse(y.BeginDate.ToString()).CompareTo(x.BeginDate);
                     break;
                 case "EndDate":
-                    ret = DateTime.Parse(((DateTime)y.EndDate).ToString()).CompareTo(((DateTime)x.EndDate));
+                    ret = DateTime.Parse(y.EndDate.ToString()).CompareTo(x.EndDate);
                     break;     
                     case "CreatedDate":
-                    ret = DateTime.Parse(((DateTime)y.CreatedDate).ToString()).CompareTo(((DateTime)x.CreatedDate));
+                    ret = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
                     break;
                        case "CreatedBy":
                     ret = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                     break;
                     case "ModifiedDate":
-                    ret = DateTime.Parse(((DateTime)y.ModifiedDate).ToString()).CompareTo(((DateTime)x.ModifiedDate));
+                    ret = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
                     break;
                        case "ModifiedBy":
                     ret = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                     break;
                     case "LastUpdate":
-                    ret = DateTime.Parse(((DateTime)y.LastUpdate).ToString()).CompareTo(((DateTime)x.LastUpdate));
+                    ret = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
                     break;
                 }
             }
@@ -104,25 +104,25 @@ namespace Objects.Projects
                        // ToString and DateTime.Parse both use the current culture, so the text
                        // round trip drops the time below one second. Two dates inside the same
                        // second can compare as equal here.
-                       ret = DateTime.Parse(((DateTime)x.BeginDate).ToString()).CompareTo(((DateTime)y.BeginDate));
+                       ret = DateTime.Parse(x.BeginDate.ToString()).CompareTo(y.BeginDate);
                        break;
                    case "EndDate":
-                       ret = DateTime.Parse(((DateTime)x.EndDate).ToString()).CompareTo(((DateTime)y.EndDate));
+                       ret = DateTime.Parse(x.EndDate.ToString()).CompareTo(y.EndDate);
                        break;
                     case "CreatedDate":
-                       ret = DateTime.Parse(((DateTime)x.CreatedDate).ToString()).CompareTo(((DateTime)y.CreatedDate));
+                       ret = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
                        break;
                     case "CreatedBy":
                        ret = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                        break;
                     case "ModifiedDate":
-                       ret = DateTime.Parse(((DateTime)x.ModifiedDate).ToString()).CompareTo(((DateTime)y.ModifiedDate));
+                       ret = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
                        break;
                     case "ModifiedBy":
                        ret = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                        break;
                     case "LastUpdate":
-                    ret = DateTime.Parse(((DateTime)x.LastUpdate).ToString()).CompareTo(((DateTime)y.LastUpdate));
+                    ret = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
                     
                     
                     break;

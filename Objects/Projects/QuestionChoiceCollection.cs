@@ -34,7 +34,7 @@ namespace Objects.Projects
                     case "SequenceChoice":
                     // This formats SequenceChoice to text and parses it back before comparing, so
                     // the values compare as the same numbers they started as.
-                    ret = int.Parse(((int)y.SequenceChoice).ToString()).CompareTo((x.SequenceChoice));
+                    ret = int.Parse(y.SequenceChoice.ToString()).CompareTo((x.SequenceChoice));
                         break;
                     case "ChoiceCode":
                         ret = string.Compare(y.ChoiceCode, x.ChoiceCode, StringComparison.InvariantCultureIgnoreCase);
@@ -48,16 +48,16 @@ namespace Objects.Projects
                     case "CreatedDate":
                         // The round trip through current-culture text drops the time below one
                         // second, so dates within one second compare as equal.
-                        ret = DateTime.Parse(((DateTime)y.CreatedDate).ToString()).CompareTo(((DateTime)x.CreatedDate));
+                        ret = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
                         break;
                     case "ModifiedBy":
                         ret = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        ret = DateTime.Parse(((DateTime)y.ModifiedDate).ToString()).CompareTo(((DateTime)x.ModifiedDate));
+                        ret = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
                         break;
                     case "LastUpdate":
-                        ret = DateTime.Parse(((DateTime)y.LastUpdate).ToString()).CompareTo(((DateTime)x.LastUpdate));
+                        ret = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
                         break;
                 }
             }
@@ -70,7 +70,7 @@ namespace Objects.Projects
                         ret = string.Compare(x.QuestionCode, y.QuestionCode, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "SequenceChoice":
-                        ret = int.Parse(((int)x.SequenceChoice).ToString()).CompareTo((y.SequenceChoice));
+                        ret = int.Parse(x.SequenceChoice.ToString()).CompareTo((y.SequenceChoice));
                         break;
                     case "ChoiceCode":
                         ret = string.Compare(x.ChoiceCode, y.ChoiceCode, StringComparison.InvariantCultureIgnoreCase);
@@ -82,16 +82,16 @@ namespace Objects.Projects
                         ret = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        ret = DateTime.Parse(((DateTime)x.CreatedDate).ToString()).CompareTo(((DateTime)y.CreatedDate));
+                        ret = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
                         break;
                     case "ModifiedBy":
                         ret = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        ret = DateTime.Parse(((DateTime)x.ModifiedDate).ToString()).CompareTo(((DateTime)y.ModifiedDate));
+                        ret = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
                         break;
                     case "LastUpdate":
-                        ret = DateTime.Parse(((DateTime)x.LastUpdate).ToString()).CompareTo(((DateTime)y.LastUpdate));
+                        ret = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
                         break;
                 }
             }

@@ -497,7 +497,7 @@ namespace Masters.CallCenter.Controls {
                 string strLibelleModuleEnCours = "";
                 // The module label is looked up from the first two characters of the treatment
                 // code. A code shorter than two characters makes Substring throw.
-                strLibelleModuleEnCours = BLL.CommunManager.ReferencesGetLabel("KeyCode", (string)Session["Numtraitement"].ToString().Substring(0, 2), "MNUMODULE", (string)this.Profile.Culture);
+                strLibelleModuleEnCours = BLL.CommunManager.ReferencesGetLabel("KeyCode", Session["Numtraitement"].ToString().Substring(0, 2), "MNUMODULE", this.Profile.Culture);
 
                 //'--> On affiche en bas à droite de la page sur une ligne le nom du traitement en cours
                 string strLibelleTraitementEnCours = "";
@@ -512,7 +512,7 @@ namespace Masters.CallCenter.Controls {
                 string strVisuAutorisationUserEnCours = BLL.CommunManager.ReferencesGetLabel("KeyCode", "VISU", "AUTHORIZATION", this.Profile.Culture);
                 global::System.Collections.Generic.List<Objects.Users.TreatmentAuthorization> objTreatmentAuthorizationList = new System.Collections.Generic.List<global::Objects.Users.TreatmentAuthorization>();
                 objTreatmentAuthorizationList = BLL.UserManager.TreatmentAuthorizationList("UserTreat", User.UserName, Session["Numtraitement"].ToString(), this.Profile.Culture);
-                foreach (Objects.Users.TreatmentAuthorization objTreatmentAuthorization in ((System.Collections.Generic.List<global::Objects.Users.TreatmentAuthorization>)(objTreatmentAuthorizationList)))
+                foreach (Objects.Users.TreatmentAuthorization objTreatmentAuthorization in objTreatmentAuthorizationList)
                 {
                     strVisuAutorisationUserEnCours = objTreatmentAuthorization.AuthorizationLabel;
                 }

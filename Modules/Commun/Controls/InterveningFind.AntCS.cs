@@ -146,7 +146,7 @@ namespace Modules.Commun.Controls
 
                 if (Request.QueryString["ReturnPath"] != null)
                 {
-                    string returnPath = (string)Request.QueryString["ReturnPath"].ToString();
+                    string returnPath = Request.QueryString["ReturnPath"].ToString();
                     ReturnPath = IsLocalPath(returnPath) ? returnPath : "";
                     SaveAcceptedData("ACCEPTER");
                 }

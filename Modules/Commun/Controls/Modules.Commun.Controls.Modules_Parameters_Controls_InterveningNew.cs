@@ -332,7 +332,7 @@ namespace Modules.Commun.Controls
                         // The extension is the text after the last dot, e.g. "photo.v2.jpg" gives
                         // "jpg". A name without a dot gives the whole name.
                         string[] FileType = Upload.PostedFile.FileName.Split('.');
-                        string fileType = (string)FileType[(FileType.Length - 1)];
+                        string fileType = FileType[(FileType.Length - 1)];
 
                         if (!Objects.Commun.Commun.ValidateImage(fileType))
                         {

@@ -255,7 +255,7 @@ namespace Modules.Commun.Controls
             // An index past the end leaves the fields as they were, with no error.
             if (CurrentViewList.Count > index)
             {
-                referenciel = (Objects.Commun.Referenciel)CurrentViewList[index];
+                referenciel = CurrentViewList[index];
                 Code = referenciel.Code;
                 KeyWord = referenciel.KeyWord;
                 TxtLabel.Text = referenciel.Label;
@@ -280,7 +280,7 @@ namespace Modules.Commun.Controls
                     Referenciel referenciel = new Objects.Commun.Referenciel();
                     // The list element itself is changed, so the session list reflects the new
                     // label even before the opener reloads.
-                    referenciel = (Objects.Commun.Referenciel)CurrentViewList[iIndex];
+                    referenciel = CurrentViewList[iIndex];
                     Code = referenciel.Code;
                     referenciel.Label = TxtLabel.Text;
                     // The creation fields are also set to the current user and time on every save.

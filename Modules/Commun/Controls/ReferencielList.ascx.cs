@@ -718,7 +718,7 @@ namespace Modules.Commun.Controls
             // possibly nothing, and FilterGVReferenciels reads it next.
             if (!string.IsNullOrEmpty(KeyWord))
             {
-                Session["ReferencielList"] = (List<Referenciel>)BLL.CommunManager.ReferencielsList("AllKey", "", this.KeyWord);
+                Session["ReferencielList"] = BLL.CommunManager.ReferencielsList("AllKey", "", this.KeyWord);
             }
         }
 

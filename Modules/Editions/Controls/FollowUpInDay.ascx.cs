@@ -430,7 +430,7 @@ namespace Modules.Editions.Controls
                 //tester si l'utilisateur à le droit de voir l'information concernant les patient
                 FillHaveAcces();
                 //le nombre de ligne affiché sur la grille
-                GVEdition.PageSize = (int)Convert.ToInt32(BLL.CommunManager.ParametersGet("Code", "03").Value);
+                GVEdition.PageSize = Convert.ToInt32(BLL.CommunManager.ParametersGet("Code", "03").Value);
                 //Gérer la globalisation
                 InitializeGlobalisation();
                 if (!IsExecuted)//si la page est chargée pour la première fois

@@ -64,7 +64,7 @@ namespace  Modules.Editions.Controls
                     return (bool)Session["ClearData"];
                 else
                 {
-                    Session["ClearData"] = (bool)false;
+                    Session["ClearData"] = false;
                     return (bool)Session["ClearData"];
                 }
             }
@@ -82,7 +82,7 @@ namespace  Modules.Editions.Controls
                     return (bool)Session["IsExecuted"];
                 else
                 {
-                    Session["IsExecuted"] = (bool)false;
+                    Session["IsExecuted"] = false;
                     return (bool)Session["IsExecuted"];
                 }
             }

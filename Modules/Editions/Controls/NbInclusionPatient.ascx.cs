@@ -738,7 +738,7 @@ namespace Modules.Editions.Controls
         private void FillLblCurrentItem()
         {
             if (GVEdition.Rows.Count > 0)
-                LblNbrItem.Text = Resources.Commun.LblCurrentItem + " " + (int)(Commun.GetIndex(GVEdition, GVEdition.SelectedIndex) + 1) + " / " + (this.EditionData.Rows.Count);
+                LblNbrItem.Text = Resources.Commun.LblCurrentItem + " " + (Commun.GetIndex(GVEdition, GVEdition.SelectedIndex) + 1) + " / " + (this.EditionData.Rows.Count);
             else
                 LblNbrItem.Text = Resources.Commun.LblCurrentItem + " 0 / 0 ";
         }

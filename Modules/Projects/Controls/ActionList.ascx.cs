@@ -1222,8 +1222,8 @@ namespace Modules.Projects.Controls
             intIndex = CurrentViewList.FindIndex(PrdicateKey);
             if (!(intIndex == -1))
             {
-                Session["ActionCurrentIndex"] = (int)(intIndex % GVActions.PageSize);
-                Session["ActionCurrentPageIndex"] = (int)(intIndex / GVActions.PageSize);
+                Session["ActionCurrentIndex"] = intIndex % GVActions.PageSize;
+                Session["ActionCurrentPageIndex"] = intIndex / GVActions.PageSize;
             }
         }
 

@@ -1074,7 +1074,7 @@ namespace Modules.Projects.Controls
             if (GVEvents.Rows.Count == 0)
                 LblStatus.Text = " Page : " + GVEvents.PageIndex.ToString() + " / " + GVEvents.PageCount.ToString();
             else
-                LblStatus.Text = " Page : " + ((int)GVEvents.PageIndex + 1).ToString() + " / " + GVEvents.PageCount.ToString();
+                LblStatus.Text = " Page : " + (GVEvents.PageIndex + 1).ToString() + " / " + GVEvents.PageCount.ToString();
             FillLblCurrentItem();
         }
         
@@ -1111,7 +1111,7 @@ namespace Modules.Projects.Controls
             if (GVEvents.Rows.Count == 0)
                 LblStatus.Text = " Page : " + GVEvents.PageIndex.ToString() + " / " + GVEvents.PageCount.ToString();
             else
-                LblStatus.Text = " Page : " + ((int)GVEvents.PageIndex + 1).ToString() + " / " + GVEvents.PageCount.ToString();
+                LblStatus.Text = " Page : " + (GVEvents.PageIndex + 1).ToString() + " / " + GVEvents.PageCount.ToString();
         }
 
         //Prédicat pour ItemDataBound

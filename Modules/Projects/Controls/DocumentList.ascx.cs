@@ -58,7 +58,7 @@ namespace Modules.Projects.Controls
             }
             set
             {
-                Session["DocumentCurrentViewList"] = (List<Document>)value;
+                Session["DocumentCurrentViewList"] = value;
             }
         }
         #endregion

@@ -247,7 +247,7 @@ namespace Modules.Projects.Controls
                 FillInfoStop();
                 EnableInfoStop();
                 DrpStopLabel.SelectedValue = DrpStopLabel.SelectedValue = BLL.CommunManager.ReferencielsGet("Label", objpatient.StopCode, "INDESIRABLEEVENT").Code;
-                DTPStopDate.DateValue = (DateTime)objpatient.StopDate;
+                DTPStopDate.DateValue = objpatient.StopDate;
 
             }
             else

@@ -72,7 +72,7 @@ using skmMenu;
                 // shared by every instance of this control in the same user session.
                 if (Session["D_EventKey"] != null)
                 {
-                    return (String)Session["D_EventKey"].ToString();
+                    return Session["D_EventKey"].ToString();
                 }
                 else
                 {

@@ -369,7 +369,7 @@ namespace Modules.Projects.Controls
                     if (CurrentViewList.Count > Index)
                     {
                         // Modification de l'evènement existant
-                        eon = (Event)CurrentViewList[Index];
+                        eon = CurrentViewList[Index];
                         eon.EventCode = this.DrpEvent.SelectedValue;
                         eon.EventModeCode = "MANUEL";
                         eon.CallingRoleCode = this.DrpCallingRole.SelectedValue;

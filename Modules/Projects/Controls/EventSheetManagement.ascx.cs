@@ -455,7 +455,7 @@ namespace Modules.Projects.Controls
         private void FillDetailPatient()
         {
             var _User = new User();
-            _User = BLL.UserManager.UsersGet("Username", (String)Page.User.Identity.Name, Profile.Culture);
+            _User = BLL.UserManager.UsersGet("Username", Page.User.Identity.Name, Profile.Culture);
             var _PatientResponsibilitie = new PatientResponsibilitie();
             _PatientResponsibilitie = BLL.ProjectManager.PatientResponsibilitieGet("LastResponsibles", ProjectCode, this.DrpPatient.SelectedValue, DateTime.Now, Profile.Culture);
             if (!string.IsNullOrEmpty(_PatientResponsibilitie.PatientCode))

@@ -828,8 +828,8 @@ Commun.MEDICALSTRUCTTREAT, Page.User.Identity.Name, Profile.Culture);
                     // page and a page number. For example, with PageSize 20, position 45 gives row
                     // 5 on page 2. If the selected code is no longer in the list, both session
                     // indexes keep their old values.
-                    Session["MedicalStructCurrentIndex"] = (int)(newindex % GVMedicalStruct.PageSize);
-                    Session["MedicalStructCurrentPageIndex"] = (int)(newindex / GVMedicalStruct.PageSize);
+                    Session["MedicalStructCurrentIndex"] = newindex % GVMedicalStruct.PageSize;
+                    Session["MedicalStructCurrentPageIndex"] = newindex / GVMedicalStruct.PageSize;
                 }          
         }
 

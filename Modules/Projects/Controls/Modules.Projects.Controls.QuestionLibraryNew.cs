@@ -1235,7 +1235,7 @@ namespace Modules.Projects.Controls {
 
         protected void ImgBtnUpperFirst_Click(object sender, System.Web.UI.ImageClickEventArgs e) {
             //le texte fixé dans la listbox
-            ListItemCollection lstitems = ((Anthem.ListBox)lstChoice).Items;
+            ListItemCollection lstitems = lstChoice.Items;
             int cpt = 0;
             string Pos1 = "";
             foreach (System.Web.UI.WebControls.ListItem oItem in lstitems) {
@@ -1252,7 +1252,7 @@ namespace Modules.Projects.Controls {
 
         protected void ImgBtnLower_Click(object sender, System.Web.UI.ImageClickEventArgs e) {
             //le texte fixé dans la listbox
-            ListItemCollection lstitems = ((Anthem.ListBox)lstChoice).Items;
+            ListItemCollection lstitems = lstChoice.Items;
             int cpt = 0;
             foreach (System.Web.UI.WebControls.ListItem oItem in lstitems) {
                 oItem.Text = oItem.Text.ToLower();
@@ -1265,7 +1265,7 @@ namespace Modules.Projects.Controls {
 
         protected void ImgBtnUpper_Click(object sender, System.Web.UI.ImageClickEventArgs e) {
             //le texte fixé dans la listbox
-            ListItemCollection lstitems = ((Anthem.ListBox)lstChoice).Items;
+            ListItemCollection lstitems = lstChoice.Items;
             int cpt = 0;
             foreach (System.Web.UI.WebControls.ListItem oItem in lstitems) {
                 oItem.Text = oItem.Text.ToUpper();
@@ -1278,7 +1278,7 @@ namespace Modules.Projects.Controls {
 
         protected void ImgBtnSortDesc_Click(object sender, System.Web.UI.ImageClickEventArgs e) {
             //le texte effacé dans la listbox
-            Objects.Commun.Commun.SortLst(((Anthem.ListBox)lstChoice), false);
+            Objects.Commun.Commun.SortLst(lstChoice, false);
             QuestionData.QuestionChoiceSort(SortDirection.Ascending.ToString(), "ChoiceLabel");
             for (int i = 0; i < QuestionData.Count; i++) {
                 QuestionData[i].SequenceChoice = i + 1;
@@ -1290,7 +1290,7 @@ namespace Modules.Projects.Controls {
         }
 
         protected void ImgBtnSortAsc_Click(object sender, System.Web.UI.ImageClickEventArgs e) {
-            Objects.Commun.Commun.SortLst(((Anthem.ListBox)lstChoice), true);
+            Objects.Commun.Commun.SortLst(lstChoice, true);
             QuestionData.QuestionChoiceSort(SortDirection.Descending.ToString(), "ChoiceLabel");
             for (int i = 0; i < QuestionData.Count; i++) {
                 QuestionData[i].SequenceChoice = i + 1;

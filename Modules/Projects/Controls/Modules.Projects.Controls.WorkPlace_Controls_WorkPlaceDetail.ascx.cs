@@ -410,7 +410,7 @@ namespace Modules.Projects.Controls {
         protected void MnuDetail_MenuItemClick(object sender, skmMenu.MenuItemClickEventArgs e)
         {
             MnuDetail.ExpandCollapseMenu("MnuDetail");
-            switch ((string)(e.CommandName))
+            switch (e.CommandName)
             {
                 // The chosen view number is kept in session so it stays in effect across requests.
                 // It must stay in step with the sub-item order set in FillMenu.

@@ -33,7 +33,7 @@ namespace Modules.Projects.Controls
 			{
 				if (Session["T_Path"] != null)
 				{
-					return (string)Session["T_Path"].ToString();
+					return Session["T_Path"].ToString();
 				}
 				else
 				{
@@ -76,7 +76,7 @@ namespace Modules.Projects.Controls
 			{
 				if (Session["T_CompletedName"] != null)
 				{
-					return (string)Session["T_CompletedName"].ToString();
+					return Session["T_CompletedName"].ToString();
 				}
 				else
 				{

@@ -179,7 +179,7 @@ namespace Modules.Projects.Controls
             // stored keys unchanged.
             if (CurrentViewList.Count > index)
             {
-                a = (ProductComposition)CurrentViewList[index];
+                a = CurrentViewList[index];
 
                 ProductCode = a.ProductCode;
                 ChimicalCode = a.ChimicalCode;
@@ -256,7 +256,7 @@ namespace Modules.Projects.Controls
                 int index = Commun.GetIndex((int)Session["ProductCompositionCurrentPageIndex"], RowByPage, (int)Session["ProductCompositionCurrentIndex"]);
                 if (CurrentViewList.Count > index)
                 {
-                    a = (ProductComposition)CurrentViewList[index];
+                    a = CurrentViewList[index];
 
                     a.ProductCode = DrpProduct.SelectedValue;
                     a.ChimicalCode = DrpChimical.SelectedValue;

@@ -414,7 +414,7 @@ namespace Modules.Projects.Controls
                     S = ErrMsg.Split('.');
                     // The extension is the text after the last dot; a name without a dot yields
                     // the whole file name, which is then passed to ValidateImage.
-                    FileExtension = (String)S[S.Length - 1].ToString();
+                    FileExtension = S[S.Length - 1].ToString();
                     if (!(Objects.Commun.Commun.ValidateImage(FileExtension)))
                     {
                         MessageManager.AlertMsg(Resources.Messages.MsgConfirmSaveImage);

@@ -456,7 +456,7 @@ namespace Modules.Users.Controls
         {
             int Index;
             // FindIndex returns -1 when the current treatment is absent from the view.
-            Index = (int)CurrentViewList.FindIndex(PrdicateKey);
+            Index = CurrentViewList.FindIndex(PrdicateKey);
             if (Index != -1)
             {
                 Session["TreatmentAuthorisedCurrentIndex"] = Index;

@@ -116,7 +116,7 @@ namespace Modules.Projects.Controls.Questionnaires
                 return;
 
             //Obtenir le controle de choix.
-            System.Web.UI.Control choiceControl = (System.Web.UI.Control)PH_Question.FindControl("Choice_" + QuestionData.P_QuestionId);
+            System.Web.UI.Control choiceControl = PH_Question.FindControl("Choice_" + QuestionData.P_QuestionId);
             
             //Invoke method.
             GenericClass.InvokeMethod(choiceControl, "GetChoiceList");  
