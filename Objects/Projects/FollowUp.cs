@@ -481,15 +481,11 @@ namespace Objects.Projects
         }
         public string FormAreaGetRequestData()
         {
-            string sRequest = "";
-
-            return sRequest;
+            return "";
         }
         public string FormAreaGetRequestHeader()
         {
-            string sRequest = "";
-
-            return sRequest;
+            return "";
         }
         public FormArea FormAreaClone()
         {

@@ -402,8 +402,7 @@ namespace Objects.Projects
         }
         public bool FormDataHeaderIsFollowUp()
         {
-            bool res = false;
-            return res;
+            return false;
         }
         public void FormDataHeaderInsert()
         {

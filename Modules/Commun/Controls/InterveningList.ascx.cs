@@ -442,21 +442,18 @@ public partial class Modules_Parameters_Controls_InterveningList : System.Web.UI
         // character after it. For example, "Module : List" gives "List". With no colon in the
         // title, LastIndexOf returns -1, so only the first character is dropped. The temporary
         // files are cleared for this user before the new name is handed out.
-        string sReportName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-        return sReportName;
+        return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
     }
 
     private string GetPath()
     {
-        string sRptPath = HttpContext.Current.Server.MapPath("/" + Session["SitePath"] + "/Reports/Commun/InterveningList.rpt");
-        return sRptPath;
+        return HttpContext.Current.Server.MapPath("/" + Session["SitePath"] + "/Reports/Commun/InterveningList.rpt");
     }
 
     private string GetTitle()
     {
         string sKeyCode = Objects.Commun.Commun.INTERVENINGTREAT + "01";
-        string sKeyValue = CommunManager.ReferencesGetLabel("KeyCode", sKeyCode, "SIMEDITION", Profile.Culture);
-        return sKeyValue;
+        return CommunManager.ReferencesGetLabel("KeyCode", sKeyCode, "SIMEDITION", Profile.Culture);
     }
 
     private List<Objects.Editions.EditionFilter> LstInterveningFilter()

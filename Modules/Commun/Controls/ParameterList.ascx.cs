@@ -319,22 +319,18 @@ public partial class Modules_Commun_Controls_ParameterList : System.Web.UI.UserC
         Objects.Commun.Commun.ClearTemp(Page.User.Identity.Name);
         // The file name is the user name plus the page title after the last ':' and one more
         // character. For a title "Admin : Settings" the name is "user_Settings".
-        string strNameFile = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-        return strNameFile;
+        return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
     }
 
     private string GetPath()
     {
-        string path =HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ParametersList.rpt");        
-        return path;
+        return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ParametersList.rpt");
     }
     private string GetTitle()
     {
         // The report title is looked up by the treatment code followed by "01".
         string refTitle = Objects.Commun.Commun.PARAMTRAIT + "01";
-        string strCode = BLL.CommunManager.ReferencesGetLabel("KeyCode", refTitle, "SIMEDITION", Profile.Culture);
-
-        return strCode;
+        return BLL.CommunManager.ReferencesGetLabel("KeyCode", refTitle, "SIMEDITION", Profile.Culture);
     }
     private void InitializeSession(int value)
     {

@@ -217,14 +217,12 @@ namespace Modules.Commun.Controls
             // The file name is the user name plus the page title text after the last ':' and the
             // character that follows it, e.g. "Ref : List" gives "List". A title without ':' loses
             // its first character.
-            string strFileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return strFileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string strPath = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ReferencesList.rpt");
-            return strPath;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ReferencesList.rpt");
         }
 
         private string GetTitle()

@@ -396,22 +396,19 @@ namespace Modules.Commun.Controls
             // character after it. For example, "Lists : Codes" gives "Codes". With no colon, the
             // index is -1 + 2 = 1, which drops only the first character.
             int index = Page.Title.LastIndexOf(':') + 2;
-            string newFileName = Page.User.Identity.Name + "_" + Page.Title.Substring(index);
-            return newFileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(index);
         }
 
         private string GetPath()
         {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ReferencesList.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ReferencesList.rpt");
         }
 
         private string GetTitle()
         {
             string typeCom = Commun.REFERENCETREAT + "01";
-            string title = CommunManager.ReferencesGetLabel("KeyCode", typeCom, "SIMEDITION", Profile.Culture) + " " +
+            return CommunManager.ReferencesGetLabel("KeyCode", typeCom, "SIMEDITION", Profile.Culture) + " " +
                 CommunManager.ReferencesGetLabel("KeyCode", KeyWord, "REFERENCE", Profile.Culture);
-            return title;
         }
 
         private List<EditionFilter> LstReferencesFilter()

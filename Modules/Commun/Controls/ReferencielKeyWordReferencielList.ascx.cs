@@ -145,21 +145,18 @@ namespace Modules.Commun.Controls
             // Temporary files of this user are cleared before a new export name is made.
             Objects.Commun.Commun.ClearTemp(Page.User.Identity.Name);
             // Construire la valeur de FileName
-            string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string Path = Context.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ReferencielsList.rpt");
-            return Path;
+            return Context.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ReferencielsList.rpt");
         }
 
         private string GetTitle()
         {
             string typeLabel = Objects.Commun.Commun.REFERENCIELTREAT + "01";
-            string title = CommunManager.ReferencesGetLabel("KeyCode", typeLabel, "SIMEDITION", Profile.Culture);
-            return title;
+            return CommunManager.ReferencesGetLabel("KeyCode", typeLabel, "SIMEDITION", Profile.Culture);
         }
 
         private List<EditionFilter> LstReferencielsFilter()

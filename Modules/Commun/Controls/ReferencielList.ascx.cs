@@ -331,22 +331,19 @@ namespace Modules.Commun.Controls
             // Uses the part of the page title after the last colon, skipping the colon and the
             // character after it. A title like "X: Name" gives "user_Name". A title shorter than
             // that makes Substring throw.
-            string FileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return FileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string reportPath = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ReferencielsList.rpt");
-            return reportPath;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/ReferencielsList.rpt");
         }
 
         private string GetTitle()
         {
             string KeyTreat = Objects.Commun.Commun.REFERENCIELTREAT + "01";
-            string title = BLL.CommunManager.ReferencesGetLabel("KeyCode", KeyTreat, "SIMEDITION", Profile.Culture) + " "
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", KeyTreat, "SIMEDITION", Profile.Culture) + " "
                    + BLL.CommunManager.ReferencielsGetLabel("KeyCode", KeyWord, "REFERENCIEL");
-            return title;
         }
 
         private List<EditionFilter> LstReferencielsFilter()

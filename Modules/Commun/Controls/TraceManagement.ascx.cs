@@ -267,19 +267,16 @@ namespace Modules.Commun.Controls
 		private string GetFileName()
 		{
 			Objects.Commun.Commun.ClearTemp(Page.User.Identity.Name);
-			string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-			return fileName;
+			return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
 		}
 		private string GetPath()
 		{
-			string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/TraceList.rpt");
-			return path;
+			return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/TraceList.rpt");
 		}
 		private string GetTitle()
 		{
 			string KeyCode = Objects.Commun.Commun.MANGEMENTTRACETRAIT + "01";
-			string title = string.Format("{0} {1} -{2}-", CommunManager.ReferencesGetLabel("KeyCode", KeyCode, "SIMEDITION", Profile.Culture), DrpTraceNature.SelectedItem.Text, RbtnTable.SelectedItem.Text);
-			return title;
+			return string.Format("{0} {1} -{2}-", CommunManager.ReferencesGetLabel("KeyCode", KeyCode, "SIMEDITION", Profile.Culture), DrpTraceNature.SelectedItem.Text, RbtnTable.SelectedItem.Text);
 		}
 		private List<EditionFilter> LstTracesFilter()
 		{

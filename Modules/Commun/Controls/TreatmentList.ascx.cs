@@ -330,22 +330,19 @@ namespace Modules.Commun.Controls
         private string GetFileName()
         {
             Objects.Commun.Commun.ClearTemp(Page.User.Identity.Name);
-            string Nom = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return Nom;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string Path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/TreatmentsList.rpt");
-            return Path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Commun/TreatmentsList.rpt");
         }
 
         private string GetTitle()
         {
             string S_KeySimEdition = Objects.Commun.Commun.TREATMENT + "01";
-            string Titre = BLL.CommunManager.ReferencesGetLabel("KeyCode", CodeModule, "MODULE", Profile.Culture)
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", CodeModule, "MODULE", Profile.Culture)
                          + " : " + BLL.CommunManager.ReferencesGetLabel("KeyCode", S_KeySimEdition, "SIMEDITION", Profile.Culture);
-            return Titre;
         }
 
         protected void Row_Editing(object sender, System.Web.UI.ImageClickEventArgs e)

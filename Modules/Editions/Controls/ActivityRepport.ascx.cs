@@ -498,8 +498,7 @@ namespace Modules.Editions.Controls
             // The title is expected to contain a colon followed by one separator character; the
             // part after ": " is appended to the user name. Without a colon LastIndexOf returns -1
             // and the Substring starts at index 1.
-            string file = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return file;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
         /// <summary>
         /// Retourne le chemin du rapport Crystal.
@@ -507,8 +506,7 @@ namespace Modules.Editions.Controls
         /// <returns>string</returns>
         private string GetPath()
         {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/ActivityRepport.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/ActivityRepport.rpt");
         }
         /// <summary>
         /// Retourne le titre du Crystal Report
@@ -517,8 +515,7 @@ namespace Modules.Editions.Controls
         private string GetTitle()
         {
             string keyReference = Commun.ACTIVITYTREAT + "01";
-            string title = CommunManager.ReferencesGetLabel("KeyCode", keyReference, "SIMEDITION", Profile.Culture);
-            return title;
+            return CommunManager.ReferencesGetLabel("KeyCode", keyReference, "SIMEDITION", Profile.Culture);
         }
         /// <summary>
         /// Retourne les filtres à afficher dans le Crystal
@@ -643,8 +640,7 @@ namespace Modules.Editions.Controls
         /// </summary>
         private string GetFilterLabel()
         {
-            string concatenation = "";
-            return concatenation;
+            return "";
 
         }
         /// <summary>
@@ -655,8 +651,7 @@ namespace Modules.Editions.Controls
         /// </summary>
         private string GetFilterLabelForPDF()
         {
-            string concatenation = "";
-            return concatenation;
+            return "";
         }
 
         /// <summary>

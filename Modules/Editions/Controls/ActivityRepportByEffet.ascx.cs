@@ -508,22 +508,19 @@ public partial class Modules_Editions_Controls_ActivityRepportByEffet : System.W
         // Keeps the page title after the last colon and the space that follows it. "Editions :
         // Report" gives "Report". Without a colon, LastIndexOf returns -1, so the first character
         // is dropped.
-        string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-        return fileName;
+        return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
     }
 
     private string GetPath()
     {
-        string filePath = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString()
+        return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString()
             + "/Reports/Editions/ActivityRepportByEffet.rpt");
-        return filePath;
     }
 
     private string GetTitle()
     {
         string keycode = Objects.Commun.Commun.ACTIVITYBYEFFETTREAT + "01";
-        string title = CommunManager.ReferencesGetLabel("KeyCode", keycode, "SIMEDITION", Profile.Culture);
-        return title;
+        return CommunManager.ReferencesGetLabel("KeyCode", keycode, "SIMEDITION", Profile.Culture);
     }
 
     /// <summary>
@@ -633,8 +630,7 @@ public partial class Modules_Editions_Controls_ActivityRepportByEffet : System.W
     /// <returns></returns>
     private string GetFilterLabel()
     {
-        string chaine = "";
-        return chaine;
+        return "";
     }
 
     /// <summary>
@@ -643,8 +639,7 @@ public partial class Modules_Editions_Controls_ActivityRepportByEffet : System.W
     /// <returns></returns>
     private string GetFilterLabelForPDF()
     {
-        string chaine = "";
-        return chaine;
+        return "";
     }
 
     protected void ImgBtnPrevPage_Click(object sender, ImageClickEventArgs e)

@@ -434,21 +434,18 @@ namespace Modules.Editions.Controls
             // The file name is the user name plus the page title after the last ':' and the space
             // that follows; a title without ':' gives LastIndexOf -1, so Substring(1) drops only
             // the first character.
-            var strPatientInformation = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':')+2);
-            return strPatientInformation;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':')+2);
         }
 
         private string GetPath()
         {
-            var strPath = Server.MapPath(@"/" + Session["SitePath"].ToString() + "/Reports/Editions/DetailNbInclusion.rpt");
-            return strPath;
+            return Server.MapPath(@"/" + Session["SitePath"].ToString() + "/Reports/Editions/DetailNbInclusion.rpt");
         }
 
         private string GetTitle()
         {
             string strKeyCode = Commun.DETAILNBINCLUSIONPATIENTSTREAT + "01";
-            string strTitle = CommunManager.ReferencesGetLabel("KeyCode", strKeyCode, "SIMEDITION", Profile.Culture);
-            return strTitle;
+            return CommunManager.ReferencesGetLabel("KeyCode", strKeyCode, "SIMEDITION", Profile.Culture);
         }
         #endregion
 
@@ -651,16 +648,12 @@ namespace Modules.Editions.Controls
 
         private string GetFilterLabel()
         {
-            string strFilterLabel = "";
-
-            return strFilterLabel;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string strFilterLabel = "";
-
-            return strFilterLabel;
+            return "";
         }
 
         private void FillPageGrid()

@@ -749,8 +749,7 @@ namespace Modules.Editions.Controls
             // colon and the character after it. Example: the title "Editions: Samples" gives
             // "user_Samples". With no colon, LastIndexOf returns -1 and the title is read from
             // index 1. A title that is too short makes Substring throw.
-            string fileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         /// <summary>
@@ -759,8 +758,7 @@ namespace Modules.Editions.Controls
         /// <returns>string with the result</returns>
         private string GetPath()
         {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/EchantillonsByDoctor.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/EchantillonsByDoctor.rpt");
         }
         
         /// <summary>
@@ -770,8 +768,7 @@ namespace Modules.Editions.Controls
         private string GetTitle()
         {
             string keycode = Commun.ECHANTIENTBYDOCTORTREAT + "01";
-            string title = CommunManager.ReferencesGetLabel("KeyCode", keycode, "SIMEDITION", Profile.Culture);
-            return title;
+            return CommunManager.ReferencesGetLabel("KeyCode", keycode, "SIMEDITION", Profile.Culture);
         }
 
         /// <summary>
@@ -900,8 +897,7 @@ namespace Modules.Editions.Controls
         /// <returns></returns>
         private string GetFilterLabel()
         {
-            string selectionCriteria = "";
-            return selectionCriteria;
+            return "";
         }
 
         /// <summary>
@@ -910,8 +906,7 @@ namespace Modules.Editions.Controls
         /// <returns></returns>
         private string GetFilterLabelForPDF()
         {
-            string selectionCriteria = "";
-            return selectionCriteria;
+            return "";
         }
 
         /// <summary>

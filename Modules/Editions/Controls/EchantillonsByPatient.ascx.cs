@@ -621,22 +621,19 @@ namespace Modules.Editions.Controls
         private string GetFileName()
         {
             Objects.Commun.Commun.ClearTemp(this.Page.User.Identity.Name);
-            string filename = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return filename;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string strPath = Server.MapPath("/" + Session["SitePath"].ToString() +
+            return Server.MapPath("/" + Session["SitePath"].ToString() +
                       "/Reports/Editions/EchantillonsByPatient.rpt");
-            return strPath;
         }
 
         private String GetTitle()
         {
             string code = Objects.Commun.Commun.ECHANTIENTBYPATIENTTREAT + "01";
-            String title = BLL.CommunManager.ReferencesGetLabel("KeyCode", code, "SIMEDITION", Profile.Culture);
-            return title;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", code, "SIMEDITION", Profile.Culture);
         }
 
         /// <summary>
@@ -757,16 +754,12 @@ namespace Modules.Editions.Controls
 
         private string GetFilterLabel()
         {
-            string myFilter = "";
-
-            return myFilter;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string myFilter = "";
-
-            return myFilter;
+            return "";
         }
 
         #region Navigation

@@ -682,19 +682,16 @@ namespace Modules.Editions.Controls
             // The file name takes the page title after its last ':' plus the following character.
             // For "Editions: Samples" it gives "user_Samples". A title with no ':' starts at index
             // 1. A title whose ':' sits in one of its last two positions throws.
-            string f = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return f;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
         private string GetPath()
         {
-            string printPath = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/EchantillonsCalculeByDoctor.rpt");
-            return printPath;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/EchantillonsCalculeByDoctor.rpt");
         }
         private string GetTitle()
         {
             string keyCode = Commun.ECHANTIENTCALCULBYDOCTORTREAT + "01";
-            string title = CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
-            return title;
+            return CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
         }
         private List<EditionFilter> LstFilter()
         {
@@ -805,13 +802,11 @@ namespace Modules.Editions.Controls
         }
         private string GetFilterLabel()
         {
-            string f = "";
-            return f;
+            return "";
         }
         private string GetFilterLabelForPDF()
         {
-            string f = "";
-            return f;
+            return "";
         }
 
         #endregion

@@ -619,9 +619,7 @@ namespace Modules.Editions.Controls
             // The title must contain ':' followed by one more character. The name keeps what comes
             // after ": ". For example, with the user "jo" and the title "Edition: Day", the name
             // is "jo_Day". A title without ':' makes the index start at 1.
-            string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-
-            return fileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
         /// <summary>
         /// Obtenir le Path source du document
@@ -629,8 +627,7 @@ namespace Modules.Editions.Controls
         /// <returns></returns>
         private string GetPath()
         {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/FollowUpInDay.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/FollowUpInDay.rpt");
         }
         /// <summary>
         /// Obtient le titre de l'édition
@@ -640,9 +637,7 @@ namespace Modules.Editions.Controls
         {
             string editionCode = Commun.FUPINDAYTREAT + "01";
 
-            string title = BLL.CommunManager.ReferencesGetLabel("KeyCode", editionCode, "SIMEDITION", Profile.Culture);
-
-            return title;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", editionCode, "SIMEDITION", Profile.Culture);
         }
         /// <summary>
         /// Obtenir la liste de filter
@@ -753,8 +748,7 @@ namespace Modules.Editions.Controls
         /// <returns></returns>
         private string GetFilterLabel()
         {
-            string labels = "";
-            return labels;
+            return "";
         }
         /// <summary>
         /// Obtenier le Filter en format PDF
@@ -762,8 +756,7 @@ namespace Modules.Editions.Controls
         /// <returns></returns>
         private string GetFilterLabelForPDF()
         {
-            string labels = "";
-            return labels;
+            return "";
         }
         //Pagination 
         #region Button Event

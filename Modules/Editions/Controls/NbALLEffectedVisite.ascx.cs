@@ -576,14 +576,12 @@ namespace Modules.Editions.Controls
             Objects.Commun.Commun.ClearTemp(this.Page.User.Identity.Name);
             // The name keeps the title text after the last ':' plus one more character; a title
             // without ':' keeps all but its first character.
-            string fileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/NbALLEffectedVisite.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/NbALLEffectedVisite.rpt");
         }
 
         private string GetTitle()
@@ -591,8 +589,7 @@ namespace Modules.Editions.Controls
 
             string strKeyCode = Objects.Commun.Commun.NBEFFECTEDVISIEV0TREAT + "01";
 
-            string Title = BLL.CommunManager.ReferencesGetLabel("KeyCode", strKeyCode, "SIMEDITION", Profile.Culture);
-            return Title;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", strKeyCode, "SIMEDITION", Profile.Culture);
 
         }
 
@@ -687,14 +684,12 @@ namespace Modules.Editions.Controls
 
         private string GetFilterLabel()
         {
-            string Filter = "";
-            return Filter;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string Filter = "";
-            return Filter;
+            return "";
         } 
         #endregion Current Index
 

@@ -509,8 +509,7 @@ namespace  Modules.Editions.Controls
             // Suppression des fichiers temporaires
             Commun.ClearTemp(this.Page.User.Identity.Name);
             // Nom du fichier sans extension , ni suffixe ou préfixe
-            string strFileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return strFileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         /// <summary>
@@ -521,8 +520,7 @@ namespace  Modules.Editions.Controls
         private string GetPath()
         {
             // Chemin physique de l'édition
-            string strPath = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/NbALLEffectedVisiteHorsV0.rpt");
-            return strPath;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/NbALLEffectedVisiteHorsV0.rpt");
         }
 
 
@@ -535,8 +533,7 @@ namespace  Modules.Editions.Controls
         {
             //mise à jour du titre
             string keycode = Commun.NBEFFECTEDVISIENONV0TREAT + "01";
-            string strTitle = BLL.CommunManager.ReferencesGetLabel("KeyCode", keycode, "SIMEDITION", Profile.Culture);
-            return strTitle;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", keycode, "SIMEDITION", Profile.Culture);
         }
 
         /// <summary>
@@ -653,8 +650,7 @@ namespace  Modules.Editions.Controls
 
         private string GetFilterLabel()
         {
-            string strFilterLabel = "";
-            return strFilterLabel;
+            return "";
         }
 
         /// <summary>
@@ -664,8 +660,7 @@ namespace  Modules.Editions.Controls
 
         private string GetFilterLabelForPDF()
         {
-            string strFilterLabel = "";
-            return strFilterLabel;
+            return "";
         }
 
         #endregion

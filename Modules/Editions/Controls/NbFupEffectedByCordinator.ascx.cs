@@ -541,21 +541,18 @@ namespace Modules.Editions.Controls
             // The file name keeps the page title after the last colon and the following space,
             // e.g. "Edition : Visites" gives "user_Visites"; a title whose last colon is its final
             // character makes Substring throw.
-            String FileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return FileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string path = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/NbFupEffectedByCordinator.rpt");
-            return path;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/NbFupEffectedByCordinator.rpt");
         }
 
         private string GetTitle()
         {
             string keyCode = Objects.Commun.Commun.NBEFUPRELISEBYCORDINATOR + "01";
-            string myTitle = CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
-            return myTitle;
+            return CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
         }
 
         private List<EditionFilter> LstFilter()
@@ -662,14 +659,12 @@ namespace Modules.Editions.Controls
 
         private string GetFilterLabel()
         {
-            string Filter = "";
-            return Filter;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string Filter = "";
-            return Filter;
+            return "";
         }
 
         protected void ImgBtnPrevPage_Click(object sender, ImageClickEventArgs e)

@@ -535,24 +535,20 @@ namespace Modules.Editions.Controls
         private string GetFileName()
         {
             Commun.ClearTemp(this.Page.User.Identity.Name);
-            string FileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return FileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
             // The report template path is rooted at the SitePath session value, so that value must
             // be set before exporting.
-            string Path = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/NbInclusionPatient.rpt");
-            return Path;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/NbInclusionPatient.rpt");
         }
 
         private string GetTitle()
         {
             string KeyCode = Objects.Commun.Commun.NBINCLUSIONPATIENTSTREAT + "01";
-            string Title = CommunManager.ReferencesGetLabel("KeyCode", KeyCode, "SIMEDITION", Profile.Culture);
-
-            return Title;
+            return CommunManager.ReferencesGetLabel("KeyCode", KeyCode, "SIMEDITION", Profile.Culture);
         }
 
         /// <summary>
@@ -648,16 +644,12 @@ namespace Modules.Editions.Controls
 
         private string GetFilterLabel()
         {
-            string strLabel = "";
-
-            return strLabel;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string strLabel = "";
-
-            return strLabel;
+            return "";
         }
 
         /// <summary>

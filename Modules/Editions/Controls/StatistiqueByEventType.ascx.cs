@@ -510,22 +510,19 @@ namespace Modules.Editions.Controls
             // Keeps the page title text after the last ':' and the character following it. For
             // example, "Editions : Stats" gives "Stats", and the user's name is prefixed. Without
             // a ':', LastIndexOf returns -1, so the first character is dropped.
-            string fileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
 		private string GetPath()
         {
-            string path = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/StatistiqueByEventType.rpt");
-            return path;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Editions/StatistiqueByEventType.rpt");
         }
 
         private string GetTitle()
         {
 
             string key = Objects.Commun.Commun.STATISTIQUEBYEVENTSTREAT + "01";
-            string title = BLL.CommunManager.ReferencesGetLabel("KeyCode", key, "SIMEDITION", Profile.Culture);
-            return title;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", key, "SIMEDITION", Profile.Culture);
         }
 
         private List<Objects.Editions.EditionFilter> LstFilter()
@@ -624,15 +621,12 @@ namespace Modules.Editions.Controls
 
         private string GetFilterLabel()
         {
-            string filter = "";
-            return filter;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string filter = "";
-
-            return filter;
+            return "";
         }
         #endregion
 

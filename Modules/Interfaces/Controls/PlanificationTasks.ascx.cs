@@ -429,16 +429,14 @@ namespace Modules.Interfaces.Controls
         private string GetFileName()
         {
             Objects.Commun.Commun.ClearTemp(this.Page.User.Identity.Name);
-            string FileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return FileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         } 
         #endregion
 
         #region GetPath
         private string GetPath()
         {
-            string strPath = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() +  "/Reports/Interfaces/TaskList.rpt");
-            return strPath;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() +  "/Reports/Interfaces/TaskList.rpt");
         } 
         #endregion
 
@@ -446,8 +444,7 @@ namespace Modules.Interfaces.Controls
         private string GetTitle()
         {
             string Title = Objects.Commun.Commun.PLANIFICATIONTASKTREAT + "01";
-            string strTitle = ProjectCode + " : " + BLL.CommunManager.ReferencesGetLabel("KeyCode", Title, "SIMEDITION", Profile.Culture);
-            return strTitle;
+            return ProjectCode + " : " + BLL.CommunManager.ReferencesGetLabel("KeyCode", Title, "SIMEDITION", Profile.Culture);
         } 
         #endregion
 
@@ -491,8 +488,7 @@ namespace Modules.Interfaces.Controls
         /// </summary>
         private string GetFilterLabel()
         {
-            string filterlabel = "";
-            return filterlabel;
+            return "";
         }
         #endregion
 
@@ -502,8 +498,7 @@ namespace Modules.Interfaces.Controls
         /// </summary>
         private string GetFilterLabelForPDF()
         {
-            string filterlabel = "";
-            return filterlabel;
+            return "";
         }
         #endregion
 

@@ -522,8 +522,7 @@ namespace Modules.Interfaces.Controls
             // The file name is the user name plus the part of the page title after ":" and a
             // space. For a title "Site : Suivi", this gives "user_Suivi". ClearTemp runs first to
             // clear this user's earlier temporary files.
-            string lblFileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return lblFileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         /// <summary>
@@ -643,9 +642,7 @@ namespace Modules.Interfaces.Controls
         /// </summary>
         private string GetFilterLabel()
         {
-            string lblFilterLabel = "";
-
-            return lblFilterLabel;
+            return "";
         }
 
         /// <summary>
@@ -653,9 +650,7 @@ namespace Modules.Interfaces.Controls
         /// </summary>
         private string GetFilterLabelForPDF()
         {
-            string lblFilterLabelForPDF = "";
-
-            return lblFilterLabelForPDF;
+            return "";
 
         }
 

@@ -992,15 +992,13 @@ namespace Modules.Interfaces.Controls
             // single character after that. For example, with user "jdoe" and title "Suivi :
             // Erreurs", the name is "jdoe_Erreurs". A title shorter than that after the colon
             // makes Substring throw.
-            string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
         private string GetPath()
         {
             // The report template is resolved under the site path stored in session, so SitePath
             // must be set.
-            string Path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Interfaces/DataDetailErrorsList.rpt");
-            return Path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Interfaces/DataDetailErrorsList.rpt");
         }
         private string GetTitle()
         {
@@ -1122,13 +1120,11 @@ namespace Modules.Interfaces.Controls
         }
         private string GetFilterLabel()
         {
-            string Label = "";
-            return Label;
+            return "";
         }
         private string GetFilterLabelForPDF()
         {
-            string Label = "";
-            return Label;
+            return "";
         }
 
         protected void ImgBtnPrevPage_Click(object sender, ImageClickEventArgs e)

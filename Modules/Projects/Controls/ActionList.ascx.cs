@@ -671,15 +671,13 @@ namespace Modules.Projects.Controls
             // The file name is the user name plus the part of the page title after its last ':'
             // and the following character. For example, user "u1" and title "Projets : Actions"
             // give "u1_Actions".
-            string strFileName = this.Page.User.Identity.Name + "_"
+            return this.Page.User.Identity.Name + "_"
                                  + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return strFileName;
         }
 
         private string GetPath()
         {
-            string strPath = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ActionList.rpt");
-            return strPath;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ActionList.rpt");
         }
 
         private string GetTitle()
@@ -689,9 +687,7 @@ namespace Modules.Projects.Controls
             //
             // Printing title
             //
-            string strTitle = BLL.CommunManager.ReferencesGetLabel("KeyCode", strAuthorizationCode, "SIMEDITION", Profile.Culture);
-
-            return strTitle;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", strAuthorizationCode, "SIMEDITION", Profile.Culture);
         }
 
         private System.Data.DataTable ConvertToDataTable()
@@ -821,14 +817,12 @@ namespace Modules.Projects.Controls
 
         private string GetFilterLabel()
         {
-            string strMsgLabel = "";
-            return strMsgLabel;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string strMsgLabel = "";
-            return strMsgLabel;
+            return "";
         }
 
         protected void MnuActions_MenuItemClick(object sender, skmMenu.MenuItemClickEventArgs e)

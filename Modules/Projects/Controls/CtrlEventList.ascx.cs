@@ -562,16 +562,14 @@ namespace Modules.Projects.Controls
         //Modification du nom du rapport envoyé à la page ExportOption
         private string GetPath()
         {
-            string Path = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/EventList.rpt");
-            return Path;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/EventList.rpt");
         }
 
         //Gére le title de l'export
         private string GetTitle()
         {
             string KeyCode = Objects.Commun.Commun.EVENTMANAGERTREAT + "01";
-            string Title = BLL.CommunManager.ReferencesGetLabel("KeyCode", KeyCode, "SIMEDITION", Profile.Culture);
-            return Title;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", KeyCode, "SIMEDITION", Profile.Culture);
         }
 
         //Gére le stockage des filtres de la liste pour l'export
@@ -678,14 +676,12 @@ namespace Modules.Projects.Controls
 
         private string GetFilterLabel()
         {
-            string FilterLabel = "";
-            return FilterLabel;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string FilterLabel = "";
-            return FilterLabel;
+            return "";
         }
 
         //Action de changement de menu

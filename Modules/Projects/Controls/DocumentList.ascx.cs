@@ -470,16 +470,14 @@ namespace Modules.Projects.Controls
             // The file name is the user name plus the page title text after the last colon and the
             // space that follows it. This assumes the title holds a colon followed by at least one
             // more character.
-            string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
         #endregion
 
         #region GetPath
         private string GetPath()
         {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/DocumentList.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/DocumentList.rpt");
         }
         #endregion
 

@@ -1104,8 +1104,7 @@ namespace Modules.Projects.Controls
             // "Site: Events" gives "user_Events". A title with no colon gives LastIndexOf -1 and
             // Substring(1), which drops the first character. A title of one character makes
             // Substring throw.
-            string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         protected ProfileCommon Profile

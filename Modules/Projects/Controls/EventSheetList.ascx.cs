@@ -744,13 +744,11 @@ namespace Modules.Projects.Controls {
         /// </summary>
         private string GetFileName() {
             Objects.Commun.Commun.ClearTemp(Page.User.Identity.Name);
-            string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath() {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/EventReportList.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/EventReportList.rpt");
         }
 
         /// <summary>
@@ -759,8 +757,7 @@ namespace Modules.Projects.Controls {
         /// </summary>
         private string GetTitle() {
             string keyCode = Objects.Commun.Commun.EVENTFICHETREAT + "01";
-            string title = ProjectCode + " : " + BLL.CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
-            return title;
+            return ProjectCode + " : " + BLL.CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
         }
 
         /// <summary>
@@ -846,13 +843,11 @@ namespace Modules.Projects.Controls {
         }
 
         private string GetFilterLabel() {
-            string filterLabel = "";
-            return filterLabel;
+            return "";
         }
 
         private string GetFilterLabelForPDF() {
-            string filterLabel = "";
-            return filterLabel;
+            return "";
         }
 
         /// <summary>

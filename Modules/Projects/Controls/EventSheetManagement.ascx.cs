@@ -1423,8 +1423,7 @@ namespace Modules.Projects.Controls
         private string GetFileName()
         {
             Objects.Commun.Commun.ClearTemp(Page.User.Identity.Name);
-            string Name = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return Name;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         #endregion Events

@@ -967,14 +967,12 @@ namespace Modules.Projects.Controls
 
         private string GetFilterLabel()
         {
-            string FilterLabel = "";
-            return FilterLabel;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string FilterLabelForPDF = "";
-            return FilterLabelForPDF;
+            return "";
         }
         #endregion
 

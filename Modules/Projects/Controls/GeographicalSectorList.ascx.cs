@@ -406,14 +406,12 @@ namespace Modules.Projects.Controls
         {
             Objects.Commun.Commun.ClearTemp(Page.User.Identity.Name);
 
-            string strFileName = Page.User.Identity.Name + "_" + Page.Title.Substring((Page.Title.LastIndexOf(':') + 2));
-            return strFileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring((Page.Title.LastIndexOf(':') + 2));
         }
 
         private string GetPath()
         {
-            string strPath = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/GeographicalSectorsList.rpt");
-            return strPath;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/GeographicalSectorsList.rpt");
         }
 
         /// <summary>
@@ -422,8 +420,7 @@ namespace Modules.Projects.Controls
         private string GetTitle()
         {
             string strRefTreatCode = Objects.Commun.Commun.GEOGRAPHICALSECTORTREAT + "01";
-            string strTitle = CommunManager.ReferencesGetLabel("KeyCode", strRefTreatCode, "SIMEDITION", Profile.Culture);
-            return strTitle;
+            return CommunManager.ReferencesGetLabel("KeyCode", strRefTreatCode, "SIMEDITION", Profile.Culture);
         }
 
         private List<EditionFilter> LstGeographicalSectorsFilter()

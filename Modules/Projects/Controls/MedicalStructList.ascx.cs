@@ -486,21 +486,18 @@ Commun.MEDICALSTRUCTTREAT, Page.User.Identity.Name, Profile.Culture);
             // colon, skipping the colon and the space after it. For example, "List : Structs"
             // becomes "user_Structs". This assumes the title has a colon followed by at least one
             // character.
-            string name = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':')+2);
-            return name;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':')+2);
         }
 
         private string GetPath()   
         {
-            string filepath = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"] + "/Reports/Projects/MedicalStructList.rpt");
-            return filepath;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"] + "/Reports/Projects/MedicalStructList.rpt");
         }
 
         private string GetTitle()
         {
             string key = Commun.MEDICALSTRUCTTREAT + "01";
-            string value = BLL.CommunManager.ReferencesGetLabel("KeyCode", key, "SIMEDITION",Profile.Culture);
-            return value;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", key, "SIMEDITION",Profile.Culture);
         }
 
         /// <summary>

@@ -1045,13 +1045,11 @@ namespace Modules.Projects.Controls {
         }
         
         private string GetFilterLabel() {
-            string lblFilters = "";
-            return lblFilters;
+            return "";
         }
         
         private string GetFilterLabelForPDF() {
-            string prs_label = "";
-            return prs_label;
+            return "";
         }
         
         protected void ImgBtnFilter1_Click(object sender, System.Web.UI.ImageClickEventArgs e) {

@@ -334,20 +334,17 @@ namespace Modules.Projects.Controls
 		private string GetFileName()
 		{
 			Objects.Commun.Commun.ClearTemp(Page.User.Identity.Name);
-			string title = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-			return title;
+			return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
 		}
 		private string GetPath()
 		{
-			string path = HttpContext.Current.Server.MapPath("/" + this.Session["SitePath"].ToString() + "/Reports/Projects/DocumentList.rpt");
-			return path;
+			return HttpContext.Current.Server.MapPath("/" + this.Session["SitePath"].ToString() + "/Reports/Projects/DocumentList.rpt");
 		}
 		private string GetTitle()
 		{
 			// Report title is the edition label followed by the label of the selected project.
 			string key = Objects.Commun.Commun.MANGEMENTDOCTRAIT + "01";
-			string title = BLL.CommunManager.ReferencesGetLabel("KeyCode", key, "SIMEDITION", this.Profile.Culture) + " " + BLL.CommunManager.ReferencesGetLabel("KeyCode", this.drpProject.SelectedValue, "Reference", this.Profile.Culture);
-			return title;
+			return BLL.CommunManager.ReferencesGetLabel("KeyCode", key, "SIMEDITION", this.Profile.Culture) + " " + BLL.CommunManager.ReferencesGetLabel("KeyCode", this.drpProject.SelectedValue, "Reference", this.Profile.Culture);
 		}
 		private List<Objects.Editions.EditionFilter> LstDocumentsFilter()
 		{
@@ -420,13 +417,11 @@ namespace Modules.Projects.Controls
 		}
 		private string GetFilterLabel()
 		{
-			string result = "";
-			return result;
+			return "";
 		}
 		private string GetFilterLabelForPDF()
 		{
-			string result = "";
-			return result;
+			return "";
 		}
 		protected void MDocuments_MenuItemClick(object sender, skmMenu.MenuItemClickEventArgs e)
 		{

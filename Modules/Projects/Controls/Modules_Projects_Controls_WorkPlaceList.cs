@@ -491,19 +491,16 @@ namespace Modules.Projects.Controls {
             // and the character after it. For example, "Menu: Work places" gives "user_Work
             // places". With no ':', only the first character is skipped. A title that ends in ':'
             // makes Substring throw.
-            string fileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath() {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"] + "/Reports/Projects/WorkPlaceList.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"] + "/Reports/Projects/WorkPlaceList.rpt");
         }
 
         private string GetTitle() {
             string keyCode = Objects.Commun.Commun.WORKPLACETREAT + "01";
-            string title = BLL.CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
-            return title;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
         }
 
         private List<Objects.Editions.EditionFilter> LstFilter() {

@@ -689,21 +689,18 @@ namespace Modules.Projects.Controls
             // Takes the page title text after the last ':' and skips the colon and the following
             // space. For example, "Projects : Actors" gives "user_Actors". With no ':' in the
             // title, LastIndexOf returns -1 and the first character is dropped.
-            string name = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return name;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
         private string GetPath()
         {
-            string picturepath = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProjectInterveningList.rpt");
-            return picturepath;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProjectInterveningList.rpt");
         }
         private string GetTitle()
         {
             // The report label key is the treatment code followed by "01", and the project code is
             // appended to the title.
             string keyCode = Objects.Commun.Commun.PRJINTERVENINGTREAT + "01";
-            string title = BLL.CommunManager.ReferencesGetLabel("KeyCode", keyCode,"SIMEDITION", Profile.Culture) + " : " + ProjectCode;
-            return title;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", keyCode,"SIMEDITION", Profile.Culture) + " : " + ProjectCode;
         }
 
         /// <summary>
@@ -821,8 +818,7 @@ namespace Modules.Projects.Controls
         /// </summary>
         private string GetFilterLabel()
         {
-            string filterLabel = "";
-            return filterLabel;
+            return "";
         }
 
         /// <summary>
@@ -830,8 +826,7 @@ namespace Modules.Projects.Controls
         /// </summary>
         private string GetFilterLabelForPDF()
         {
-            string filterLabel = "";
-            return filterLabel;
+            return "";
         }
 
         #endregion

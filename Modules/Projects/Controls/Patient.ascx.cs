@@ -1162,8 +1162,7 @@ namespace Modules.Projects.Controls
             Commun.ClearTemp(this.Page.User.Identity.Name);
 
             //Nom du fichier.
-            string strFileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return strFileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         /// <summary>
@@ -1175,8 +1174,7 @@ namespace Modules.Projects.Controls
             ///<summary>
             ///Chemin du rapport
             /// </summary>
-            string Path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/PatientList.rpt");
-            return Path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/PatientList.rpt");
         }
 
         /// <summary>
@@ -1186,8 +1184,7 @@ namespace Modules.Projects.Controls
         private string GetTitle()
         {
             string strCodePage = Commun.PATIENTMANAGERTREAT + "01";
-            string strCodeRapport = BLL.CommunManager.ReferencesGetLabel("KeyCode",strCodePage,"SIMEDITION",Profile.Culture);
-            return strCodeRapport;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode",strCodePage,"SIMEDITION",Profile.Culture);
         }
 
         /// <summary>
@@ -1243,16 +1240,14 @@ namespace Modules.Projects.Controls
         
         private string GetFilterLabel()
         {
-            string strLabel = "";
-            return strLabel;
+            return "";
         }
         /// <summary>
         /// Tableau de Filtre pour le PDF.
         /// **/
         private string GetFilterLabelForPDF()
         {
-            string strLabel = "";
-            return strLabel;
+            return "";
         }        
         
         #endregion

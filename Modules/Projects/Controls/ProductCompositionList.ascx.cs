@@ -356,21 +356,18 @@ namespace Modules.Projects.Controls
                 // The file name takes the page title from two characters after its last ':'. A
                 // title such as "X: Compositions" gives "user_Compositions". With no ':',
                 // LastIndexOf returns -1, so the first character is skipped.
-                string fileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-                return fileName;
+                return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
             }
         }
 
         private string GetPath()
         {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProductCompositionList.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProductCompositionList.rpt");
         }
         private string GetTitle()
         {
             string key = Objects.Commun.Commun.COMPOSITIONTREAT + "01";
-            string title = BLL.CommunManager.ReferencesGetLabel("KeyCode", key, "SIMEDITION", Profile.Culture);
-            return title;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", key, "SIMEDITION", Profile.Culture);
         }
         private List<EditionFilter> LstFilter()
         {
@@ -402,14 +399,12 @@ namespace Modules.Projects.Controls
         }
         private string GetFilterLabel()
         {
-            string lblWhere = "";
-            return lblWhere;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string lblWhereForPDF = "";
-            return lblWhereForPDF;
+            return "";
         }
         protected void MProductComposition_MenuItemClick(object sender, skmMenu.MenuItemClickEventArgs e)
         {

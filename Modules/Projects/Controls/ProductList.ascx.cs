@@ -409,14 +409,12 @@ namespace Modules.Projects.Controls
             // The file name is the user name plus the part of the page title after the last ':'
             // and its following character. A title without ':' keeps the whole title from its
             // second character on.
-            string FileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return FileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string report = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProductsList.rpt");
-            return report;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProductsList.rpt");
         }
 
         /// <summary>
@@ -426,8 +424,7 @@ namespace Modules.Projects.Controls
         private string GetTitle()
         {
             string keyCode = Commun.PRODUCTTREAT + "01";
-            string strTitle = CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
-            return strTitle;
+            return CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
         }
 
         private List<EditionFilter> LstProductsFilter()
@@ -521,14 +518,12 @@ namespace Modules.Projects.Controls
 
         private string GetFilterLabel()
         {
-            string strFilter = "";
-            return strFilter;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string strFilter = "";
-            return strFilter;
+            return "";
         }
 
         #region Menu_Product

@@ -221,21 +221,18 @@ namespace Modules.Projects.Controls
         private string GetFileName()
         {
             Commun.ClearTemp(Page.User.Identity.Name);
-            string filename = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return filename;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProjectActors.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProjectActors.rpt");
         }
 
         private string GetTitle()
         {
             string strKeyCode = Commun.PROJECTTREAT + "01";
-            string strTitle = BLL.CommunManager.ReferencesGetLabel("KeyCode", strKeyCode, "SIMEDITION", Profile.Culture);
-            return strTitle;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", strKeyCode, "SIMEDITION", Profile.Culture);
         }
 
         private List<EditionFilter> LstFilter()
@@ -267,14 +264,12 @@ namespace Modules.Projects.Controls
 
         private string GetFilterLabel()
         {
-            string strLabel = "";
-            return strLabel;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string strLabel = "";
-            return strLabel;
+            return "";
         }
         #endregion
 

@@ -604,8 +604,7 @@ namespace Modules.Projects.Controls
             Commun.ClearTemp(this.Page.User.Identity.Name);
             // Builds the file name from the user name and the page title text after the last ':'
             // and the character after it. A title shorter than that makes Substring throw.
-            string strFileName = this.Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return strFileName;
+            return this.Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         /// <summary>
@@ -614,8 +613,7 @@ namespace Modules.Projects.Controls
         /// <returns></returns>
         private string GetPath()
         {
-            string strPath = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProjectsList.rpt");
-            return strPath;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/ProjectsList.rpt");
         }
 
         /// <summary>
@@ -625,8 +623,7 @@ namespace Modules.Projects.Controls
         private string GetTitle()
         {
             string strKeycode = Commun.PROJECTTREAT + "01";
-            string strTitle = CommunManager.ReferencesGetLabel("KeyCode", strKeycode, "SIMEDITION", Profile.Culture);
-            return strTitle;
+            return CommunManager.ReferencesGetLabel("KeyCode", strKeycode, "SIMEDITION", Profile.Culture);
         }
 
         /// <summary>
@@ -746,8 +743,7 @@ namespace Modules.Projects.Controls
         /// <returns></returns>
         private string GetFilterLabel()
         {
-            string strLbl = "";
-            return strLbl;
+            return "";
         }
 
         /// <summary>
@@ -757,8 +753,7 @@ namespace Modules.Projects.Controls
 
         private string GetFilterLabelForPDF()
         {
-            string strLbl = "";
-            return strLbl;
+            return "";
         }
         #endregion Gestion Excel
 

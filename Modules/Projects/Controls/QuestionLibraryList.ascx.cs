@@ -342,22 +342,19 @@ namespace Modules.Projects.Controls
             Commun.ClearTemp(this.Page.User.Identity.Name);
             //récupére le nom de l'utilisateur en cours + le nom de la page
             //utilisé par le crystal report 
-            string _strFileName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return _strFileName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string _strPath = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/QuestionLibrarysList.rpt");
-            return _strPath;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/QuestionLibrarysList.rpt");
         }
 
         private string GetTitle()
         {
             // The report title is looked up under the treatment code with the suffix 01.
             string _strTreatment = Commun.QUESTIONLIBRARYTREAT + "01";
-            string _strTitle = BLL.CommunManager.ReferencesGetLabel("KeyCode", _strTreatment, "SIMEDITION", Profile.Culture);
-            return _strTitle;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", _strTreatment, "SIMEDITION", Profile.Culture);
         }
 
         private List<EditionFilter> LstQuestionFilter()
@@ -441,15 +438,13 @@ namespace Modules.Projects.Controls
         //Avoir le filter de Label
         private string GetFilterLabel()
         {
-            string _strFilterLabel = "";
-            return _strFilterLabel;
+            return "";
         }
 
         //Avoir le Filter pour l'Export PDF
         private string GetFilterLabelForPDF()
         {
-            string _strFilterLabel = "";
-            return _strFilterLabel;
+            return "";
         }
 
         #endregion

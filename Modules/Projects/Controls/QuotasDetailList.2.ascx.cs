@@ -720,8 +720,7 @@ namespace Modules.Projects.Controls {
             // The file name is the user name followed by the text after the last ':' in the page
             // title, skipping one space. For example, "Site: Quotas" gives "user_Quotas". Without
             // a colon, the start index is 1.
-            string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath() {

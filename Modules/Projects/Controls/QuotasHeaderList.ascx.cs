@@ -686,23 +686,18 @@ namespace Modules.Projects.Controls
         private string GetFileName()
         {
             Commun.ClearTemp(this.Page.User.Identity.Name);
-            string normalName = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-
-            return normalName;
+            return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string path = System.Web.HttpContext.Current.Server.MapPath("/" + HttpContext.Current.Session["SitePath"].ToString() + "/Reports/Projects/QuotasHeaderList.rpt");
-            return path;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + HttpContext.Current.Session["SitePath"].ToString() + "/Reports/Projects/QuotasHeaderList.rpt");
         }
 
         private string GetTitle()
         {
             string keycode = Commun.QUOTAMANAGEMENTTREAT + "01";
-            string sformat = CommunManager.ReferencesGetLabel("KeyCode", keycode, "SIMEDITION", Profile.Culture);
-
-            return sformat;
+            return CommunManager.ReferencesGetLabel("KeyCode", keycode, "SIMEDITION", Profile.Culture);
         }
 
         /// <summary>

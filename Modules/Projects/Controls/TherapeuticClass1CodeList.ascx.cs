@@ -211,14 +211,12 @@ namespace Modules.Projects.Controls
             // The title is expected to contain "': '" before the page name; the two characters
             // after the last colon are skipped. With no colon, LastIndexOf gives -1 and the whole
             // title from index 1 is used. A title ending in the colon makes Substring throw.
-            string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string path = Context.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/AllClassifications.rpt");
-            return path;
+            return Context.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/AllClassifications.rpt");
         }
 
         private string GetTitle()
@@ -226,8 +224,7 @@ namespace Modules.Projects.Controls
             // The report title is looked up by key code built from the classification prefix plus
             // "01".
             string id = Commun.CLASSIFICATIONTREAT + "01";
-            string title = CommunManager.ReferencesGetLabel("KeyCode", id, "SIMEDITION", Profile.Culture);
-            return title;
+            return CommunManager.ReferencesGetLabel("KeyCode", id, "SIMEDITION", Profile.Culture);
         }
 
         /// <summary>
@@ -264,14 +261,12 @@ namespace Modules.Projects.Controls
 
         private string GetFilterLabel()
         {
-            string code = "";
-            return code;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string code = "";
-            return code;
+            return "";
         }
 
         #endregion

@@ -418,22 +418,19 @@ namespace Modules.Projects.Controls
             // The part of the page title after the last colon, skipping one space. For "Projects :
             // Events" this gives "Events", and the name becomes "user_Events". With no colon,
             // LastIndexOf gives -1 and the substring starts at index 1.
-            string FileName = Page.User.Identity.Name + "_" + Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-            return FileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string _path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/EventList.rpt");
-            return _path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/EventList.rpt");
         }
 
         private string GetTitle()
         {
             // The report title is looked up by this function code plus the suffix "01".
             string fonction = Commun.EVENTMANAGERTREAT + "01";
-            string _title = CommunManager.ReferencesGetLabel("KeyCode", fonction, "SIMEDITION", Profile.Culture) + " : ";
-            return _title;
+            return CommunManager.ReferencesGetLabel("KeyCode", fonction, "SIMEDITION", Profile.Culture) + " : ";
         }
 
         /// <summary>
@@ -520,8 +517,7 @@ namespace Modules.Projects.Controls
         /// </summary>
         private string GetFilterLabel()
         {
-            string lblTmp = "";
-            return lblTmp;
+            return "";
         }
 
         /// <summary>
@@ -529,8 +525,7 @@ namespace Modules.Projects.Controls
         /// </summary>
         private string GetFilterLabelForPDF()
         {
-            string lblFilter = "";
-            return lblFilter;
+            return "";
         }
 
         #endregion

@@ -415,22 +415,19 @@ namespace Modules.Projects.Controls
             // The file name is the user name plus the page title after its last colon and the
             // space that follows; a title with no colon makes LastIndexOf return -1, so the text
             // from index 1 is used.
-            string strName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return strName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string strPathReports = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/UserReplacementsList.rpt");
-            return strPathReports;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/UserReplacementsList.rpt");
 
         }
 
         private string GetTitle()
         {
             string strCodePrint = Objects.Commun.Commun.USERREPLACEMENSTTREAT + "01";
-            string strTitle = BLL.CommunManager.ReferencesGetLabel("KeyCode", strCodePrint, "SIMEDITION", Profile.Culture);
-            return strTitle;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", strCodePrint, "SIMEDITION", Profile.Culture);
 
         }
 
@@ -535,16 +532,12 @@ namespace Modules.Projects.Controls
 
         private string GetFilterLabel()
         {
-            string strFilter = "";
-            
-            return strFilter;
+            return "";
         }
 
         private string GetFilterLabelForPDF()
         {
-            string strFilter = "";
-
-            return strFilter;
+            return "";
         }
 
 

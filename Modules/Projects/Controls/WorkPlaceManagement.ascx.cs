@@ -90,9 +90,7 @@ namespace Modules.Projects.Controls
         /// <returns>Return an adresss</returns>
         private Addresses GetGeographicalSectorCode()
         {
-            Addresses address = CommunManager.AddressesGet("AdressComplete", DrpDoctor.SelectedValue, "INTERVENING", "", Profile.Culture);
-
-            return address;
+            return CommunManager.AddressesGet("AdressComplete", DrpDoctor.SelectedValue, "INTERVENING", "", Profile.Culture);
         }
 
         /// <summary>Fill the DrpStruct</summary>

@@ -260,16 +260,14 @@ using Objects.Editions;public class Modules_Projects_Controls_Classifications:Sy
         // The file name is the user name, then "_", then the page title text after the last ':'
         // and the space that follows it. For a title "X: Classes" this gives "user_Classes". A
         // title with no ':' keeps everything from its second character on.
-        string str = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') +2);
-        return str;
+        return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') +2);
 
     }
     #endregion
 
     #region "GetPath"
     private string GetPath() {
-        string str = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() +  "/Reports/Projects/"  + "Classifications.rpt");
-        return str;
+        return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() +  "/Reports/Projects/"  + "Classifications.rpt");
     }
 
     #endregion
@@ -280,8 +278,7 @@ using Objects.Editions;public class Modules_Projects_Controls_Classifications:Sy
         // The report title is looked up under the treatment code followed by "01", in the
         // SIMEDITION references.
         string keyCode = Objects.Commun.Commun.CLASSIFICATIONTREAT + "01";
-        string strTtitle = BLL.CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
-        return strTtitle;
+        return BLL.CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
     }
 
     #endregion
@@ -319,16 +316,14 @@ using Objects.Editions;public class Modules_Projects_Controls_Classifications:Sy
 
     #region "GetFilterLabel"
     private string GetFilterLabel() {
-        string txt="";        
-        return txt;
+        return "";
     }
 
     #endregion
 
     #region "GetFilterLablelForPdf"
     private string GetFilterLabelForPDF() {
-        string txt = "";
-        return txt;
+        return "";
     }
 
     #endregion

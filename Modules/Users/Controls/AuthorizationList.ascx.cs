@@ -253,22 +253,18 @@ public partial class Modules_Users_Controls_AuthorizationList : System.Web.UI.Us
     private string GetFileName()
     {
         Commun.ClearTemp(this.Page.User.Identity.Name);
-        string filename = this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
-        return filename;
+        return this.Page.User.Identity.Name + "_" + this.Page.Title.Substring(this.Page.Title.LastIndexOf(':') + 2);
     }
 
     private string GetPath()
     {
-        string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Users/AuthorizationsList.rpt");
-        return path;
+        return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Users/AuthorizationsList.rpt");
     }
 
     private string GetTitle()
     {
         string treatmentcode = Commun.AUTHORIZATIONTRAIT + "01";
-        string title = DrpModule.SelectedItem.Text + " : " + CommunManager.ReferencesGetLabel("KeyCode", treatmentcode, "SIMEDITION", Profile.Culture) + " : " + CommunManager.ReferencielsGetLabel("KeyCode", ProfileCode, "PROFILE");
-
-        return title;
+        return DrpModule.SelectedItem.Text + " : " + CommunManager.ReferencesGetLabel("KeyCode", treatmentcode, "SIMEDITION", Profile.Culture) + " : " + CommunManager.ReferencielsGetLabel("KeyCode", ProfileCode, "PROFILE");
     }
 
     private List<EditionFilter> LstAuthorizationFilter()

@@ -277,22 +277,19 @@ namespace Modules.Users.Controls
             // The file name takes the page title from two characters after its last ':'. For
             // example, "Users : Connected" gives "Connected". If the title ends at the colon or
             // one character after it, Substring throws.
-            string filename = Page.User.Identity.Name + "_" + this.Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return filename;
+            return Page.User.Identity.Name + "_" + this.Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
 
         private string GetPath()
         {
-            string path = System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Users/ConnectedUser.rpt");
-            return path;
+            return System.Web.HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Users/ConnectedUser.rpt");
         }
 
         private string GetTitle()
         {
             // The report title is looked up by a key made from the shared prefix plus "01".
             string Id = Commun.CONNECTIONTRAIT + "01";
-            string title = BLL.CommunManager.ReferencesGetLabel("KeyCode", Id, "SIMEDITION", Profile.Culture);
-            return title;
+            return BLL.CommunManager.ReferencesGetLabel("KeyCode", Id, "SIMEDITION", Profile.Culture);
         }
 
         private List<Objects.Editions.EditionFilter> LstUsersFilter()

@@ -532,25 +532,19 @@ public partial class Modules_Users_Controls_UserList : UserControl, Objects.User
         // Takes the page title text after the last colon, skipping the colon and the space after
         // it. For example, "Admin: Users" gives "Users", so the file becomes "<login>_Users". This
         // relies on the title having a ": " separator.
-        string FileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-
-        return FileName;
+        return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
     }
 
     private string GetPath()
     {
-        string ReportPath = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Users/UsersList.rpt");
-
-        return ReportPath;
+        return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Users/UsersList.rpt");
     }
 
     private string GetTitle()
     {
         string strKeyCode = Commun.USERTRAIT + "01";
 
-        string Title = CommunManager.ReferencesGetLabel("KeyCode", strKeyCode, "SIMEDITION", Profile.Culture);
-
-        return Title;
+        return CommunManager.ReferencesGetLabel("KeyCode", strKeyCode, "SIMEDITION", Profile.Culture);
     }
 
     private List<EditionFilter> LstUsersFilter()
