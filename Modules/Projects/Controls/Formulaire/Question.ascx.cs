@@ -54,7 +54,6 @@ namespace Modules.Projects.Controls.Formulaire
         {
             #region "Chargement des informations"
 
-            //--- modification de l'affichage : voir les tickets #7340 et #7175
             string strEnabled = "false";
             // The rules are checked in order and the first match wins: a visibility code of "1", a
             // project that is not published, or a header type other than ManageObjDerived all
