@@ -201,7 +201,7 @@ namespace Modules.Commun.Controls
                 // unchanged.
                 switch (numControl)
                 {
-                    case 0:
+                    case (int)Objects.Commun.Commun.Control.Detail:
                         PnlDetail.Visible = true;
                         break;
                 }
@@ -222,7 +222,7 @@ namespace Modules.Commun.Controls
             switch (e.CommandName)
             {
                 case "Detail":
-                    Session["ParameterDetailNumControl"] = 0;
+                    Session["ParameterDetailNumControl"] = (int)Objects.Commun.Commun.Control.Detail;
                     CheckMenu((int)Session["ParameterDetailNumControl"]);
                     break;
 

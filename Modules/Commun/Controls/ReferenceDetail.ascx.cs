@@ -221,7 +221,7 @@ namespace Modules.Commun.Controls
                 // unchanged.
                 switch (numControl)
                 {
-                    case 0:
+                    case (int)Objects.Commun.Commun.Control.Detail:
                         PnlDetail.Visible = true;
                         break;
                 }
@@ -242,7 +242,7 @@ namespace Modules.Commun.Controls
             switch (e.CommandName)
             {
                 case "Detail":
-                    Session["ReferenceDetailNumControl"] = 0;
+                    Session["ReferenceDetailNumControl"] = (int)Objects.Commun.Commun.Control.Detail;
                     CheckMenu((int)Session["ReferenceDetailNumControl"]);
                     break;
 

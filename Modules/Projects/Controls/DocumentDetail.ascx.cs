@@ -188,7 +188,7 @@ namespace Modules.Projects.Controls
 
         private void CheckMenu(int numControl)
         {
-            if (numControl == 0 )
+            if (numControl == (int)Objects.Commun.Commun.Control.Detail)
             {
                 PnlDetail.Visible = true;
             }
@@ -217,7 +217,7 @@ namespace Modules.Projects.Controls
             {
                 case "Detail":
                     {
-                        Session["DocumentDetailNumControl"] = 0;
+                        Session["DocumentDetailNumControl"] = (int)Objects.Commun.Commun.Control.Detail;
                         CheckMenu((int)Session["DocumentDetailNumControl"]);
                         break;
                     }
