@@ -197,9 +197,9 @@ namespace Objects.Projects
                         result = parsedDateModifiedDate1.CompareTo(x.ModifiedDate);
                         break;
                     case "LastUpdate":
-                        System.DateTime strLastUpdateBefore1 = y.LastUpdate;
-                        DateTime strLastUpdateAfter1 = DateTime.Parse(strLastUpdateBefore1.ToString());
-                        result = strLastUpdateAfter1.CompareTo(x.LastUpdate);
+                        System.DateTime dateLastUpdate1 = y.LastUpdate;
+                        DateTime parsedDateLastUpdate1 = DateTime.Parse(dateLastUpdate1.ToString());
+                        result = parsedDateLastUpdate1.CompareTo(x.LastUpdate);
                         break;
                     // Unknown column names leave result at 0. Add a case here when a new grid
                     // column becomes sortable, or that column silently stops ordering.
@@ -354,9 +354,9 @@ namespace Objects.Projects
                         result = parsedDateModifiedDate2.CompareTo(y.ModifiedDate);
                         break;
                     case "LastUpdate":
-                        System.DateTime strLastUpdateBefore2 = x.LastUpdate;
-                        DateTime strLastUpdateAfter2 = DateTime.Parse(strLastUpdateBefore2.ToString());
-                        result = strLastUpdateAfter2.CompareTo(y.LastUpdate);
+                        System.DateTime dateLastUpdate2 = x.LastUpdate;
+                        DateTime parsedDateLastUpdate2 = DateTime.Parse(dateLastUpdate2.ToString());
+                        result = parsedDateLastUpdate2.CompareTo(y.LastUpdate);
                         break;
                     // As above, unknown column names give 0 for every pair.
                     default:

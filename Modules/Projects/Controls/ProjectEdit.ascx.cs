@@ -597,9 +597,9 @@ namespace Modules.Projects.Controls
                                               RowByPage,
                                              (Int32)Session["ProjectCurrentIndex"]);
 
-            Project Oprev;
-            // Oprev is read after the update, so it holds the values as they are now stored.
-            Oprev = ProjectManager.ProjectsGet("ProjectCode", projectCode, "", Profile.Culture);
+            Project savedProject;
+            // savedProject is read after the update, so it holds the values as they are now stored.
+            savedProject = ProjectManager.ProjectsGet("ProjectCode", projectCode, "", Profile.Culture);
 
             // Og is the session list entry at the same position that Save used.
             Og = CurrentViewList[index];
@@ -615,41 +615,41 @@ namespace Modules.Projects.Controls
             // Each trace part is filled only when the two values differ, in the form "list
             // value-->stored value"; unchanged fields stay empty, so their label is still written
             // with nothing after it.
-            if (Oprev.LaunchDateLabel != Og.LaunchDateLabel)
+            if (savedProject.LaunchDateLabel != Og.LaunchDateLabel)
             {
-                LaunchDateLabel = Og.LaunchDateLabel + "-->" + Oprev.LaunchDateLabel;
+                LaunchDateLabel = Og.LaunchDateLabel + "-->" + savedProject.LaunchDateLabel;
             }
-            if (Oprev.StatusLabel != Og.StatusLabel)
+            if (savedProject.StatusLabel != Og.StatusLabel)
             {
-                StatusLabel = Og.StatusLabel + "-->" + Oprev.StatusLabel;
+                StatusLabel = Og.StatusLabel + "-->" + savedProject.StatusLabel;
             }
-            if (Oprev.ProjectManagerFullName != Og.ProjectManagerFullName)
+            if (savedProject.ProjectManagerFullName != Og.ProjectManagerFullName)
             {
-                ManagerFullName = Og.ProjectManagerFullName + "-->" + Oprev.ProjectManagerFullName;
+                ManagerFullName = Og.ProjectManagerFullName + "-->" + savedProject.ProjectManagerFullName;
             }
-            if (Oprev.TimingFrequencyLabel != Og.TimingFrequencyLabel)
+            if (savedProject.TimingFrequencyLabel != Og.TimingFrequencyLabel)
             {
-                TimingFrequencyLabel = Og.TimingFrequencyLabel + "-->" + Oprev.TimingFrequencyLabel;
+                TimingFrequencyLabel = Og.TimingFrequencyLabel + "-->" + savedProject.TimingFrequencyLabel;
             }
-            if (Oprev.ProjectLabel != Og.ProjectLabel)
+            if (savedProject.ProjectLabel != Og.ProjectLabel)
             {
-                Label = Og.ProjectLabel + "-->" + Oprev.ProjectLabel;
+                Label = Og.ProjectLabel + "-->" + savedProject.ProjectLabel;
             }
-            if (Oprev.ProductCode != Og.ProductCode)
+            if (savedProject.ProductCode != Og.ProductCode)
             {
-                ProductCode = Og.ProductCode + "-->" + Oprev.ProductCode;
+                ProductCode = Og.ProductCode + "-->" + savedProject.ProductCode;
             }
-            if (Oprev.UnitCapacity != Og.UnitCapacity)
+            if (savedProject.UnitCapacity != Og.UnitCapacity)
             {
-                UnitCapacity = Og.UnitCapacity + "-->" + Oprev.UnitCapacity;
+                UnitCapacity = Og.UnitCapacity + "-->" + savedProject.UnitCapacity;
             }
-            if (Oprev.ProportioningTypeLabel != Og.ProportioningTypeLabel)
+            if (savedProject.ProportioningTypeLabel != Og.ProportioningTypeLabel)
             {
-                ProportioningTypeLabel = Og.ProportioningTypeLabel + "-->" + Oprev.ProportioningTypeLabel;
+                ProportioningTypeLabel = Og.ProportioningTypeLabel + "-->" + savedProject.ProportioningTypeLabel;
             }
             // Eight label/value pairs separated by commas; the argument order in String.Format
             // below must follow these placeholders.
-            String strrr = "{0} :{1} ," +
+            String traceFormat = "{0} :{1} ," +
                                    "{2} :{3} ," +
                                    "{4} :{5} ," +
                                    "{6} :{7} ," +
@@ -657,9 +657,9 @@ namespace Modules.Projects.Controls
                                    "{10} :{11} ," +
                                    "{12} :{13} ," +
                                    "{14} :{15}";
-            String TraceSaveCase = String.Format(strrr, Resources.Projects.LblCode, Label, Resources.Commun.LblAt, LaunchDateLabel, Resources.Projects.LblStatus, StatusLabel, Resources.Projects.LblProjectManager, ManagerFullName, Resources.Projects.LblTimingFrequency, TimingFrequencyLabel, Resources.Projects.LblProduct, ProductCode, Resources.Projects.LblUnitCapacity, UnitCapacity, Resources.Projects.LblProportioningType, ProportioningTypeLabel); ;
+            String TraceSaveCase = String.Format(traceFormat, Resources.Projects.LblCode, Label, Resources.Commun.LblAt, LaunchDateLabel, Resources.Projects.LblStatus, StatusLabel, Resources.Projects.LblProjectManager, ManagerFullName, Resources.Projects.LblTimingFrequency, TimingFrequencyLabel, Resources.Projects.LblProduct, ProductCode, Resources.Projects.LblUnitCapacity, UnitCapacity, Resources.Projects.LblProportioningType, ProportioningTypeLabel); ;
             // Enregistrer la trace de la modification du projet
-            Objects.Commun.Commun.CreateTrace("2", "2", TraceSaveCase, Oprev.ProjectCode, "", "", "");
+            Objects.Commun.Commun.CreateTrace("2", "2", TraceSaveCase, savedProject.ProjectCode, "", "", "");
         }
         #endregion
         #region Navigation : sélectionner suivant, précédent ,début ,fin

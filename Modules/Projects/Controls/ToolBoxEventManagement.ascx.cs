@@ -606,14 +606,14 @@ namespace Modules.Projects.Controls
         /// </summary>
         private void FillHeader()
         {
-            Project lstTmpProject = new Project();
-            lstTmpProject = ProjectManager.ProjectsGet("ProjectCode", DrpProject.SelectedValue, "", Profile.Culture);
+            Project selectedProject = new Project();
+            selectedProject = ProjectManager.ProjectsGet("ProjectCode", DrpProject.SelectedValue, "", Profile.Culture);
 
-            ImgProject.ImageUrl = "~/Modules/Commun/WebUI/ParameterPhoto.aspx?NumTraitement=ImgProject&ProjectCode=" + lstTmpProject.ProjectCode + "&ProductCode=" + lstTmpProject.ProductCode;
-            LblDataProduct.Text = lstTmpProject.ProductLabel;
-            LblDataResponsible.Text = lstTmpProject.ProjectManagerFullName;
-            LblDataLaunchDate.Text = lstTmpProject.LaunchDate.ToShortDateString();
-            LblDataStatusLabel.Text = lstTmpProject.StatusLabel;
+            ImgProject.ImageUrl = "~/Modules/Commun/WebUI/ParameterPhoto.aspx?NumTraitement=ImgProject&ProjectCode=" + selectedProject.ProjectCode + "&ProductCode=" + selectedProject.ProductCode;
+            LblDataProduct.Text = selectedProject.ProductLabel;
+            LblDataResponsible.Text = selectedProject.ProjectManagerFullName;
+            LblDataLaunchDate.Text = selectedProject.LaunchDate.ToShortDateString();
+            LblDataStatusLabel.Text = selectedProject.StatusLabel;
 
             LblDataProduct.UpdateAfterCallBack = true;
             LblDataResponsible.UpdateAfterCallBack = true;

@@ -120,11 +120,11 @@ namespace Modules.Projects.Controls
         private void FillDrpIntervening()
         {
             // Every user is listed by name, and each item's value is the user's InterveningKey.
-            var ds = UserManager.UsersList("All", string.Empty, Profile.Culture);
+            var users = UserManager.UsersList("All", string.Empty, Profile.Culture);
             DrpInterveningName.Items.Clear();
-            foreach (User byUsers in ds)
+            foreach (User user in users)
             {
-                ListItem newItem = new ListItem(byUsers.UserName, byUsers.InterveningKey);
+                ListItem newItem = new ListItem(user.UserName, user.InterveningKey);
                 DrpInterveningName.Items.Add(newItem);
             }
 
@@ -139,11 +139,11 @@ namespace Modules.Projects.Controls
             // The access list leaves out whoever is selected in the first list, so a user cannot
             // be made to inherit their own access. On first load this depends on
             // FillDrpIntervening having run first. If SelectedValue is empty, no user is left out.
-            var ds = UserManager.UsersList("All", string.Empty, Profile.Culture);
+            var users = UserManager.UsersList("All", string.Empty, Profile.Culture);
             DrpAccesName.Items.Clear();
-            foreach (User byUsers in ds)
+            foreach (User user in users)
             {
-                ListItem newItem = new ListItem(byUsers.UserName, byUsers.InterveningKey);
+                ListItem newItem = new ListItem(user.UserName, user.InterveningKey);
                 // Items are compared by key, not by name, so two users with the same name are
                 // still both listed.
                 if (newItem.Value != DrpInterveningName.SelectedValue)

@@ -381,21 +381,21 @@ using Objects.Editions;public class Modules_Projects_Controls_Classifications:Sy
        // The right is checked again on the server, for the same reason as the unlink handler.
        if (!this.HasUpdateAuthorization()) return;
 
-       Classification lstTemp;
+       Classification classification;
         //Loop for selected item in the first ListBox
         foreach (ListItem obj in this.LstTherapeuticClass2.Items) {
 
             if (obj.Selected == true) {
                 //Ajouter
-                lstTemp = new Classification();
-                lstTemp.TherapeuticClass1Code = this.TherapeuticClass1Code;
-                lstTemp.TherapeuticClass2Code = obj.Value;
-                lstTemp.CreatedDate = System.DateTime.Now;
-                lstTemp.CreatedBy = this.Page.User.Identity.Name;
-                lstTemp.ModifiedDate = System.DateTime.Now;
-                lstTemp.ModifiedBy = this.Page.User.Identity.Name;
-                lstTemp.LastUpdate = System.DateTime.Now;
-                BLL.ProjectManager.ClassificationInsert("Insert", lstTemp);
+                classification = new Classification();
+                classification.TherapeuticClass1Code = this.TherapeuticClass1Code;
+                classification.TherapeuticClass2Code = obj.Value;
+                classification.CreatedDate = System.DateTime.Now;
+                classification.CreatedBy = this.Page.User.Identity.Name;
+                classification.ModifiedDate = System.DateTime.Now;
+                classification.ModifiedBy = this.Page.User.Identity.Name;
+                classification.LastUpdate = System.DateTime.Now;
+                BLL.ProjectManager.ClassificationInsert("Insert", classification);
             }
         }
 
