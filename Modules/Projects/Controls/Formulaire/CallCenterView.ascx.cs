@@ -319,7 +319,7 @@ namespace Modules.Projects.Controls.Formulaire
         /// </summary>
         protected void Page_Load(object sender, EventArgs e)
         {
-            //On effectue ici tout ce qui n'a pas besoin d'être effectué en cas d'antihem postback          
+            //On effectue ici tout ce qui n'a pas besoin d'être effectué en cas de postback Anthem          
 
             if (!Page.IsPostBack)
             {
