@@ -28,7 +28,7 @@ namespace Objects.Commun
     /// </summary>
     public int Compare(Intervening x, Intervening y)
     {
-      int num = 0;
+      int result = 0;
       // Only the exact text "Ascending" selects ascending. Any other direction value sorts
       // descending.
       if (_sortDirection == SortDirection.Ascending.ToString())
@@ -36,58 +36,58 @@ namespace Objects.Commun
         switch (_sortColumn)
         {
           case "InterveningKey":
-            num = string.Compare(x.InterveningKey, y.InterveningKey, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.InterveningKey, y.InterveningKey, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "Name":
-            num = string.Compare(x.Name, y.Name, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.Name, y.Name, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "FirstName":
-            num = string.Compare(x.FirstName, y.FirstName, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.FirstName, y.FirstName, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "FunctionLabel":
-            num = string.Compare(x.FunctionLabel, y.FunctionLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.FunctionLabel, y.FunctionLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "SpecialityLabel":
-            num = string.Compare(x.SpecialityLabel, y.SpecialityLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.SpecialityLabel, y.SpecialityLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "InterveningTypeLabel":
-            num = string.Compare(x.InterveningTypeLabel, y.InterveningTypeLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.InterveningTypeLabel, y.InterveningTypeLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           // ConfidentialInformation is compared as ordinary text, ignoring case.
           case "ConfidentialInformation":
-            num = string.Compare(x.ConfidentialInformation, y.ConfidentialInformation, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.ConfidentialInformation, y.ConfidentialInformation, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "Phone":
-            num = string.Compare(x.Phone, y.Phone, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.Phone, y.Phone, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "GeographicalSectorLabel":
-            num = string.Compare(x.GeographicalSectorLabel, y.GeographicalSectorLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.GeographicalSectorLabel, y.GeographicalSectorLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "Address":
-            num = string.Compare(x.Address, y.Address, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.Address, y.Address, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "Email":
-            num = string.Compare(x.Email, y.Email, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.Email, y.Email, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "ReferencementFlagLabel":
-            num = string.Compare(x.ReferencementFlagLabel, y.ReferencementFlagLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.ReferencementFlagLabel, y.ReferencementFlagLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           // The date is converted to text and parsed back under the current culture before it is
           // compared.
           case "CreatedDate":
             DateTime createdDate1 = x.CreatedDate;
             DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            num = dateTime1.CompareTo(y.CreatedDate);
+            result = dateTime1.CompareTo(y.CreatedDate);
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = x.LastUpdate;
             DateTime dateTime2 = DateTime.Parse(lastUpdate1.ToString());
-            num = dateTime2.CompareTo(y.LastUpdate);
+            result = dateTime2.CompareTo(y.LastUpdate);
             break;
           // This fallback sorts ascending by Name, for example "dupont" before "Martin" because
           // case is ignored.
           default:
-            num = string.Compare(x.Name, y.Name, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.Name, y.Name, StringComparison.InvariantCultureIgnoreCase);
             break;
         }
       }
@@ -98,57 +98,57 @@ namespace Objects.Commun
         switch (_sortColumn)
         {
           case "InterveningKey":
-            num = string.Compare(y.InterveningKey, x.InterveningKey, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.InterveningKey, x.InterveningKey, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "Name":
-            num = string.Compare(y.Name, x.Name, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.Name, x.Name, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "FirstName":
-            num = string.Compare(y.FirstName, x.FirstName, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.FirstName, x.FirstName, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "FunctionLabel":
-            num = string.Compare(y.FunctionLabel, x.FunctionLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.FunctionLabel, x.FunctionLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "SpecialityLabel":
-            num = string.Compare(y.SpecialityLabel, x.SpecialityLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.SpecialityLabel, x.SpecialityLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "InterveningTypeLabel":
-            num = string.Compare(y.InterveningTypeLabel, x.InterveningTypeLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.InterveningTypeLabel, x.InterveningTypeLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "ConfidentialInformation":
-            num = string.Compare(y.ConfidentialInformation, x.ConfidentialInformation, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.ConfidentialInformation, x.ConfidentialInformation, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "Phone":
-            num = string.Compare(y.Phone, x.Phone, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.Phone, x.Phone, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "Email":
-            num = string.Compare(y.Email, x.Email, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.Email, x.Email, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "GeographicalSectorLabel":
-            num = string.Compare(y.GeographicalSectorLabel, x.GeographicalSectorLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.GeographicalSectorLabel, x.GeographicalSectorLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "Address":
-            num = string.Compare(y.Address, x.Address, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.Address, x.Address, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "ReferencementFlagLabel":
-            num = string.Compare(y.ReferencementFlagLabel, x.ReferencementFlagLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.ReferencementFlagLabel, x.ReferencementFlagLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "CreatedDate":
             DateTime createdDate1 = y.CreatedDate;
             DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            num = dateTime1.CompareTo(x.CreatedDate);
+            result = dateTime1.CompareTo(x.CreatedDate);
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = y.LastUpdate;
-            num = DateTime.Parse(lastUpdate1.ToString()).CompareTo(x.LastUpdate);
+            result = DateTime.Parse(lastUpdate1.ToString()).CompareTo(x.LastUpdate);
             break;
           // This fallback sorts descending by Name.
           default:
-            num = string.Compare(y.Name, x.Name, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.Name, x.Name, StringComparison.InvariantCultureIgnoreCase);
             break;
         }
       }
-      return num;
+      return result;
     }
   }
 }

@@ -27,7 +27,7 @@ namespace Objects.Interfaces
         /// </summary>
         public int Compare(Task x, Task y)
         {
-            int num = 0;
+            int result = 0;
             // Only the exact, case-sensitive text "Ascending" sorts ascending. Any other value
             // sorts descending.
             if (_sortDirection == SortDirection.Ascending.ToString())
@@ -37,42 +37,42 @@ namespace Objects.Interfaces
                     case "LunchCode":
                         // Text columns ignore case under the invariant culture. Null values sort
                         // before non-null ones.
-                        num = string.Compare(x.LunchCode, y.LunchCode, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(x.LunchCode, y.LunchCode, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LunchLabel":
-                        num = string.Compare(x.LunchLabel, y.LunchLabel, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(x.LunchLabel, y.LunchLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "TaskCode":
-                        num = string.Compare(x.TaskCode, y.TaskCode, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(x.TaskCode, y.TaskCode, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "TaskLabel":
-                        num = string.Compare(x.TaskLabel, y.TaskLabel, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(x.TaskLabel, y.TaskLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ProjectLabel":
-                        num = string.Compare(x.ProjectLabel, y.ProjectLabel, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(x.ProjectLabel, y.ProjectLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "OtherLabel":
-                        num = string.Compare(x.OtherLabel, y.OtherLabel, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(x.OtherLabel, y.OtherLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     // OriginalLastUpdate is a separate column from LastUpdate, and each has its
                     // own case.
                     case "OriginalLastUpdate":
-                        num = DateTime.Compare(x.OriginalLastUpdate, y.OriginalLastUpdate);
+                        result = DateTime.Compare(x.OriginalLastUpdate, y.OriginalLastUpdate);
                         break;
                     case "CreatedDate":
-                        num = DateTime.Compare(x.CreatedDate, y.CreatedDate);
+                        result = DateTime.Compare(x.CreatedDate, y.CreatedDate);
                         break;
                     case "CreatedBy":
-                        num = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        num = DateTime.Compare(x.ModifiedDate, y.ModifiedDate);
+                        result = DateTime.Compare(x.ModifiedDate, y.ModifiedDate);
                         break;
                     case "ModifiedBy":
-                        num = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        num = DateTime.Compare(x.LastUpdate, y.LastUpdate);
+                        result = DateTime.Compare(x.LastUpdate, y.LastUpdate);
                         break;
                 }
             }
@@ -83,44 +83,44 @@ namespace Objects.Interfaces
                 switch (_sortColumn)
                 {
                     case "LunchCode":
-                        num = string.Compare(y.LunchCode, x.LunchCode, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(y.LunchCode, x.LunchCode, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LunchLabel":
-                        num = string.Compare(y.LunchLabel, x.LunchLabel, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(y.LunchLabel, x.LunchLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "TaskCode":
-                        num = string.Compare(y.TaskCode, x.TaskCode, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(y.TaskCode, x.TaskCode, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "TaskLabel":
-                        num = string.Compare(y.TaskLabel, x.TaskLabel, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(y.TaskLabel, x.TaskLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ProjectLabel":
-                        num = string.Compare(y.ProjectLabel, x.ProjectLabel, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(y.ProjectLabel, x.ProjectLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "OtherLabel":
-                        num = string.Compare(y.OtherLabel, x.OtherLabel, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(y.OtherLabel, x.OtherLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "OriginalLastUpdate":
-                        num = DateTime.Compare(y.OriginalLastUpdate, x.OriginalLastUpdate);
+                        result = DateTime.Compare(y.OriginalLastUpdate, x.OriginalLastUpdate);
                         break;
                     case "CreatedDate":
-                        num = DateTime.Compare(y.CreatedDate, x.CreatedDate);
+                        result = DateTime.Compare(y.CreatedDate, x.CreatedDate);
                         break;
                     case "CreatedBy":
-                        num = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        num = DateTime.Compare(y.ModifiedDate, x.ModifiedDate);
+                        result = DateTime.Compare(y.ModifiedDate, x.ModifiedDate);
                         break;
                     case "ModifiedBy":
-                        num = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
+                        result = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        num = DateTime.Compare(y.LastUpdate, x.LastUpdate);
+                        result = DateTime.Compare(y.LastUpdate, x.LastUpdate);
                         break;
                 }
             }
-            return num;
+            return result;
         }
     }
 }

@@ -28,7 +28,7 @@ namespace Objects.Projects
     /// </summary>
     public int Compare(FormArea x, FormArea y)
     {
-      int num = 0;
+      int result = 0;
       // Only the exact text "Ascending" selects this branch. Any other value, including null, runs
       // the else block.
       if (_sortDirection == SortDirection.Ascending.ToString())
@@ -38,41 +38,41 @@ namespace Objects.Projects
           case "ProjectCode":
             // This block passes y before x in every case. Any case added here must follow the same
             // order.
-            num = string.Compare(y.ProjectCode, x.ProjectCode, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.ProjectCode, x.ProjectCode, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "FormCode":
-            num = string.Compare(y.FormCode, x.FormCode, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.FormCode, x.FormCode, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "AreaLabel":
-            num = string.Compare(y.AreaLabel, x.AreaLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.AreaLabel, x.AreaLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           // SequenceArea is compared as an integer, so 2 sorts before 10.
           case "SequenceArea":
             int sequenceArea = y.SequenceArea;
-            num = int.Parse(sequenceArea.ToString()).CompareTo(x.SequenceArea);
+            result = int.Parse(sequenceArea.ToString()).CompareTo(x.SequenceArea);
             break;
           case "CreatedBy":
-            num = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           // The date is converted to text and parsed back under the current culture before it is
           // compared.
           case "CreatedDate":
             DateTime createdDate1 = y.CreatedDate;
             DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            num = dateTime1.CompareTo(x.CreatedDate);
+            result = dateTime1.CompareTo(x.CreatedDate);
             break;
           case "ModifiedBy":
-            num = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "ModifiedDate":
             DateTime modifiedDate1 = y.ModifiedDate;
             DateTime dateTime2 = DateTime.Parse(modifiedDate1.ToString());
-            num = dateTime2.CompareTo(x.ModifiedDate);
+            result = dateTime2.CompareTo(x.ModifiedDate);
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = y.LastUpdate;
             DateTime dateTime3 = DateTime.Parse(lastUpdate1.ToString());
-            num = dateTime3.CompareTo(x.LastUpdate);
+            result = dateTime3.CompareTo(x.LastUpdate);
             break;
         }
       }
@@ -82,41 +82,41 @@ namespace Objects.Projects
         {
           // This block passes x before y in every case, the reverse of the branch above.
           case "ProjectCode":
-            num = string.Compare(x.ProjectCode, y.ProjectCode, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.ProjectCode, y.ProjectCode, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "FormCode":
-            num = string.Compare(x.FormCode, y.FormCode, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.FormCode, y.FormCode, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "AreaLabel":
-            num = string.Compare(x.AreaLabel, y.AreaLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.AreaLabel, y.AreaLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "SequenceArea":
             int sequenceArea = x.SequenceArea;
-            num = int.Parse(sequenceArea.ToString()).CompareTo(y.SequenceArea);
+            result = int.Parse(sequenceArea.ToString()).CompareTo(y.SequenceArea);
             break;
           case "CreatedBy":
-            num = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "CreatedDate":
             DateTime createdDate1 = x.CreatedDate;
             DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            num = dateTime1.CompareTo(y.CreatedDate);
+            result = dateTime1.CompareTo(y.CreatedDate);
             break;
           case "ModifiedBy":
-            num = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "ModifiedDate":
             DateTime modifiedDate1 = x.ModifiedDate;
             DateTime dateTime2 = DateTime.Parse(modifiedDate1.ToString());
-            num = dateTime2.CompareTo(y.ModifiedDate);
+            result = dateTime2.CompareTo(y.ModifiedDate);
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = x.LastUpdate;
-            num = DateTime.Parse(lastUpdate1.ToString()).CompareTo(y.LastUpdate);
+            result = DateTime.Parse(lastUpdate1.ToString()).CompareTo(y.LastUpdate);
             break;
         }
       }
-      return num;
+      return result;
     }
   }
 }

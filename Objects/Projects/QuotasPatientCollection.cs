@@ -29,7 +29,7 @@ namespace Objects.Projects
     /// </summary>
     public int Compare(QuotasPatient x, QuotasPatient y)
     {
-      int num = 0;
+      int result = 0;
       // Only the exact, case-sensitive text "Ascending" selects this branch. Any other value,
       // including null, sorts descending.
       if (_sortDirection == SortDirection.Ascending.ToString())
@@ -39,43 +39,43 @@ namespace Objects.Projects
           case "ProjectCode":
             // Text columns ignore case under the invariant culture. A null value sorts before any
             // non-null value.
-            num = string.Compare(x.ProjectCode, y.ProjectCode, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.ProjectCode, y.ProjectCode, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "PatientCode":
-            num = string.Compare(x.PatientCode, y.PatientCode, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.PatientCode, y.PatientCode, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "DoctorName":
-            num = string.Compare(x.DoctorName, y.DoctorName, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.DoctorName, y.DoctorName, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "FormLabel":
-            num = string.Compare(x.FormLabel, y.FormLabel, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.FormLabel, y.FormLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           // OfferedQuantity is the only numeric column. It is compared by value, not as text, so 9
           // sorts before 10.
           case "OfferedQuantity":
             double offeredQuantity = x.OfferedQuantity;
-            num = double.Parse(offeredQuantity.ToString()).CompareTo(y.OfferedQuantity);
+            result = double.Parse(offeredQuantity.ToString()).CompareTo(y.OfferedQuantity);
             break;
           case "QuotasDate":
-            num = DateTime.Compare(x.QuotasDate, y.QuotasDate);
+            result = DateTime.Compare(x.QuotasDate, y.QuotasDate);
             break;
           case "Comment":
-            num = string.Compare(x.Comment, y.Comment, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.Comment, y.Comment, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "CreatedDate":
-            num = DateTime.Compare(x.CreatedDate, y.CreatedDate);
+            result = DateTime.Compare(x.CreatedDate, y.CreatedDate);
             break;
           case "CreatedBy":
-            num = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "ModifiedDate":
-            num = DateTime.Compare(x.ModifiedDate, y.ModifiedDate);
+            result = DateTime.Compare(x.ModifiedDate, y.ModifiedDate);
             break;
           case "ModifiedBy":
-            num = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "LastUpdate":
-            num = DateTime.Compare(x.LastUpdate, y.LastUpdate);
+            result = DateTime.Compare(x.LastUpdate, y.LastUpdate);
             break;
         }
       }
@@ -86,45 +86,45 @@ namespace Objects.Projects
         switch (_sortColumn)
         {
           case "ProjectCode":
-            num = string.Compare(y.ProjectCode, x.ProjectCode, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.ProjectCode, x.ProjectCode, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "PatientCode":
-            num = string.Compare(y.PatientCode, x.PatientCode, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.PatientCode, x.PatientCode, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "DoctorKey":
-            num = string.Compare(y.DoctorKey, x.DoctorKey, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.DoctorKey, x.DoctorKey, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "FormCode":
-            num = string.Compare(y.FormCode, x.FormCode, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.FormCode, x.FormCode, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "OfferedQuantity":
             double offeredQuantity = y.OfferedQuantity;
-            num = double.Parse(offeredQuantity.ToString()).CompareTo(x.OfferedQuantity);
+            result = double.Parse(offeredQuantity.ToString()).CompareTo(x.OfferedQuantity);
             break;
           case "QuotasDate":
-            num = DateTime.Compare(y.QuotasDate, x.QuotasDate);
+            result = DateTime.Compare(y.QuotasDate, x.QuotasDate);
             break;
           case "Comment":
-            num = string.Compare(y.Comment, x.Comment, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.Comment, x.Comment, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "CreatedDate":
-            num = DateTime.Compare(y.CreatedDate, x.CreatedDate);
+            result = DateTime.Compare(y.CreatedDate, x.CreatedDate);
             break;
           case "CreatedBy":
-            num = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "ModifiedDate":
-            num = DateTime.Compare(y.ModifiedDate, x.ModifiedDate);
+            result = DateTime.Compare(y.ModifiedDate, x.ModifiedDate);
             break;
           case "ModifiedBy":
-            num = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
+            result = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "LastUpdate":
-            num = DateTime.Compare(y.LastUpdate, x.LastUpdate);
+            result = DateTime.Compare(y.LastUpdate, x.LastUpdate);
             break;
         }
       }
-      return num;
+      return result;
     }
   }
 }

@@ -484,8 +484,8 @@ namespace Modules.Projects.Controls
         #region GetTitle
         private string GetTitle()
         {
-            string list = Commun.MANGEMENTDOCTRAIT + "01";
-            string StrList = CommunManager.ReferencesGetLabel("KeyCode", list, "SIMEDITION", Profile.Culture);
+            string keyCode = Commun.MANGEMENTDOCTRAIT + "01";
+            string StrList = CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
             StrList = StrList + " " + RbtnDocType.SelectedItem.Text + " : " + ProjectCode;
             return StrList;
         }

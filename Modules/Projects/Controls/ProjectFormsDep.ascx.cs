@@ -157,14 +157,14 @@ namespace Modules.Projects.Controls
             // An empty result shows only the empty-dependency message, with no header line.
             if (objtreat.Count > 0)
             {
-                List<string> num = new List<string>();
-                num = this.Nummodule(objtreat);
+                List<string> moduleCodes = new List<string>();
+                moduleCodes = this.Nummodule(objtreat);
                 // The label is built as raw HTML. Only treatment labels are HTML-encoded below,
                 // while the resource text and markup are added as they are.
                 this.LblDep.Text = "<span style='color: #993333'><strong>" + Resources.Commun.LblNbUsedTreat + ": </strong></span></BR>";
                 List<Treatment> lsttreat;
 
-                foreach (string item in num)
+                foreach (string item in moduleCodes)
                 {
                     lsttreat = new List<global::Objects.Commun.Treatment>();
                     lsttreat = this.GetTreatmentByModule(objtreat, item);

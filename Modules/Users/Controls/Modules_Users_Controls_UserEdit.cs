@@ -617,8 +617,8 @@ namespace Modules.Users.Controls {
         /// shows the user form again.
         /// </summary>
         protected void DrpProfile_SelectedIndexChanged(object sender, System.EventArgs e) {
-            string num = DrpProfile.SelectedValue;
-            string nkey = num;
+            string selectedProfile = DrpProfile.SelectedValue;
+            string nkey = selectedProfile;
             if (((nkey != null) 
                         && (nkey == "NEW"))) {
                 PnlNewUser.Visible = false;
