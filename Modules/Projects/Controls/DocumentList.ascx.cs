@@ -58,7 +58,7 @@ namespace Modules.Projects.Controls
             }
             set
             {
-                Session["DocumentCurrentViewList"] = (List<Document>)value;
+                Session["DocumentCurrentViewList"] = value;
             }
         }
         #endregion
@@ -470,24 +470,22 @@ namespace Modules.Projects.Controls
             // The file name is the user name plus the page title text after the last colon and the
             // space that follows it. This assumes the title holds a colon followed by at least one
             // more character.
-            string fileName = Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
-            return fileName;
+            return Page.User.Identity.Name + "_" + Page.Title.Substring(Page.Title.LastIndexOf(':') + 2);
         }
         #endregion
 
         #region GetPath
         private string GetPath()
         {
-            string path = HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/DocumentList.rpt");
-            return path;
+            return HttpContext.Current.Server.MapPath("/" + Session["SitePath"].ToString() + "/Reports/Projects/DocumentList.rpt");
         }
         #endregion
 
         #region GetTitle
         private string GetTitle()
         {
-            string list = Commun.MANGEMENTDOCTRAIT + "01";
-            string StrList = CommunManager.ReferencesGetLabel("KeyCode", list, "SIMEDITION", Profile.Culture);
+            string keyCode = Commun.MANGEMENTDOCTRAIT + "01";
+            string StrList = CommunManager.ReferencesGetLabel("KeyCode", keyCode, "SIMEDITION", Profile.Culture);
             StrList = StrList + " " + RbtnDocType.SelectedItem.Text + " : " + ProjectCode;
             return StrList;
         }
