@@ -13,7 +13,7 @@ namespace Modules.Projects.WebUI
 	/// Code-behind for EventManagement.aspx, which shows the project header, event list and event
 	/// detail in three zones linked by two connections.
 	/// </summary>
-	public class Modules_Projects_WebUI_EventManagement: System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
+	public partial class Modules_Projects_WebUI_EventManagement: System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
 	{
 		protected void Page_Load(object sender, EventArgs e)
 		{
