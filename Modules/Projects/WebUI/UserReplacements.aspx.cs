@@ -16,7 +16,7 @@ namespace Modules.Projects.WebUI
     /// Code-behind for UserReplacements.aspx, which shows the replacement list and the replacement
     /// detail joined by a static connection.
     /// </summary>
-    public class Modules_Projects_WebUI_UserReplacements : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
+    public partial class Modules_Projects_WebUI_UserReplacements : System.Web.UI.Page, System.Web.SessionState.IRequiresSessionState
     {
         protected void Page_Load(object sender, EventArgs e)
         {
