@@ -17,19 +17,16 @@ namespace Privetec.Providers {
         /// </summary>
         private static InterfacesProvider _instance = null;
         /// <summary>
-        /// Starts null and is created on first use in Instance.
+        /// Created once and shared by all callers of Instance.
         /// </summary>
-        private static object padLock = null;
+        private static readonly object padLock = new object();
 
 		/// <summary>
         /// Returns an intasnce of the provider type specified in the config file
 		/// </summary>
 		public static InterfacesProvider Instance {
             get {
-                // While _instance is null, each call replaces padLock, so concurrent first callers
-                // can lock different objects.
-                if (_instance == null)
-                    padLock = new object();
+                // All callers lock the same padLock object, so loads do not run concurrently.
 
                 // LoadProvider runs on every access, not just the first; after the first load it
                 // normally returns the cached object.
@@ -84,7 +81,7 @@ namespace Privetec.Providers {
                     string connectionString = ConfigurationManager.ConnectionStrings[connectionStringName].ConnectionString;
 
                     // add the connection string to the provider attributes
-                    providerObj.Attributes.Add("connectionString", connectionString);
+                    providerObj.Attributes["connectionString"] = connectionString;
 
                     // ProviderBase.Initialize throws if called twice on the same object; a new
                     // instance is created on every cache miss, so this runs once per instance.
