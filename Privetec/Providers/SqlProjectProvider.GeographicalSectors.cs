@@ -51,7 +51,7 @@ namespace Privetec.Providers
             // the procedure name. Other exceptions reach the caller.
             try
             {
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_EventsInsert", sqlParams);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_EventsInsert", sqlParams).Close();
             }
             catch (SqlException sqlex)
             {
@@ -390,7 +390,7 @@ namespace Privetec.Providers
 
             try
             {
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_WorkPlacesInsert", sqlParams);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_WorkPlacesInsert", sqlParams).Close();
             }
             catch (SqlException sqlex)
             {
@@ -445,7 +445,7 @@ namespace Privetec.Providers
 
             try
             {
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_HeritageAccesInsert", sqlParams);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_HeritageAccesInsert", sqlParams).Close();
             }
             catch (SqlException sqlex)
             {
