@@ -141,7 +141,7 @@ namespace Privetec.Providers
                                     };
             try
             {
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_ActionsInsert", parameters);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_ActionsInsert", parameters).Close();
 
             }
             catch (SqlException ex)
@@ -342,7 +342,7 @@ namespace Privetec.Providers
                                     };
             try
             {
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_QuestionsInsert", parameters);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_QuestionsInsert", parameters).Close();
 
             }
             catch (SqlException ex)
@@ -525,7 +525,7 @@ namespace Privetec.Providers
                                     };
             try
             {
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_QuestionChoicesInsert", parameters);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_QuestionChoicesInsert", parameters).Close();
 
             }
             catch (SqlException ex)
