@@ -40,7 +40,7 @@ namespace Privetec.Providers
         // The name is set inside the try block, just before the call, so that every SqlException
         // raised by the call is reported under this procedure.
         methodName = "BELVONIA_FormHeadersInsert";
-        SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormHeadersInsert", paramsArray);
+        SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormHeadersInsert", paramsArray).Close();
       }
       catch(SqlException err) 
       {
@@ -256,7 +256,7 @@ namespace Privetec.Providers
         methodName = "BELVONIA_FormAreasInsert";
         // This call runs through ExecuteReader like the other inserts, so any returned rows are
         // not consumed.
-        SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormAreasInsert", paramsArray);
+        SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormAreasInsert", paramsArray).Close();
       }
       catch(SqlException err) 
       {
@@ -372,7 +372,7 @@ namespace Privetec.Providers
       {
         methodName = "BELVONIA_FormDetailsCopy";
         // The copy itself is done by the procedure, and this method receives no result from it.
-        SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDetailsCopy", paramsArray);
+        SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDetailsCopy", paramsArray).Close();
       }
       catch(SqlException err) 
       {
@@ -514,7 +514,7 @@ namespace Privetec.Providers
       try
       {
         methodName = "BELVONIA_FormDetailsInsert";
-        SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDetailsInsert", paramsArray);
+        SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDetailsInsert", paramsArray).Close();
       }
       catch(SqlException err) 
       {
