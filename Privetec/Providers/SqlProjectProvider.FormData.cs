@@ -59,7 +59,7 @@ namespace Privetec.Providers
             {
                 // The returned reader is not read; the call is made only for the procedure's side
                 // effects.
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDataHeadersInsert", arParms);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDataHeadersInsert", arParms).Close();
             }
             catch (SqlException ex) 
             { 
@@ -263,7 +263,7 @@ namespace Privetec.Providers
             try
             {
                 // The returned reader is not read here either.
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDataDetailsInsert", arParms);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDataDetailsInsert", arParms).Close();
             }
             catch (SqlException ex) 
             { 
@@ -501,7 +501,7 @@ namespace Privetec.Providers
             try
             {
                 // The returned reader is not read; the call is made only for the insert.
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDataChoicesInsert", arParms);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_FormDataChoicesInsert", arParms).Close();
             }
             catch (SqlException ex) 
             { 
