@@ -103,7 +103,7 @@ DateTime createdDate, string createdBy, DateTime modifiedDate, string modifiedBy
             {
                 // The insert is run through ExecuteReader, and the returned reader is not read
                 // here.
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_ProductsInsert", _parameters);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_ProductsInsert", _parameters).Close();
             }
             catch (SqlException e)
             {
@@ -243,7 +243,7 @@ DateTime createdDate, string createdBy, DateTime modifiedDate, string modifiedBy
             {
                 // The insert runs through ExecuteReader, and the returned reader is not consumed
                 // here.
-                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_ProjectsInsert", _parameters);
+                SqlHelper.ExecuteReader(_cnn, CommandType.StoredProcedure, "BELVONIA_ProjectsInsert", _parameters).Close();
             }
             catch (SqlException e)
             {
@@ -403,7 +403,7 @@ DateTime createdDate, string createdBy, DateTime modifiedDate, string modifiedBy
         {
             // The participant insert is tied to the current profile key as well as the project
             // code passed in.
-            SqlParameter[] _parameters = new SqlParameter[]{new SqlParameter("@Mode", mode), new SqlParameter("@InterveningKey", HttpContext.Current.Profile["InterveningKey"].ToString()), new SqlParameter("@ProjectCode ", projectCode), new SqlParameter("@actor", actor), new SqlParameter("@Role", role), new SqlParameter("@CreatedDate", createdDate), new SqlParameter("@CreatedBy", createdBy), new SqlParameter("@ModifiedDate", modifiedDate), new SqlParameter("@ModifiedBy", modifiedBy), new SqlParameter("@LastUpdate", lastUpdate)} ;
+            SqlParameter[] _parameters = new SqlParameter[]{new SqlParameter("@Mode", mode), new SqlParameter("@InterveningKey", HttpContext.Current.Profile["InterveningKey"].ToString()), new SqlParameter("@ProjectCode", projectCode), new SqlParameter("@actor", actor), new SqlParameter("@Role", role), new SqlParameter("@CreatedDate", createdDate), new SqlParameter("@CreatedBy", createdBy), new SqlParameter("@ModifiedDate", modifiedDate), new SqlParameter("@ModifiedBy", modifiedBy), new SqlParameter("@LastUpdate", lastUpdate)} ;
             try
             {
                 SqlHelper.ExecuteNonQuery(_cnn, CommandType.StoredProcedure, "BELVONIA_ProjectActorsInsert", _parameters);
@@ -421,7 +421,7 @@ DateTime createdDate, string createdBy, DateTime modifiedDate, string modifiedBy
         {
             // The update omits the creation audit pair even though the signature accepts it, so
             // those stored values are kept.
-            SqlParameter[] _parameters = new SqlParameter[]{new SqlParameter("@Mode", mode), new SqlParameter("@InterveningKey", HttpContext.Current.Profile["InterveningKey"].ToString()), new SqlParameter("@ProjectCode ", projectCode), new SqlParameter("@actor", actor), new SqlParameter("@Role", role), new SqlParameter("@ModifiedDate", modifiedDate), new SqlParameter("@ModifiedBy", modifiedBy), new SqlParameter("@LastUpdate", lastUpdate)} ;
+            SqlParameter[] _parameters = new SqlParameter[]{new SqlParameter("@Mode", mode), new SqlParameter("@InterveningKey", HttpContext.Current.Profile["InterveningKey"].ToString()), new SqlParameter("@ProjectCode", projectCode), new SqlParameter("@actor", actor), new SqlParameter("@Role", role), new SqlParameter("@ModifiedDate", modifiedDate), new SqlParameter("@ModifiedBy", modifiedBy), new SqlParameter("@LastUpdate", lastUpdate)} ;
             try
             {
                 SqlHelper.ExecuteNonQuery(_cnn, CommandType.StoredProcedure, "BELVONIA_ProjectActorsUpdate", _parameters);
