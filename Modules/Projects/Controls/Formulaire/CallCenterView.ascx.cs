@@ -1260,6 +1260,7 @@ namespace Modules.Projects.Controls.Formulaire
             UpdateTreatmentAssociated();
             InitializeSessionList();
             FillHeader();
+            BinData();
 
             DataBind();
             SetColorToPanel();
