@@ -1077,10 +1077,10 @@ namespace Modules.Projects.Controls
         //Filtrer les évènements ouverts
         protected void ChkStatus_CheckedChanged(object sender, System.EventArgs e)
         {
-            // The checkbox state is stored under the event-type key, so Page_Load and Consommation
-            // later assign "True" or "False" to RbtEventType.SelectedValue. Unlike the type
+            // The current event type is kept under the event-type key, so Page_Load and Consommation
+            // later restore it into RbtEventType.SelectedValue. Unlike the type
             // change, this handler does not restore the saved filter texts before filtering.
-            Session["C_EventType"] = ChkStatus.Checked;
+            Session["C_EventType"] = RbtEventType.SelectedValue;
             InitializeGlobalisation();
             FillMenu();
             InitializeSessionList();
