@@ -283,7 +283,9 @@ namespace Modules.Projects.Controls {
                     TxtPhone.Text = medicalStruct.Phone;
                     // The type list must already be filled before this, or setting SelectedValue
                     // to a code that has no list item throws.
-                    DrpStructType.SelectedValue = medicalStruct.StructTypeCode;
+                    if ((DrpStructType.Items.FindByValue(medicalStruct.StructTypeCode) != null)) {
+                        DrpStructType.SelectedValue = medicalStruct.StructTypeCode;
+                    }
                     // The address is read by structure code in its own call, so the address fields
                     // are filled only after the main fields.
                     AddressEdit(medicalStruct.StructCode);
@@ -554,7 +556,7 @@ namespace Modules.Projects.Controls {
         /// </summary>
         protected void ImgBtnSaveGeographicalStruct_Click(object sender, System.Web.UI.ImageClickEventArgs e) {
             if (Page.IsValid) {
-                if (!BLL.ProjectManager.GeographicalSectorsCount("Label", TxtCode.Text, TxtLabel.Text, "")) {
+                if (!BLL.ProjectManager.GeographicalSectorsCount("Label", TxtCode.Text, TxtLabel1.Text, "")) {
                     Objects.Projects.GeographicalSector geographicalSector = new Objects.Projects.GeographicalSector();
                     geographicalSector.SectorCode = TxtCode.Text;
                     // Code, label, IMS and ETMS come from the sector panel fields.
@@ -662,7 +664,9 @@ namespace Modules.Projects.Controls {
             TxtGovernorship.Text = address.Governorship;
             TxtCity.Text = address.City;
             TxtPostalCode.Text = address.PostalCode;
-            DrpGeographicalSector.SelectedValue = address.GeographicalSectorCode;
+            if ((DrpGeographicalSector.Items.FindByValue(address.GeographicalSectorCode) != null)) {
+                DrpGeographicalSector.SelectedValue = address.GeographicalSectorCode;
+            }
             TxtFax.Text = address.Fax;
             // The address phone overwrites the phone set from the structure record, so the address
             // value is what is shown.
