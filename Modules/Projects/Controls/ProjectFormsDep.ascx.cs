@@ -130,12 +130,15 @@ namespace Modules.Projects.Controls
             // above the previous item's new level, so gaps close: levels 0, 2, 5 become 0, 1, 2,
             // and 3, 3 become 1, 1.
             int val = 0;
+            int prev = 0;
             foreach (Treatment item in lstobjtreat)
             {
-                if (item.Orderdep > val)
+                if (item.Orderdep > prev)
                 {
                     val++;
                 }
+
+                prev = item.Orderdep;
 
                 // This overwrites Orderdep on the shared Treatment objects, so the change is seen
                 // through every list that holds them.
