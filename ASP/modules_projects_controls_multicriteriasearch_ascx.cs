@@ -59,7 +59,6 @@ namespace ASP {
             @__ctrl.SkinID = "ImgBtn_mn_cancel";
             @__ctrl.ApplyStyleSheetSkin(this.Page);
             @__ctrl.ID = "ImgBtnCancel";
-            // Cancel is handled by ImgBtnCancel_Click in the same way as Save.
             @__ctrl.Click += new System.Web.UI.ImageClickEventHandler(this.ImgBtnCancel_Click);
             return @__ctrl;
         }

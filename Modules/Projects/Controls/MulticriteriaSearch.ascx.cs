@@ -311,7 +311,7 @@ public class Modules_Projects_Controls_MulticriteriaSearch : System.Web.UI.UserC
         ChkLaboratory.Text = Resources.Projects.LblLaboratory + " :";
         LblTherapeuticClass.Text = Resources.Projects.LblTherapeuticClass1 + " :";
         this.BtnSearch.ToolTip = Resources.Commun.LblSearch;
-        LblSelectedResult.Text = this.QuestionLabel;
+        LblSelectedResult.Text = HttpUtility.HtmlEncode(this.QuestionLabel);
         LblSearchResult.Text = Resources.Projects.LblSearchResult;
     }
 
@@ -595,11 +595,11 @@ public class Modules_Projects_Controls_MulticriteriaSearch : System.Web.UI.UserC
             FillGvCompositions();
 
             PnlDetail.Visible = true;
-            PnlEmptyDetail.Visible = true;
+            PnlEmptyDetail.Visible = false;
         }
         else
         {
-            PnlDetail.Visible = true;
+            PnlDetail.Visible = false;
             PnlEmptyDetail.Visible = true;
         }
     }
@@ -627,7 +627,6 @@ public class Modules_Projects_Controls_MulticriteriaSearch : System.Web.UI.UserC
 
     protected void ImgBtnCancel_Click(object sender, ImageClickEventArgs e)
     {
-        NewSerach();
         Anthem.Manager.AddScriptForClientSideEval(String.Format("window.close();")); //pour fermer la fenêtre
     }
 
