@@ -53,9 +53,9 @@ public class Modules_Projects_Controls_ProjectHelperManagement : System.Web.UI.U
     {
         get
         {
-            if (Session["Helper_ProjectCode"] != null)
+            if (ViewState["Helper_ProjectCode"] != null)
             {
-                return Session["Helper_ProjectCode"].ToString();
+                return ViewState["Helper_ProjectCode"].ToString();
             }
             else
             {
@@ -64,6 +64,7 @@ public class Modules_Projects_Controls_ProjectHelperManagement : System.Web.UI.U
         }
         set
         {
+            ViewState["Helper_ProjectCode"] = value;
             Session["Helper_ProjectCode"] = value;
         }
     }
@@ -72,9 +73,9 @@ public class Modules_Projects_Controls_ProjectHelperManagement : System.Web.UI.U
     {
         get
         {
-            if (Session["Helper_InterveningKey"] != null)
+            if (ViewState["Helper_InterveningKey"] != null)
             {
-                return Session["Helper_InterveningKey"].ToString();
+                return ViewState["Helper_InterveningKey"].ToString();
             }
             else
             {
@@ -83,6 +84,7 @@ public class Modules_Projects_Controls_ProjectHelperManagement : System.Web.UI.U
         }
         set
         {
+            ViewState["Helper_InterveningKey"] = value;
             Session["Helper_InterveningKey"] = value;
         }
     }
