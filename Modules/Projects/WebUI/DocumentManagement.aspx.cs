@@ -13,7 +13,7 @@ namespace Modules.Projects.WebUI
     /// <summary>
     /// classe de gestion des documents
     /// </summary>
-    public class Modules_Projects_WebUI_DocumentManagement : Page, IRequiresSessionState
+    public partial class Modules_Projects_WebUI_DocumentManagement : Page, IRequiresSessionState
     {
         protected WebPartConnection ConnexionStatic1;
         protected WebPartConnection WebPartConnection1;
