@@ -22,18 +22,16 @@ namespace Modules.Projects.WebUI
 
             if (IsUserConnected(emailpage))
             {
-                int id = 0;
+                int id = Request.QueryString["Id"] != null ? Convert_StringtoINT_PARAM(Request.QueryString["Id"], 0) : 0;
 
                 CommonFunction CFonction = new CommonFunction();
-                // The sector is loaded with id 0, because id is only read from the query string
-                // after this call.
+                // The sector is loaded with the id read from the query string, or 0 when absent.
                 GaltaTec.Projects.BusinessEntities.GeographicalSectors objBE = CFonction.LoadGeographicalSectors(id);
 
                 if (Request.QueryString["Id"] != null)
                 {
-                    // Id is set to -1 here and again below, so objBE.Id is -1 whether or not "Id"
-                    // is in the query string.
-                    objBE.Id = -1;
+                    // Id takes the requested value here; it is set to -1 below when "Id" is absent.
+                    objBE.Id = id;
                     // 0 is passed as the fallback value for the "Id" query parameter.
                     id = Convert_StringtoINT_PARAM(Request.QueryString["Id"], 0);
                 }
