@@ -24,9 +24,9 @@ namespace Modules.Projects.WebUI
             // The module label is keyed by the first two characters, so the treatment code needs
             // at least two characters or Substring throws.
             string Module = BLL.CommunManager.ReferencesGetLabel("KeyCode", Session["Numtraitement"].ToString().Substring(0, 2), "MNUMODULE", Profile.Culture);
-            // Session["EditionTreat"] must already be set by an earlier page; if it is missing,
-            // ToString throws here.
-            string Treatment = BLL.CommunManager.ReferencesGetLabel("KeyCode", Session["Numtraitement"].ToString(), Session["EditionTreat"].ToString(), Profile.Culture);
+            // Session["EditionTreat"] is normally set by an earlier page; if it is missing,
+            // the treatment label is left empty.
+            string Treatment = Session["EditionTreat"] == null ? string.Empty : BLL.CommunManager.ReferencesGetLabel("KeyCode", Session["Numtraitement"].ToString(), Session["EditionTreat"].ToString(), Profile.Culture);
             Page.Title =  Resources.Messages.PageTitle_LblAppTitle + " - " + Module + " : " +Treatment;
         }
 
