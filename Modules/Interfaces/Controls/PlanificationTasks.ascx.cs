@@ -312,6 +312,10 @@ namespace Modules.Interfaces.Controls
             switch (e.CommandName)
             {
                 case "Delete":
+                    if (!IsAuthorized)
+                    {
+                        break;
+                    }
                     del = new BLL.Delegate(DeleteAllTask);
                     BLL.MessageManager.ConfirmPost(Resources.Messages.MsgConfirmDelete.Replace("#1", Resources.Interfaces.LblSelectedTask), del);
                     break;
@@ -673,6 +677,7 @@ namespace Modules.Interfaces.Controls
                 objTask = CurrentViewList[index];
 
                 BLL.InterfaceManager.TaskDelete("OtherCode", objTask);
+                InitializeSessionTaskList();
                 if ((int)Session["TaskCurrentIndex"] > 0)
                 {
                     Session["TaskCurrentIndex"] = (int)Session["TaskCurrentIndex"] - 1;
@@ -709,6 +714,7 @@ namespace Modules.Interfaces.Controls
             }
 
             BLL.InterfaceManager.TaskDelete("FilteredList", strLunchLabel, strTaskLabel, strProjectCode, strOtherCode);
+            InitializeSessionTaskList();
             PositionFilterGridViewTask();
             FilterGridViewTask();
         }
