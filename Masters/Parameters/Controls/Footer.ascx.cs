@@ -43,9 +43,9 @@ namespace Masters.Parameters.Controls
             // shown.
             LblInstallationVersion.Text = Commun.GetCurrentAppContext();
 
-            // Session["Numtraitement"] must exist. A missing key makes ToString throw, while an
-            // empty value skips the whole block.
-            if (!string.IsNullOrEmpty(Session["Numtraitement"].ToString()))
+            // Session["Numtraitement"] may be missing. A missing key or an empty value skips the
+            // whole block.
+            if (!string.IsNullOrEmpty(Convert.ToString(Session["Numtraitement"])))
             {
 
                 User objUser = new User();
