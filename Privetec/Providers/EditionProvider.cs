@@ -126,7 +126,7 @@ namespace Privetec.Providers
     {
         #region EditionsProvider
         private static EditionsProvider _instance = null;
-        private static object padLock;
+        private static object padLock = new object();
         #endregion
 
         #region Public Methods
@@ -201,7 +201,7 @@ namespace Privetec.Providers
                 // This getter calls LoadProvider on every access. The cache inside LoadProvider is
                 // what makes repeated calls return the same instance, until the cache entry is
                 // removed.
-                if (_instance == null)
+                if (padLock == null)
                     padLock = new object();
 
                 lock (padLock)
@@ -262,7 +262,7 @@ namespace Privetec.Providers
                     string connectionString = ConfigurationManager.ConnectionStrings[connectionStringName].ConnectionString;
 
                     //Add the connection string to the provider attributes
-                    providerSettings.Attributes.Add("connectionString", connectionString);
+                    providerSettings.Attributes["connectionString"] = connectionString;
 
                     //Call the provider initialize
                     provider.Initialize(providerSettings.Name,
