@@ -459,16 +459,16 @@ namespace BLL
         /// </summary>
         public static void UpLoadFile(string path, ref byte[] Buffer)
         {
-            // Every exception is caught and discarded here, so the caller gets no indication of
-            // whether the file was written.
+            // Every exception is passed on to the caller, so a failed write is not taken for
+            // success.
             try
             {
                 System.IO.FileStream fs = new System.IO.FileStream(path, System.IO.FileMode.Create);
                 fs.Write(Buffer, 0, Buffer.Length);
-                fs.Close();
                 fs.Flush();
+                fs.Close();
                 fs.Dispose();
-            }catch { }            
+            }catch { throw; }            
         }
 }
 }
