@@ -627,6 +627,8 @@ namespace BLL
                 objFormDataHeader.FormCode = dw["FormCode"].ToString();
                 objFormDataHeader.FormLabel = dw["FormLabel"].ToString();
                 objFormDataHeader.ReducedLabel = dw["ReducedLabel"].ToString();
+                objFormDataHeader.VisiteTypeCode = dw["VisiteTypeCode"].ToString();
+                objFormDataHeader.VisiteTypeLabel = dw["VisiteTypeLabel"].ToString();
 
                 objFormDataHeader.FirstFormFlagCode = dw["FirstFormFlagCode"].ToString();
                 // The list version leaves this label empty, unlike FormDataHeadersGet, which looks
@@ -913,8 +915,9 @@ namespace BLL
                     if (culture == "FR")
                     {
                         dw["EvolutionFlagLabel"] = dform2["LabelFr"].ToString();
-                        // Visibility takes the same label as the evolution flag, because it comes
-                        // from the EvolutionFlagCode relation and not from QuestionVisibilityCode.
+                        // The row's visibility column takes the same label as the evolution flag,
+                        // because it comes from the EvolutionFlagCode relation; the returned object
+                        // resolves its own label from QuestionVisibilityCode.
                         // The result table must have a QuestionVisibilityLabel column from the
                         // provider, or this assignment throws.
                         dw["QuestionVisibilityLabel"] = dform2["LabelFr"].ToString();
@@ -946,7 +949,8 @@ namespace BLL
                 objFormDataDetails.EvolutionFlagLabel = dw["EvolutionFlagLabel"].ToString();
 
                 objFormDataDetails.QuestionVisibilityCode = dw["QuestionVisibilityCode"].ToString();
-                objFormDataDetails.QuestionVisibilityLabel = dw["QuestionVisibilityLabel"].ToString();
+                objFormDataDetails.QuestionVisibilityLabel = CommunManager.ReferencesGetLabel("KeyCode",
+                    objFormDataDetails.QuestionVisibilityCode, "OUINON", culture);
 
                 if (dw["CreatedDate"] != DBNull.Value)
                 {
