@@ -639,7 +639,8 @@ namespace BLL
         }
         resultPatient.StatusCode = currentPatient["StatusCode"].ToString();
         resultPatient.StatusLabel = currentPatient["StatusLabel"].ToString();
-        resultPatient.DateEndOfProgramm = Convert.ToDateTime(currentPatient["DateEndOfProgramm"].ToString());
+        if (!string.IsNullOrEmpty(currentPatient["DateEndOfProgramm"].ToString()))
+          resultPatient.DateEndOfProgramm = Convert.ToDateTime(currentPatient["DateEndOfProgramm"].ToString());
         resultPatient.EndOfProgrammFlagCode = currentPatient["EndOfProgrammFlagCode"].ToString();
         resultPatient.EndOfProgrammFlagLabel = currentPatient["EndOfProgrammFlagLabel"].ToString();
 
