@@ -81,19 +81,19 @@ namespace Objects.Commun
                     case "CreatedDate":
                         // The date is converted to text and parsed back before comparing. This
                         // depends on the current culture reading back its own format.
-                        returnValue = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                        returnValue = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
                         break;
                     case "CreatedBy":
                         returnValue = String.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        returnValue = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                        returnValue = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(DateTime.Parse(x.ModifiedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         returnValue = String.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        returnValue = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                        returnValue = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
                         break;
                 }
             }
@@ -146,19 +146,19 @@ namespace Objects.Commun
                         returnValue = String.Compare(x.WebSite, y.WebSite, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        returnValue = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                        returnValue = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
                         break;
                     case "CreatedBy":
                         returnValue = String.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        returnValue = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                        returnValue = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(DateTime.Parse(y.ModifiedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         returnValue = String.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        returnValue = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        returnValue = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
                         break;
                 }
             }
