@@ -75,8 +75,24 @@ namespace Objects.Commun
             _createdby = objtreat.CreatedBy;
             _modifieddate = objtreat.ModifiedDate;
             _modifiedby = objtreat.ModifiedBy;
+            _flag = objtreat.Flag;
+            _themecode = objtreat.ThemeCode;
+            _themelabel = objtreat.ThemeLabel;
+            _url = objtreat.Url;
+            _imageMnuUrl = objtreat.ImageMnuUrl;
+            _image = objtreat.Image;
+            _defaultviewcode = objtreat.DefaultViewCode;
+            _defaultviewlabel = objtreat.DefaultViewLabel;
+            _treatmode = objtreat.TreatMode;
+            _numdep = objtreat.NumDep;
+            _orderdep = objtreat.Orderdep;
+            _pusdep = objtreat.PusDep;
+            _sequencetreatment = objtreat.SequenceTreatment;
+            _barrecode = objtreat.BarreCode;
+            _barrelabel = objtreat.BarreLabel;
+            _treatmenttype = objtreat.TreatmentType;
             // The copied values are assigned directly, so strings are shared and date values
-            // copied; no byte array is copied because Image is never assigned here.
+            // copied; the Image byte array reference is shared as well, not copied.
             _lastupdate = objtreat.LastUpdate;
         }
         #endregion
