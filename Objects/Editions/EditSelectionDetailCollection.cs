@@ -63,9 +63,9 @@ namespace Objects.Editions
                         break;
                     case "CreatedDate":
                         // The date is printed and then parsed back with the current culture. Any
-                        // precision the default format leaves out is lost on the left side only,
+                        // precision the default format leaves out is lost on both sides,
                         // and a value that does not parse throws.
-                        k = System.DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                        k = System.DateTime.Parse(y.CreatedDate.ToString()).CompareTo(System.DateTime.Parse(x.CreatedDate.ToString()));
                         break;
                     case "CreatedBy":
                         k = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
