@@ -331,7 +331,7 @@ namespace Objects.Editions
                     break;
             }
             // For any selection except "0", the current user is stored as a type "05" user row
-            // before the others. If that user is also in Users, they are inserted twice.
+            // before the others. That user's row in Users, if any, is skipped.
             if (SelectionCode != "0")
             {
                 // A null from the user lookup throws on the next lines.
@@ -360,6 +360,8 @@ namespace Objects.Editions
                 BLL.EditionManager.EditSelectionDetailInsert("Insert", esd);
                 foreach (EditSelectionDetail _esd in Users)
                 {
+                    if (String.Equals(_esd.Code, u.UserName, StringComparison.OrdinalIgnoreCase))
+                        continue;
                     BLL.EditionManager.EditSelectionDetailInsert("Insert", _esd);
                 }
             }
