@@ -79,7 +79,7 @@ namespace Objects.Interfaces
                         break;
                     case "CreatedDate":
                         DateTime createdDate = y.CreatedDate;
-                        DateTime createdDateX = DateTime.Parse(createdDate.ToString());
+                        DateTime createdDateX = createdDate;
                         result = createdDateX.CompareTo(x.CreatedDate);
                         break;
                     case "CreatedBy":
@@ -87,7 +87,7 @@ namespace Objects.Interfaces
                         break;
                     case "ModifiedDate":
                         DateTime modifiedDate = y.ModifiedDate;
-                        DateTime modifiedDateX = DateTime.Parse(modifiedDate.ToString());
+                        DateTime modifiedDateX = modifiedDate;
                         result = modifiedDateX.CompareTo(x.ModifiedDate);
                         break;
                     case "ModifiedBy":
@@ -95,7 +95,7 @@ namespace Objects.Interfaces
                         break;
                     case "LastUpdate":
                         DateTime lastUpdate = y.LastUpdate;
-                        DateTime lastUpdateY = DateTime.Parse(lastUpdate.ToString());
+                        DateTime lastUpdateY = lastUpdate;
                         result = lastUpdateY.CompareTo(x.LastUpdate);
                         break;
                 }
