@@ -47,21 +47,21 @@ namespace Objects
                             break;
                         case "CreatedDate":
                             DateTime vCreatedDate1 = y.CreatedDate;
-                            functionReturnValue = System.DateTime.Parse(vCreatedDate1.ToString()).CompareTo(x.CreatedDate);
+                            functionReturnValue = vCreatedDate1.CompareTo(x.CreatedDate);
                             break;
                         case "CreatedBy":
                             functionReturnValue = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                             break;
                         case "ModifiedDate":
                             DateTime vModifiedDate1 = y.ModifiedDate;
-                            functionReturnValue = System.DateTime.Parse(vModifiedDate1.ToString()).CompareTo(x.ModifiedDate);
+                            functionReturnValue = vModifiedDate1.CompareTo(x.ModifiedDate);
                             break;
                         case "ModifiedBy":
                             functionReturnValue = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                             break;
                         case "LastUpdate":
                             DateTime vLastUpdate1 = y.LastUpdate;
-                            functionReturnValue = System.DateTime.Parse(vLastUpdate1.ToString()).CompareTo(x.LastUpdate);
+                            functionReturnValue = vLastUpdate1.CompareTo(x.LastUpdate);
                             break;
                     }
                 }
@@ -82,21 +82,21 @@ namespace Objects
                             break;
                         case "CreatedDate":
                             DateTime vCreatedDate2 = x.CreatedDate;
-                            functionReturnValue = System.DateTime.Parse(vCreatedDate2.ToString()).CompareTo(y.CreatedDate);
+                            functionReturnValue = vCreatedDate2.CompareTo(y.CreatedDate);
                             break;
                         case "CreatedBy":
                             functionReturnValue = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                             break;
                         case "ModifiedDate":
                             DateTime vModifiedDate2 = x.ModifiedDate;
-                            functionReturnValue = System.DateTime.Parse(vModifiedDate2.ToString()).CompareTo(y.ModifiedDate);
+                            functionReturnValue = vModifiedDate2.CompareTo(y.ModifiedDate);
                             break;
                         case "ModifiedBy":
                             functionReturnValue = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                             break;
                         case "LastUpdate":
                             DateTime vLastUpdate2 = x.LastUpdate;
-                            functionReturnValue = System.DateTime.Parse(vLastUpdate2.ToString()).CompareTo(y.LastUpdate);
+                            functionReturnValue = vLastUpdate2.CompareTo(y.LastUpdate);
                             break;
                     }
                 }
