@@ -36,9 +36,9 @@ namespace Objects.Projects
         {
             int res = 0;
 
-            // This is an exact, case-sensitive match against "Ascending". Every other value takes
+            // This is an exact, case-sensitive match against "Descending". Every other value takes
             // the else branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 switch (_sortColumn)
                 {
