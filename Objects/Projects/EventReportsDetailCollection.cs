@@ -60,27 +60,26 @@ namespace Objects.Projects
                         iReturnValue = string.Compare(y.FieldLabel, x.FieldLabel, InvariantCultureIgnoreCase);
                         break;
                     case "BeginDate":
-                        // The round trip through ToString and DateTime.Parse uses the current
-                        // culture both ways. If it does not round-trip, Parse throws.
-                        iReturnValue = DateTime.Parse(y.BeginDate.ToString()).CompareTo(x.BeginDate);
+                        // Dates are compared directly, so sub-second parts are kept.
+                        iReturnValue = y.BeginDate.CompareTo(x.BeginDate);
                         break;
                     case "EndDate":
-                        iReturnValue = DateTime.Parse(y.EndDate.ToString()).CompareTo(x.EndDate);
+                        iReturnValue = y.EndDate.CompareTo(x.EndDate);
                         break;
                     case "CreatedDate":
-                        iReturnValue = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                        iReturnValue = y.CreatedDate.CompareTo(x.CreatedDate);
                         break;
                     case "CreatedBy":
                         iReturnValue = string.Compare(y.CreatedBy, x.CreatedBy, InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        iReturnValue = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                        iReturnValue = y.ModifiedDate.CompareTo(x.ModifiedDate);
                         break;
                     case "ModifiedBy":
                         iReturnValue = string.Compare(y.ModifiedBy, x.ModifiedBy, InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        iReturnValue = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                        iReturnValue = y.LastUpdate.CompareTo(x.LastUpdate);
                         break;
                 }
             }
@@ -105,25 +104,25 @@ namespace Objects.Projects
                         iReturnValue = string.Compare(x.FieldLabel, y.FieldLabel, InvariantCultureIgnoreCase);
                         break;
                     case "BeginDate":
-                        iReturnValue = DateTime.Parse(x.BeginDate.ToString()).CompareTo(y.BeginDate);
+                        iReturnValue = x.BeginDate.CompareTo(y.BeginDate);
                         break;
                     case "EndDate":
-                        iReturnValue = DateTime.Parse(x.EndDate.ToString()).CompareTo(y.EndDate);
+                        iReturnValue = x.EndDate.CompareTo(y.EndDate);
                         break;
                     case "CreatedDate":
-                        iReturnValue = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                        iReturnValue = x.CreatedDate.CompareTo(y.CreatedDate);
                         break;
                     case "CreatedBy":
                         iReturnValue = string.Compare(x.CreatedBy, y.CreatedBy, InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        iReturnValue = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                        iReturnValue = x.ModifiedDate.CompareTo(y.ModifiedDate);
                         break;
                     case "ModifiedBy":
                         iReturnValue = string.Compare(x.ModifiedBy, y.ModifiedBy, InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        iReturnValue = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        iReturnValue = x.LastUpdate.CompareTo(y.LastUpdate);
                         break;
                 }
             }
