@@ -564,7 +564,7 @@ namespace Objects.Projects
                         header = true;
                     }
                     formDataDetailRequest +=" Select " + this[j].FormDataDetailGetRequestData();
-                    if ((j + 1 < Count) && this[j + 1].IsRetained())
+                    if ((j + 1 < Count) && this.FindIndex(j + 1, d => d.IsRetained()) != -1)
                     { 
                         formDataDetailRequest += " UNION ALL ";
                     }
