@@ -185,7 +185,7 @@ namespace Objects.Projects
                         break;
                     case "CreatedDate":
                         System.DateTime dateCreatedDate1 = y.CreatedDate;
-                        DateTime parsedDateCreatedDate1 = DateTime.Parse(dateCreatedDate1.ToString());
+                        DateTime parsedDateCreatedDate1 = dateCreatedDate1;
                         result = parsedDateCreatedDate1.CompareTo(x.CreatedDate);
                         break;
                     case "ModifiedBy":
