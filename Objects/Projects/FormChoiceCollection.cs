@@ -90,9 +90,9 @@ namespace Objects.Projects
                         break;
                     case "CreatedDate":
                         // The date is printed and re-parsed with the current culture. Any part the
-                        // default format does not print, such as milliseconds, is dropped from the
-                        // left side only.
-                        k = System.DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                        // default format does not print, such as milliseconds, is dropped from
+                        // both sides.
+                        k = System.DateTime.Parse(y.CreatedDate.ToString()).CompareTo(System.DateTime.Parse(x.CreatedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         k = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
@@ -153,9 +153,8 @@ namespace Objects.Projects
                         k = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        // The left side goes through a culture-dependent print and parse. The
-                        // right side is compared as stored.
-                        k = System.DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                        // Both sides go through the same culture-dependent print and parse.
+                        k = System.DateTime.Parse(x.CreatedDate.ToString()).CompareTo(System.DateTime.Parse(y.CreatedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         k = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
