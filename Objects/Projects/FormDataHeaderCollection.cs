@@ -63,10 +63,10 @@ namespace Objects.Projects
                     case "InitialFormDate":
                         DateTime objInitialFormDate_Y = y.InitialFormDate;
                         // The date is formatted and parsed again in the current culture, which
-                        // drops the fractional seconds. The other side is not rounded, so two
-                        // equal dates that differ only below one second may not compare as equal.
+                        // drops the fractional seconds. Both sides are rounded the same way, so
+                        // dates that differ only below one second compare as equal.
                         DateTime objInitialFormDate_X = DateTime.Parse(objInitialFormDate_Y.ToString());
-                        returnValue = objInitialFormDate_X.CompareTo(x.InitialFormDate);
+                        returnValue = objInitialFormDate_X.CompareTo(DateTime.Parse(x.InitialFormDate.ToString()));
                         break;
                     case "FormDate":
                         DateTime objFormDate_Y = y.FormDate;
@@ -128,7 +128,7 @@ namespace Objects.Projects
                     case "InitialFormDate":
                         DateTime objInitialFormDate_X = x.InitialFormDate;
                         DateTime objInitialFormDate_Y = DateTime.Parse(objInitialFormDate_X.ToString());
-                        returnValue = objInitialFormDate_Y.CompareTo(y.InitialFormDate);
+                        returnValue = objInitialFormDate_Y.CompareTo(DateTime.Parse(y.InitialFormDate.ToString()));
                         break;
                     case "FormDate":
                         DateTime objFormDate_X = x.FormDate;
