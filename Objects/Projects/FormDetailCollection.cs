@@ -85,16 +85,16 @@ namespace Objects.Projects
                     case "CreatedDate":
                         // The date goes through ToString and back through DateTime.Parse, both in
                         // the current culture. This must round-trip, or Parse throws.
-                        iReturnValue = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                        iReturnValue = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         iReturnValue = string.Compare(y.ModifiedBy, x.ModifiedBy, InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        iReturnValue = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                        iReturnValue = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(DateTime.Parse(x.ModifiedDate.ToString()));
                         break;
                     case "LastUpdate":
-                        iReturnValue = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                        iReturnValue = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
                         break;
                 }
             }
@@ -137,16 +137,16 @@ namespace Objects.Projects
                         iReturnValue = string.Compare(x.CreatedBy, y.CreatedBy, InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        iReturnValue = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                        iReturnValue = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         iReturnValue = string.Compare(x.ModifiedBy, y.ModifiedBy, InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        iReturnValue = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                        iReturnValue = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(DateTime.Parse(y.ModifiedDate.ToString()));
                         break;
                     case "LastUpdate":
-                        iReturnValue = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        iReturnValue = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
                         break;
                 }
             }
