@@ -67,7 +67,7 @@ namespace Objects.Projects
                         break;
                     case "CreatedDate":
                         DateTime createdDate = y.CreatedDate;
-                        DateTime createdDateX = DateTime.Parse(createdDate.ToString());
+                        DateTime createdDateX = createdDate;
                         result = createdDateX.CompareTo(x.CreatedDate);
                         break;
                     case "CreatedBy":
@@ -75,7 +75,7 @@ namespace Objects.Projects
                         break;
                     case "ModifiedDate":
                         DateTime modifiedDate = y.ModifiedDate;
-                        DateTime modifiedDateX = DateTime.Parse(modifiedDate.ToString());
+                        DateTime modifiedDateX = modifiedDate;
                         result = modifiedDateX.CompareTo(x.ModifiedDate);
                         break;
                     case "ModifiedBy":
@@ -83,7 +83,7 @@ namespace Objects.Projects
                         break;
                     case "LastUpdate":
                         DateTime lastUpdate = y.LastUpdate;
-                        DateTime lastUpdateY = DateTime.Parse(lastUpdate.ToString());
+                        DateTime lastUpdateY = lastUpdate;
                         result = lastUpdateY.CompareTo(x.LastUpdate);
                         break;                
                 }
@@ -117,7 +117,7 @@ namespace Objects.Projects
                         break;
                     case "CreatedDate":
                         DateTime createdDate = x.CreatedDate;
-                        DateTime createdDateY = DateTime.Parse(createdDate.ToString());
+                        DateTime createdDateY = createdDate;
                         result = createdDateY.CompareTo(y.CreatedDate);
                         break;
                     case "CreatedBy":
@@ -125,7 +125,7 @@ namespace Objects.Projects
                         break;
                     case "ModifiedDate":
                         DateTime modifiedDate = x.ModifiedDate;
-                        DateTime modifiedDateY = DateTime.Parse(modifiedDate.ToString());
+                        DateTime modifiedDateY = modifiedDate;
                         result = modifiedDateY.CompareTo(y.ModifiedDate);
                         break;
                     case "ModifiedBy":
@@ -133,7 +133,7 @@ namespace Objects.Projects
                         break;
                     case "LastUpdate":
                         DateTime lastUpdate = x.LastUpdate;
-                        DateTime lastUpdateX = DateTime.Parse(lastUpdate.ToString());
+                        DateTime lastUpdateX = lastUpdate;
                         result = lastUpdateX.CompareTo(y.LastUpdate);
                         break;
                 }
