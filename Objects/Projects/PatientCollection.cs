@@ -85,11 +85,14 @@ namespace Objects.Projects
                         returnValue = string.Compare(x.FamilySituationLabel,
                                     y.FamilySituationLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
-                    // Ascending order uses SexCode here, while the descending branch uses
-                    // SexLabel. The column name passed in must match the branch being used.
+                    // Both SexCode and SexLabel are accepted in either direction.
                     case "SexCode":
                         returnValue = string.Compare(x.SexCode,
                                     y.SexCode, StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "SexLabel":
+                        returnValue = string.Compare(x.SexLabel,
+                                    y.SexLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "HospitalizationDate":
                         returnValue = DateTime.Compare(x.HospitalizationDate,
@@ -229,6 +232,10 @@ namespace Objects.Projects
                     case "SexLabel":
                         returnValue = string.Compare(y.SexLabel,
                                 x.SexLabel, StringComparison.InvariantCultureIgnoreCase);
+                        break;
+                    case "SexCode":
+                        returnValue = string.Compare(y.SexCode,
+                                x.SexCode, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "HospitalizationDate":
                         returnValue = DateTime.Compare(y.HospitalizationDate,
