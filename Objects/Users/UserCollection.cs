@@ -41,10 +41,8 @@ namespace Objects.Users
                         res = string.Compare(x.ProfileLabel, y.ProfileLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case ("LastLoginDate"):
-                        // Dates are compared as text in the current culture, so the order follows
-                        // the formatted string. For example, 10/01 can sort before 09/02 even when
-                        // it is the later date.
-                        res = string.Compare(x.LastLoginDate.ToString(), y.LastLoginDate.ToString(), StringComparison.InvariantCultureIgnoreCase);
+                        // Dates are compared as values, so the order is chronological.
+                        res = System.Collections.Comparer.Default.Compare(x.LastLoginDate, y.LastLoginDate);
                         break;
                     case ("Timeofconnection"):
                         res = string.Compare(x.Timeofconnection, y.Timeofconnection, StringComparison.InvariantCultureIgnoreCase);
@@ -79,7 +77,7 @@ namespace Objects.Users
                         res = string.Compare(y.ProfileLabel, x.ProfileLabel, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case ("LastLoginDate"):
-                        res = string.Compare(y.LastLoginDate.ToString(), x.LastLoginDate.ToString(), StringComparison.InvariantCultureIgnoreCase);
+                        res = System.Collections.Comparer.Default.Compare(y.LastLoginDate, x.LastLoginDate);
                         break;
                     case ("Timeofconnection"):
                         res = string.Compare(y.Timeofconnection, x.Timeofconnection, StringComparison.InvariantCultureIgnoreCase);
