@@ -132,8 +132,8 @@ namespace Modules.Projects.Controls
         // Save document
         protected void ImgBtnSave_Click(object sender, ImageClickEventArgs e)
         {
-            int fileSize = Doc.PostedFile.ContentLength;
-            if (fileSize != 0)
+            int fileSize = Doc.PostedFile != null ? Doc.PostedFile.ContentLength : 0;
+            if (fileSize != 0 && !IsServerExecutable(Doc.FileName))
             {
                 string rootfile = "/" + Session["SitePath"].ToString() + "/Upload/Doc";
                 string rootdocument = HttpContext.Current.Server.MapPath(rootfile);
@@ -186,6 +186,14 @@ namespace Modules.Projects.Controls
             string basePath = System.IO.Path.GetFullPath(baseFolder).TrimEnd('\\', '/') + System.IO.Path.DirectorySeparatorChar;
             string fullPath = System.IO.Path.GetFullPath(path);
             return fullPath.StartsWith(basePath, StringComparison.OrdinalIgnoreCase);
+        }
+
+        // Check whether a file name has an extension the web server could run
+        private static bool IsServerExecutable(string fileName)
+        {
+            string[] blocked = { ".asp", ".aspx", ".asa", ".asax", ".ascx", ".ashx", ".asmx", ".axd", ".cer", ".cdx", ".config", ".cshtml", ".vbhtml", ".master", ".svc", ".soap", ".rem", ".shtml", ".shtm", ".stm", ".idc", ".exe", ".dll", ".php", ".pl", ".cgi" };
+            string extension = System.IO.Path.GetExtension(fileName.TrimEnd('.', ' '));
+            return Array.IndexOf(blocked, extension.ToLowerInvariant()) >= 0;
         }
 
     }
