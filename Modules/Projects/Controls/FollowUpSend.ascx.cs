@@ -539,11 +539,11 @@ namespace Modules.Projects.Controls
             user = UserManager.UsersGet("UserName", Page.User.Identity.Name, Profile.Culture);
 
 
-            LblDetail1.Text += "<span style='color: " + ColorTranslator.ToHtml(Color.FromName("#38ABE8")) + "'><strong>" + Resources.Projects.LblPatient + " : </strong></span>" + patient.PatientCode;
+            LblDetail1.Text += "<span style='color: " + ColorTranslator.ToHtml(Color.FromName("#38ABE8")) + "'><strong>" + Resources.Projects.LblPatient + " : </strong></span>" + Server.HtmlEncode(patient.PatientCode);
 
             if (user.AccesCode == "1")
             {
-                LblDetail1.Text += " </BR> <span style='color: " + ColorTranslator.ToHtml(Color.FromName("#38ABE8")) + "'><strong>" + Resources.Projects.LblName + " : </strong></span>" + patient.Name;
+                LblDetail1.Text += " </BR> <span style='color: " + ColorTranslator.ToHtml(Color.FromName("#38ABE8")) + "'><strong>" + Resources.Projects.LblName + " : </strong></span>" + Server.HtmlEncode(patient.Name);
             }
             else
             {
@@ -552,7 +552,7 @@ namespace Modules.Projects.Controls
 
             if (user.AccesCode == "1")
             {
-                LblDetail1.Text += " </BR> <span style='color: " + ColorTranslator.ToHtml(Color.FromName("#38ABE8")) + "'><strong>" + Resources.Projects.LblFirstName + " : </strong></span>" + patient.FirstName;
+                LblDetail1.Text += " </BR> <span style='color: " + ColorTranslator.ToHtml(Color.FromName("#38ABE8")) + "'><strong>" + Resources.Projects.LblFirstName + " : </strong></span>" + Server.HtmlEncode(patient.FirstName);
             }
             else
             {
@@ -578,7 +578,7 @@ namespace Modules.Projects.Controls
 
             if (patient.BreakFlagCode == "1")
             {
-                LblDetail2.Text += " </BR> <span style='color: " + ColorTranslator.ToHtml(Color.Red) + "'><strong>" + Resources.Projects.LblBreak + " : </strong></span>" + patient.BreakDateLabel + "</BR>" + patient.BreakSubject;
+                LblDetail2.Text += " </BR> <span style='color: " + ColorTranslator.ToHtml(Color.Red) + "'><strong>" + Resources.Projects.LblBreak + " : </strong></span>" + patient.BreakDateLabel + "</BR>" + Server.HtmlEncode(patient.BreakSubject);
             }
             else
             {
@@ -587,7 +587,7 @@ namespace Modules.Projects.Controls
 
             if (patient.StopFlagCode == "1")
             {
-                LblDetail2.Text += " </BR> <span style='color: " + ColorTranslator.ToHtml(Color.Red) + "'><strong>" + Resources.Projects.LblStopFlag + " : </strong></span>" + patient.StopDateLabel + "</BR>" + patient.StopLabel;
+                LblDetail2.Text += " </BR> <span style='color: " + ColorTranslator.ToHtml(Color.Red) + "'><strong>" + Resources.Projects.LblStopFlag + " : </strong></span>" + patient.StopDateLabel + "</BR>" + Server.HtmlEncode(patient.StopLabel);
             }
             else
             {
@@ -648,7 +648,7 @@ namespace Modules.Projects.Controls
                 LblDetail4.Text += " </BR> <span style='color: " + ColorTranslator.ToHtml(Color.FromName("#38ABE8")) + "'><strong>" + Resources.Commun.LblGeographicalSector + " : </strong></span>";
             }
 
-            LblDetail5.Text += "<span style='color: " + ColorTranslator.ToHtml(Color.FromName("#38ABE8")) + "'><strong>" + Resources.Commun.LblAddress + " : </strong></span>" + patient.AddressComplete;
+            LblDetail5.Text += "<span style='color: " + ColorTranslator.ToHtml(Color.FromName("#38ABE8")) + "'><strong>" + Resources.Commun.LblAddress + " : </strong></span>" + Server.HtmlEncode(patient.AddressComplete);
 
             LblDetail1.AutoUpdateAfterCallBack = true;
             LblDetail2.AutoUpdateAfterCallBack = true;
