@@ -133,8 +133,8 @@ namespace Modules.Projects.Controls
                 List<string> lstmodule = new List<string>();
                 lstmodule = Nummodule(lstobjtreat);
                 // This assignment resets the label, so each call replaces the previous sector's
-                // list instead of appending to it. Treatment labels are concatenated into the HTML
-                // without encoding.
+                // list instead of appending to it. Treatment labels are HTML-encoded before they
+                // are concatenated into the HTML.
                 LblDep.Text = "<span style='color: #993333'><strong>" + Resources.Commun.LblNbUsedTreat + ": </strong></span></BR>";
                 foreach (string module in lstmodule)
                 {
@@ -151,16 +151,16 @@ namespace Modules.Projects.Controls
                         switch (o.Orderdep)
                         {
                             case 0:
-                                LblDep.Text += "<span style='color: #7E8296'><strong>-" + o.TreatmentLabel + "</strong></span></BR>";
+                                LblDep.Text += "<span style='color: #7E8296'><strong>-" + HttpUtility.HtmlEncode(o.TreatmentLabel) + "</strong></span></BR>";
                                 break;
                             case 1:
-                                LblDep.Text += "<span style='color: #7E8296'>&nbsp;-" + o.TreatmentLabel + "</span></BR>";
+                                LblDep.Text += "<span style='color: #7E8296'>&nbsp;-" + HttpUtility.HtmlEncode(o.TreatmentLabel) + "</span></BR>";
                                 break;
                             case 2:
-                                LblDep.Text += "<span style='color: #999EB6'>&nbsp;-" + o.TreatmentLabel + "</span></BR>";
+                                LblDep.Text += "<span style='color: #999EB6'>&nbsp;-" + HttpUtility.HtmlEncode(o.TreatmentLabel) + "</span></BR>";
                                 break;
                             case 3:
-                                LblDep.Text += "<span style='color: #BFC5E4'>&nbsp;-" + o.TreatmentLabel + "</span></BR>";
+                                LblDep.Text += "<span style='color: #BFC5E4'>&nbsp;-" + HttpUtility.HtmlEncode(o.TreatmentLabel) + "</span></BR>";
                                 break;
                         }
                     }
