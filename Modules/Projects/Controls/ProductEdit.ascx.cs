@@ -234,9 +234,9 @@ namespace Modules.Projects.Controls
                     DrpMolecule.SelectedValue = product.ChimicalCode;
                 if (DrpChimical.Items.FindByValue(product.ChimicalCode) != null)
                     DrpChimical.SelectedValue = product.ChimicalCode;
-                // The laboratory code is set without a FindByValue check, so a product whose
-                // laboratory is not in the list throws here.
-                DrpLaboratory.SelectedValue = product.LaboratoryCode;
+                // The laboratory code is likewise selected only when the list holds it.
+                if (DrpLaboratory.Items.FindByValue(product.LaboratoryCode) != null)
+                    DrpLaboratory.SelectedValue = product.LaboratoryCode;
     
                 // Class 1 is filled and selected before class 2 because FillDrpTherapeuticClass2
                 // narrows its items by the selected class 1.
@@ -379,9 +379,8 @@ namespace Modules.Projects.Controls
             {  
                 Referenciel referenciel = new Referenciel();
                 // A new reference value is added only if no existing reference with this label is
-                // found; the count is checked against the "AREA" argument whatever KeyWord is in
-                // use.
-                if (!CommunManager.ReferencielsCount("Label", TxtLabel.Text,"AREA"))
+                // found; the count is checked within the category given by the current KeyWord.
+                if (!CommunManager.ReferencielsCount("Label", TxtLabel.Text, KeyWord))
                 {
                     referenciel.KeyWord = KeyWord;
                     // The new code is taken from the "REFERENCIEL" counter and is then used to
