@@ -515,12 +515,15 @@ namespace Modules.Projects.Controls
                 Classification = BLL.ProjectManager.ClassificationGet("EmptyClass2Code", "", DrpTherapeuticClass2.SelectedValue, Profile.Culture);
 
                 // The parent is selected only if it is in the list, which avoids the out-of-range
-                // exception. The refill that follows rebuilds class 2, and this code does not
-                // select the chosen entry again.
+                // exception. The refill that follows rebuilds class 2, and the chosen entry is
+                // selected again afterwards.
                 if (DrpTherapeuticClass1.Items.FindByValue(Classification.TherapeuticClass1Code) != null)
                 {
+                    string class2Code = DrpTherapeuticClass2.SelectedValue;
                     DrpTherapeuticClass1.SelectedValue = Classification.TherapeuticClass1Code;
                     FillDrpTherapeuticClass2();
+                    if (DrpTherapeuticClass2.Items.FindByValue(class2Code) != null)
+                        DrpTherapeuticClass2.SelectedValue = class2Code;
                 }
                 DrpTherapeuticClass1.UpdateAfterCallBack = true;
                 DrpTherapeuticClass2.UpdateAfterCallBack = true;
