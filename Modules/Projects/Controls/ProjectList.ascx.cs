@@ -895,7 +895,7 @@ namespace Modules.Projects.Controls
                 InitializeSessionList();
 
                 PositionFilterGVProjects();
-                FillGVProjects();
+                FilterGVProjects();
             }
 
         }
