@@ -170,6 +170,7 @@ public partial class Modules_Projects_Controls_QuotasDetailsEdit : System.Web.UI
         {
             QuotasDetail ptiEdit = CurrentViewList[index];
             DrpDoctor.SelectedValue = ptiEdit.InterveningKey;
+            FillDrpWorkPlace();
             TxtQte.Text = ptiEdit.LivredQuantity.ToString();
             DTPDate.DateValue = ptiEdit.LivredDate;
             
@@ -318,6 +319,16 @@ public partial class Modules_Projects_Controls_QuotasDetailsEdit : System.Web.UI
             if (CurrentViewList.Count > k)
             {
                 qhOne = CurrentViewList[k];
+                // A new doctor or date moves the delivery: the old line is deleted, which also takes
+                // its quantity off the old doctor's total, and the line is inserted again below. A
+                // delivery already stored under the new doctor and date is left as it is.
+                bool moved = qhOne.InterveningKey != DrpDoctor.SelectedValue || qhOne.LivredDate != DTPDate.DateValue;
+                if (moved)
+                {
+                    if (!string.IsNullOrEmpty(BLL.ProjectManager.QuotasDetailGet("LivredDate", ProjectCode, DrpDoctor.SelectedValue, DTPDate.DateValue, Profile.Culture).InterveningKey))
+                    { return; }
+                    BLL.ProjectManager.QuotasDetailDelete("LivredDate", qhOne);
+                }
                 QuotasHeader qhheader = new QuotasHeader();
                 qhheader = BLL.ProjectManager.QuotasHeaderGet("InterveningKey", qhOne.ProjectCode, DrpDoctor.SelectedValue, Profile.Culture);
                 if (string.IsNullOrEmpty(qhheader.InterveningKey))
@@ -340,7 +351,7 @@ public partial class Modules_Projects_Controls_QuotasDetailsEdit : System.Web.UI
                     // example, a header total of 40 with this line going from 10 to 15 gives a
                     // difference of 5 and a new total of 45. qhOne still holds the old quantity
                     // here, so this must run before line 304 overwrites it.
-                    int difference = Convert.ToInt32(TxtQte.Text) - qhOne.LivredQuantity;
+                    int difference = Convert.ToInt32(TxtQte.Text) - (moved ? 0 : qhOne.LivredQuantity);
                     qhheader.ProjectCode = ProjectCode;
                     qhheader.InterveningKey = DrpDoctor.SelectedValue;
                     qhheader.LivredQuantity = qhheader.LivredQuantity + difference;
@@ -356,6 +367,8 @@ public partial class Modules_Projects_Controls_QuotasDetailsEdit : System.Web.UI
                 // This overwrite must stay after the header update, because the difference above
                 // is computed from the old quantity.
                 qhOne.LivredQuantity = Convert.ToInt32(TxtQte.Text);
+                qhOne.InterveningKey = DrpDoctor.SelectedValue;
+                qhOne.LivredDate = DTPDate.DateValue;
                 qhOne.LivredByCode = DrpLivredBy.SelectedValue;
                 qhOne.StructCode = DrpStruct.SelectedValue;
                 qhOne.LivredIn = TxtLivredIn.Text;
@@ -364,7 +377,10 @@ public partial class Modules_Projects_Controls_QuotasDetailsEdit : System.Web.UI
                 qhOne.CreatedDate = System.DateTime.Now;
                 qhOne.ModifiedDate = System.DateTime.Now;
                 qhOne.LastUpdate = System.DateTime.Now;
-                BLL.ProjectManager.QuotasDetailUpdate("Update", qhOne);
+                if (moved)
+                    BLL.ProjectManager.QuotasDetailInsert("Insert", qhOne);
+                else
+                    BLL.ProjectManager.QuotasDetailUpdate("Update", qhOne);
                 // This reloads the opener window so its grid shows the new totals. It runs only
                 // when a line was actually saved.
                 Anthem.Manager.AddScriptForClientSideEval(string.Format("window.opener.location=window.opener.location;"));
