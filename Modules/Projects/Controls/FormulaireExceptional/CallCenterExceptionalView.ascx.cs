@@ -1204,7 +1204,11 @@ namespace Modules.Projects.Controls.FormulaireExceptional
                 BLL.Delegate DGDropThePatientDelegate = new BLL.Delegate(ShiftingDate);
                 BLL.MessageManager.Confirm(Resources.Messages.MsgConfirmShiftingFollowup, DGDropThePatientDelegate);
             }
-            else ShiftingDate();
+            else
+            {
+                Session["TmpFollowupDate"] = null;
+                ShiftingDate();
+            }
         }
 
         private void ShiftingDate()
@@ -1298,7 +1302,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
                 else
                 {
                     BLL.ProjectManager.FollowUpUpdate("Status", ObjFollowUp);
-                    BLL.ProjectManager.EventsInsertAuto("PATIENT", ObjFollowUp.ProjectCode, "0", "", "", "5", ObjFollowUp.ProjectCode, ObjFollowUp.ProjectCode + "|" + ObjFollowUp.PatientCode + "|" + ObjFollowUp.FormCode, "", this.Page.User.Identity.Name, dateprevu);
+                    BLL.ProjectManager.EventsInsertAuto("PATIENT", ObjFollowUp.ProjectCode, "0", "", "", "5", ObjFollowUp.PatientCode, ObjFollowUp.ProjectCode + "|" + ObjFollowUp.PatientCode + "|" + ObjFollowUp.FormCode, "", this.Page.User.Identity.Name, dateprevu);
                     Objects.Projects.Project Protocol = BLL.ProjectManager.ProjectsGet("ProjectCode", ProjectCode, "", Profile.Culture);
                     if (Protocol.ProportioningTypeCode == "3" || Protocol.ProportioningTypeCode == "1")
                     {
