@@ -20,6 +20,7 @@ namespace Modules.Editions.Controls
     {
         #region attributs
         public bool bAccessModify;       
+        private int nLastListRow;
         #endregion
         #region propriétés
         /// <summary>
@@ -138,23 +139,23 @@ namespace Modules.Editions.Controls
             {
                 //Première tentative on affectue un tri descendant
                 SortList = new Hashtable();
-                SortList.Add(e.SortExpression, SortDirection.Descending);
-                e.SortDirection = SortDirection.Descending;
+                SortList.Add(e.SortExpression, System.Web.UI.WebControls.SortDirection.Descending);
+                e.SortDirection = System.Web.UI.WebControls.SortDirection.Descending;
             }
             else
             {
                 if (SortList.ContainsKey(e.SortExpression))
                 {
                     //s'il s'agit d'une tentative de tri que l'on à deja fait, on va faire un tri inverse
-                    SortList[e.SortExpression] = (SortDirection)SortList[e.SortExpression] == SortDirection.Descending ?
-                                                 SortDirection.Ascending : SortDirection.Descending;
-                    e.SortDirection = (SortDirection)SortList[e.SortExpression];
+                    SortList[e.SortExpression] = (System.Web.UI.WebControls.SortDirection)SortList[e.SortExpression] == System.Web.UI.WebControls.SortDirection.Descending ?
+                                                 System.Web.UI.WebControls.SortDirection.Ascending : System.Web.UI.WebControls.SortDirection.Descending;
+                    e.SortDirection = (System.Web.UI.WebControls.SortDirection)SortList[e.SortExpression];
                 }
                 else
                 {
                     //s'il s'agit d'un nouveau tri par rapport au derniers trie, il sera descendant
-                    SortList.Add(e.SortExpression, SortDirection.Descending);
-                    e.SortDirection = SortDirection.Descending;
+                    SortList.Add(e.SortExpression, System.Web.UI.WebControls.SortDirection.Descending);
+                    e.SortDirection = System.Web.UI.WebControls.SortDirection.Descending;
                 }
             }
             //Mise à jour du tri
@@ -393,16 +394,20 @@ namespace Modules.Editions.Controls
                         excel.Cells[2, 1] = "Nombre de Paquets d'inclusions";
                         excel.Cells[2, 2] = vTotalV0.ToString();
 
-                        CreationListes("Projects", 5195, excel, nCurrentRow, nCurrentCol);
+                        CreationListes("Projects", 0, excel, nCurrentRow, nCurrentCol);
+                        nCurrentRow = nLastListRow;
                         break;
                     case 1:
-                        CreationListes("Coordinator", nCurrentRow, excel, nCurrentRow, nCurrentCol);
+                        CreationListes("Coordinator", 0, excel, nCurrentRow, nCurrentCol);
+                        nCurrentRow = nLastListRow;
                         break;
                     case 2:
-                        CreationListes("Educator", nCurrentRow, excel, nCurrentRow, nCurrentCol);
+                        CreationListes("Educator", 0, excel, nCurrentRow, nCurrentCol);
+                        nCurrentRow = nLastListRow;
                         break;
                     case 3:
-                        CreationListes("Sex", nCurrentRow, excel, nCurrentRow, nCurrentCol);
+                        CreationListes("Sex", 0, excel, nCurrentRow, nCurrentCol);
+                        nCurrentRow = nLastListRow;
                         break;
                 }
             }
@@ -457,6 +462,7 @@ namespace Modules.Editions.Controls
             excel.Cells[pCurrentRow, pCurrentCol - 2] = "Nbre";
             excel.Cells[pCurrentRow, pCurrentCol - 1] = "Noms";
             pCurrentRow += 1;
+            nLastListRow = pCurrentRow + ds.Tables[0].Rows.Count - 1;
 
             //on recopie chaque valeur avec son nombre d'inclusions
             for (int j = 0; j < ds.Tables[0].Rows.Count; j++)
