@@ -23,18 +23,19 @@ namespace Modules.Editions.Controls
 
         #region "ViewState Properties"
         /// <summary>
-        /// Holds the filter command between requests. Page_Load, the filter button and every rebind
+        /// Holds the filter command for the current request. Page_Load, the filter button and every rebind
         /// build it again from the six filter boxes.
         /// </summary>
+        private SqlCommand _cmdFilter;
         private SqlCommand SQLcmdFilter
         {
             get
             {
-                return (SqlCommand)(ViewState["cmdFilter"]);
+                return _cmdFilter;
             }
             set
             {
-                ViewState["cmdFilter"] = value;
+                _cmdFilter = value;
             }
         }
         /// <summary>
@@ -163,9 +164,8 @@ namespace Modules.Editions.Controls
                                                                                                  TxtFilterFollowupDate.Text,
                                                                                                  TxtFilterCount.Text});
                  
-                        // This wipes every ViewState key written before it, including the filter
-                        // command just built and any sort state. Culture is written after the
-                        // clear, so it survives.
+                        // This wipes every ViewState key written before it, including any sort
+                        // state. Culture is written after the clear, so it survives.
                         ViewState.Clear();
                         Culture = Thread.CurrentThread.CurrentCulture.Name;
                        
@@ -246,6 +246,13 @@ namespace Modules.Editions.Controls
                 }
 
                 this.BtnDisabled(false);
+                if (GVEdition.PageCount > 0)
+                {
+                    ImgBtnDebut.Enabled = true;
+                    ImgBtnPrevPage.Enabled = true;
+                    ImgBtnNextPage.Enabled = true;
+                    ImgBtnFin.Enabled = true;
+                }
                 SetNavigation();              
                 GVEdition.AttachClientClickEvent();
 
@@ -317,10 +324,9 @@ namespace Modules.Editions.Controls
             // logs the error and no data is bound.
             _lst_values.Add(int.Parse(Session["MonitorID"].ToString()).ToString());
 
-            // @PARAM1 appears twice and is supplied once. In SQL, AND binds tighter than OR, so
-            // the SiteStatusID test is joined only to the SubmitterID test, not to the MonitorID
-            // test.
-            cmd = CommonFunctions.BuildIEnumerableCmd(_lst_values, "("+ CommonFunctions.TABLE_FOLLOWUP_MONITORS + ".MonitorID=@PARAM1" +") OR (editImpression.SubmitterID=@PARAM1) AND "+ CommonFunctions.TABLE_PROJECT_SITE + ".SiteStatusID IN (1,2,3,4,6) ", "Error");
+            // @PARAM1 appears twice and is supplied once. The OR is grouped, so the SiteStatusID
+            // test applies to both the MonitorID test and the SubmitterID test.
+            cmd = CommonFunctions.BuildIEnumerableCmd(_lst_values, "(("+ CommonFunctions.TABLE_FOLLOWUP_MONITORS + ".MonitorID=@PARAM1" +") OR (editImpression.SubmitterID=@PARAM1)) AND "+ CommonFunctions.TABLE_PROJECT_SITE + ".SiteStatusID IN (1,2,3,4,6) ", "Error");
             return cmd;
 
         }
@@ -404,9 +410,9 @@ namespace Modules.Editions.Controls
 
             SqlCommand cmdFilter = this.SQLcmdFilter;
 
-            // Rows are first ordered by InitialFollowupDate ascending. The filter, monitor and
+            // Rows are ordered by the stored sort expression and direction. The filter, monitor and
             // edition commands are combined by the shared helper.
-            _DT = CommonFunctions.BuildCmdAndLoadDataTable(cmdFilter, cmdLoadMyMonitors, cmdLoadDelegations, new Query("InitialFollowupDate ASC"),
+            _DT = CommonFunctions.BuildCmdAndLoadDataTable(cmdFilter, cmdLoadMyMonitors, cmdLoadDelegations, new Query(strSortExp + " " + strSortDir),
                         ConfigurationManager.AppSettings["ConnectionDBMED"]);
 
             GVEdition.PagerSettings.Visible = false;
