@@ -988,7 +988,7 @@ namespace Modules.Editions.Controls
         /// <param name="e"></param>
         protected void ImgBtnFin_Click(object sender, System.Web.UI.ImageClickEventArgs e)
         {
-            if ((int)Session["EchantillonsByDoctorCurrentPageIndex"] != (GVEdition.PageCount - 1))
+            if (GVEdition.PageCount > 0 && (int)Session["EchantillonsByDoctorCurrentPageIndex"] != (GVEdition.PageCount - 1))
             {
                 Session["EchantillonsByDoctorCurrentPageIndex"] = (GVEdition.PageCount - 1);
                 FillPageGrid();
