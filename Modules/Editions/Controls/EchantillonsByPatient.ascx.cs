@@ -543,7 +543,7 @@ namespace Modules.Editions.Controls
             dataView = EditionData.DefaultView;
             customFilter = "1=1";
 
-            customFilter = Objects.Commun.Commun.IsEqualsDate(this.TxtFilterProject, "ProjectLabel", customFilter);
+            customFilter = Objects.Commun.Commun.IsEquals(this.TxtFilterProject, "ProjectLabel", customFilter);
 
             customFilter = Objects.Commun.Commun.IsEquals(this.TxtFilterDoctor, "DoctorName", customFilter);
 
