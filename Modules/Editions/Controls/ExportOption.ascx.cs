@@ -15,7 +15,7 @@ namespace Modules.Editions.Controls
     /// This pop-up control lets the user choose an export format and passes the session-held file
     /// name, title and filter labels on to EditionManager.
     /// </summary>
-    public class Modules_Editions_Controls_ExportOption : UserControl
+    public partial class Modules_Editions_Controls_ExportOption : UserControl
     {
         #region Controls
 
