@@ -545,7 +545,7 @@ namespace Modules.Editions.Controls
                 // "1=1" is a condition that is always true, so each helper can append its own
                 // clause, and an empty set of filters keeps every row.
                 string searchExpression = "1=1";
-                 searchExpression = Commun.IsEqualsDate(TxtFilterProject, "ProjectLabel", searchExpression);
+                 searchExpression = Commun.IsEquals(TxtFilterProject, "ProjectLabel", searchExpression);
                  searchExpression = Commun.IsEquals(TxtFilterCoordinator, "InitialSourceInformation", searchExpression);
                  searchExpression = Commun.IsEquals(TxtFilterEducator, "DestinationInformation", searchExpression);
                 // Users without access filter on PatientCode rather than PatientInformation, so
