@@ -63,10 +63,12 @@ namespace Modules.Editions.Controls
         /// </summary>
         protected void ImgBtnValidate_Click(object sender, ImageClickEventArgs e)
         {
+           object exportModel = ViewState["OPT_ExportModel"];
            if (RbtExportType.SelectedItem != null)
-               ViewState["OPT_ExportModel"] = RbtExportType.SelectedItem.Text;
+               exportModel = RbtExportType.SelectedItem.Text;
            this.Visible = false;
            ResetControl();
+           ViewState["OPT_ExportModel"] = exportModel;
         }
     }
 }
