@@ -511,7 +511,7 @@ namespace Modules.Editions.Controls
             // "1=1" gives the helpers a true base to append conditions to, so with every box empty
             // all rows pass.
             string filtre = "1=1";
-            filtre = Objects.Commun.Commun.IsEqualsDate(TxtFilterProject, "ProjectLabel", filtre);
+            filtre = Objects.Commun.Commun.IsEquals(TxtFilterProject, "ProjectLabel", filtre);
             filtre = Objects.Commun.Commun.IsEquals(TxtFilterCoordinator, "InitialSourceInformation", filtre);
             filtre = Objects.Commun.Commun.IsEquals(TxtFilterEducator, "DestinationInformation", filtre);
             filtre = Objects.Commun.Commun.IsEquals(TxtFilterDoctor, "DoctorName", filtre);
