@@ -56,13 +56,13 @@ namespace Modules.Editions.Controls
         protected override void ShowDetail()
         {
             // Opens the owner's detail method by name through reflection, passing the selected
-            // entity and the "Edit" mode. Nothing opens unless a menu item was clicked and
+            // entity and the second argument. Nothing opens unless a menu item was clicked and
             // SetSecondArgument has set a project id.
             if (CurrentMenuItemClick != null && ParameterSecondArgument != null)
                 OwnerControlReference.GetType().InvokeMember(CurrentMenuItemClick.DetailMethodName,
                                                               System.Reflection.BindingFlags.InvokeMethod,
                                                               null,
-                                                              OwnerControlReference, new object[] { currentEntityToAdd, "Edit" });
+                                                              OwnerControlReference, new object[] { currentEntityToAdd, ParameterSecondArgument });
         }
 
 
