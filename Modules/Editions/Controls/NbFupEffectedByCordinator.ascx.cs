@@ -475,7 +475,7 @@ namespace Modules.Editions.Controls
             // "1=1" is a neutral start so each helper can append its own condition; with all boxes
             // empty the view keeps every row.
             String filter = "1=1";
-            filter = Objects.Commun.Commun.IsEqualsDate(TxtFilterProject, "ProjectLabel", filter);
+            filter = Objects.Commun.Commun.IsEquals(TxtFilterProject, "ProjectLabel", filter);
             filter = Objects.Commun.Commun.IsEquals(TxtFilterCoordinator, "InitialSourceInformation", filter);
             filter = Objects.Commun.Commun.IsEquals(TxtFilterSourceInformation, "SourceInformation", filter);
             filter = Objects.Commun.Commun.IsEquals(TxtFilterVisite, "FollowupLabel", filter);
