@@ -786,7 +786,7 @@ public class Modules_Editions_Controls_Selection : System.Web.UI.UserControl
             return;
         }
 
-        if (SelectionCode == "0")
+        if ((SelectionCode == "0") || string.IsNullOrEmpty(SelectionCode))
         {
             SelectionCode = BLL.CommunManager.CountersAllocNum("EDITSELECTION").ToString();
         }
