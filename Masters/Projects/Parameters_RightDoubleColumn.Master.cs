@@ -34,7 +34,7 @@ namespace Masters.Projects
             if (Session["Numtraitement"] != null)
             {
                 //Get module
-                if (Session["Numtraitement"].ToString().Substring(0, 2).Equals("ED"))
+                if (Session["Numtraitement"].ToString().StartsWith("ED", StringComparison.Ordinal))
                 {
                     // Codes prefixed "ED" take their module label from key "06".
                     strModule = BLL.CommunManager.ReferencesGetLabel(
@@ -42,10 +42,11 @@ namespace Masters.Projects
                 }
                 else
                 {
-                    // Other codes use their own two-character prefix as the module key. For
-                    // example, "AB12" gives "AB".
+                    // Other codes use their own two-character prefix (or the whole code if shorter)
+                    // as the module key. For example, "AB12" gives "AB".
+                    string strCode = Session["Numtraitement"].ToString();
                     strModule = BLL.CommunManager.ReferencesGetLabel(
-                            "KeyCode", Session["Numtraitement"].ToString().Substring(0, 2), "MNUMODULE", Profile.Culture);
+                            "KeyCode", strCode.Length >= 2 ? strCode.Substring(0, 2) : strCode, "MNUMODULE", Profile.Culture);
                 }
 
                 //Get treat
