@@ -164,11 +164,11 @@ namespace Modules.Projects.Controls
         {
             Single lNbPage = 0;
             if (GVEventReport.NbrRecord != "0")
-                lNbPage = Convert.ToSingle(Convert.ToDecimal(GVEventReport.NbrRecord) / 20) + 1;
+                lNbPage = Convert.ToSingle(Math.Ceiling(Convert.ToDecimal(GVEventReport.NbrRecord) / 20)) + 1;
 
 
             int iPage = Int32.Parse(sPageCountE.Value) + 1;
-            if (iPage >= lNbPage) iPage = Convert.ToInt32(lNbPage) - 1;
+            if (iPage >= lNbPage) iPage = Math.Max(Convert.ToInt32(lNbPage) - 1, 1);
             sPageCountE.Value = iPage.ToString();
             GetEventReport();
 
