@@ -598,8 +598,9 @@ namespace Modules.Projects.Controls {
                 if ((int)Session["EventReportCurrentIndex"] > 0) {
                     Session["EventReportCurrentIndex"] = (int)Session["EventReportCurrentIndex"] - 1;
                 }
-                // Only the filtered view is rebuilt from Session["EventReportList"]. That full
-                // list is not reloaded here.
+                // The full list in Session["EventReportList"] is reloaded first, then the filtered
+                // view is rebuilt from it.
+                InitializeSessionList();
                 PositionGridView();
                 FilterGridView();
             }
