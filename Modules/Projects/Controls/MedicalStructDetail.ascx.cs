@@ -167,6 +167,7 @@ namespace Modules.Projects.Controls
             // The running level starts at zero, so a first treatment whose Orderdep is zero or
             // negative is stored as level 0.
             int Index = 0;
+            int Previous = 0;
 
             foreach (var currentobjtreat in lstobjtreat)
             {
@@ -174,11 +175,12 @@ namespace Modules.Projects.Controls
                 // list sorted on Orderdep, input values 0, 2, 2, 5 become 0, 1, 1, 2. The level
                 // rises by at most one per treatment, and an input value lower than the running
                 // level is raised to it.
-                if (currentobjtreat.Orderdep > Index)
+                if (currentobjtreat.Orderdep > Previous)
                 {
                     Index++;
                 }
                 
+                Previous = currentobjtreat.Orderdep;
                 currentobjtreat.Orderdep = Index;
             }
         }
