@@ -14,9 +14,9 @@ namespace Modules.Projects.Controls
         private const string DetailSessionName = "Detail";
         public bool IsHidden
         {
-            get { return PnlGlobalDetail.Visible; }
+            get { return !PnlGlobalDetail.Visible; }
 
-            set { PnlGlobalDetail.Visible = value; }
+            set { PnlGlobalDetail.Visible = !value; }
         }
 
         public string LblLabel
