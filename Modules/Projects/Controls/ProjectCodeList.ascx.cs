@@ -54,7 +54,7 @@ namespace Modules.Projects.Controls
                 Session["ProjectCodeList"] = BLL.ProjectManager.ProjectsList("All", "", "", Profile.ProfileCode, Profile.Culture);
                 FillLst((List<Project>)(Session["ProjectCodeList"]));
                 //Récupérer la valeur du projet, APPEL du code généré par la webpart de consommation
-                if (!string.IsNullOrEmpty(ProjectCode))
+                if (!string.IsNullOrEmpty(ProjectCode) && lstProject.Items.FindByValue(ProjectCode) != null)
                 {
                     lstProject.SelectedValue = ProjectCode;                   
                     ProjectCode = lstProject.SelectedValue;
