@@ -251,7 +251,7 @@ namespace Modules.Projects.Controls
             if (this.CurrentViewList.Count != 0)
             {
                 ConvertQuotasListToTable();
-                ((List<QuotasHeader>)HttpContext.Current.Session["QuotasHeaderSelected"]).Add(this.CurrentViewList[(int)Session["QuotasHeaderCurrentIndex"]]);
+                ((List<QuotasHeader>)HttpContext.Current.Session["QuotasHeaderSelected"]).Add(this.CurrentViewList[Commun.GetIndex(GVQuotasHeader, (int)Session["QuotasHeaderCurrentIndex"])]);
                 BLL.Delegate def = new BLL.Delegate(this.Export);
                 this.OptionSheet(def);
             }
@@ -667,6 +667,7 @@ namespace Modules.Projects.Controls
             {
                 qh = CurrentViewList[index];
                 ProjectManager.QuotasHeaderDelete("InterveningKey", qh.ProjectCode, qh.InterveningKey);
+                this.InitializeSessionQuotasHeaderList();
 
                 // After a delete the selection moves up one row so it still points at an existing
                 // entry. Row 0 stays at 0.
