@@ -241,6 +241,10 @@ namespace Modules.Projects.Controls
                             // A row is kept only when its PATIENTCODE text equals the PatientId
                             // text. If no row matches, the grid keeps the null DataSource set
                             // above and PatientProjectDocumentSource stays null.
+                            DataSet _DS = new DataSet();
+                            DataTable _dtblPatient = new DataTable("DocPatient");
+                            _dtblPatient = _dataSet.Tables[0].Clone();
+                            _DS.Tables.Add(_dtblPatient);
                             foreach (DataRow _dtrw in _dtbl.Rows)
                             {
                                 if (!(_dtrw["PATIENTCODE"].ToString().Equals(PatientId.ToString())))
@@ -248,14 +252,12 @@ namespace Modules.Projects.Controls
 
                                 DataRow _dataRecord = _dataSet.Tables[0].NewRow();
                                 _dataRecord.ItemArray = _dtrw.ItemArray;
-                                DataSet _DS = new DataSet();
-                                DataTable _dtblPatient = new DataTable("DocPatient");
-                                _dtblPatient = _dataSet.Tables[0].Clone();
                                 _dtblPatient.ImportRow(_dataRecord);
-                                _DS.Tables.Add(_dtblPatient);
-                                // Each match builds a new one-row DataSet and replaces the
-                                // previous one, so after the loop the grid and the stored source
-                                // hold only the last matching row.
+                            }
+                            // Every matching row is gathered in one DataSet, which the grid and
+                            // the stored source then hold.
+                            if (_dtblPatient.Rows.Count > 0)
+                            {
                                 GVDocuments.DataSource = _DS;
                                 ViewState["PatientProjectDocumentSource"] = _DS;
                             }
@@ -301,7 +303,7 @@ namespace Modules.Projects.Controls
             GridViewRow row = GVDocuments.Rows[RowIndex];
             // Cells are read by position, so the order of the columns in the markup decides which
             // cell holds the path. Hidden BoundFields render no text.
-            string _strPath = row.Cells[2].Text;
+            string _strPath = row.Cells[3].Text;
             if (_strPath != null)
             {
 
@@ -318,7 +320,7 @@ namespace Modules.Projects.Controls
         {
             GridViewRow row = GVDocuments.Rows[RowIndex];
             string _strFileName = row.Cells[1].Text;
-            string _strPath = row.Cells[2].Text;
+            string _strPath = row.Cells[3].Text;
             if (_strPath != null)
             {
 
@@ -461,8 +463,8 @@ namespace Modules.Projects.Controls
             {
                 if (e.Row.Cells[1].Text != "")
                 {
-                    // Holds the index of the last data row bound. Download, open and mail lookups
-                    // use this stored index rather than the row the user clicked.
+                    // Holds the index of the last data row bound. The download, open and mail
+                    // handlers replace it with the index of the row the user clicked.
                     RowIndex = e.Row.RowIndex;
                     GridViewRow rowfunc = e.Row;
                     string path = rowfunc.Cells[3].Text;
@@ -571,7 +573,7 @@ namespace Modules.Projects.Controls
         protected void GVDocuments_Sorting(object sender, GridViewSortEventArgs e)
         {
             //Retrieve the table from the view state.
-            DataSet ds = ViewState["ProjectDocumentSource"] as DataSet;
+            DataSet ds = (TypeOfCaller == DocumentTypeChoice.PATIENT) ? PatientProjectDocumentSource : ViewState["ProjectDocumentSource"] as DataSet;
             // Accepts a missing or empty DataSet and then does nothing, so sorting before any load
             // leaves the grid unchanged.
             DataTable dt = (ds != null && ds.Tables.Count > 0) ? ds.Tables[0] : null;
@@ -592,6 +594,9 @@ namespace Modules.Projects.Controls
         /// <param name="e">The <see cref="T:System.Web.UI.WebControls.GridViewCommandEventArgs"/> instance containing the event data.</param>
         protected void GVDocuments_RowCommand(object sender, GridViewCommandEventArgs e)
         {
+            GridViewRow _commandRow = ((Control)e.CommandSource).NamingContainer as GridViewRow;
+            if (_commandRow != null)
+                RowIndex = _commandRow.RowIndex;
             switch (e.CommandName)
             {                        
                 case "Download":
@@ -626,6 +631,8 @@ namespace Modules.Projects.Controls
         /// <param name="e">The <see cref="T:System.EventArgs"/> instance containing the event data.</param>
         protected void RbtnDocType_SelectedIndexChanged(object sender, EventArgs e)
         {
+            if (RbtnDocType.SelectedItem != null)
+                TypeOfCaller = RbtnDocType.SelectedItem.Value;
             // Reloads the folder list for the new caller type. Load_drpProject already calls
             // LoadDocumentSource, so the next line loads the documents a second time.
             Load_drpProject();
@@ -723,6 +730,7 @@ namespace Modules.Projects.Controls
             // The button sits in a cell whose parent is the GridViewRow, so Parent.Parent reaches
             // the row.
             GridViewRow _rows = (GridViewRow)((ImageButton)sender).Parent.Parent;
+            RowIndex = _rows.RowIndex;
             string _docMail = _rows.Cells[4].Text;
 
             DataSet _linkedFile = new DataSet();
@@ -766,9 +774,8 @@ namespace Modules.Projects.Controls
                             _mosaicSender.To = _toAddrs;
                             _mosaicSender.Attach.Add(_expectedFilePath);
                             _mosaicSender.Dico = _dico;
-                            // Casts the ImageButton sender to UserControl. An ImageButton is not a
-                            // UserControl, so this cast fails when it is reached.
-                            _mosaicSender.CallingControl = ((UserControl)sender).Parent;
+                            // Passes the parent of this user control as the calling control.
+                            _mosaicSender.CallingControl = this.Parent;
                             _mosaicSender.InvokeOpenOutlookApp();
                         }
                     }
@@ -787,7 +794,7 @@ namespace Modules.Projects.Controls
         /// </summary>
         private void FilterDoc()
         {
-            if (GVDocuments.DataSource != null)
+            if (ProjectDocumentSource != null)
             {
                 CommonBiz _bizCommon = new CommonBiz();
                 DataSet _dataSet = new DataSet();
@@ -837,9 +844,17 @@ namespace Modules.Projects.Controls
                     }
                 }
                 GVDocuments.PageIndex = 0;
-                // LoadDocumentSource reloads the data, clears TxtFilterDoc and rebinds the grid,
-                // replacing its DataSource with its own query.
-                LoadDocumentSource();
+                // With filter text the grid is bound to the filtered view; otherwise
+                // LoadDocumentSource reloads the data, clears TxtFilterDoc and rebinds the grid.
+                if (_dtbvw.RowFilter != "")
+                {
+                    GVDocuments.DataSource = _dtbvw;
+                    GVDocuments.DataBind();
+                }
+                else
+                {
+                    LoadDocumentSource();
+                }
             }
         }    
 
@@ -968,7 +983,7 @@ namespace Modules.Projects.Controls
                         }
                         else
                         {
-                            // Uses the stored RowIndex row, which is the last row bound, to find
+                            // Uses the stored RowIndex row, which the mail handler sets to the clicked row, to find
                             // the file name. A patient is chosen when the file exists under their
                             // first-name folder, and a later match overwrites an earlier one.
                             GridViewRow row = GVDocuments.Rows[RowIndex];
