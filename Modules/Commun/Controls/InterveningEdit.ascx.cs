@@ -346,8 +346,6 @@ namespace Modules.Commun.Controls
                 {
                     DrpFunction.Enabled = false;
                     DrpGeographicalSector.Enabled = false;
-                    DrpFunction.Enabled = true;
-                    DrpGeographicalSector.Enabled = true;
                 }
                 else
                 {
@@ -359,10 +357,16 @@ namespace Modules.Commun.Controls
                 ImgIntervening.Visible = true;
                 ImgIntervening.ImageUrl = "~/Modules/Commun/WebUI/ParameterPhoto.aspx?NumTraitement=ImgInterv&InterveningKey=" + Item.InterveningKey;
                 // Address fields are loaded and shown only for function code "01"; for any other
-                // code the address fields from the last load are left as they are.
+                // code this intervening's own address is loaded into the hidden fields and its phone is kept.
                 if (DrpFunction.SelectedValue == "01")
                 {
                     FillEditAdr(Item.InterveningKey);
+                    ShooAdrInfo();
+                }
+                else
+                {
+                    FillEditAdr(Item.InterveningKey);
+                    TxtPhone.Text = Item.Phone;
                     ShooAdrInfo();
                 }
             }
