@@ -578,9 +578,9 @@ public partial class Modules_Parameters_Controls_InterveningList : System.Web.UI
             case "Adr":
                 if (GVIntervening.SelectedDataKey != null)
                {
-                   // The person is read by the grid's SelectedIndex straight from CurrentViewList,
-                   // so the page offset is not added here, unlike in InterveningDelete.
-                   Intervening objIntervening =  CurrentViewList[GVIntervening.SelectedIndex];
+                   // The grid's SelectedIndex is turned into a position in CurrentViewList, so the
+                   // page offset is added here, as in InterveningDelete.
+                   Intervening objIntervening =  CurrentViewList[Objects.Commun.Commun.GetIndex(GVIntervening, GVIntervening.SelectedIndex)];
                    Response.Write("<body><script>gobjWin=window.open(\"/" + Session["SitePath"] + "/Modules/Commun/WebUI/AddressEdit.aspx?FieldName=INTERVENING&FieldCode=" + SelectedKey + "&CorporateName=" + HttpUtility.UrlEncode(objIntervening.FullName) + "\",'AddressEdit','left=300,top=120,width=325,height=480,toolbar=0,status=0,directories=0,menubar=0,location=0,scrollbars=0,resizable=0');  </script></body>");
                }
                break;
