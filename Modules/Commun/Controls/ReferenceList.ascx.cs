@@ -260,6 +260,7 @@ namespace Modules.Commun.Controls
                 oReference.Code = Code;
                 oReference.KeyWord = KeyWord;
                 CommunManager.ReferencesDelete("Delete", oReference);
+                InitializeSessionList();
                 // The stored row moves back by one, so after the removal it still points at a row,
                 // except when it is already 0.
                 if (((int)Session["ReferenceCurrentIndex"]) > 0)
