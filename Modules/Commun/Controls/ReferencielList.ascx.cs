@@ -229,6 +229,7 @@ namespace Modules.Commun.Controls
             {
                 Session["ReferencielCurrentIndex"] = (int)Session["ReferencielCurrentIndex"] - 1;
             }
+            InitializeSessionList();
             FilterGVReferenciels();
         }
         #endregion
