@@ -470,9 +470,8 @@ namespace ASP {
             @__ctrl = new System.Web.UI.WebControls.BoundField();
             @__ctrl.DataField = "InitialSourceInformation";
             @__ctrl.HeaderText = "Utilisateur initial";
-            // This column uses the same sort key as the SourceInformation column, so clicking
-            // either header gives the same row order.
-            @__ctrl.SortExpression = "SourceInformation";
+            // This column sorts by its own InitialSourceInformation value.
+            @__ctrl.SortExpression = "InitialSourceInformation";
             this.__BuildControl__control135(@__ctrl.ItemStyle);
             return @__ctrl;
         }
