@@ -490,7 +490,7 @@ public partial class Modules_Projects_Controls_DataVisibility : System.Web.UI.Us
 
         // Anthem sends only controls marked UpdateAfterCallBack back to the browser during a
         // callback. Without these lines the visibility changes above would not show without a full
-        // postback. PnlDep, PnlDetailPatient and PnlPriseEnCharge are not in this list.
+        // postback.
         ImgBtnNextPage.UpdateAfterCallBack = true;
         ImgBtnPrevPage.UpdateAfterCallBack = true;
         ImgBtnDebut.UpdateAfterCallBack = true;
@@ -510,6 +510,9 @@ public partial class Modules_Projects_Controls_DataVisibility : System.Web.UI.Us
         PnlVisibilityEvents.UpdateAfterCallBack = true;
         PnlVisibilityQuotasPatients.UpdateAfterCallBack = true;
         PnlFormDetail.UpdateAfterCallBack = true;
+        PnlDep.UpdateAfterCallBack = true;
+        PnlDetailPatient.UpdateAfterCallBack = true;
+        PnlPriseEnCharge.UpdateAfterCallBack = true;
     }
 
     /// <summary>
