@@ -160,6 +160,7 @@ namespace Modules.Projects.Controls
             // The cast assumes the data source returns a DataView; a source in DataReader mode
             // would make it throw.
             DataView dataView = (DataView)SectorDataSource.Select(DataSourceSelectArguments.Empty);
+            dataView.RowFilter = (ViewState[VIEW_DATA_SOURCE] == null) ? "" : ViewState[VIEW_DATA_SOURCE].ToString();
             // DataView.Sort takes "Column ASC" or "Column DESC"; e.g. a second click on Label
             // gives "Label DESC".
             dataView.Sort = GridViewSortExpression + ' ' + (GridViewSortDirection == SortDirection.Ascending ? "ASC" : "DESC");
@@ -197,9 +198,10 @@ namespace Modules.Projects.Controls
         protected void GVMedicalStruct_Sorting(object sender, GridViewSortEventArgs e)
         {
             GridViewSortExpression3 = e.SortExpression;
-            // Re-selects from the source on each sort, so sorting works on fresh data but drops
-            // any RowFilter applied by an earlier filter click.
+            // Re-selects from the source on each sort, then re-applies the RowFilter kept by the
+            // last filter click.
             DataView dataView3 = (DataView)SectorMedicalPartnerDataSource.Select(DataSourceSelectArguments.Empty);
+            dataView3.RowFilter = (ViewState[VIEW_DATA_SOURCE_MSTRUCT] == null) ? "" : ViewState[VIEW_DATA_SOURCE_MSTRUCT].ToString();
             dataView3.Sort = GridViewSortExpression3 + ' ' + (GridViewSortDirection3 == SortDirection.Ascending ? "ASC" : "DESC");
             GVMedicalStruct.DataSource = dataView3;
             GVMedicalStruct.DataBind();
@@ -272,9 +274,9 @@ namespace Modules.Projects.Controls
                 ViewState[VIEW_FILTER_SECTORETMS] = null;
             }
 
-            // Each matching branch below overwrites RowFilter instead of combining with it, so
+            // Most matching branches below overwrite RowFilter instead of combining with it, so
             // when several boxes are filled the last matching condition decides which filter is
-            // used.
+            // used; ETMS alone is added to an IMS-only filter.
             string framework = "";
             if (this.TxtFilterSectorLabel.Text != "")
             {
@@ -305,7 +307,7 @@ namespace Modules.Projects.Controls
             {
                 if (this.TxtFilterSectorETMS.Text != "")
                 {
-                    framework = AnthemExtensions.Filter.anIndexOf("ETMS", "*" + this.TxtFilterSectorETMS.Text + "*");
+                    framework = (framework != "" ? framework + " and " : "") + AnthemExtensions.Filter.anIndexOf("ETMS", "*" + this.TxtFilterSectorETMS.Text + "*");
                     dataView.RowFilter = framework;
                 }
             }
@@ -320,6 +322,7 @@ namespace Modules.Projects.Controls
 
             // Rebinding without re-applying the stored sort shows the filtered rows in the
             // source's default order.
+            ViewState[VIEW_DATA_SOURCE] = dataView.RowFilter;
             GDVSectors.DataSource = dataView;
             GDVSectors.DataBind();
         }
@@ -328,8 +331,8 @@ namespace Modules.Projects.Controls
         //MEDICALSTRUCT
         protected void ImgBtnMedicalStructFilter1_Click(object sender, ImageClickEventArgs e)
         {
-            // Like the sector filter, this starts from a fresh view and keeps only the last
-            // RowFilter assigned below.
+            // Like the sector filter, this starts from a fresh view; the conditions below are
+            // combined into one RowFilter.
             DataView dataView3 = (DataView)SectorMedicalPartnerDataSource.Select(DataSourceSelectArguments.Empty);
 
             if (!(this.TxtMedicalStructFilterCorporateName.Text == ""))
@@ -387,61 +390,61 @@ namespace Modules.Projects.Controls
             // phone combined with a name must match exactly.
             if (this.TxtMedicalStructFilterStructType.Text != "" && this.TxtMedicalStructFilterCorporateName.Text != "")
             {
-                framework3 = AnthemExtensions.Filter.anIndexOf("CorporateName", "*" + this.TxtMedicalStructFilterCorporateName.Text + "*") + "and StructTypeLabel like '*" + EscapeFilterValue(this.TxtMedicalStructFilterStructType.Text) + "*'";
+                framework3 = framework3 + "and StructTypeLabel like '*" + EscapeFilterValue(this.TxtMedicalStructFilterStructType.Text) + "*'";
                 dataView3.RowFilter = framework3;
             }
             else
             {
                 if (this.TxtMedicalStructFilterStructType.Text != "")
                 {
-                    framework3 = AnthemExtensions.Filter.anIndexOf("StructTypeLabel", "*" + this.TxtMedicalStructFilterStructType.Text + "*");
+                    framework3 = (framework3 != "" ? framework3 + " and " : "") + AnthemExtensions.Filter.anIndexOf("StructTypeLabel", "*" + this.TxtMedicalStructFilterStructType.Text + "*");
                     dataView3.RowFilter = framework3;
                 }
             }
             if (this.TxtMedicalStructFilterPhone.Text != "" && this.TxtMedicalStructFilterCorporateName.Text != "")
             {
-                framework3 = AnthemExtensions.Filter.anIndexOf("CorporateName", "*" + this.TxtMedicalStructFilterCorporateName.Text + "*") + "and Phone='" + EscapeFilterValue(this.TxtMedicalStructFilterPhone.Text) + "'";
+                framework3 = framework3 + "and Phone='" + EscapeFilterValue(this.TxtMedicalStructFilterPhone.Text) + "'";
                 dataView3.RowFilter = framework3;
             }
             else
             {
                 if (this.TxtMedicalStructFilterPhone.Text != "")
                 {
-                    framework3 = AnthemExtensions.Filter.anIndexOf("Phone", "*" + this.TxtMedicalStructFilterPhone.Text + "*");
+                    framework3 = (framework3 != "" ? framework3 + " and " : "") + AnthemExtensions.Filter.anIndexOf("Phone", "*" + this.TxtMedicalStructFilterPhone.Text + "*");
                     dataView3.RowFilter = framework3;
                 }
             }
             if (this.TxtMedicalStructFilterAddressComplete.Text != "" && this.TxtMedicalStructFilterCorporateName.Text != "")
             {
-                framework3 = AnthemExtensions.Filter.anIndexOf("CorporateName", "*" + this.TxtMedicalStructFilterCorporateName.Text + "*") + "and AddressComplete like '*" + EscapeFilterValue(this.TxtMedicalStructFilterAddressComplete.Text) + "*'";
+                framework3 = framework3 + "and AddressComplete like '*" + EscapeFilterValue(this.TxtMedicalStructFilterAddressComplete.Text) + "*'";
                 dataView3.RowFilter = framework3;
             }
             else
             {
                 if (this.TxtMedicalStructFilterAddressComplete.Text != "")
                 {
-                    framework3 = AnthemExtensions.Filter.anIndexOf("AddressComplete", "*" + this.TxtMedicalStructFilterAddressComplete.Text + "*");
+                    framework3 = (framework3 != "" ? framework3 + " and " : "") + AnthemExtensions.Filter.anIndexOf("AddressComplete", "*" + this.TxtMedicalStructFilterAddressComplete.Text + "*");
                     dataView3.RowFilter = framework3;
                 }
             }
-            // Because this is the last branch, a filled sector box together with a name overrides
-            // any type, phone or address condition set above.
+            // A filled sector box is added to any name, type, phone or address condition set
+            // above.
             if (this.TxtMedicalStructFilterSector.Text != "" && this.TxtMedicalStructFilterCorporateName.Text != "")
             {
-                framework3 = AnthemExtensions.Filter.anIndexOf("CorporateName", "*" + this.TxtMedicalStructFilterCorporateName.Text + "*") + "and GeographicalSectorLabel like '*" + EscapeFilterValue(this.TxtMedicalStructFilterSector.Text) + "*'";
+                framework3 = framework3 + "and GeographicalSectorLabel like '*" + EscapeFilterValue(this.TxtMedicalStructFilterSector.Text) + "*'";
                 dataView3.RowFilter = framework3;
             }
             else
             {
                 if (this.TxtMedicalStructFilterSector.Text != "")
                 {
-                    framework3 = AnthemExtensions.Filter.anIndexOf("GeographicalSectorLabel", "*" + this.TxtMedicalStructFilterSector.Text + "*");
+                    framework3 = (framework3 != "" ? framework3 + " and " : "") + AnthemExtensions.Filter.anIndexOf("GeographicalSectorLabel", "*" + this.TxtMedicalStructFilterSector.Text + "*");
                     dataView3.RowFilter = framework3;
                 }
             }
 
-            // Binding the filtered view directly means a later sort click re-selects and drops
-            // this filter.
+            // The applied filter is kept so a later sort click can re-apply it.
+            ViewState[VIEW_DATA_SOURCE_MSTRUCT] = dataView3.RowFilter;
             GVMedicalStruct.DataSource = dataView3;
             GVMedicalStruct.DataBind();
         }
