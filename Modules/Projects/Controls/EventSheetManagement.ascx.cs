@@ -328,7 +328,7 @@ namespace Modules.Projects.Controls
                 {
                     FormCode = Request.QueryString["FormCode"].ToString();
                 }
-                this.LblDataProject.Text = ProjectCode;
+                this.LblDataProject.Text = HttpUtility.HtmlEncode(ProjectCode);
                 FillDrpFicheType();
                 FillDrps();
                 FillChks();
@@ -499,8 +499,8 @@ namespace Modules.Projects.Controls
             }
             else
             {
-                LblPatientInfo.Text = LblPatientInfo.Text + "  <span style='color: " + ColorTranslator.ToHtml(Color.FromName(_Color)) + "'><strong>" + Resources.Projects.LblName + ": </strong></span>" + _Patient.Name;
-                LblPatientInfo.Text = LblPatientInfo.Text + "  <span style='color: " + ColorTranslator.ToHtml(Color.FromName(_Color)) + "'><strong>" + Resources.Projects.LblFirstName + ": </strong></span>" + _Patient.FirstName;
+                LblPatientInfo.Text = LblPatientInfo.Text + "  <span style='color: " + ColorTranslator.ToHtml(Color.FromName(_Color)) + "'><strong>" + Resources.Projects.LblName + ": </strong></span>" + HttpUtility.HtmlEncode(_Patient.Name);
+                LblPatientInfo.Text = LblPatientInfo.Text + "  <span style='color: " + ColorTranslator.ToHtml(Color.FromName(_Color)) + "'><strong>" + Resources.Projects.LblFirstName + ": </strong></span>" + HttpUtility.HtmlEncode(_Patient.FirstName);
             }
             LblPatientInfo.Text = LblPatientInfo.Text + "  <span style='color: " + ColorTranslator.ToHtml(Color.FromName(_Color)) + "'><strong>" + Resources.Projects.LblAge + ": </strong></span>" + _Patient.BirthDateLabel;
             LblPatientInfo.Text = LblPatientInfo.Text + "  <span style='color: " + ColorTranslator.ToHtml(Color.FromName(_Color)) + "'><strong>" + Resources.Projects.LblSexe + ": </strong></span>" + _Patient.SexLabel;
@@ -753,13 +753,13 @@ namespace Modules.Projects.Controls
                         _EventReport.ReportCode = BLL.CommunManager.CountersAllocNum("REPORTEVENT").ToString();
                         BLL.ProjectManager.EventReportInsert("Insert", _EventReport);
                     }
-                    else if (IsUpdateMode && Mode.Contains("Edit"))
+                    else if (IsUpdateMode)
                     {
                         BLL.ProjectManager.EventReportUpdate("Update", _EventReport);
                     }
                     if (IsUpdateMode)
                     {
-                        BLL.ProjectManager.EventReportsDetailDelete("KeyWord", ProjectCode, ReportCode, "", "EVOLUTION", "");
+                        BLL.ProjectManager.EventReportsDetailDelete("KeyWord", ProjectCode, _EventReport.ReportCode, "", "EVOLUTION", "");
                     }
                     Session["EventReportSelectedPatientKey"] = _EventReport.PatientCode;
                     Session["EventReportSelectedReportKey"] = _EventReport.ReportCode;
@@ -785,9 +785,9 @@ namespace Modules.Projects.Controls
                             BLL.ProjectManager.EventReportsDetailInsert("Insert", _EventReportsDetail);
                         }
                     }
-                    if (Mode.Contains("Edit"))
+                    if (IsUpdateMode)
                     {
-                        BLL.ProjectManager.EventReportsDetailDelete("KeyWord", ProjectCode, ReportCode, "", "GRAVITE", "");
+                        BLL.ProjectManager.EventReportsDetailDelete("KeyWord", ProjectCode, _EventReport.ReportCode, "", "GRAVITE", "");
                     }
                     if (this.ChkFlqgGravite.Checked)
                     {
@@ -1052,8 +1052,8 @@ namespace Modules.Projects.Controls
 
         protected void DrpFicheType_SelectedIndexChanged(object sender, EventArgs e)
         {
-            FillDrps();
             FicheTypeCode = this.DrpFicheType.SelectedValue;
+            FillDrps();
             PnlSheet.UpdateAfterCallBack = true;
         }
 
