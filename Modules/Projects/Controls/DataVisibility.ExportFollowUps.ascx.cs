@@ -331,9 +331,9 @@ namespace Modules.Projects.Controls {
         {
             Objects.Commun.Commun.RowAddAttributes(e, this, Page, Profile.Theme);
 
-            // Header and footer rows have no data item and no label, so they are skipped. Without
+            // Only data rows have a data item and a label, so all other rows are skipped. Without
             // this check the cast of DataItem and the FindControl lookup would fail.
-            if (e.Row.RowType != System.Web.UI.WebControls.DataControlRowType.Header && e.Row.RowType != System.Web.UI.WebControls.DataControlRowType.Footer)
+            if (e.Row.RowType == System.Web.UI.WebControls.DataControlRowType.DataRow)
             {
                 Anthem.Label lblDate = (Anthem.Label)e.Row.FindControl("LblUpdateLabel");
 
@@ -494,6 +494,7 @@ namespace Modules.Projects.Controls {
             newStr = Objects.Commun.Commun.IsEquals(this.TxtFollowUpFilterLabel, "FollowupLabel", newStr);
             newStr = Objects.Commun.Commun.IsEquals(this.TxtFollowUpFilterDestinationInformation, "DestinationInformation", newStr);
             newStr = Objects.Commun.Commun.IsEquals(this.TxtFollowUpFilterPatientInformation, "PatientInformation", newStr);
+            newStr = Objects.Commun.Commun.IsEquals(this.TxtFollowUpFilterPatientCode, "PatientCode", newStr);
             newStr = Objects.Commun.Commun.IsEquals(this.TxtFollowUpFilterSourceInformation, "SourceInformation", newStr);
             newStr = Objects.Commun.Commun.IsEquals(this.TxtFollowUpFilterInitialSourceInformation, "InitialSourceInformation", newStr);
             newStr = Objects.Commun.Commun.IsEquals(this.TxtFollowUpFilterRetardNumber, "RetardNumber", newStr);
