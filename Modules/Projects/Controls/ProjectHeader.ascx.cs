@@ -199,7 +199,7 @@ namespace Modules.Projects.Controls
         private void FillDrpProject()
         {
             List<Project> append = new List<Project>();
-            if (Session["Numtraitement"].ToString() == "0407")
+            if (Session["Numtraitement"] != null && Session["Numtraitement"].ToString() == "0407")
             {
                 append = ProjectManager.ProjectsList("AllHaveQuotas", "", "", "", Profile.Culture);
             }
