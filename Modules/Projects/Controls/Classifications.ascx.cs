@@ -77,11 +77,12 @@ using Objects.Editions;public class Modules_Projects_Controls_Classifications:Sy
     [System.Web.UI.WebControls.WebParts.ConnectionConsumer("FournisseurConsommateur")]
     public void Consommation(Objects.Projects.IPartageTherapeuticClass1Code c) {
 
-        // The lists are reloaded only when the shared code actually changes. Only the linked list
-        // is refilled here; the available list is not.
+        // The lists are reloaded only when the shared code actually changes. Both the linked list
+        // and the available list are refilled here.
         if (this.TherapeuticClass1Code != c.TherapeuticClass1Code) {
             this.TherapeuticClass1Code = c.TherapeuticClass1Code;
             this.FillLstSelectedTherapeuticClass2();
+            this.FillLstTherapeuticClass2();
         }
     }
 
@@ -363,7 +364,7 @@ using Objects.Editions;public class Modules_Projects_Controls_Classifications:Sy
                     BLL.ProjectManager.ClassificationDelete("Class2Code", objClassification);
                 } else {                   
                     BLL.MessageManager.AlertMsg(Resources.Messages.LblCantDeleted);
-                    return;
+                    break;
                 }
             }
         }
