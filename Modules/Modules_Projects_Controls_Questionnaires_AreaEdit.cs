@@ -713,9 +713,8 @@ namespace Modules {
                         Objects.Projects.FormArea area = new Objects.Projects.FormArea();
                         area.ProjectCode = ProjectCode;
                         area.FormCode = FormCode;
-                        // A new area is sequenced after the current last one; with 3 areas it gets
-                        // 4. The add handler instead uses AreaRank for the sequence.
-                        area.SequenceArea = Form.Count + 1;
+                        // A new area is sequenced by its rank, as in the add handler.
+                        area.SequenceArea = AreaRank;
                         area.AreaLabel = title;
                         area.AreaRank = AreaRank;
                         area.RoleCode = DrpRole.SelectedValue;
@@ -1045,14 +1044,14 @@ namespace Modules {
                     }
 
                     /// <summary>
-                    /// Moves each selected question down one place, scanning from the top; with
-                    /// adjacent selections a moved item can be met again and moved a second time.
+                    /// Moves each selected question down one place, scanning from the bottom so a
+                    /// moved item is not met again.
                     /// The last item passes i+1, one past the end.
                     /// </summary>
                     protected void ImgBtnBas_Click(object sender, System.Web.UI.ImageClickEventArgs e) {
                         if (AreaIndex != -1) {
                             string selectedValue = lstQuestion.SelectedValue;
-                            for (int i = 0; i <= lstQuestion.Items.Count - 1; i++) {
+                            for (int i = lstQuestion.Items.Count - 1; i >= 0; i--) {
                                 if (lstQuestion.Items[i].Selected) {
                                     Form[AreaIndex].QuestionPermute(i, i + 1);
                                 }
