@@ -161,7 +161,7 @@ namespace Modules.Projects.Controls.Questionnaires
                         ItemExtendRadioItem.HaveUrl = true;
                         // Session["SitePath"] must be set, or ToString throws. The choice label is
                         // passed as EventCode and the patient code is left empty.
-                        ItemExtendRadioItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                        ItemExtendRadioItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + Server.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                     }
                     else
                     {
@@ -173,7 +173,7 @@ namespace Modules.Projects.Controls.Questionnaires
                 else if (QuestionData.AssociatedTreatmentCode == "04")
                 {
                     ItemExtendRadioItem.HaveUrl = true;
-                    ItemExtendRadioItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                    ItemExtendRadioItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + Server.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                 }
                 else
                 {
