@@ -95,12 +95,11 @@ namespace Modules.Projects.Controls.Questionnaires
                 else
                     if (QuestionData.QuestionVisibilityCode == "2")
                     {
-                        // Unlike the first-load path, the click handler here is EnabledQuestion,
-                        // not EnabledQuestion1.
+                        // As on the first-load path, the click handler here is EnabledQuestion1.
                         string javascript = "InitEnabledQuestion1(" + code + ",'" + ChkSelected.ClientID + "','" + div_Question.ClientID + "');";
                         Anthem.Manager.AddScriptForClientSideEval(javascript);
 
-                        string javascript1 = "EnabledQuestion('" + ChkSelected.ClientID + "','" + div_Question.ClientID + "');";
+                        string javascript1 = "EnabledQuestion1('" + ChkSelected.ClientID + "','" + div_Question.ClientID + "');";
                         ChkSelected.Attributes.Add("onclick", javascript1);
                     }
         }
