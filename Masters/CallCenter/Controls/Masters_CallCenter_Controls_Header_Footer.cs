@@ -378,14 +378,14 @@ namespace ASP {
             @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"<table border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
     <tr>
         <td>
-            <table background=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Theme/Fond_Milieu.jpg""  border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
+            <table background=""" + ThemeImageUrl("Theme/Fond_Milieu.jpg") + @"""  border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
                 <tr>
                     <td valign=""top"" width=""845"">
                         "));
             global::skmMenu.Menu @__ctrl1 = this.@__BuildControlMnuCallCenter();
             @__parser.AddParsedSubObject(@__ctrl1);
             @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"                    </td>
-                    <td align=""right"" background=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Theme/Fond_Milieu.jpg""  valign=""bottom"">
+                    <td align=""right"" background=""" + ThemeImageUrl("Theme/Fond_Milieu.jpg") + @"""  valign=""bottom"">
                         "));
             global::Anthem.ImageButton @__ctrl2 = this.@__BuildControlImgBtnDoc();
             @__parser.AddParsedSubObject(@__ctrl2);
@@ -440,6 +440,11 @@ namespace ASP {
             // the literal markup is served from that resource.
             this.SetStringResourcePointer(global::ASP.masters_callcenter_controls_header_ascx.@__stringResource, 0);
             this.@__BuildControlTree(this);
+        }
+
+        private string ThemeImageUrl(string strImage) {
+            return "/" + System.Configuration.ConfigurationManager.AppSettings["SitePath"].ToString() + "/App_Themes/" +
+                this.Profile.Theme + "_" + this.Profile.Culture + "/Images/" + strImage;
         }
     }
 }
