@@ -589,6 +589,7 @@ namespace Modules.Projects.Controls
         {
             //Initialisation
             Session["EventReportDetailList"] = ProjectManager.EventReportsDetailList("ReportCode", ProjectCode, ReportCode, PatientCode, "", Profile.Culture);
+            Session["EventReportDetailEffetList"] = new List<Objects.Projects.EventReportsDetail>();
 
             //Charger la liste des mot-clés
             List<Objects.Commun.Reference> lref = new List<Objects.Commun.Reference>();
@@ -1089,8 +1090,9 @@ namespace Modules.Projects.Controls
                           }
                       }
                   }
-                  catch
+                  catch (Exception ex)
                   {
+                      MessageManager.AlertMsg(ex.Message);
                   }
               }
         }
