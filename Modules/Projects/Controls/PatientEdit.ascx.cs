@@ -98,6 +98,12 @@ namespace Modules.Projects.Controls
         {
         }
 
+        private static DateTime ParseDateOrMin(object value)
+        {
+            DateTime parsed;
+            return DateTime.TryParse(value.ToString(), out parsed) ? parsed : DateTime.MinValue;
+        }
+
         #region properties
 
         /// <summary>
@@ -256,11 +262,10 @@ namespace Modules.Projects.Controls
                     // Rows.Add appends, so the new row is always the last one in the table.
                     myDataRow = myDataset.Tables[0].Rows[myDataset.Tables[0].Rows.Count - 1];
 
-                    // Both indexes 0 and 1 are read, so the split must return two entries.
-                    // Otherwise the catch below reports a creation failure.
+                    // The name columns are taken from the first-name and last-name boxes.
                     List<string> firstAndLastName = Global_Tools.SplitName(TxtFirstName.Text, ' ', 2);
-                    myDataset.Tables[0].Rows[myDataset.Tables[0].Rows.Count - 1]["First_Name"] = firstAndLastName[0];
-                    myDataset.Tables[0].Rows[myDataset.Tables[0].Rows.Count - 1]["Last_Name"] = firstAndLastName[1];
+                    myDataset.Tables[0].Rows[myDataset.Tables[0].Rows.Count - 1]["First_Name"] = TxtFirstName.Text;
+                    myDataset.Tables[0].Rows[myDataset.Tables[0].Rows.Count - 1]["Last_Name"] = TxtName.Text;
 
                     SqlDataAdapter tableAdapter = Global_Tools.CreateSqlDataAdapterForPatient();
 
@@ -361,11 +366,10 @@ namespace Modules.Projects.Controls
                                     DTPDeseaseDate, DTPHospitalizationDate, DTPEnterDate, DTPBeginTreatementDate,
                                     DrpSitiation, DrpSexe, DTPStopDate, DTPReturnDate, DrpStopLabel, TxtBreakLabel, chkBrakFlag, chkStopFlag, ChkSign, ChkSecurity, ChkActive);
 
-                    // As in create, both parts of the split are read, so a name that yields fewer
-                    // than two entries ends in the catch.
+                    // As in create, the name columns are taken from the first-name and last-name boxes.
                     List<string> firstAndLastName = Global_Tools.SplitName(TxtFirstName.Text, ' ', 2);
-                    myDataset.Tables[0].Rows[numRow]["First_Name"] = firstAndLastName[0];
-                    myDataset.Tables[0].Rows[numRow]["Last_Name"] = firstAndLastName[1];
+                    myDataset.Tables[0].Rows[numRow]["First_Name"] = TxtFirstName.Text;
+                    myDataset.Tables[0].Rows[numRow]["Last_Name"] = TxtName.Text;
 
                     SqlDataAdapter tableAdapter = Global_Tools.CreateSqlDataAdapterForPatient();
 
@@ -400,6 +404,7 @@ namespace Modules.Projects.Controls
                     tableAdapter.UpdateCommand.Parameters.Add("@LastUpdateUser", SqlDbType.Int);
 
                     tableAdapter.Update(myDataset.Tables[0]);
+                    Session["PatientMode"] = PatientModeEnum.navigate;
 
 
                     PnlPatient.Visible = true;
@@ -664,15 +669,15 @@ namespace Modules.Projects.Controls
             DrpSitiation.SelectedIndex = -1;
 
             clsNewPatient.Fill_From_DataSet(myNavDataset, myPageIndex, myPageSize, TxtName, TxtFirstName, DTPBirthDate, TxtConfidentInfo, DTPDeseaseDate, DTPHospitalizationDate, DTPEnterDate, DTPBeginTreatementDate, DrpSitiation, DrpSexe, DTPStopDate, DTPReturnDate, DrpStopLabel, TxtBreakLabel, chkBrakFlag, chkStopFlag, ChkSign, ChkSecurity, ChkActive);
-            // Each of these columns must hold a date. DBNull converts to an empty string, and
-            // DateTime.Parse throws on that.
+            // The first four columns must hold a date. DBNull converts to an empty string, and
+            // DateTime.Parse throws on that. Empty stop and break dates become DateTime.MinValue.
             DTPDeseaseDate.SelectedDate = DateTime.Parse(myNavDataset.Tables[0].Rows[myPageIndex]["DeseaseDate"].ToString()); ;
             DTPHospitalizationDate.SelectedDate = DateTime.Parse(myNavDataset.Tables[0].Rows[myPageIndex]["HospitalizationDate"].ToString());
             DTPEnterDate.SelectedDate = DateTime.Parse(myNavDataset.Tables[0].Rows[myPageIndex]["EnterDate"].ToString());
             DTPBeginTreatementDate.SelectedDate = DateTime.Parse(myNavDataset.Tables[0].Rows[myPageIndex]["BeginTreatementDate"].ToString());
-            DTPStopDate.SelectedDate = DateTime.Parse(myNavDataset.Tables[0].Rows[myPageIndex]["Stop_Date"].ToString());
-            DTPReturnDate.SelectedDate = DateTime.Parse(myNavDataset.Tables[0].Rows[myPageIndex]["Break_EndDate"].ToString());
-            DTPBreakDate.SelectedDate = DateTime.Parse(myNavDataset.Tables[0].Rows[myPageIndex]["Break_BeginDate"].ToString());
+            DTPStopDate.SelectedDate = ParseDateOrMin(myNavDataset.Tables[0].Rows[myPageIndex]["Stop_Date"]);
+            DTPReturnDate.SelectedDate = ParseDateOrMin(myNavDataset.Tables[0].Rows[myPageIndex]["Break_EndDate"]);
+            DTPBreakDate.SelectedDate = ParseDateOrMin(myNavDataset.Tables[0].Rows[myPageIndex]["Break_BeginDate"]);
             this.DrpStopLabel.Text = myNavDataset.Tables[0].Rows[myPageIndex]["Stop_Label"].ToString();
             this.TxtBreakLabel.Text = myNavDataset.Tables[0].Rows[myPageIndex]["Break_Label"].ToString();
             // Stored so that a save in modify mode updates this same row index.
