@@ -401,16 +401,17 @@ namespace Modules.Projects.Controls
             // An index beyond the rows of the current page falls back to the first row. This
             // covers the last page holding fewer rows than the stored index, and an empty grid
             // where Rows.Count is 0.
-            if (value >= GVQuestionLibrary.Rows.Count)
-                value = 0;
-            GVQuestionLibrary.SelectedIndex = value;
-            //Sauvegarder les valeurs
-            Session["QuestionLibraryCurrentIndex"] = value;
             //Vérifier PageIndex
             if (((int)Session["QuestionLibraryCurrentPageIndex"]) < GVQuestionLibrary.PageCount)
                 GVQuestionLibrary.PageIndex = ((int)Session["QuestionLibraryCurrentPageIndex"]);
             else
                 Session["QuestionLibraryCurrentPageIndex"] = GVQuestionLibrary.PageIndex;
+            BindData();
+            if (value >= GVQuestionLibrary.Rows.Count)
+                value = 0;
+            GVQuestionLibrary.SelectedIndex = value;
+            //Sauvegarder les valeurs
+            Session["QuestionLibraryCurrentIndex"] = value;
             // The grid is bound again after SelectedIndex and PageIndex are set, so the
             // SelectedDataKey read below belongs to the row now shown.
             BindData();
