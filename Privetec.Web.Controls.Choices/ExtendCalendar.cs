@@ -462,7 +462,7 @@ namespace Privetec.Web.Controls.Choices
 				// Culture and MsgInvalidDate. "#1" in the message is replaced by the typed value,
 				// and an invalid date clears the field. IsDate must be defined by the hosting
 				// page's script.
-				oTxt.Attributes.Add ("onchange","if(!IsDate(this.value,'" + Culture + "')){alert('" + MsgInvalidDate + "'.replace('#1',this.value));this.value='';}"); 
+				oTxt.Attributes.Add ("onchange","if(!IsDate(this.value,'" + Culture + "')){alert('" + MsgInvalidDate.Replace("\\", "\\\\").Replace("'", "\\'") + "'.replace('#1',this.value));this.value='';}"); 
 				output.Write("<table border='0' cellpadding='0' cellspacing='0'>");
 				output.Write("<tr>");
 				output.Write("<td valign='top'>");
