@@ -310,7 +310,14 @@ namespace Privetec.Web.Controls.Choices
                 output.Write("ExtendCheckBoxList");
             }
             else
+            {
+                if (ExtendListItem.Count > 0 && GetControl("ChkExtend" + (ExtendListItem.Count - 1).ToString()) == null)
+                {
+                    for (int i = 0; i < ExtendListItem.Count; i++) GetExtendListItem(i);
+                    CreateChildControls();
+                }
                 CreateHtmlControls(ExtendListItem.Count, output);
+            }
         }
 
         private void CreateHtmlControls(int numLign, HtmlTextWriter output)
