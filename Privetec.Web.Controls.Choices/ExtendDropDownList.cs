@@ -99,6 +99,7 @@ namespace Privetec.Web.Controls.Choices
 				// control is in the page tree. Attributes.Add overwrites the key, so rendering
 				// again does not stack handlers.
 				DrpExtend.Attributes.Add("onChange","OpenUrl('"+DrpExtend.ClientID+"');");
+				DrpExtend.Enabled = this.ExtendEnabled;
 				DrpExtend.RenderControl(output);
 			}
 		}
