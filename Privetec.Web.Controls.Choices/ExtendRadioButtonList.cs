@@ -323,7 +323,7 @@ namespace Privetec.Web.Controls.Choices
             {
                 // CommandArgument is the item index set in CreateChildControls. When it is empty,
                 // the event carries an empty string instead of an item.
-                cmdarg = new CommandEventArgs("TxtPrecision_TextChanged", ExtendListItem[Convert.ToInt32(cmdCrt.CommandArgument)]);
+                cmdarg = new CommandEventArgs("TxtPrecision_TextChanged", GetExtendListItem(Convert.ToInt32(cmdCrt.CommandArgument)));
                 OnExtendRadioButtonListCommand(sender, cmdarg);
             }
             else
@@ -342,7 +342,7 @@ namespace Privetec.Web.Controls.Choices
             {
                 // CommandArgument is the item index. When it is missing, the event argument is an
                 // empty string.
-                cmdarg = new CommandEventArgs("RbtnExtend_CheckedChanged", ExtendListItem[Convert.ToInt32(cmdCrt.CommandArgument)]);
+                cmdarg = new CommandEventArgs("RbtnExtend_CheckedChanged", GetExtendListItem(Convert.ToInt32(cmdCrt.CommandArgument)));
                 OnExtendRadioButtonListCommand(sender, cmdarg);
             }
             else
