@@ -283,9 +283,9 @@ namespace Privetec.Web.Controls.Choices
             TxtResponse.CommandArgument = "0";
             //Affectation des élément de la collection aux textBox
             if (ExtendListItem.Count != 0) TxtResponse.CssClass = ExtendListItem[0].TxtCssClass;
-            // The stored value is shown with the separator of Culture, for example "2.5" as "2,5"
+            // A numeric stored value is shown with the separator of Culture, for example "2.5" as "2,5"
             // under FR. TxtPrecision below is loaded as is.
-            if (ExtendListItem.Count != 0) TxtResponse.Text = ConvertToLocalFloat(ExtendListItem[0].Text);
+            if (ExtendListItem.Count != 0) TxtResponse.Text = ResponseDataType == EnumResponseDataType.Numerique ? ConvertToLocalFloat(ExtendListItem[0].Text) : ExtendListItem[0].Text;
             // Numerique and TextLong exclude each other, so at most one onkeypress script is
             // attached.
             if (ResponseDataType == EnumResponseDataType.Numerique)
@@ -296,7 +296,8 @@ namespace Privetec.Web.Controls.Choices
             if (ResponseDataType == EnumResponseDataType.TextLong)
             {
                 //Pour limiter la longueur du texte multiligne on écrit en javascript dans l'attribut onkeypress : if(this.value.length >= max) return false;
-                TxtResponse.Attributes.Add("onkeypress", "if(this.value.length >= " + ExtendMaxLength + ") return false;");
+                if (ExtendMaxLength > 0)
+                    TxtResponse.Attributes.Add("onkeypress", "if(this.value.length >= " + ExtendMaxLength + ") return false;");
                 TxtResponse.TextMode = TextBoxMode.MultiLine;
             }
             // In Server mode each change triggers an Anthem callback and is reported through
