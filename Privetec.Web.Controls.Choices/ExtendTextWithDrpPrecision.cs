@@ -269,11 +269,14 @@ namespace Privetec.Web.Controls.Choices
             txt1.ID = "TxtResponse";
             txt1.CommandArgument = "0";
 
-            // Only item 0 of ExtendListItem feeds the text box; any later items are ignored here.
+            // Text, when set, feeds the text box; otherwise only item 0 of ExtendListItem does, and
+            // any later items are ignored here.
             if (ExtendListItem.Count != 0)
                 txt1.CssClass = ExtendListItem[0].TxtCssClass;
 
-            if (ExtendListItem.Count != 0)
+            if (Text != "")
+                txt1.Text = Text;
+            else if (ExtendListItem.Count != 0)
                 txt1.Text = ExtendListItem[0].Text;
 
             // Lets through only keys 44 (comma), 46 (full stop) and 48 to 57 (digits 0 to 9); any
