@@ -15,7 +15,7 @@ namespace Modules.Commun.WebUI
     /// Code-behind for InterveningFind.aspx; all search behaviour lives in the InterveningFind
     /// control inside the web part zone.
     /// </summary>
-    public class Modules_Parameters_WebUI_InterveningFind: System.Web.UI.Page
+    public partial class Modules_Parameters_WebUI_InterveningFind: System.Web.UI.Page
     {
         protected void Page_Load(object sender, EventArgs e)
         {
