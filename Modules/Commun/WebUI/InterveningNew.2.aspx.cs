@@ -14,7 +14,7 @@ namespace Modules.Commun.WebUI
     /// Code-behind for InterveningNew.aspx; creation behaviour lives in the InterveningNew control
     /// hosted in the web part zone.
     /// </summary>
-    public class Modules_Parameters_WebUI_InterveningNew : System.Web.UI.Page
+    public partial class Modules_Parameters_WebUI_InterveningNew : System.Web.UI.Page
     {
         protected void Page_Load(object sender, EventArgs e)
         {
