@@ -80,6 +80,7 @@ namespace Modules.Commun.WebUI
                 // first.
                 MemoryStream stream = new MemoryStream();
                 stream.Write(image, 0, image.Length);
+                stream.Position = 0;
                 bitmap = new Bitmap(stream);
             }
             else
