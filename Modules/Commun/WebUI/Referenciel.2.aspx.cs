@@ -52,12 +52,11 @@ namespace Modules.Commun.WebUI
             }
             catch
             {
-                // Passing false keeps the request running instead of aborting the thread, so
-                // base.OnPreInit still runs and the rest of the page lifecycle continues after the
-                // redirect is queued.
-                Response.Redirect("../../Commun/WebUI/Authentification.aspx", false);
+                // Passing true ends the request once the redirect is sent, so the rest of the
+                // page lifecycle does not run for an unauthenticated user.
+                Response.Redirect("../../Commun/WebUI/Authentification.aspx", true);
             }
-            // Called after the check whether or not it failed, so the base pre-init always runs.
+            // Called after the check has passed, so the base pre-init runs for authenticated requests.
             base.OnPreInit(e);
         }
         #endregion
