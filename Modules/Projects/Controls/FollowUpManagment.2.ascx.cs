@@ -164,11 +164,11 @@ namespace Modules.Projects.Controls
             #region Export
 
             // AccessKey carries the current module id for the export button when the grid has
-            // rows. With no rows the button is hidden and the key is reset to "0". Nothing here
-            // makes the button visible again, so it stays hidden once a later render finds no
-            // rows.
+            // rows. With no rows the button is hidden and the key is reset to "0". The button is
+            // shown again whenever a later render finds rows.
             if (GVFollowUpsManagment.Rows.Count > 0)
             {
+                ImgBtnExport.Visible = true;
                 ImgBtnExport.AccessKey = giCurrentModule.ToString();
             }
             else
@@ -216,14 +216,13 @@ namespace Modules.Projects.Controls
             #endregion
             if (Request.UserLanguages != null)
             {
-                string strCulture = StudioManager.getCurrentCulture(this).GetLCID().ToString();
+                string strCulture = new CultureInfo(Convert.ToInt32(StudioManager.getCurrentCulture(this).GetLCID())).Name;
                 if (Request.UserLanguages[0].Contains("-"))
                 {
-                    strCulture = Request.UserLanguages[0].Substring(0, 2) + "-" + Request.UserLanguages[0].Substring(3, 2);
+                    strCulture = Request.UserLanguages[0].Split(';')[0].Trim();
                 }
-                // The culture is built from the first two characters and the two characters after
-                // the hyphen of the first browser language. For example, "fr-CA" gives "fr-CA",
-                // but "zh-Hans" gives "zh-an". The format "#,#" groups thousands for that culture,
+                // The culture is the whole first browser language tag, without any quality value.
+                // For example, "fr-CA" gives "fr-CA". The format "#,#" groups thousands for that culture,
                 // so 12345 prints as "12,345" in en-US and "12 345" in fr-FR. The format prints an
                 // empty string for zero.
                 LblStatus.Text = LblStatus.Text + string.Format(CultureInfo.CreateSpecificCulture(strCulture), "{0:#,#}", GVPager.PageNbr);
