@@ -465,6 +465,7 @@ namespace Modules.Projects.Controls
 
                 DisplayNumber = QuestionData.DisplayedResponseNumber.ToString();
                 TxtQuestionLabel.Text = QuestionData.QuestionLabel;
+                Session["QuestionDataEditLabel"] = QuestionData.QuestionLabel;
                 TxtRequest.Text = QuestionData.QuestionRequest;
                 DrpResponseType.SelectedValue = QuestionData.ResponseTypeCode;
                 RbtQuestionNature.SelectedValue = QuestionData.QuestionNatureCode;
@@ -882,7 +883,8 @@ namespace Modules.Projects.Controls
                 return;
             }
             string oldValue;
-            if (QuestionData.QuestionLabel.ToUpper() != TxtQuestionLabel.Text.ToUpper())
+            string savedLabel = Session["QuestionDataEditLabel"] != null ? Session["QuestionDataEditLabel"].ToString() : "";
+            if (savedLabel.ToUpper() != TxtQuestionLabel.Text.ToUpper())
             { 
                 oldValue = QuestionData.QuestionLabel;
                 QuestionData.QuestionLabel = TxtQuestionLabel.Text;
@@ -918,6 +920,7 @@ namespace Modules.Projects.Controls
             QuestionData.QuestionRequest = TxtRequest.Text;
             QuestionData.AssociatedTreatmentCode = DrpAssociatedTreatment.SelectedValue;
             QuestionData.QuestionInsert ();
+            Session["QuestionDataEditLabel"] = QuestionData.QuestionLabel;
             if (QuestionData.QuestionIsUsed("QUESTIONINFORMCLOSED"))
             {
                 for (int i = 0; i < QuestionData.Count; i++)
