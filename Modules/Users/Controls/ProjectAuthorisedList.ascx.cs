@@ -362,6 +362,10 @@ namespace Modules.Users.Controls
                         Session["TreatmentAuthorisedList"] = UserManager.TreatmentAuthorizationList("NewProfileCode", "", "", "", Profile.Culture);
                     }
                 }
+                else
+                {
+                    Session["TreatmentAuthorisedList"] = new List<TreatmentAuthorization>();
+                }
                 this.FillHeader(ObjUser);
             }
         }
@@ -443,8 +447,8 @@ namespace Modules.Users.Controls
         }
         protected void chkAccesOnly_CheckedChanged(object sender, EventArgs e)
         {
-            // Does not reload the session list, so the checkbox state takes effect only on the
-            // next InitializeSessionList call.
+            // Reloads the session list so the checkbox state takes effect at once.
+            this.InitializeSessionList();
             this.FilterGridView();
         }
         private bool PrdicateKey(TreatmentAuthorization obj)
