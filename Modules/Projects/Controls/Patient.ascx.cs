@@ -697,11 +697,11 @@ namespace Modules.Projects.Controls
             
             if (Commun.IsEquals(TxtPatientFilterBreakFlag, obj.BreakFlagLabel)) { return false; }            
             if (Commun.IsEqualsDate(TxtPatientFilterBreakDate, obj.BreakDateLabel)) { return false; }
-            // The subject boxes go through the date comparison even though they hold subjects.
-            if (Commun.IsEqualsDate(TxtPatientFilterBreakSubject, obj.BreakSubject)) { return false; }
+            // The subject boxes go through the text comparison, because they hold subjects.
+            if (Commun.IsEquals(TxtPatientFilterBreakSubject, obj.BreakSubject)) { return false; }
             if (Commun.IsEquals(TxtPatientFilterStopFlag, obj.StopFlagLabel)) { return false; }
             if (Commun.IsEqualsDate(TxtPatientFilterStopDate, obj.StopDateLabel)) { return false; }
-            if (Commun.IsEqualsDate(TxtPatientFilterStopSubject, obj.StopLabel)) { return false; }
+            if (Commun.IsEquals(TxtPatientFilterStopSubject, obj.StopLabel)) { return false; }
 
             if (Commun.IsEquals(TxtFilterStatusLabel, obj.StatusLabel)) { return false; }            
             if (Commun.IsEquals(TxtFilterEndOfProgrammFlagLabel, obj.EndOfProgrammFlagLabel)) { return false; }
