@@ -364,9 +364,9 @@ namespace Modules.Projects.Controls {
                 if ((int)Session["QuotasDetailCurrentIndex"] > 0) {
                     Session["QuotasDetailCurrentIndex"] = (int)Session["QuotasDetailCurrentIndex"] - 1;
                 }
-                // Refilters from Session["QuotasDetailList"], which was loaded before the delete,
-                // so the deleted row stays in that list until InitializeSessionQuotasDetailList
-                // reloads it.
+                // Reloads Session["QuotasDetailList"] after the delete, then refilters from it, so
+                // the deleted row no longer appears.
+                InitializeSessionQuotasDetailList();
                 FilterGridViewQuotasDetail();
             }
         }
