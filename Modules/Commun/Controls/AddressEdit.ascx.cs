@@ -101,14 +101,14 @@ namespace Modules.Commun.Controls
         {
             get
             {
-                if (Session["A_AdrCode"] != null)
-                    return Session["A_AdrCode"].ToString();
+                if (ViewState["A_AdrCode"] != null)
+                    return ViewState["A_AdrCode"].ToString();
                 else
                     return "";
             }
             set
             {
-                Session["A_AdrCode"] = value;
+                ViewState["A_AdrCode"] = value;
             }
         }
 
@@ -119,14 +119,14 @@ namespace Modules.Commun.Controls
         {
             get
             {
-                if (Session["A_FieldName"] != null)
-                    return Session["A_FieldName"].ToString();
+                if (ViewState["A_FieldName"] != null)
+                    return ViewState["A_FieldName"].ToString();
                 else
                     return "";
             }
             set
             {
-                Session["A_FieldName"] = value;
+                ViewState["A_FieldName"] = value;
             }
         }
 
@@ -137,14 +137,14 @@ namespace Modules.Commun.Controls
         {
             get
             {
-                if (Session["A_FieldCode"] != null)
-                    return Session["A_FieldCode"].ToString();
+                if (ViewState["A_FieldCode"] != null)
+                    return ViewState["A_FieldCode"].ToString();
                 else
                     return "";
             }
             set
             {
-                Session["A_FieldCode"] = value;
+                ViewState["A_FieldCode"] = value;
             }
         }
 
@@ -318,6 +318,7 @@ namespace Modules.Commun.Controls
                         addresses.Fax = TxtFax.Text;
                         addresses.Email = TxtEmail.Text;
                         addresses.WebSite = TxtWebSite.Text;
+                        addresses.GeographicalSectorCode = DrpGeographicalSector.SelectedValue;
                         addresses.ModifiedDate = DateTime.Now;
                         addresses.ModifiedBy = Page.User.Identity.Name;
                         addresses.LastUpdate = DateTime.Now;
@@ -341,7 +342,7 @@ namespace Modules.Commun.Controls
                                 newAddresses.Governorship = TxtGovernorship.Text;
                                 newAddresses.City = TxtCity.Text;
                                 newAddresses.PostalCode = TxtPostalCode.Text;
-                                newAddresses.GeographicalSectorCode = "0";
+                                newAddresses.GeographicalSectorCode = DrpGeographicalSector.SelectedValue;
                                 newAddresses.Fax = TxtFax.Text;
                                 newAddresses.Phone = TxtPhone.Text;
                                 newAddresses.Email = TxtEmail.Text;
@@ -371,7 +372,7 @@ namespace Modules.Commun.Controls
                                 newAddresses.Governorship = TxtGovernorship.Text;
                                 newAddresses.City = TxtCity.Text;
                                 newAddresses.PostalCode = TxtPostalCode.Text;
-                                newAddresses.GeographicalSectorCode = "0";
+                                newAddresses.GeographicalSectorCode = DrpGeographicalSector.SelectedValue;
                                 newAddresses.Fax = TxtFax.Text;
                                 newAddresses.Phone = TxtPhone.Text;
                                 newAddresses.Email = TxtEmail.Text;
@@ -395,8 +396,10 @@ namespace Modules.Commun.Controls
                             newAddresses.AdrCode = CommunManager.CountersAllocNum("ADRCODE").ToString();
                             newAddresses.CorporateName = CorporateName;
                             newAddresses.Address = TxtAdress.Text;
+                            newAddresses.Country = TxtCountry.Text;
+                            newAddresses.Governorship = TxtGovernorship.Text;
                             newAddresses.PostalCode = TxtPostalCode.Text;
-                            newAddresses.GeographicalSectorCode = "0";
+                            newAddresses.GeographicalSectorCode = DrpGeographicalSector.SelectedValue;
                             newAddresses.City = TxtCity.Text;
                             newAddresses.Fax = TxtFax.Text;
                             newAddresses.Phone = TxtPhone.Text;
