@@ -291,6 +291,7 @@ namespace Modules.Commun.Controls
         private void SaveAcceptedData(string mode)
         {
             int index = 0;
+            int rowIndex;
             FindIntervening findInterveningList;
             List<FindIntervening> interveningList = new List<FindIntervening>();
             GridViewRow row;
@@ -298,14 +299,15 @@ namespace Modules.Commun.Controls
 
             foreach (FindIntervening findIntervening in PrivetecSession.FindInterveningList)
             {
-                if (index <= GVResults.Rows.Count - 1 && GVResults.Rows.Count > 0)
+                rowIndex = index - GVResults.PageIndex * GVResults.PageSize;
+                if (rowIndex >= 0 && rowIndex <= GVResults.Rows.Count - 1 && GVResults.Rows.Count > 0)
                 {
-                    row = GVResults.Rows[index];
+                    row = GVResults.Rows[rowIndex];
                     chkSelect = (CheckBox)row.FindControl("chkSelect");
                     if (chkSelect != null)
                         findIntervening.Accepted = chkSelect.Checked;
-                    index++;
                 }
+                index++;
             }
             if (mode == "NONACCEPTER")
             {
@@ -736,7 +738,7 @@ namespace Modules.Commun.Controls
             if (GVResults.SelectedDataKey != null)
                 chkSelect = (CheckBox)GVResults.Rows[GVResults.SelectedIndex].FindControl("chkSelect");
             if (chkSelect != null)
-                PrivetecSession.FindInterveningList[e.NewSelectedIndex].Accepted = true;
+                PrivetecSession.FindInterveningList[GVResults.PageIndex * GVResults.PageSize + e.NewSelectedIndex].Accepted = true;
             FillGridView();
             InitializeSession(e.NewSelectedIndex, 0, "");
             Objects.Commun.FindIntervening.FillAcceptedData();
