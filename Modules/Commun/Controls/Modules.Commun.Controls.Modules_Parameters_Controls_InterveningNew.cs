@@ -337,6 +337,7 @@ namespace Modules.Commun.Controls
                         if (!Objects.Commun.Commun.ValidateImage(fileType))
                         {
                             BLL.MessageManager.AlertMsg(Resources.Messages.MsgConfirmSaveImage);
+                            return;
                         }
                         else
                         {
