@@ -13,7 +13,7 @@ namespace Modules.Commun.Controls
 
     #endregion
 
-    public class Modules_Parameters_Controls_TreatmentDetail : UserControl
+    public partial class Modules_Parameters_Controls_TreatmentDetail : UserControl
     {
         #region CONTROLS
 
