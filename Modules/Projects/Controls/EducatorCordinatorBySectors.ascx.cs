@@ -181,7 +181,7 @@ namespace Modules.Projects.Controls
             }
             if (newRole != "4")
             {
-                int IntNbAssignements = Objects.Commun.Commun.DependencyCount("00", "ACTOR", ProjectCode + "-4-" + LstCoordinator.SelectedValue);
+                int IntNbAssignements = SelectedDependencyCount(LstCoordinator, "4");
                 if (IntNbAssignements == 0)
                 {
                     foreach (System.Web.UI.WebControls.ListItem ItemChecked in LstCoordinator.Items)
@@ -199,7 +199,7 @@ namespace Modules.Projects.Controls
             }
             if (newRole != "3")
             {
-                int IntNbAssignements = Objects.Commun.Commun.DependencyCount("00", "ACTOR", ProjectCode + "-3-" + LstEducator.SelectedValue);
+                int IntNbAssignements = SelectedDependencyCount(LstEducator, "3");
                 if (IntNbAssignements == 0)
                 {
                     foreach (System.Web.UI.WebControls.ListItem ItemChecked in LstEducator.Items)
@@ -217,6 +217,19 @@ namespace Modules.Projects.Controls
             }
             FillLstDECU();
             FillLstIntervening();
+        }
+
+        private int SelectedDependencyCount(System.Web.UI.WebControls.ListBox Lst, string role)
+        {
+            int IntCount = 0;
+            foreach (System.Web.UI.WebControls.ListItem ItemChecked in Lst.Items)
+            {
+                if (ItemChecked.Selected)
+                {
+                    IntCount += Objects.Commun.Commun.DependencyCount("00", "ACTOR", ProjectCode + "-" + role + "-" + ItemChecked.Value);
+                }
+            }
+            return IntCount;
         }
 
         private void UpdateIntervening(string Actor, string oldRole, string newRole)
