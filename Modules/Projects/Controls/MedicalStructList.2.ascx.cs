@@ -252,6 +252,7 @@ namespace Modules.Projects.Controls
                 LblStatus.Text = "Delete";
 
                 int count = GVMedicalStruct.SelectedDataKeys.Count;
+                bool validationFailed = false;
                 int nbr_numéro_ligne_à_valideer = count;
                 int.TryParse(LblNbrItem.Text, out nbr_numéro_ligne_à_valideer);
 
@@ -275,6 +276,7 @@ namespace Modules.Projects.Controls
                         catch (Exception ex)
                         {
                             tran.Rollback();
+                            validationFailed = true;
 
                             if (nbr_numéro_ligne_à_valideer > 1)
                             {
@@ -298,12 +300,13 @@ namespace Modules.Projects.Controls
                     else
                     {
                         UI.ShowError("La structure que vous voulez supprimer contient au moins un element");
+                        validationFailed = true;
                         break;
                     }
                     }
 
                 }
-                for (int i = 0; i < count; i++)
+                for (int i = 0; !validationFailed && i < count; i++)
                 {
                     if (!string.IsNullOrEmpty(GVMedicalStruct.SelectedDataKey.Values["CorporateName"].ToString()))
                     {
