@@ -350,16 +350,6 @@ Commun.MEDICALSTRUCTTREAT, Page.User.Identity.Name, Profile.Culture);
         private void InitializeSession(int value)
         {
            
-            // A row index taken from a longer page or an older list may be past the last row of
-            // the current page. In that case the first row is selected instead.
-            if (value >= GVMedicalStruct.Rows.Count)
-            {
-                value = 0;
-            }
-            
-            GVMedicalStruct.SelectedIndex = value;
-            Session["MedicalStructCurrentIndex"] = value;
-
             // The stored page index is used only while it is below PageCount. Otherwise the grid
             // keeps its current page, and PageCount is written back to the session.
             if ((int)Session["MedicalStructCurrentPageIndex"] < GVMedicalStruct.PageCount)
@@ -370,6 +360,19 @@ Commun.MEDICALSTRUCTTREAT, Page.User.Identity.Name, Profile.Culture);
             {
                 Session["MedicalStructCurrentPageIndex"] = GVMedicalStruct.PageCount;
             }
+
+            // The page is bound first so that the row count below is that of the page shown.
+            BindData();
+
+            // A row index taken from a longer page or an older list may be past the last row of
+            // the current page. In that case the first row is selected instead.
+            if (value >= GVMedicalStruct.Rows.Count)
+            {
+                value = 0;
+            }
+            
+            GVMedicalStruct.SelectedIndex = value;
+            Session["MedicalStructCurrentIndex"] = value;
 
             // The grid is bound again after PageIndex and SelectedIndex are set, so that
             // SelectedDataKey reflects the row now shown.
