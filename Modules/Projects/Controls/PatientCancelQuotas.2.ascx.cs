@@ -162,10 +162,10 @@ namespace Modules.Projects.Controls
             // "DESC".
             myDataView.Sort = Session["GVQuotasPatientsSortExpression"] + (myFirstFieldSort == myFieldSort ? (Session["GVQuotasPatientsSortOrder"].ToString() == "ASC" ? " DESC" : " ASC") : " ASC");
 
-            // The view sort must hold at least one space, which line 140 always adds, or reading
-            // index 1 on the next line throws.
-            Session["GVQuotasPatientsSortExpression"] = myDataView.Sort.Split(' ')[0];
-            Session["GVQuotasPatientsSortOrder"] = myDataView.Sort.Split(' ')[1];
+            // The view sort must hold at least one space, which line 140 always adds, since the
+            // order is read after the last space.
+            Session["GVQuotasPatientsSortExpression"] = myDataView.Sort.Substring(0, myDataView.Sort.LastIndexOf(' '));
+            Session["GVQuotasPatientsSortOrder"] = myDataView.Sort.Substring(myDataView.Sort.LastIndexOf(' ') + 1);
         }
         #endregion
     }
