@@ -417,7 +417,7 @@ namespace Modules.Projects.Controls
                 objQuotasPatient.ModifiedBy = Page.User.Identity.Name;
                 objQuotasPatient.LastUpdate = System.DateTime.Now;
                 BLL.ProjectManager.QuotasPatientDelete("PatientCode", objQuotasPatient);
-                foreach (Objects.Projects.QuotasPatient quotasPatient in CurrentViewList)
+                foreach (Objects.Projects.QuotasPatient quotasPatient in (List<Objects.Projects.QuotasPatient>)Session["CancelQuotasPatientList"])
                 {
                     BLL.ProjectManager.QuotasPatientInsert("Insert", quotasPatient);
                 }
