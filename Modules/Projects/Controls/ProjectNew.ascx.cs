@@ -517,12 +517,13 @@ namespace Modules.Projects.Controls
                     CommunManager.ReferencielsInsert("Insert", objRefenciel);
                     PnlNewProject.Visible = true;
                     PnlNewReferenciel.Visible = false;
-                    // Refilling all dropdowns brings in the new value, after which it is selected
-                    // in the list that asked for it if present.
-                    FillDrps();
-
+                    // Refilling the list that asked for the new value brings it in, after which it
+                    // is selected there if present.
                     if (KeyWord == "PROPORTIONINGUNIT")
                     {
+                        Commun.FillDrpReferenciel("PROPORTIONINGUNIT", DrpProprtioningUnit);
+                        Commun.SortDrp(DrpProprtioningUnit, true);
+                        Commun.AddItemToDrp(DrpProprtioningUnit, "F");
                         if (DrpProprtioningUnit.Items.FindByValue(objRefenciel.Code) != null)
                         {
                             DrpProprtioningUnit.SelectedValue = objRefenciel.Code;
@@ -530,6 +531,9 @@ namespace Modules.Projects.Controls
                     }
                     else if (KeyWord == "FORMATPRODUCT")
                     {
+                        Commun.FillDrpReferenciel("FORMATPRODUCT", DrpFormatProduct);
+                        Commun.SortDrp(DrpFormatProduct, true);
+                        Commun.AddItemToDrp(DrpFormatProduct, "F");
                         if (DrpFormatProduct.Items.FindByValue(objRefenciel.Code) != null)
                         {
                             DrpFormatProduct.SelectedValue = objRefenciel.Code;
