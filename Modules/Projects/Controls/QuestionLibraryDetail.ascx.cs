@@ -125,17 +125,17 @@ namespace Modules.Projects.Controls
             if (string.IsNullOrEmpty(QuestionData.QuestionCode) == false)
             {
                 lQuestionData.Add(QuestionData);
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionCode")).Text = QuestionData.QuestionCode;
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionLabel")).Text = QuestionData.QuestionLabel;
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionRequest")).Text = QuestionData.QuestionRequest;
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionNatureLabel")).Text = QuestionData.QuestionNatureLabel;
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataProjectLabel")).Text = QuestionData.ProjectLabel;
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataResponseTypeLabel")).Text = QuestionData.ResponseTypeLabel;
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataRequiredResponseLabel")).Text = QuestionData.RequiredResponseLabel;
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionDisposition")).Text = QuestionData.QuestionDispositionLabel;
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataCreatedBy")).Text = " " + QuestionData.CreatedBy + " ";
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionCode")).Text = HttpUtility.HtmlEncode(QuestionData.QuestionCode);
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionLabel")).Text = HttpUtility.HtmlEncode(QuestionData.QuestionLabel);
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionRequest")).Text = HttpUtility.HtmlEncode(QuestionData.QuestionRequest);
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionNatureLabel")).Text = HttpUtility.HtmlEncode(QuestionData.QuestionNatureLabel);
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataProjectLabel")).Text = HttpUtility.HtmlEncode(QuestionData.ProjectLabel);
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataResponseTypeLabel")).Text = HttpUtility.HtmlEncode(QuestionData.ResponseTypeLabel);
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataRequiredResponseLabel")).Text = HttpUtility.HtmlEncode(QuestionData.RequiredResponseLabel);
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataQuestionDisposition")).Text = HttpUtility.HtmlEncode(QuestionData.QuestionDispositionLabel);
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataCreatedBy")).Text = " " + HttpUtility.HtmlEncode(QuestionData.CreatedBy) + " ";
                 ((Anthem.Label)RadDockableObject1.FindControl("LblDataCreatedDate")).Text = " " + QuestionData.CreatedDate.ToShortDateString() + " ";
-                ((Anthem.Label)RadDockableObject1.FindControl("LblDataModifiedBy")).Text = " " + QuestionData.ModifiedBy + " ";
+                ((Anthem.Label)RadDockableObject1.FindControl("LblDataModifiedBy")).Text = " " + HttpUtility.HtmlEncode(QuestionData.ModifiedBy) + " ";
                 ((Anthem.Label)RadDockableObject1.FindControl("LblDataModifiedDate")).Text = " " + QuestionData.ModifiedDate.ToShortDateString() + " ";
             }
             else
