@@ -402,7 +402,7 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
                     // it once the items exist.
                     RolesManager.LoadRolesByApp(DrpCallingRole, new AnthemEventHandler(DrpCallingRole_OnSelectedIndexChanged));
                     if (c_ToolBoxSessionDataManager.EventBoardFirstCallingActor >= 0)
-                        DataManager.SetSelectedValue(DrpCallingRole, c_ToolBoxSessionDataManager.EventBoardFirstCallingActor, false);
+                        DataManager.SetSelectedValue(DrpCallingActor, c_ToolBoxSessionDataManager.EventBoardFirstCallingActor, false);
                     // The calling actor list is filled from the selected role. This requires
                     // DrpCallingRole to hold a numeric value at this point.
                     UsersManager.LoadRoleUsers(DrpCallingActor, int.Parse(DrpCallingRole.SelectedValue));
@@ -492,7 +492,7 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
                         DataManager.SetSelectedValue(DrpConcerningRole, c_ToolBoxSessionDataManager.EventBoardFirstConcerningRole, false);
                     RolesManager.LoadRolesByApp(DrpConcerningRole, new AnthemEventHandler(DrpConcerningRole_OnSelectedIndexChanged));
                     if (c_ToolBoxSessionDataManager.EventBoardFirstConcerningActor >= 0)
-                        DataManager.SetSelectedValue(DrpConcerningRole, c_ToolBoxSessionDataManager.EventBoardFirstConcerningActor, false);
+                        DataManager.SetSelectedValue(DrpConcerningActor, c_ToolBoxSessionDataManager.EventBoardFirstConcerningActor, false);
                     UsersManager.LoadRoleUsers(DrpConcerningActor, int.Parse(DrpConcerningRole.SelectedValue));
                 }
                 else
@@ -1078,6 +1078,7 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
             {
                 if (!ReferentialEvent.Save(c_CurrentReferentialEvent, c_ToolBoxSessionDataManager))
                 {
+                    return;
 
                 }
             }
@@ -1092,6 +1093,7 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
             {
                 if (!ReferentialEvent.Save(c_CurrentReferentialEvent, SessionParameters.ConcerningTargetKey.Replace("Project_", "")))
                 {
+                    return;
 
                 }
             }
@@ -1193,7 +1195,7 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
             }
             // Only numeric data keys are loaded as events. Each row's details overwrite LblDetail,
             // so the last numeric row of the loop stays shown.
-            if (DataManager.IsValidNumeric(GVEvents.DataKeys[c_FormGridViewRow.RowIndex].Value.ToString(), false, false, false))
+            if (c_FormGridViewRow.RowIndex == e.NewSelectedIndex && DataManager.IsValidNumeric(GVEvents.DataKeys[c_FormGridViewRow.RowIndex].Value.ToString(), false, false, false))
             {
                 ReferentialEvent c_CurrentEvent = new ReferentialEvent(int.Parse(GVEvents.DataKeys[c_FormGridViewRow.RowIndex].Value.ToString()));
                 // The label text is HTML-encoded because event and user names are written into the
@@ -1358,7 +1360,8 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
         HttpCookie c_HttpCookie;
 
         c_HttpCookie = new HttpCookie("Culture_str");
-        c_Referential.DecryptCookieValue(HttpContext.Current.Request.Cookies["ptr_Language_str"].Value);
+        if (HttpContext.Current.Request.Cookies["ptr_Language_str"] != null)
+            c_Referential.DecryptCookieValue(HttpContext.Current.Request.Cookies["ptr_Language_str"].Value);
 
         // Without an identity, no user setup runs. The method still returns true, so Page_Load
         // continues anyway.
@@ -1727,7 +1730,7 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
             }
             if (SessionParameters.TargetsCouple == SessionParameters.CurrentTargetType.TargetUser)
             {
-                intCallingActorKey = int.Parse(SessionParameters.EventManagementPanelCallingActor.Replace("User_", ""));
+                intCallingActorKey = int.Parse(SessionParameters.EventManagementPanelCallingActor.Substring(SessionParameters.EventManagementPanelCallingActor.LastIndexOf('_') + 1));
             }
             SessionParameters.SetCurrentValues(SessionParameters.CurrentSessionList.Session2);
             if (SessionParameters.EventManagementPanelConcerningRole.StartsWith("Role_"))
