@@ -456,7 +456,7 @@ public partial class Modules_Editions_Controls_ActivityRepportByEffet : System.W
         // The seed is a condition that is always true, so each helper can extend it whether or not
         // its textbox is empty. With all boxes empty, every row passes.
         string filter = "1=1";
-        filter = Objects.Commun.Commun.IsEqualsDate(TxtFilterProject, "ProjectLabel", filter);
+        filter = Objects.Commun.Commun.IsEquals(TxtFilterProject, "ProjectLabel", filter);
         filter = Objects.Commun.Commun.IsEquals(TxtFilterCoordinator, "InitialSourceInformation", filter);
         filter = Objects.Commun.Commun.IsEquals(TxtFilterMonth, "Month", filter);
         filter = Objects.Commun.Commun.IsEquals(TxtFilterActivity, "Label", filter);
