@@ -433,7 +433,7 @@ namespace  Modules.Editions.Controls
             DataView EditionDataView = EditionData.DefaultView;
             // The always-true seed keeps every row when no filter text is entered.
             string filter = "1=1";
-            filter = Commun.IsEqualsDate(TxtFilterProject, "ProjectLabel", filter);
+            filter = Commun.IsEquals(TxtFilterProject, "ProjectLabel", filter);
             filter = Commun.IsEquals(TxtFilterCoordinator, "InitialSourceInformation", filter);
             filter = Commun.IsEquals(TxtFilterEducator, "DestinationInformation", filter);
             filter = Commun.IsEquals(TxtFilterDoctor, "DoctorName", filter);
