@@ -463,7 +463,7 @@ namespace Modules.Editions.Controls
             // whether one came before.
             string Filter = "1=1";
 
-            Filter = Objects.Commun.Commun.IsEqualsDate(TxtFilterProject, "ProjectLabel", Filter);
+            Filter = Objects.Commun.Commun.IsEquals(TxtFilterProject, "ProjectLabel", Filter);
             Filter = Objects.Commun.Commun.IsEquals(TxtFilterCoordinator, "InitialSourceInformation", Filter);
             Filter = Objects.Commun.Commun.IsEquals(TxtFilterEducator, "DestinationInformation", Filter);
             Filter = Objects.Commun.Commun.IsEqualsNumber(TxtFilterNbVisite, "Count", Filter);
@@ -619,7 +619,7 @@ namespace Modules.Editions.Controls
             GVEdition.SelectedIndex = value;
             Session["NbInclusionPatientCurrentIndex"] = value;
 
-            if ((int)Session["NbInclusionPatientCurrentPageIndex"] < GVEdition.PageCount)
+            if ((int)Session["NbInclusionPatientCurrentPageIndex"] >= 0 && (int)Session["NbInclusionPatientCurrentPageIndex"] < GVEdition.PageCount)
                 GVEdition.PageIndex = (int)Session["NbInclusionPatientCurrentPageIndex"];
             else
                 Session["NbInclusionPatientCurrentPageIndex"] = GVEdition.PageIndex;
