@@ -279,6 +279,7 @@ namespace Modules.Editions.Controls
                 FilterProject = "";
                 FilterCoordinator = "";
                 FilterEducator = "";
+                FilterEvent = "";
                 FilterNbV0 = "";
 
                 TxtFilterProject.Text = FilterProject;
@@ -448,7 +449,7 @@ namespace Modules.Editions.Controls
             // This always-true start keeps RowFilter valid when every filter box is empty.
             string filter = "1=1";
 
-            filter = Commun.IsEqualsDate(TxtFilterProject, "ProjectLabel", filter);
+            filter = Commun.IsEquals(TxtFilterProject, "ProjectLabel", filter);
             filter = Commun.IsEquals(TxtFilterCoordinator, "InitialSourceInformation", filter);
             filter = Commun.IsEquals(TxtFilterEducator, "DestinationInformation", filter);
             filter = Commun.IsEquals(TxtFilterEvent, "EventType", filter);
