@@ -22,14 +22,14 @@ Namespace ASP
 
         
         ''' <summary>
-        ''' Relative URLs inside the skins resolve against this folder. The value begins with the
-        ''' application's virtual path, so moving the site to another virtual directory or renaming
-        ''' the theme folder means changing it here. The "~/" image URLs below are
+        ''' Relative URLs inside the skins resolve against this folder. The value is
+        ''' application-relative, so moving the site to another virtual directory needs no change
+        ''' here, but renaming the theme folder means changing it here. The "~/" image URLs below are
         ''' application-relative and do not depend on it.
         ''' </summary>
         Protected Overrides ReadOnly Property AppRelativeTemplateSourceDirectory() As String
             Get
-                Return "/CallCenter/App_Themes/CREME_FR/"
+                Return "~/App_Themes/CREME_FR/"
             End Get
         End Property
 
