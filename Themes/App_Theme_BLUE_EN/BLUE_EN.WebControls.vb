@@ -19,9 +19,9 @@ Partial Class BLUE_EN
         Get
 
 
-            ' This path is rooted at /CallCenter rather than at "~", so it only points at the
-            ' theme folder while the application is hosted under that virtual path.
-            Return "/CallCenter/App_Themes/BLUE_EN/"
+            ' This path is rooted at "~", so it points at the theme folder under whatever
+            ' virtual path the application is hosted.
+            Return "~/App_Themes/BLUE_EN/"
 
 
         End Get
