@@ -621,8 +621,8 @@ namespace ASP {
         private void @__BuildControlTree(global::ASP.masters_callcenter_controls_footer_ascx @__ctrl) {
             System.Web.UI.IParserAccessor @__parser = ((System.Web.UI.IParserAccessor)(@__ctrl));
             @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"<table border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
-    <tr background=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Login/Bas.gif""  height=""26"">
-        <td background=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Login/Bas.gif""  valign=""middle"">
+    <tr background=""" + ThemeImageUrl("Login/Bas.gif") + @"""  height=""26"">
+        <td background=""" + ThemeImageUrl("Login/Bas.gif") + @"""  valign=""middle"">
             <table border=""0"" cellpadding=""0"" cellspacing=""0"" height=""26"" width=""100%"">
                 <tr>
                     <td valign=""middle"">
@@ -638,7 +638,7 @@ namespace ASP {
             @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"
                     </td>
                     <td width=""7"">
-                        <img alt="""" height=""26"" src=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Login/Demi_cercle.gif""  width=""7"" />
+                        <img alt="""" height=""26"" src=""" + ThemeImageUrl("Login/Demi_cercle.gif") + @"""  width=""7"" />
                     </td>
                     <td style=""width: 10px"">
                     </td>
@@ -655,6 +655,11 @@ namespace ASP {
             base.FrameworkInitialize();
             this.SetStringResourcePointer(global::ASP.masters_callcenter_controls_footer_ascx.@__stringResource, 0);
             this.@__BuildControlTree(this);
+        }
+
+        private string ThemeImageUrl(string strImage) {
+            return "/" + System.Configuration.ConfigurationManager.AppSettings["SitePath"].ToString() + "/App_Themes/" +
+                this.Profile.Theme + "_" + this.Profile.Culture + "/Images/" + strImage;
         }
     }
 }
