@@ -33,12 +33,12 @@ namespace Masters.Projects
 
             this.Page.Title = Resources.Messages.PageTitle_LblAppTitle;
 
-            // Here any non-null code adds labels to the title. There is no four-character test, so
-            // the code's length is not checked first.
+            // Here any non-null code adds labels to the title. There is no four-character test; a
+            // code shorter than two characters is its own module key.
             if(Session["Numtraitement"]!=null)
             {
                 //Get module
-                if (Session["Numtraitement"].ToString().Substring(0, 2).Equals("ED"))
+                if (Session["Numtraitement"].ToString().StartsWith("ED", StringComparison.Ordinal))
                 {
                     // An "ED" prefix maps to module key "06" for the module label.
                     strModule = BLL.CommunManager.ReferencesGetLabel(
@@ -46,10 +46,11 @@ namespace Masters.Projects
                 }
                 else
                 {
-                    // Otherwise the first two characters of the code are the module key. For
-                    // example, "AB12" gives "AB".
+                    // Otherwise the first two characters of the code (or the whole code if shorter)
+                    // are the module key. For example, "AB12" gives "AB".
+                    string strCode = Session["Numtraitement"].ToString();
                     strModule = BLL.CommunManager.ReferencesGetLabel(
-                            "KeyCode", Session["Numtraitement"].ToString().Substring(0, 2), "MNUMODULE", Profile.Culture);
+                            "KeyCode", strCode.Length >= 2 ? strCode.Substring(0, 2) : strCode, "MNUMODULE", Profile.Culture);
                 }
 
                 strTreat = BLL.CommunManager.ReferencesGetLabel(
