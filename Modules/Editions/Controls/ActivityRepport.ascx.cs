@@ -447,7 +447,7 @@ namespace Modules.Editions.Controls
             // Neutral starting condition so each helper can append its own clause; with all text
             // boxes empty the view keeps every row.
             string expressionFilter = "1=1";
-            expressionFilter = Commun.IsEqualsDate(TxtFilterProject, "ProjectLabel", expressionFilter);
+            expressionFilter = Commun.IsEquals(TxtFilterProject, "ProjectLabel", expressionFilter);
             expressionFilter = Commun.IsEquals(TxtFilterCoordinator, "InitialSourceInformation", expressionFilter);
             expressionFilter = Commun.IsEquals(TxtFilterActivity, "Label", expressionFilter);
             expressionFilter = Commun.IsEqualsNumber(TxtFilterNbVisite, "Count", expressionFilter);
