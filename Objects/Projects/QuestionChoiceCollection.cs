@@ -46,18 +46,16 @@ namespace Objects.Projects
                         ret = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        // The round trip through current-culture text drops the time below one
-                        // second, so dates within one second compare as equal.
-                        ret = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                        ret = y.CreatedDate.CompareTo(x.CreatedDate);
                         break;
                     case "ModifiedBy":
                         ret = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        ret = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                        ret = y.ModifiedDate.CompareTo(x.ModifiedDate);
                         break;
                     case "LastUpdate":
-                        ret = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                        ret = y.LastUpdate.CompareTo(x.LastUpdate);
                         break;
                 }
             }
@@ -82,16 +80,16 @@ namespace Objects.Projects
                         ret = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        ret = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                        ret = x.CreatedDate.CompareTo(y.CreatedDate);
                         break;
                     case "ModifiedBy":
                         ret = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        ret = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                        ret = x.ModifiedDate.CompareTo(y.ModifiedDate);
                         break;
                     case "LastUpdate":
-                        ret = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        ret = x.LastUpdate.CompareTo(y.LastUpdate);
                         break;
                 }
             }
