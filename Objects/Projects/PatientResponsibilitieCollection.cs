@@ -58,25 +58,25 @@ namespace Objects.Projects
                       case "BeginDate":
                     // BeginDate is a DateTime value, not nullable, so the cast always succeeds. A
                     // row that was never set holds DateTime.MinValue.
-                    ret = DateTime.Parse(y.BeginDate.ToString()).CompareTo(x.BeginDate);
+                    ret = y.BeginDate.CompareTo(x.BeginDate);
                     break;
                 case "EndDate":
-                    ret = DateTime.Parse(y.EndDate.ToString()).CompareTo(x.EndDate);
+                    ret = y.EndDate.CompareTo(x.EndDate);
                     break;     
                     case "CreatedDate":
-                    ret = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                    ret = y.CreatedDate.CompareTo(x.CreatedDate);
                     break;
                        case "CreatedBy":
                     ret = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                     break;
                     case "ModifiedDate":
-                    ret = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                    ret = y.ModifiedDate.CompareTo(x.ModifiedDate);
                     break;
                        case "ModifiedBy":
                     ret = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                     break;
                     case "LastUpdate":
-                    ret = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                    ret = y.LastUpdate.CompareTo(x.LastUpdate);
                     break;
                 }
             }
@@ -101,28 +101,25 @@ namespace Objects.Projects
                        ret = string.Compare(x.StructCode, y.StructCode, StringComparison.InvariantCultureIgnoreCase);
                        break;
                      case "BeginDate":
-                       // ToString and DateTime.Parse both use the current culture, so the text
-                       // round trip drops the time below one second. Two dates inside the same
-                       // second can compare as equal here.
-                       ret = DateTime.Parse(x.BeginDate.ToString()).CompareTo(y.BeginDate);
+                       ret = x.BeginDate.CompareTo(y.BeginDate);
                        break;
                    case "EndDate":
-                       ret = DateTime.Parse(x.EndDate.ToString()).CompareTo(y.EndDate);
+                       ret = x.EndDate.CompareTo(y.EndDate);
                        break;
                     case "CreatedDate":
-                       ret = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                       ret = x.CreatedDate.CompareTo(y.CreatedDate);
                        break;
                     case "CreatedBy":
                        ret = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                        break;
                     case "ModifiedDate":
-                       ret = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                       ret = x.ModifiedDate.CompareTo(y.ModifiedDate);
                        break;
                     case "ModifiedBy":
                        ret = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                        break;
                     case "LastUpdate":
-                    ret = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                    ret = x.LastUpdate.CompareTo(y.LastUpdate);
                     
                     
                     break;
