@@ -48,7 +48,7 @@ namespace Objects
                             break;
                         case "CreatedDate":
                             DateTime vCreatedDate = x.CreatedDate;
-                            functionReturnValue = System.DateTime.Parse(vCreatedDate.ToString()).CompareTo(y.CreatedDate);
+                            functionReturnValue = vCreatedDate.CompareTo(y.CreatedDate);
                             break;
                         // A switch on a null string lands here too, so a missing column never
                         // makes all items tie.
@@ -72,7 +72,7 @@ namespace Objects
                             break;
                         case "CreatedDate":
                             DateTime vCreatedDate = y.CreatedDate;
-                            functionReturnValue = System.DateTime.Parse(vCreatedDate.ToString()).CompareTo(x.CreatedDate);
+                            functionReturnValue = vCreatedDate.CompareTo(x.CreatedDate);
                             break;
                         default:
                             functionReturnValue = string.Compare(y.Label, x.Label, StringComparison.InvariantCultureIgnoreCase);
