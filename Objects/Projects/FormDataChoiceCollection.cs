@@ -65,16 +65,16 @@ namespace Objects.Projects
                         comparaison = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        comparaison = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                        comparaison = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         comparaison = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        comparaison = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                        comparaison = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(DateTime.Parse(x.ModifiedDate.ToString()));
                         break;
                     case "LastUpdate":
-                        comparaison = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                        comparaison = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
                         break;
                     default:
                         comparaison = 0;
@@ -117,16 +117,16 @@ namespace Objects.Projects
                         comparaison = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        comparaison = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                        comparaison = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         comparaison = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        comparaison = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                        comparaison = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(DateTime.Parse(y.ModifiedDate.ToString()));
                         break;
                     case "LastUpdate":
-                        comparaison = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        comparaison = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
                         break;
                     default:
                         comparaison = 0;
