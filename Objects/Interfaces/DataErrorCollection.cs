@@ -47,19 +47,19 @@ namespace Objects.Interfaces
                     case "CreatedDate":
                         // The date text round trip in the current culture drops the time below one
                         // second before comparing.
-                        ret = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                        ret = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
                         break;
                     case "CreatedBy":
                         ret = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        ret = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                        ret = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(DateTime.Parse(y.ModifiedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         ret = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        ret = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        ret = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
                         break;
                 }
             }
@@ -82,19 +82,19 @@ namespace Objects.Interfaces
                         ret = int.Parse(y.ErrorCount.ToString()).CompareTo(x.ErrorCount);
                         break;
                     case "CreatedDate":
-                        ret = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                        ret = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
                         break;
                     case "CreatedBy":
                         ret = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        ret = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                        ret = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(DateTime.Parse(x.ModifiedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         ret = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        ret = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                        ret = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
                         break;
                 }
             }
