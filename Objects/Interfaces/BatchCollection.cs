@@ -48,7 +48,7 @@ namespace Objects.Interfaces
                     case "LastExecution":
                         // The value is converted to text and parsed back before comparing. This
                         // depends on the current culture reading back its own format.
-                        returnValue = DateTime.Parse(y.LastExecution.ToString()).CompareTo(x.LastExecution);
+                        returnValue = DateTime.Parse(y.LastExecution.ToString()).CompareTo(DateTime.Parse(x.LastExecution.ToString()));
                         break;
                     case "TaskNumber":
                         // Parsing the text form back to int fails if TaskNumber's text is not a
@@ -59,19 +59,19 @@ namespace Objects.Interfaces
                         returnValue = String.Compare(y.ReturnCode, x.ReturnCode, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        returnValue = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(x.CreatedDate);
+                        returnValue = DateTime.Parse(y.CreatedDate.ToString()).CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
                         break;
                     case "CreatedBy":
                         returnValue = String.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        returnValue = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                        returnValue = DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(DateTime.Parse(x.ModifiedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         returnValue = String.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        returnValue = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                        returnValue = DateTime.Parse(y.LastUpdate.ToString()).CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
                         break;
                 }
             }
@@ -88,7 +88,7 @@ namespace Objects.Interfaces
                         returnValue = String.Compare(x.ActivityFlagCode, y.ActivityFlagCode, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastExecution":
-                        returnValue = DateTime.Parse(x.LastExecution.ToString()).CompareTo(y.LastExecution);
+                        returnValue = DateTime.Parse(x.LastExecution.ToString()).CompareTo(DateTime.Parse(y.LastExecution.ToString()));
                         break;
                     case "TaskNumber":
                         returnValue = int.Parse(x.TaskNumber.ToString()).CompareTo(y.TaskNumber);
@@ -97,19 +97,19 @@ namespace Objects.Interfaces
                         returnValue = String.Compare(x.ReturnCode, y.ReturnCode, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        returnValue = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                        returnValue = DateTime.Parse(x.CreatedDate.ToString()).CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
                         break;
                     case "CreatedBy":
                         returnValue = String.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        returnValue = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                        returnValue = DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(DateTime.Parse(y.ModifiedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         returnValue = String.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        returnValue = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        returnValue = DateTime.Parse(x.LastUpdate.ToString()).CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
                         break;
                 }
             }
