@@ -20,9 +20,9 @@ Partial Public Class [BLUE_FR]
     
     Protected Overrides ReadOnly Property AppRelativeTemplateSourceDirectory() As String
         Get
-            ' This string names both the /CallCenter application and the BLUE_FR folder. Renaming
-            ' the application path or the theme folder means changing this string too.
-            Return "/CallCenter/App_Themes/BLUE_FR/"
+            ' This string is rooted at "~" and names the BLUE_FR folder. Renaming the theme
+            ' folder means changing this string too.
+            Return "~/App_Themes/BLUE_FR/"
         End Get
     End Property
     
