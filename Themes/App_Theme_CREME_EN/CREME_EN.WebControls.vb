@@ -16,11 +16,11 @@ Partial Public Class CREME_EN
 
     Protected Overrides ReadOnly Property AppRelativeTemplateSourceDirectory() As String
         Get
-            ' Relative paths in this theme are resolved from this directory. It fixes the
-            ' application's virtual root as /CallCenter, so hosting the site under another path
-            ' needs this value changed as well. The image URLs below begin with ~/ and resolve
-            ' from the application root instead, so they do not depend on it.
-            Return "/CallCenter/App_Themes/CREME_EN/"
+            ' Relative paths in this theme are resolved from this directory. It is rooted at
+            ' "~", so it holds under whatever virtual path the site is hosted. The image URLs
+            ' below begin with ~/ and resolve from the application root, so they do not depend
+            ' on it.
+            Return "~/App_Themes/CREME_EN/"
         End Get
     End Property
 
