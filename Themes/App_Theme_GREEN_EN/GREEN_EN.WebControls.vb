@@ -30,7 +30,7 @@ Partial Public Class GREEN_EN
     ''' </summary>
     Protected Overrides ReadOnly Property AppRelativeTemplateSourceDirectory() As String
         Get
-            Return "/CallCenter/App_Themes/GREEN_EN/"
+            Return "~/App_Themes/GREEN_EN/"
         End Get
     End Property
     Protected Overrides ReadOnly Property ControlSkins() As System.Collections.IDictionary
