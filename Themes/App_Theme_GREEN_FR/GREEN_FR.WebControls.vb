@@ -9,11 +9,10 @@ Partial Public Class GREEN_FR
     
     Protected Overrides ReadOnly Property AppRelativeTemplateSourceDirectory() As String
         Get
-            ' Relative paths resolved against the theme's template directory use this value, so it
-            ' must match both the virtual directory the application runs under and the theme
-            ' folder name. Moving the application or renaming the folder means editing this
-            ' string.
-            Return "/CallCenter/App_Themes/GREEN_FR/"
+            ' Relative paths resolved against the theme's template directory use this value. It
+            ' is rooted at "~", so it must match only the theme folder name; renaming the folder
+            ' means editing this string.
+            Return "~/App_Themes/GREEN_FR/"
         End Get
     End Property
     
