@@ -206,7 +206,7 @@ namespace Privetec.Web.Controls.Choices
             {
                 // The event is raised with the item at the text box index. An empty command
                 // argument gives an empty string argument instead.
-                CommandEventArgs newE = new CommandEventArgs("TxtPrecision_TextChanged", ExtendListItem[Convert.ToInt32(txt.CommandArgument)]);
+                CommandEventArgs newE = new CommandEventArgs("TxtPrecision_TextChanged", GetExtendListItem(Convert.ToInt32(txt.CommandArgument)));
                 OnExtendCheckBoxListCommand(sender, newE);
             }
             else
@@ -233,7 +233,7 @@ namespace Privetec.Web.Controls.Choices
                 #endregion
                 // Handlers receive the item itself as the command argument. They receive an empty
                 // string when the sender carries no index.
-                CommandEventArgs newE = new CommandEventArgs("ChkExtend_CheckedChanged", ExtendListItem[Convert.ToInt32(chk.CommandArgument)]);
+                CommandEventArgs newE = new CommandEventArgs("ChkExtend_CheckedChanged", GetExtendListItem(Convert.ToInt32(chk.CommandArgument)));
                 OnExtendCheckBoxListCommand(sender, newE);
             }
             else
