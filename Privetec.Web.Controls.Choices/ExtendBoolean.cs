@@ -178,7 +178,7 @@ namespace Privetec.Web.Controls.Choices
             // argument is parsed as an index into ExtendListItem.
             if (!string.IsNullOrEmpty(txt2.CommandArgument))
             {
-                CommandEventArgs er1 = new CommandEventArgs("TxtPrecision_TextChanged", this.ExtendListItem[Convert.ToInt32(txt2.CommandArgument)]);
+                CommandEventArgs er1 = new CommandEventArgs("TxtPrecision_TextChanged", this.GetExtendListItem(Convert.ToInt32(txt2.CommandArgument)));
                 OnExtendBooleanCommand(sender, er1);
             }
             else
@@ -197,7 +197,7 @@ namespace Privetec.Web.Controls.Choices
 
             if (!string.IsNullOrEmpty(chk2.CommandArgument))
             {
-                CommandEventArgs er1 = new CommandEventArgs("ChkExtend_CheckedChanged", this.ExtendListItem[Convert.ToInt32(chk2.CommandArgument)]);
+                CommandEventArgs er1 = new CommandEventArgs("ChkExtend_CheckedChanged", this.GetExtendListItem(Convert.ToInt32(chk2.CommandArgument)));
                 OnExtendBooleanCommand(sender, er1);
             }
             else
