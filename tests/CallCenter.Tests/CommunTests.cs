@@ -383,6 +383,28 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void AddressKeepsTheChosenSectorWhenCreatedAndUpdated()
+        {
+            var key = CreateIntervening(Unique("Sct"));
+            var path = "Modules/Commun/WebUI/AddressEdit.aspx?FieldName=INTERVENING&FieldCode=" + key + "&CorporateName=Sct";
+            const string Where = "from Privetec_Addresses where FieldName = 'INTERVENING' and FieldCode = @k";
+            var first = Unique("S");
+            var second = Unique("S");
+            foreach (var sector in new[] { first, second })
+                Site.Scalar("insert into BELVONIA_GeographicalSectors (SectorCode, Label) values (@c, @c)", ("@c", sector));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get(path);
+                site.Post(Click(Addr + "ImgBtnSave", (Addr + "TxtAdress", "1 rue A"), (Addr + "DrpGeographicalSector", first), (Addr + "TxtEmail", "a@example.org")));
+                Assert.Equal(first, Site.Scalar("select GeographicalSectorCode " + Where, ("@k", key)));
+                site.Get(path);
+                site.Post(Click(Addr + "ImgBtnSave", (Addr + "TxtAdress", "1 rue A"), (Addr + "DrpGeographicalSector", second), (Addr + "TxtEmail", "a@example.org")));
+                Assert.Equal(second, Site.Scalar("select GeographicalSectorCode " + Where, ("@k", key)));
+            }
+        }
+
+        [Fact]
         public void SectorCreatedInlineIsSelectedAndATakenCodeIsRefused()
         {
             var key = CreateIntervening(Unique("Sec"));
