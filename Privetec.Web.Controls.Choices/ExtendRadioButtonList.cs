@@ -421,7 +421,14 @@ namespace Privetec.Web.Controls.Choices
                 output.Write("ExtendRadioButtonList");
             }
             else
+            {
+                if (ExtendListItem.Count > 0 && GetControl("RbtnExtend" + (ExtendListItem.Count - 1).ToString()) == null)
+                {
+                    for (int i = 0; i < ExtendListItem.Count; i++) GetExtendListItem(i);
+                    CreateChildControls();
+                }
                 CreateHtmlControls(ExtendListItem.Count, output);
+            }
         }
 
 
