@@ -276,13 +276,20 @@ namespace Privetec.Web.Controls.Choices
             if (DesignMode == true)
                 output.Write("ExtendBoolean");
             else
+            {
+                if (ExtendListItem.Count > 0 && GetControl("ChkExtend" + (ExtendListItem.Count - 1).ToString()) == null)
+                {
+                    for (int i = 0; i < ExtendListItem.Count; i++) GetExtendListItem(i);
+                    CreateChildControls();
+                }
                 CreateHtmlControls(ExtendListItem.Count, output);
+            }
         }
 
         private void CreateHtmlControls(int numLign, HtmlTextWriter output)
         {            
             // numLign is the item count, but the break ends the loop after item 0. With no items
-            // nothing renders, and if any item exists, ChkExtend0 has to have been created.
+            // nothing renders; Render rebuilds the children first when items were added after them.
             for (int i = 0; i < numLign; i++)
             {
                 AnthemExtensions.CheckBox chk = (AnthemExtensions.CheckBox)GetControl("ChkExtend" + i.ToString(CultureInfo.InvariantCulture));
