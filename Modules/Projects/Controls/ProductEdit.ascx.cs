@@ -592,8 +592,11 @@ namespace Modules.Projects.Controls
                 // SelectedValue to a missing value throws.
                 if (DrpTherapeuticClass1.Items.FindByValue(classification.TherapeuticClass1Code) != null)
                 {
+                    string class2Code = DrpTherapeuticClass2.SelectedValue;
                     DrpTherapeuticClass1.SelectedValue = classification.TherapeuticClass1Code;
                     FillDrpTherapeuticClass2();
+                    if (DrpTherapeuticClass2.Items.FindByValue(class2Code) != null)
+                        DrpTherapeuticClass2.SelectedValue = class2Code;
                 }
                 DrpTherapeuticClass1.UpdateAfterCallBack = true;
                 DrpTherapeuticClass2.UpdateAfterCallBack = true;
