@@ -129,6 +129,27 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void ADeliveryGivenANewDateInTheEditPopupIsStoredUnderThatDate()
+        {
+            var (project, doctor) = CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                Deliver(site, project, doctor, "01/03/2026", "5");
+                Deliver(site, project, doctor, "15/03/2026", "7");
+
+                Open(site, project);
+                DetailMenu(site, "1", "0:1");
+                site.Get("Modules/Projects/WebUI/QuotasDetailsEdit.aspx?ProjectCode=" + project + "&InterveningKey=" + doctor);
+                var save = Click(site, "ImgBtnSave");
+                save[site.Name("DTPDate\\$txtDate")] = "20/03/2026";
+                site.Post(save);
+                Assert.Equal("2026-03-01:5,2026-03-20:7", (string)Site.Scalar("select group_concat(date_format(LivredDate, '%Y-%m-%d'), ':', LivredQuantity order by LivredDate) from BELVONIA_QuotasDetails where ProjectCode=@p", ("@p", project)));
+                Assert.Equal(12, Total(project));
+            }
+        }
+
+        [Fact]
         public void TheExportOfADoctorsQuotasWritesTheChosenFile()
         {
             var (project, doctor) = CreateProject();
