@@ -182,7 +182,7 @@ public void SetChoiceList()
                 _ExtendListItem.HaveUrl = true;
                 // Needs Session["SitePath"] to be set, since ToString is called on it; the choice
                 // label is passed as EventCode.
-                _ExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                _ExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
             }
             else
             {
@@ -193,7 +193,7 @@ public void SetChoiceList()
         else if (QuestionData.AssociatedTreatmentCode == "04") // EFFECT
         {
             _ExtendListItem.HaveUrl = true;
-            _ExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+            _ExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
         }
         else
         {
