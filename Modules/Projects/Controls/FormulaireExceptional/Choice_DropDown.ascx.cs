@@ -121,7 +121,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
                         _ExtendListItem.HaveUrl = true;
                         // These links carry no Nature parameter, unlike the ones in the check box
                         // control; Session["SitePath"] must be set.
-                        _ExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                        _ExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                     }
                     else
                     {
@@ -132,7 +132,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
                 else if (QuestionData.AssociatedTreatmentCode == "04") // EFFECT
                 {
                     _ExtendListItem.HaveUrl = true;
-                    _ExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                    _ExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                 }
                 else
                 {
