@@ -138,9 +138,9 @@ namespace Modules.Projects.Controls.FormulaireExceptional
                     if (QuestionData[i].IsLinkedToFEI())
                     {
                         ListItem.HaveUrl = true;
-                        // The choice label is put into EventCode as it is, without URL encoding.
+                        // The choice label is put into EventCode URL-encoded.
                         // This needs Session["SitePath"] to be set, or ToString() throws.
-                        ListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                        ListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                     }
                     else
                     {
@@ -152,7 +152,7 @@ namespace Modules.Projects.Controls.FormulaireExceptional
                 else if (QuestionData.AssociatedTreatmentCode == "04")
                 {
                     ListItem.HaveUrl = true;
-                    ListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                    ListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=" + QuestionData.PatientCode + "&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                 }
                 else
                 {
