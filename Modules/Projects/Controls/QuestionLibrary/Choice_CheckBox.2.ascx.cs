@@ -79,7 +79,7 @@ namespace Modules.Projects.Controls.QuestionLibrary
                         ExtendListItem1.HaveUrl = true;
                         // Needs Session["SitePath"] to be set; the choice label goes into the URL
                         // without encoding.
-                        ExtendListItem1.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                        ExtendListItem1.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                     }
                     else
                     {
@@ -90,7 +90,7 @@ namespace Modules.Projects.Controls.QuestionLibrary
                 else if (QuestionData.AssociatedTreatmentCode == "04") //Treatment/Effect
                 {
                     ExtendListItem1.HaveUrl = true;
-                    ExtendListItem1.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                    ExtendListItem1.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                 }
                 else
                 {
