@@ -121,10 +121,10 @@ namespace Modules.Projects.Controls.QuestionLibrary
                     {
                         vExtendListItem.HaveUrl = true;
                         // Needs Session["SitePath"], or ToString throws. The label goes into
-                        // EventCode unencoded, and the URL ends with a quote and a space.
+                        // EventCode URL-encoded, and the URL ends with a quote and a space.
                         vExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx"
                                                                         + "?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode
-                                                                        + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel
+                                                                        + "&PatientCode=&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel)
                                                                         + "&Mode=New02" + "\" ";
                     }
                     else
@@ -135,7 +135,7 @@ namespace Modules.Projects.Controls.QuestionLibrary
                     vExtendListItem.HaveUrl = true;
                     vExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx"
                                                                     + "?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode
-                                                                    + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel
+                                                                    + "&PatientCode=&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel)
                                                                     + "&Mode=New02" + "\" ";
                 }
                 else
