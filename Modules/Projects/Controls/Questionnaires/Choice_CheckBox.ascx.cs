@@ -127,11 +127,11 @@ namespace Modules.Projects.Controls.Questionnaires
                     {
                         vExtendListItem.HaveUrl = true;
                         // Session["SitePath"] must be set, or ToString throws. The choice label is
-                        // sent as EventCode without URL encoding, and the string ends with a
+                        // sent URL-encoded as EventCode, and the string ends with a
                         // closing quote and space.
                         vExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx"
                                                                         + "?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode
-                                                                        + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel
+                                                                        + "&PatientCode=&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel)
                                                                         + "&Mode=New02" + "\" ";
                     }
                     else
@@ -144,7 +144,7 @@ namespace Modules.Projects.Controls.Questionnaires
                     vExtendListItem.HaveUrl = true;
                     vExtendListItem.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx"
                                                                     + "?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode
-                                                                    + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel
+                                                                    + "&PatientCode=&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel)
                                                                     + "&Mode=New02" + "\" ";
                 }
                 else
