@@ -80,10 +80,9 @@ namespace Modules.Projects.Controls.Questionnaires
                     if (QuestionData[i].IsLinkedToFEI())
                     {
                         ExtendListItem1.HaveUrl = true;
-                        // The choice label is used as the event code in the query string without
-                        // encoding, so a label containing & or # would change the link;
+                        // The choice label is URL-encoded as the event code in the query string;
                         // Session["SitePath"] must be set or ToString throws.
-                        ExtendListItem1.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                        ExtendListItem1.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=STOP&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                     }
                     else
                     {
@@ -94,7 +93,7 @@ namespace Modules.Projects.Controls.Questionnaires
                 else if (QuestionData.AssociatedTreatmentCode == "04") //Treatment/Effect
                 {
                     ExtendListItem1.HaveUrl = true;
-                    ExtendListItem1.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + QuestionData[i].ChoiceLabel + "&Mode=New02\" ";
+                    ExtendListItem1.Url = "/" + Session["SitePath"].ToString() + "/Modules/Projects/WebUI/EventSheetManagement.aspx?Nature=AUTO&FEITYPE=EFFECT&ProjectCode=" + QuestionData.ProjectCode + "&PatientCode=&EventCode=" + HttpUtility.UrlEncode(QuestionData[i].ChoiceLabel) + "&Mode=New02\" ";
                 }
                 else
                 {
