@@ -1139,9 +1139,8 @@ namespace ASP
 				__ctrl = new System.Web.UI.WebControls.BoundField();
 				__ctrl.DataField = "InitialSourceInformation";
 				__ctrl.HeaderText = "Utilisateur initial";
-				// This column sorts with the same expression as "Exécuté par", so both headers
-				// give the same row order.
-				__ctrl.SortExpression = "SourceInformation";
+				// This column sorts by its own InitialSourceInformation value.
+				__ctrl.SortExpression = "InitialSourceInformation";
 				__BuildControl__control27(__ctrl.ItemStyle);
 				return __ctrl;
 			}
