@@ -496,7 +496,7 @@ namespace Privetec.Providers
 				// The resolved connection string is added to the same attribute collection that is
 				// handed to Initialize. Implementations read "connectionString" from it rather
 				// than looking the name up again.
-				objProviderElement.Attributes.Add("connectionString", strConnectionString);
+				objProviderElement.Attributes["connectionString"] = strConnectionString;
 
 				// Initialize the ProjectProvider.
 				objProject.Initialize(objProviderElement.Name, objProviderElement.Attributes);
