@@ -435,7 +435,7 @@ namespace Privetec.Providers {
           string connectionString = ConfigurationManager.ConnectionStrings[connectionStringName].ConnectionString;
 
           //Add connection string to provider attributes collection      
-          p.Attributes.Add("connectionString", connectionString);
+          p.Attributes["connectionString"] = connectionString;
 
           //Initialize the Provider with any optional configuration settings
           //This also allows support for provider-specific configuration
