@@ -434,7 +434,7 @@ namespace Privetec.Providers
                     string connection = ConfigurationManager.ConnectionStrings[connectionStringName].ConnectionString;
 
                     // add the connectionStringAttribute
-                    objConfigInfo.Attributes.Add("connectionString", connection);
+                    objConfigInfo.Attributes["connectionString"] = connection;
 
                     // Initialize the ProviderBase derived type.
                     provider.Initialize(objConfigInfo.Name, objConfigInfo.Attributes);
