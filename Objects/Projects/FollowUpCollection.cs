@@ -114,20 +114,18 @@ namespace Objects.Projects
                     // sorts before every real date.
                     case "FollowupDate":
                         System.DateTime dateFollowupDate1 = y.FollowupDate;
-                        // DateTime.Parse reads the text using the current thread culture, the same
-                        // culture ToString wrote it with. If the two cultures differ between
-                        // calls, Parse can throw a FormatException.
-                        DateTime parsedDateFollowupDate1 = DateTime.Parse(dateFollowupDate1.ToString());
+                        // Dates are compared as values, so sub-second parts are kept on both sides.
+                        DateTime parsedDateFollowupDate1 = dateFollowupDate1;
                         result = parsedDateFollowupDate1.CompareTo(x.FollowupDate);
                         break;
                     case "InitialFollowupDate":
                         System.DateTime dateInitialFollowupDate1 = y.InitialFollowupDate;
-                        DateTime parsedDateInitialFollowupDate1 = DateTime.Parse(dateInitialFollowupDate1.ToString());
+                        DateTime parsedDateInitialFollowupDate1 = dateInitialFollowupDate1;
                         result = parsedDateInitialFollowupDate1.CompareTo(x.InitialFollowupDate);
                         break;
                     case "FollowupDeadLine":
                         System.DateTime dateFollowupDeadLine1 = y.FollowupDeadLine;
-                        DateTime parsedDateFollowupDeadLine1 = DateTime.Parse(dateFollowupDeadLine1.ToString());
+                        DateTime parsedDateFollowupDeadLine1 = dateFollowupDeadLine1;
                         result = parsedDateFollowupDeadLine1.CompareTo(x.FollowupDeadLine);
                         break;
                     case "FollowupTypeCode":
@@ -193,12 +191,12 @@ namespace Objects.Projects
                         break;
                     case "ModifiedDate":
                         System.DateTime dateModifiedDate1 = y.ModifiedDate;
-                        DateTime parsedDateModifiedDate1 = DateTime.Parse(dateModifiedDate1.ToString());
+                        DateTime parsedDateModifiedDate1 = dateModifiedDate1;
                         result = parsedDateModifiedDate1.CompareTo(x.ModifiedDate);
                         break;
                     case "LastUpdate":
                         System.DateTime dateLastUpdate1 = y.LastUpdate;
-                        DateTime parsedDateLastUpdate1 = DateTime.Parse(dateLastUpdate1.ToString());
+                        DateTime parsedDateLastUpdate1 = dateLastUpdate1;
                         result = parsedDateLastUpdate1.CompareTo(x.LastUpdate);
                         break;
                     // Unknown column names leave result at 0. Add a case here when a new grid
@@ -281,17 +279,17 @@ namespace Objects.Projects
                         break;
                     case "FollowupDate":
                         System.DateTime dateFollowupDate2 = x.FollowupDate;
-                        DateTime parsedDateFollowupDate2 = DateTime.Parse(dateFollowupDate2.ToString());
+                        DateTime parsedDateFollowupDate2 = dateFollowupDate2;
                         result = parsedDateFollowupDate2.CompareTo(y.FollowupDate);
                         break;
                     case "InitialFollowupDate":
                         System.DateTime dateInitialFollowupDate2 = x.InitialFollowupDate;
-                        DateTime parsedDateInitialFollowupDate2 = DateTime.Parse(dateInitialFollowupDate2.ToString());
+                        DateTime parsedDateInitialFollowupDate2 = dateInitialFollowupDate2;
                         result = parsedDateInitialFollowupDate2.CompareTo(y.InitialFollowupDate);
                         break;
                     case "FollowupDeadLine":
                         System.DateTime dateFollowupDeadLine2 = x.FollowupDeadLine;
-                        DateTime parsedDateFollowupDeadLine2 = DateTime.Parse(dateFollowupDeadLine2.ToString());
+                        DateTime parsedDateFollowupDeadLine2 = dateFollowupDeadLine2;
                         result = parsedDateFollowupDeadLine2.CompareTo(y.FollowupDeadLine);
                         break;
                     case "FollowupTypeCode":
@@ -342,7 +340,7 @@ namespace Objects.Projects
                         break;
                     case "CreatedDate":
                         System.DateTime dateCreatedDate2 = x.CreatedDate;
-                        DateTime parsedDateCreatedDate2 = DateTime.Parse(dateCreatedDate2.ToString());
+                        DateTime parsedDateCreatedDate2 = dateCreatedDate2;
                         result = parsedDateCreatedDate2.CompareTo(y.CreatedDate);
                         break;
                     case "ModifiedBy":
@@ -350,12 +348,12 @@ namespace Objects.Projects
                         break;
                     case "ModifiedDate":
                         System.DateTime dateModifiedDate2 = x.ModifiedDate;
-                        DateTime parsedDateModifiedDate2 = DateTime.Parse(dateModifiedDate2.ToString());
+                        DateTime parsedDateModifiedDate2 = dateModifiedDate2;
                         result = parsedDateModifiedDate2.CompareTo(y.ModifiedDate);
                         break;
                     case "LastUpdate":
                         System.DateTime dateLastUpdate2 = x.LastUpdate;
-                        DateTime parsedDateLastUpdate2 = DateTime.Parse(dateLastUpdate2.ToString());
+                        DateTime parsedDateLastUpdate2 = dateLastUpdate2;
                         result = parsedDateLastUpdate2.CompareTo(y.LastUpdate);
                         break;
                     // As above, unknown column names give 0 for every pair.
