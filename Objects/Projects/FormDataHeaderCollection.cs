@@ -70,7 +70,7 @@ namespace Objects.Projects
                         break;
                     case "FormDate":
                         DateTime objFormDate_Y = y.FormDate;
-                        DateTime objFormDate_X = DateTime.Parse(objFormDate_Y.ToString());
+                        DateTime objFormDate_X = objFormDate_Y;
                         returnValue = objFormDate_X.CompareTo(x.FormDate);
                         break;
                     case "CreatedBy":
@@ -78,7 +78,7 @@ namespace Objects.Projects
                         break;
                     case "CreatedDate":
                         DateTime objCreatedDate_Y = y.CreatedDate;
-                        DateTime objCreatedDate_X = DateTime.Parse(objCreatedDate_Y.ToString());
+                        DateTime objCreatedDate_X = objCreatedDate_Y;
                         returnValue = objCreatedDate_X.CompareTo(x.CreatedDate);
                         break;
                     case "ModifiedBy":
@@ -86,12 +86,12 @@ namespace Objects.Projects
                         break;
                     case "ModifiedDate":
                         DateTime objModifiedDate_Y = y.ModifiedDate;
-                        DateTime objModifiedDate_X = DateTime.Parse(objModifiedDate_Y.ToString());
+                        DateTime objModifiedDate_X = objModifiedDate_Y;
                         returnValue = objModifiedDate_X.CompareTo(x.ModifiedDate);
                         break;
                     case "LastUpdate":
                         DateTime objLastUpdate_Y = y.LastUpdate;
-                        DateTime objLastUpdate_X = DateTime.Parse(objLastUpdate_Y.ToString());
+                        DateTime objLastUpdate_X = objLastUpdate_Y;
                         returnValue = objLastUpdate_X.CompareTo(x.LastUpdate);
                         break; 
                 }
@@ -132,7 +132,7 @@ namespace Objects.Projects
                         break;
                     case "FormDate":
                         DateTime objFormDate_X = x.FormDate;
-                        DateTime objFormDate_Y = DateTime.Parse(objFormDate_X.ToString());
+                        DateTime objFormDate_Y = objFormDate_X;
                         returnValue = objFormDate_Y.CompareTo(y.FormDate);
                         break;
                     case "CreatedBy":
@@ -140,7 +140,7 @@ namespace Objects.Projects
                         break;
                     case "CreatedDate":
                         DateTime objCreatedDate_X = x.CreatedDate;
-                        DateTime objCreatedDate_Y = DateTime.Parse(objCreatedDate_X.ToString());
+                        DateTime objCreatedDate_Y = objCreatedDate_X;
                         returnValue = objCreatedDate_Y.CompareTo(y.CreatedDate);
                         break;
                     case "ModifiedBy":
@@ -148,12 +148,12 @@ namespace Objects.Projects
                         break;
                     case "ModifiedDate":
                         DateTime objModifiedDate_X = x.ModifiedDate;
-                        DateTime objModifiedDate_Y = DateTime.Parse(objModifiedDate_X.ToString());
+                        DateTime objModifiedDate_Y = objModifiedDate_X;
                         returnValue = objModifiedDate_Y.CompareTo(y.ModifiedDate);
                         break;
                     case "LastUpdate":
                         DateTime objLastUpdate_X = x.LastUpdate;
-                        returnValue = DateTime.Parse(objLastUpdate_X.ToString()).CompareTo(y.LastUpdate);
+                        returnValue = objLastUpdate_X.CompareTo(y.LastUpdate);
                         break;
                 }
             }
