@@ -98,10 +98,10 @@ namespace Objects.Projects
                         k = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        k = System.DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                        k = y.ModifiedDate.CompareTo(x.ModifiedDate);
                         break;
                     case "LastUpdate":
-                        k = System.DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                        k = y.LastUpdate.CompareTo(x.LastUpdate);
                         break;
                 }
             }
@@ -160,10 +160,10 @@ namespace Objects.Projects
                         k = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        k = System.DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                        k = x.ModifiedDate.CompareTo(y.ModifiedDate);
                         break;
                     case "LastUpdate":
-                        k = System.DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        k = x.LastUpdate.CompareTo(y.LastUpdate);
                         break;
 
                 }
