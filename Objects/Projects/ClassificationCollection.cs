@@ -50,10 +50,8 @@ namespace Objects.Projects
                         break;
                     case "CreatedDate":
                         DateTime CreatedDate = y.CreatedDate;
-                        // The date goes through text and back in the current culture. The text
-                        // form carries no fractions of a second, so two dates within the same
-                        // second can compare unequal here.
-                        DateTime CreatedDateTempo = DateTime.Parse(CreatedDate.ToString());
+                        // Dates are compared as values, so sub-second parts are kept on both sides.
+                        DateTime CreatedDateTempo = CreatedDate;
                         res = CreatedDateTempo.CompareTo(x.CreatedDate);
                         break;
                     case "CreatedBy":
@@ -61,7 +59,7 @@ namespace Objects.Projects
                         break;
                     case "ModifiedDate":
                         DateTime ModifiedDate = y.ModifiedDate;
-                        DateTime ModifiedDateTempo = DateTime.Parse(ModifiedDate.ToString());
+                        DateTime ModifiedDateTempo = ModifiedDate;
                         res = ModifiedDateTempo.CompareTo(x.ModifiedDate);
                         break;
                     case "ModifiedBy":
@@ -69,7 +67,7 @@ namespace Objects.Projects
                         break;
                     case "LastUpdate":
                         DateTime LastUpdate = y.LastUpdate;
-                        DateTime LastUpdateTempo = DateTime.Parse(LastUpdate.ToString());
+                        DateTime LastUpdateTempo = LastUpdate;
                         res = LastUpdateTempo.CompareTo(x.LastUpdate);
                         break;
                 }
@@ -86,7 +84,7 @@ namespace Objects.Projects
                         break;
                     case "CreatedDate":
                         DateTime CreatedDate = x.CreatedDate;
-                        DateTime CreatedDateTempo = DateTime.Parse(CreatedDate.ToString());
+                        DateTime CreatedDateTempo = CreatedDate;
                         res = CreatedDateTempo.CompareTo(y.CreatedDate);
                         break;
                     case "CreatedBy":
@@ -94,7 +92,7 @@ namespace Objects.Projects
                         break;
                     case "ModifiedDate":
                         DateTime ModifiedDate = x.ModifiedDate;
-                        DateTime ModifiedDateTempo = DateTime.Parse(ModifiedDate.ToString());
+                        DateTime ModifiedDateTempo = ModifiedDate;
                         res = ModifiedDateTempo.CompareTo(y.ModifiedDate);
                         break;
                     case "ModifiedBy":
@@ -102,8 +100,7 @@ namespace Objects.Projects
                         break;
                     case "LastUpdate":
                         DateTime LastUpdate = x.LastUpdate;
-                        // This is the same text round trip as the other date cases, done inline.
-                        res = DateTime.Parse(LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        res = LastUpdate.CompareTo(y.LastUpdate);
                         break;
                 }
             }
