@@ -482,6 +482,34 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void The_follow_ups_initial_user_column_sorts_by_the_initial_user()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var project = ActionProject(3);
+                NewAction(site, project, "Visite J7", "1");
+                var action = Site.Scalar("select ActionCode from BELVONIA_Actions where ProjectCode = @p", ("@p", project));
+                // Neither order of the current users puts the initial users in order.
+                foreach (var (patient, source, initial) in new[] { ("-1", "Anne", "Claire"), ("-2", "Bruno", "Anne"), ("-3", "Claire", "Bruno") })
+                    Site.Scalar("insert into BELVONIA_FollowUps (ProjectCode, ActionCode, PatientCode, FollowupDate, FollowupLabel, FollowupStatusCode, SourceInformation, InitialSourceInformation, LastUpdate) values (@p, @a, @c, now(), 'Appel', '00', @s, @i, now())",
+                        ("@p", project), ("@a", action), ("@c", project + patient), ("@s", source + project), ("@i", initial + project));
+                site.Get(WebUI + "Actions.aspx");
+                var drp = site.Name("DrpProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp }, { drp, project } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", drp.Replace("ProjectHeader1$DrpProject", "DataVisibility1$MnuVisibility") }, { "__EVENTARGUMENT", "0:10" } });
+                var header = Regex.Match(site.Html, "__doPostBack\\(&#39;([^&]*GVFollows)&#39;,&#39;(Sort\\$[^&]*)&#39;\\)\"[^>]*>User initial<");
+                Assert.True(header.Success);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", header.Groups[1].Value }, { "__EVENTARGUMENT", header.Groups[2].Value } });
+                // Each row shows its current user, then its initial user.
+                var cells = Regex.Matches(site.Html, "<td[^>]*>(Anne|Bruno|Claire)" + project + "</td>");
+                Assert.Equal(6, cells.Count);
+                var initials = cells[1].Groups[1].Value + "," + cells[3].Groups[1].Value + "," + cells[5].Groups[1].Value;
+                Assert.True(initials == "Anne,Bruno,Claire" || initials == "Claire,Bruno,Anne", initials);
+            }
+        }
+
+        [Fact]
         public void Action_delete_is_refused_before_a_later_action_or_once_its_form_is_filled_in()
         {
             using (var site = new Site())
