@@ -71,13 +71,13 @@ namespace Objects.Editions
                         k = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        k = System.DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(x.ModifiedDate);
+                        k = System.DateTime.Parse(y.ModifiedDate.ToString()).CompareTo(System.DateTime.Parse(x.ModifiedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         k = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        k = System.DateTime.Parse(y.LastUpdate.ToString()).CompareTo(x.LastUpdate);
+                        k = System.DateTime.Parse(y.LastUpdate.ToString()).CompareTo(System.DateTime.Parse(x.LastUpdate.ToString()));
                         break;
                 }
             }
@@ -103,19 +103,19 @@ namespace Objects.Editions
                         k = string.Compare(x.Label, y.Label, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "CreatedDate":
-                        k = System.DateTime.Parse(x.CreatedDate.ToString()).CompareTo(y.CreatedDate);
+                        k = System.DateTime.Parse(x.CreatedDate.ToString()).CompareTo(System.DateTime.Parse(y.CreatedDate.ToString()));
                         break;
                     case "CreatedBy":
                         k = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        k = System.DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(y.ModifiedDate);
+                        k = System.DateTime.Parse(x.ModifiedDate.ToString()).CompareTo(System.DateTime.Parse(y.ModifiedDate.ToString()));
                         break;
                     case "ModifiedBy":
                         k = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        k = System.DateTime.Parse(x.LastUpdate.ToString()).CompareTo(y.LastUpdate);
+                        k = System.DateTime.Parse(x.LastUpdate.ToString()).CompareTo(System.DateTime.Parse(y.LastUpdate.ToString()));
                         break;
                 }
             }
