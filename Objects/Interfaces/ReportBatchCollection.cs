@@ -137,7 +137,7 @@ namespace Objects.Interfaces
                         break;
                     case "CreatedDate":
                         DateTime createdDate = x.CreatedDate;
-                        DateTime createdDateY = DateTime.Parse(createdDate.ToString());
+                        DateTime createdDateY = createdDate;
                         result = createdDateY.CompareTo(y.CreatedDate);
                         break;
                     case "CreatedBy":
@@ -145,7 +145,7 @@ namespace Objects.Interfaces
                         break;
                     case "ModifiedDate":
                         DateTime modifiedDate = x.ModifiedDate;
-                        DateTime modifiedDateY = DateTime.Parse(modifiedDate.ToString());
+                        DateTime modifiedDateY = modifiedDate;
                         result = modifiedDateY.CompareTo(y.ModifiedDate);
                         break;
                     case "ModifiedBy":
@@ -153,7 +153,7 @@ namespace Objects.Interfaces
                         break;
                     case "LastUpdate":
                         DateTime lastUpdate = x.LastUpdate;
-                        DateTime lastUpdateX = DateTime.Parse(lastUpdate.ToString());
+                        DateTime lastUpdateX = lastUpdate;
                         result = lastUpdateX.CompareTo(y.LastUpdate);
                         break;
                 }
