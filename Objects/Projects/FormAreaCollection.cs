@@ -59,7 +59,7 @@ namespace Objects.Projects
           case "CreatedDate":
             DateTime createdDate1 = y.CreatedDate;
             DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            result = dateTime1.CompareTo(x.CreatedDate);
+            result = dateTime1.CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
             break;
           case "ModifiedBy":
             result = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
@@ -67,12 +67,12 @@ namespace Objects.Projects
           case "ModifiedDate":
             DateTime modifiedDate1 = y.ModifiedDate;
             DateTime dateTime2 = DateTime.Parse(modifiedDate1.ToString());
-            result = dateTime2.CompareTo(x.ModifiedDate);
+            result = dateTime2.CompareTo(DateTime.Parse(x.ModifiedDate.ToString()));
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = y.LastUpdate;
             DateTime dateTime3 = DateTime.Parse(lastUpdate1.ToString());
-            result = dateTime3.CompareTo(x.LastUpdate);
+            result = dateTime3.CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
             break;
         }
       }
@@ -100,7 +100,7 @@ namespace Objects.Projects
           case "CreatedDate":
             DateTime createdDate1 = x.CreatedDate;
             DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            result = dateTime1.CompareTo(y.CreatedDate);
+            result = dateTime1.CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
             break;
           case "ModifiedBy":
             result = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
@@ -108,11 +108,11 @@ namespace Objects.Projects
           case "ModifiedDate":
             DateTime modifiedDate1 = x.ModifiedDate;
             DateTime dateTime2 = DateTime.Parse(modifiedDate1.ToString());
-            result = dateTime2.CompareTo(y.ModifiedDate);
+            result = dateTime2.CompareTo(DateTime.Parse(y.ModifiedDate.ToString()));
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = x.LastUpdate;
-            result = DateTime.Parse(lastUpdate1.ToString()).CompareTo(y.LastUpdate);
+            result = DateTime.Parse(lastUpdate1.ToString()).CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
             break;
         }
       }
