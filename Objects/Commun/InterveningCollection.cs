@@ -77,12 +77,12 @@ namespace Objects.Commun
           case "CreatedDate":
             DateTime createdDate1 = x.CreatedDate;
             DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            result = dateTime1.CompareTo(y.CreatedDate);
+            result = dateTime1.CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = x.LastUpdate;
             DateTime dateTime2 = DateTime.Parse(lastUpdate1.ToString());
-            result = dateTime2.CompareTo(y.LastUpdate);
+            result = dateTime2.CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
             break;
           // This fallback sorts ascending by Name, for example "dupont" before "Martin" because
           // case is ignored.
@@ -136,11 +136,11 @@ namespace Objects.Commun
           case "CreatedDate":
             DateTime createdDate1 = y.CreatedDate;
             DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            result = dateTime1.CompareTo(x.CreatedDate);
+            result = dateTime1.CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = y.LastUpdate;
-            result = DateTime.Parse(lastUpdate1.ToString()).CompareTo(x.LastUpdate);
+            result = DateTime.Parse(lastUpdate1.ToString()).CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
             break;
           // This fallback sorts descending by Name.
           default:
