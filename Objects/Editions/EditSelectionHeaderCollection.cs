@@ -69,7 +69,7 @@ namespace Objects.Editions
                     case "CreatedDate":
                     {
                         var compareDate = DateTime.Parse(y.CreatedDate.ToString());
-                        r = compareDate.CompareTo(x.CreatedDate);
+                        r = compareDate.CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
                         break;
                     }
                     case "CreatedBy":
@@ -80,7 +80,7 @@ namespace Objects.Editions
                     case "ModifiedDate":
                     {
                         var compareDate = DateTime.Parse(y.ModifiedDate.ToString());
-                        r = compareDate.CompareTo(x.ModifiedDate);
+                        r = compareDate.CompareTo(DateTime.Parse(x.ModifiedDate.ToString()));
                         break;
                     }
                     case "ModifiedBy":
@@ -91,7 +91,7 @@ namespace Objects.Editions
                     case "LastUpdate":
                     {
                         var compareDate = DateTime.Parse(y.LastUpdate.ToString());
-                        r = compareDate.CompareTo(x.LastUpdate);
+                        r = compareDate.CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
                         break;
                     }
                 }
@@ -127,7 +127,7 @@ namespace Objects.Editions
                         // The date cases do not use a string comparer. They compare DateTime
                         // values, so dates sort chronologically rather than as text.
                         var compareDate = DateTime.Parse(x.CreatedDate.ToString());
-                        r = compareDate.CompareTo(y.CreatedDate);
+                        r = compareDate.CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
                         break;
                     }
                     case "CreatedBy":
@@ -138,7 +138,7 @@ namespace Objects.Editions
                     case "ModifiedDate":
                     {
                         var compareDate = DateTime.Parse(x.ModifiedDate.ToString());
-                        r = compareDate.CompareTo(y.ModifiedDate);
+                        r = compareDate.CompareTo(DateTime.Parse(y.ModifiedDate.ToString()));
                         break;
                     }
                     case "ModifiedBy":
@@ -149,7 +149,7 @@ namespace Objects.Editions
                     case "LastUpdate":
                     {
                         var lastUpdate = DateTime.Parse(x.LastUpdate.ToString());
-                        r = lastUpdate.CompareTo(y.LastUpdate);
+                        r = lastUpdate.CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
                         break;
                     } 
                 }
