@@ -1059,6 +1059,8 @@ namespace Modules.Projects.Controls.FormulaireExceptional
 
                 FillHeader();
 
+                BinData();
+
                 DataBind();
             }
             else
