@@ -239,15 +239,17 @@ namespace Modules.Commun.Controls {
 
         /// <summary>
         /// Requires the list sorted by Orderdep ascending. Rewrites Orderdep in place so that the
-        /// level rises by at most one per treatment whenever the original value exceeds the current
-        /// level. For example, 0,0,2,5,5 becomes 0,0,1,2,3.
+        /// level rises by at most one per treatment whenever the original value exceeds the previous
+        /// one. For example, 0,0,2,5,5 becomes 0,0,1,2,2.
         /// </summary>
         private void GetTreatmentPus(List<Objects.Commun.Treatment> lstobjtreat) {
             int level = 0;
+            int prev = 0;
             foreach (Objects.Commun.Treatment treatment in lstobjtreat) {
-                if (treatment.Orderdep > level) {
+                if (treatment.Orderdep > prev) {
                     level++;
                 }
+                prev = treatment.Orderdep;
                 treatment.Orderdep = level;
             }
         }
