@@ -147,12 +147,14 @@ namespace Modules.Commun.Controls
         private void GetTreatmentPus(List<Objects.Commun.Treatment> lstobjtreat)
         {
             int pu = 0;
+            int prev = 0;
             foreach (Treatment objtreat in lstobjtreat)
             {
                 // Each entry is written back with pu, so the original depth is lost after this
                 // call.
-                if (objtreat.Orderdep > pu)
+                if (objtreat.Orderdep > prev)
                     pu++;
+                prev = objtreat.Orderdep;
                 objtreat.Orderdep = pu;
             }
 
