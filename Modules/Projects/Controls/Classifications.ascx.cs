@@ -463,9 +463,11 @@ using Objects.Editions;public class Modules_Projects_Controls_Classifications:Sy
     /// </summary>
     private void GetTreatmentPus(List<Treatment> lstobjtreat) {
         int cpt = 0;
+        int prev = 0;
         foreach (Treatment obj in lstobjtreat) {
-            if (obj.Orderdep > cpt)
+            if (obj.Orderdep > prev)
                 cpt++;
+            prev = obj.Orderdep;
             obj.Orderdep = cpt;
         }
 
