@@ -277,14 +277,16 @@ namespace Modules.Projects.Controls
 		private void GetTreatmentPus(List<Treatment> lstobjtreat)
 		{
 			int i = 0;
+			int prev = 0;
 
 			foreach (Treatment obj in lstobjtreat)
 			{
-				if (obj.Orderdep > i)
+				if (obj.Orderdep > prev)
 				{
 					i++;
 				}
 
+				prev = obj.Orderdep;
 				obj.Orderdep = i;
 
 			}
