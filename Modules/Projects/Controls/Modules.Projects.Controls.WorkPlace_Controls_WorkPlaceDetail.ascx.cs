@@ -244,14 +244,16 @@ namespace Modules.Projects.Controls {
         private void GetTreatmentPus(System.Collections.Generic.List<Objects.Commun.Treatment> lstobjtreat)
         {
             int pos = 0;
+            int prev = 0;
             foreach (Objects.Commun.Treatment objtreatment in lstobjtreat)
             {
                 // A value that is larger but jumps ahead still advances pos by one only. So level
                 // gaps collapse, and a first value above zero becomes level 1.
-                if (objtreatment.Orderdep > pos)
+                if (objtreatment.Orderdep > prev)
                 {
                     pos = pos + 1;
                 }
+                prev = objtreatment.Orderdep;
                 objtreatment.Orderdep = pos;
             }
         }
