@@ -115,12 +115,14 @@ namespace Modules.Projects.Controls
         private void GetTreatmentPus(List<Treatment> lstobjtreat)
         {
             int u = 0;
+            int prev = 0;
             foreach (Treatment o in lstobjtreat)
             {
-                if (o.Orderdep > u)
+                if (o.Orderdep > prev)
                 {
                     u++;
                 }
+                prev = o.Orderdep;
                 o.Orderdep = u;
             }
         }
