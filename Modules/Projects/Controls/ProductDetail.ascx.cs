@@ -166,20 +166,22 @@ namespace Modules.Projects.Controls
         }
         /// <summary>
         /// Expects a list sorted by Orderdep and rewrites Orderdep on the shared objects so that
-        /// levels rise by at most one per item. For example, 0, 2, 2, 5 becomes 0, 1, 2, 3, because
-        /// the counter only grows by one when a value exceeds it.
+        /// levels rise by at most one per item. For example, 0, 2, 2, 5 becomes 0, 1, 1, 2, because
+        /// the counter only grows by one when a value exceeds the previous one.
         /// </summary>
         private void GetTreatmentPus(List<Treatment> lstobjtreat)
         {
             int i = 0;
+            int prev = 0;
             foreach (Treatment objTreat in lstobjtreat)
             {
-                // A value equal to or below the current level takes the current level, so any gap
+                // A value equal to or below the previous one takes the current level, so any gap
                 // in the input levels is closed.
-                if (objTreat.Orderdep > i)
+                if (objTreat.Orderdep > prev)
                 {
                     i++;
                 }
+                prev = objTreat.Orderdep;
                 objTreat.Orderdep = i;
 
             }
