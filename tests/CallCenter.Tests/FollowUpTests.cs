@@ -272,6 +272,22 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void TheEventsJournalKeepsItsChosenEventTypeAfterTheOpenOnlyBoxIsUnticked()
+        {
+            var p = CreateProject();
+            const string List = Content + "EventList1$";
+            using (var site = SignedIn("EventManagement.aspx", p))
+            {
+                var checkedType = "name=\"" + Regex.Escape(List + "RbtEventType") + "\" value=\"([^\"]*)\" checked";
+                var type = Regex.Match(site.Html, checkedType).Groups[1].Value == "AUTO" ? "MANUEL" : "AUTO";
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", List + "RbtEventType$" + (type == "AUTO" ? "2" : "1") }, { List + "RbtEventType", type } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", List + "ChkStatus" }, { List + "ChkStatus", null } });
+                site.Get(Pages + "EventManagement.aspx");
+                Assert.Equal(type, Regex.Match(site.Html, checkedType).Groups[1].Value);
+            }
+        }
+
+        [Fact]
         public void ToolboxQuickEntryAsksBeforeSavingTheSameEventTwice()
         {
             var p = CreateProject();
