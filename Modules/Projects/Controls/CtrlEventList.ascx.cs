@@ -619,18 +619,19 @@ namespace Modules.Projects.Controls
         //Initialisation de la session et fonctions lier après un changement d'index
         private void InitializeSession(int value)
         {
-            // A row index past the rows on the current page, for example after a delete or on a
-            // short last page, falls back to the first row instead of selecting nothing.
-            if (value >= GVEvents.Rows.Count)
-                value = 0;
-            GVEvents.SelectedIndex = value;
-            Session["EventCurrentIndex"] = value;
             // A stored page index that no longer exists after filtering is not applied; the grid's
             // own page index is written back to the session instead, so the two stay in step.
             if ((int)Session["EventCurrentPageIndex"] < GVEvents.PageCount)
                 GVEvents.PageIndex = (int)Session["EventCurrentPageIndex"];
             else
                 Session["EventCurrentPageIndex"] = GVEvents.PageIndex;
+            BindData();
+            // A row index past the rows on the current page, for example after a delete or on a
+            // short last page, falls back to the first row instead of selecting nothing.
+            if (value >= GVEvents.Rows.Count)
+                value = 0;
+            GVEvents.SelectedIndex = value;
+            Session["EventCurrentIndex"] = value;
             // The grid is bound again after the page and selection change so that SelectedDataKey
             // below reads the keys of the newly selected row.
             BindData();
