@@ -513,13 +513,6 @@ namespace Modules.Projects.Controls
         #region GVFollowUpsManagment
         private void InitializeSession(int value)
         {
-            // An index past the last row on the page falls back to the first row. This covers a
-            // page that has shrunk after filtering or paging.
-            if (value >= GVFollowUpsManagment.Rows.Count)
-                value = 0;
-            GVFollowUpsManagment.SelectedIndex = value;
-            Session["FollowUpsManagmentCurrentIndex"] = value;
-
             // The stored page index is kept only while it is still within PageCount. Otherwise the
             // grid's current page is written back to the session, so the two stay in step after
             // the list shrinks.
@@ -531,6 +524,14 @@ namespace Modules.Projects.Controls
             {
                 Session["FollowUpsManagmentCurrentPageIndex"] = GVFollowUpsManagment.PageIndex;
             }
+            BindData();
+            // An index past the last row on the page falls back to the first row. This covers a
+            // page that has shrunk after filtering or paging.
+            if (value >= GVFollowUpsManagment.Rows.Count)
+                value = 0;
+            GVFollowUpsManagment.SelectedIndex = value;
+            Session["FollowUpsManagmentCurrentIndex"] = value;
+
             // Binding must come after SelectedIndex and PageIndex are set, or SelectedDataKey
             // would still point at the previous row.
             BindData();
