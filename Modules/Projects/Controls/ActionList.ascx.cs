@@ -772,9 +772,6 @@ namespace Modules.Projects.Controls
         /// </summary>
         private void InitializeSession(int value)
         {
-            if (value >= GVActions.Rows.Count) { value = 0; }
-            GVActions.SelectedIndex = value;
-            Session["ActionCurrentIndex"] = value;
             if ((int)Session["ActionCurrentPageIndex"] < GVActions.PageCount)
             {
                 GVActions.PageIndex = (int)Session["ActionCurrentPageIndex"];
@@ -783,6 +780,10 @@ namespace Modules.Projects.Controls
             {
                 Session["ActionCurrentPageIndex"] = GVActions.PageIndex;
             }
+            BindData();
+            if (value >= GVActions.Rows.Count) { value = 0; }
+            GVActions.SelectedIndex = value;
+            Session["ActionCurrentIndex"] = value;
 
             // Rebinding after setting PageIndex is needed so SelectedDataKey refers to the row on
             // the new page.
