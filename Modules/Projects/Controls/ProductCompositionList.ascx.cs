@@ -229,12 +229,6 @@ namespace Modules.Projects.Controls
         }
         private void InitializeSession(int value)
         {
-            // An index past the last row of the current page falls back to the first row, so
-            // SelectedIndex always points at an existing row. On an empty page it is set to 0, but
-            // SelectedDataKey is then null and the four selection properties are cleared below.
-            if (value >= GVProductComposition.Rows.Count) { value = 0; }
-            GVProductComposition.SelectedIndex = value;
-            Session["ProductCompositionCurrentIndex"] = value;
             // A stored page index that is not below PageCount is not applied to the grid. The
             // stored value is replaced with PageCount itself, not PageCount - 1, so a later Prev
             // press lands on the last real page.
@@ -246,6 +240,13 @@ namespace Modules.Projects.Controls
             {
                 Session["ProductCompositionCurrentPageIndex"] = GVProductComposition.PageCount;
             }
+            BindData();
+            // An index past the last row of the current page falls back to the first row, so
+            // SelectedIndex always points at an existing row. On an empty page it is set to 0, but
+            // SelectedDataKey is then null and the four selection properties are cleared below.
+            if (value >= GVProductComposition.Rows.Count) { value = 0; }
+            GVProductComposition.SelectedIndex = value;
+            Session["ProductCompositionCurrentIndex"] = value;
             // The grid is bound again after SelectedIndex and PageIndex are set, so
             // SelectedDataKey below reads the row on the new page and not the one from the earlier
             // binding.
