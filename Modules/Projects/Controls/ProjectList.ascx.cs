@@ -685,13 +685,6 @@ namespace Modules.Projects.Controls
         /// </summary>
         private void InitializeSession(int value)
         {
-            // An index past the rows on the current page falls back to the first row. This covers
-            // a page shorter than the one before it, and a list that shrank after a filter or a
-            // delete.
-            if (value >= GVProjects.Rows.Count) value = 0;
-            GVProjects.SelectedIndex = value;
-            Session["ProjectCurrentIndex"] = value;
-
             // Keeps the stored page index when it still exists after a rebind. Otherwise the
             // grid's own page index is written back, so the session never points past the last
             // page.
@@ -703,6 +696,14 @@ namespace Modules.Projects.Controls
             {
                 Session["ProjectCurrentPageIndex"] = GVProjects.PageIndex;
             }
+            BindData();
+            // An index past the rows on the current page falls back to the first row. This covers
+            // a page shorter than the one before it, and a list that shrank after a filter or a
+            // delete.
+            if (value >= GVProjects.Rows.Count) value = 0;
+            GVProjects.SelectedIndex = value;
+            Session["ProjectCurrentIndex"] = value;
+
 
             // The grid is rebound after SelectedIndex and PageIndex are set, so SelectedDataKey
             // below reads the keys of the row now shown.
