@@ -378,15 +378,6 @@ namespace Modules.Commun.Controls
         private void InitializeSession(int value)
         {
 
-            // A row index past the rows shown on the current page, for example after a delete or
-            // on a shorter last page, falls back to the first row. The value stored in the session
-            // is this corrected one.
-            if (value >= GVReferenciels.Rows.Count)
-            {
-                value = 0;
-            }
-            GVReferenciels.SelectedIndex = value;
-            Session["ReferencielCurrentIndex"] = value;
             // A stored page index that no longer exists, because the list got shorter, is replaced
             // by the grid's current page. The stored value is never used out of range.
             if ((int)Session["ReferencielCurrentPageIndex"] < GVReferenciels.PageCount)
@@ -397,6 +388,16 @@ namespace Modules.Commun.Controls
             {
                 Session["ReferencielCurrentPageIndex"] = GVReferenciels.PageIndex;
             }
+            BindData();
+            // A row index past the rows shown on the current page, for example after a delete or
+            // on a shorter last page, falls back to the first row. The value stored in the session
+            // is this corrected one.
+            if (value >= GVReferenciels.Rows.Count)
+            {
+                value = 0;
+            }
+            GVReferenciels.SelectedIndex = value;
+            Session["ReferencielCurrentIndex"] = value;
 
             BindData();
             // SelectedDataKey is null when the page shows no rows. Code is then cleared so that
