@@ -430,9 +430,9 @@ namespace Modules.Projects.Controls
                 if (rowView["FollowupStatusCode"].ToString() == "00")
                 {
                     // Rows with status "00" have their modified date blanked in the session table
-                    // as well as in the label. The RowIndex used here is the row's position on the
-                    // page, not in the whole table.
-                    CurrentViewList.Rows[e.Row.RowIndex]["ModifiedDateLabel"] = "";
+                    // as well as in the label. The row's position on the page is turned into its
+                    // position in the whole table by adding the page offset.
+                    CurrentViewList.Rows[Commun.GetIndex(GVFollowUpsManagment, e.Row.RowIndex)]["ModifiedDateLabel"] = "";
                     lblUpdateLabel.Text = "";
                 }
                 lblUpdateLabel.UpdateAfterCallBack = true;
