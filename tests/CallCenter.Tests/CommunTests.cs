@@ -1,5 +1,7 @@
 using System;
 using System.Collections.Generic;
+using System.Linq;
+using System.Text.RegularExpressions;
 using Xunit;
 
 namespace CallCenter.Tests
@@ -314,6 +316,36 @@ namespace CallCenter.Tests
             Assert.Equal(1L, Count("select count(*) from Privetec_Referenciels where KeyWord = 'SPECIALITY' and Code = @c", ("@c", used)));
             Assert.Equal(1L, Count("select count(*) from Privetec_Referenciels where KeyWord = 'SITUATION' and Code = @c", ("@c", situation)));
             Assert.Equal(0L, Count("select count(*) from Privetec_Referenciels where KeyWord = 'SPECIALITY' and Code = @c", ("@c", free)));
+        }
+
+        [Fact]
+        public void SortingKeepsTheEntryChosenOnTheShortLastPage()
+        {
+            // 11 entries at 10 a page: the last page holds one entry. Sorted by label, both
+            // entries that can stand there come in the middle of the first page.
+            var k = Unique("K");
+            Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, ModifiedDate, LastUpdate) values ('REFERENCIEL', @k, @k, now(), now(), now())", ("@k", k));
+            for (int i = 1; i <= 11; i++)
+                Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, ModifiedDate, LastUpdate) values (@k, @c, @l, now(), now(), now())",
+                    ("@k", k), ("@c", k + i.ToString("00")), ("@l", k + (i == 1 ? "M1" : i == 11 ? "M2" : i <= 6 ? "A" + i : "Z" + i)));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Commun/WebUI/Referenciel.aspx");
+                var lst = site.Name("lstRef");
+                const string List = "ctl00$Cph2$ReferencielList1$";
+                site.Post(Event(lst, "", (lst, k)));
+                site.Post(Event(List + "GVReferenciels", "Sort$Code", (lst, k)));
+                site.Post(Click(List + "ImgBtnFin", (lst, k)));
+                site.Post(Event(List + "GVReferenciels", "Select$0", (lst, k)));
+                var chosen = Regex.Match(site.Html, ">(" + k + "M[12])<").Groups[1].Value;
+                site.Post(Event(List + "GVReferenciels", "Sort$Label", (lst, k)));
+                var grid = Regex.Match(site.Html, "<table[^>]*GVReferenciels.*?</table>", RegexOptions.Singleline).Value;
+                var rows = Regex.Matches(grid, ">(" + k + "[AMZ]\\d+)<").Cast<Match>().Select(m => m.Groups[1].Value).ToList();
+                Assert.Contains(chosen, rows);
+                Assert.Contains(" " + (rows.IndexOf(chosen) + 1) + " / 11", Regex.Match(site.Html, "LblNbrItem[^>]*>([^<]*)<").Groups[1].Value);
+            }
+            Site.Scalar("delete from Privetec_Referenciels where KeyWord = @k or (KeyWord = 'REFERENCIEL' and Code = @k)", ("@k", k));
         }
 
         [Fact]
