@@ -178,7 +178,7 @@ namespace Privetec.Web.Controls.Choices
             // argument is parsed as an index into ExtendListItem.
             if (!string.IsNullOrEmpty(txt2.CommandArgument))
             {
-                CommandEventArgs er1 = new CommandEventArgs("TxtPrecision_TextChanged", this.ExtendListItem[Convert.ToInt32(txt2.CommandArgument)]);
+                CommandEventArgs er1 = new CommandEventArgs("TxtPrecision_TextChanged", this.GetExtendListItem(Convert.ToInt32(txt2.CommandArgument)));
                 OnExtendBooleanCommand(sender, er1);
             }
             else
@@ -197,7 +197,7 @@ namespace Privetec.Web.Controls.Choices
 
             if (!string.IsNullOrEmpty(chk2.CommandArgument))
             {
-                CommandEventArgs er1 = new CommandEventArgs("ChkExtend_CheckedChanged", this.ExtendListItem[Convert.ToInt32(chk2.CommandArgument)]);
+                CommandEventArgs er1 = new CommandEventArgs("ChkExtend_CheckedChanged", this.GetExtendListItem(Convert.ToInt32(chk2.CommandArgument)));
                 OnExtendBooleanCommand(sender, er1);
             }
             else
@@ -276,13 +276,20 @@ namespace Privetec.Web.Controls.Choices
             if (DesignMode == true)
                 output.Write("ExtendBoolean");
             else
+            {
+                if (ExtendListItem.Count > 0 && GetControl("ChkExtend" + (ExtendListItem.Count - 1).ToString()) == null)
+                {
+                    for (int i = 0; i < ExtendListItem.Count; i++) GetExtendListItem(i);
+                    CreateChildControls();
+                }
                 CreateHtmlControls(ExtendListItem.Count, output);
+            }
         }
 
         private void CreateHtmlControls(int numLign, HtmlTextWriter output)
         {            
             // numLign is the item count, but the break ends the loop after item 0. With no items
-            // nothing renders, and if any item exists, ChkExtend0 has to have been created.
+            // nothing renders; Render rebuilds the children first when items were added after them.
             for (int i = 0; i < numLign; i++)
             {
                 AnthemExtensions.CheckBox chk = (AnthemExtensions.CheckBox)GetControl("ChkExtend" + i.ToString(CultureInfo.InvariantCulture));

@@ -378,14 +378,14 @@ namespace ASP {
             @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"<table border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
     <tr>
         <td>
-            <table background=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Theme/Fond_Milieu.jpg""  border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
+            <table background=""" + ThemeImageUrl("Theme/Fond_Milieu.jpg") + @"""  border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
                 <tr>
                     <td valign=""top"" width=""845"">
                         "));
             global::skmMenu.Menu @__ctrl1 = this.@__BuildControlMnuCallCenter();
             @__parser.AddParsedSubObject(@__ctrl1);
             @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"                    </td>
-                    <td align=""right"" background=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Theme/Fond_Milieu.jpg""  valign=""bottom"">
+                    <td align=""right"" background=""" + ThemeImageUrl("Theme/Fond_Milieu.jpg") + @"""  valign=""bottom"">
                         "));
             global::Anthem.ImageButton @__ctrl2 = this.@__BuildControlImgBtnDoc();
             @__parser.AddParsedSubObject(@__ctrl2);
@@ -440,6 +440,11 @@ namespace ASP {
             // the literal markup is served from that resource.
             this.SetStringResourcePointer(global::ASP.masters_callcenter_controls_header_ascx.@__stringResource, 0);
             this.@__BuildControlTree(this);
+        }
+
+        private string ThemeImageUrl(string strImage) {
+            return "/" + System.Configuration.ConfigurationManager.AppSettings["SitePath"].ToString() + "/App_Themes/" +
+                this.Profile.Theme + "_" + this.Profile.Culture + "/Images/" + strImage;
         }
     }
 }
@@ -616,8 +621,8 @@ namespace ASP {
         private void @__BuildControlTree(global::ASP.masters_callcenter_controls_footer_ascx @__ctrl) {
             System.Web.UI.IParserAccessor @__parser = ((System.Web.UI.IParserAccessor)(@__ctrl));
             @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"<table border=""0"" cellpadding=""0"" cellspacing=""0"" width=""100%"">
-    <tr background=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Login/Bas.gif""  height=""26"">
-        <td background=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Login/Bas.gif""  valign=""middle"">
+    <tr background=""" + ThemeImageUrl("Login/Bas.gif") + @"""  height=""26"">
+        <td background=""" + ThemeImageUrl("Login/Bas.gif") + @"""  valign=""middle"">
             <table border=""0"" cellpadding=""0"" cellspacing=""0"" height=""26"" width=""100%"">
                 <tr>
                     <td valign=""middle"">
@@ -633,7 +638,7 @@ namespace ASP {
             @__parser.AddParsedSubObject(new System.Web.UI.LiteralControl(@"
                     </td>
                     <td width=""7"">
-                        <img alt="""" height=""26"" src=""http://localhost/CallCenter-V3.4.0/App_Themes/Defaut_fr-FR/Images/Login/Demi_cercle.gif""  width=""7"" />
+                        <img alt="""" height=""26"" src=""" + ThemeImageUrl("Login/Demi_cercle.gif") + @"""  width=""7"" />
                     </td>
                     <td style=""width: 10px"">
                     </td>
@@ -650,6 +655,11 @@ namespace ASP {
             base.FrameworkInitialize();
             this.SetStringResourcePointer(global::ASP.masters_callcenter_controls_footer_ascx.@__stringResource, 0);
             this.@__BuildControlTree(this);
+        }
+
+        private string ThemeImageUrl(string strImage) {
+            return "/" + System.Configuration.ConfigurationManager.AppSettings["SitePath"].ToString() + "/App_Themes/" +
+                this.Profile.Theme + "_" + this.Profile.Culture + "/Images/" + strImage;
         }
     }
 }

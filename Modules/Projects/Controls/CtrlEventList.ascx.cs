@@ -619,18 +619,19 @@ namespace Modules.Projects.Controls
         //Initialisation de la session et fonctions lier après un changement d'index
         private void InitializeSession(int value)
         {
-            // A row index past the rows on the current page, for example after a delete or on a
-            // short last page, falls back to the first row instead of selecting nothing.
-            if (value >= GVEvents.Rows.Count)
-                value = 0;
-            GVEvents.SelectedIndex = value;
-            Session["EventCurrentIndex"] = value;
             // A stored page index that no longer exists after filtering is not applied; the grid's
             // own page index is written back to the session instead, so the two stay in step.
             if ((int)Session["EventCurrentPageIndex"] < GVEvents.PageCount)
                 GVEvents.PageIndex = (int)Session["EventCurrentPageIndex"];
             else
                 Session["EventCurrentPageIndex"] = GVEvents.PageIndex;
+            BindData();
+            // A row index past the rows on the current page, for example after a delete or on a
+            // short last page, falls back to the first row instead of selecting nothing.
+            if (value >= GVEvents.Rows.Count)
+                value = 0;
+            GVEvents.SelectedIndex = value;
+            Session["EventCurrentIndex"] = value;
             // The grid is bound again after the page and selection change so that SelectedDataKey
             // below reads the keys of the newly selected row.
             BindData();
@@ -1077,10 +1078,10 @@ namespace Modules.Projects.Controls
         //Filtrer les évènements ouverts
         protected void ChkStatus_CheckedChanged(object sender, System.EventArgs e)
         {
-            // The checkbox state is stored under the event-type key, so Page_Load and Consommation
-            // later assign "True" or "False" to RbtEventType.SelectedValue. Unlike the type
+            // The current event type is kept under the event-type key, so Page_Load and Consommation
+            // later restore it into RbtEventType.SelectedValue. Unlike the type
             // change, this handler does not restore the saved filter texts before filtering.
-            Session["C_EventType"] = ChkStatus.Checked;
+            Session["C_EventType"] = RbtEventType.SelectedValue;
             InitializeGlobalisation();
             FillMenu();
             InitializeSessionList();

@@ -430,9 +430,9 @@ namespace Modules.Projects.Controls
                 if (rowView["FollowupStatusCode"].ToString() == "00")
                 {
                     // Rows with status "00" have their modified date blanked in the session table
-                    // as well as in the label. The RowIndex used here is the row's position on the
-                    // page, not in the whole table.
-                    CurrentViewList.Rows[e.Row.RowIndex]["ModifiedDateLabel"] = "";
+                    // as well as in the label. The row's position on the page is turned into its
+                    // position in the whole table by adding the page offset.
+                    CurrentViewList.Rows[Commun.GetIndex(GVFollowUpsManagment, e.Row.RowIndex)]["ModifiedDateLabel"] = "";
                     lblUpdateLabel.Text = "";
                 }
                 lblUpdateLabel.UpdateAfterCallBack = true;
@@ -513,13 +513,6 @@ namespace Modules.Projects.Controls
         #region GVFollowUpsManagment
         private void InitializeSession(int value)
         {
-            // An index past the last row on the page falls back to the first row. This covers a
-            // page that has shrunk after filtering or paging.
-            if (value >= GVFollowUpsManagment.Rows.Count)
-                value = 0;
-            GVFollowUpsManagment.SelectedIndex = value;
-            Session["FollowUpsManagmentCurrentIndex"] = value;
-
             // The stored page index is kept only while it is still within PageCount. Otherwise the
             // grid's current page is written back to the session, so the two stay in step after
             // the list shrinks.
@@ -531,6 +524,14 @@ namespace Modules.Projects.Controls
             {
                 Session["FollowUpsManagmentCurrentPageIndex"] = GVFollowUpsManagment.PageIndex;
             }
+            BindData();
+            // An index past the last row on the page falls back to the first row. This covers a
+            // page that has shrunk after filtering or paging.
+            if (value >= GVFollowUpsManagment.Rows.Count)
+                value = 0;
+            GVFollowUpsManagment.SelectedIndex = value;
+            Session["FollowUpsManagmentCurrentIndex"] = value;
+
             // Binding must come after SelectedIndex and PageIndex are set, or SelectedDataKey
             // would still point at the previous row.
             BindData();
