@@ -23,7 +23,7 @@ namespace Modules.Projects.WebUI
             {
                 // Hides Page.Profile with the typed profile class; the cast throws if the
                 // configured profile is of another type.
-                return (ProfileCommon)(object)this.Context.Profile;
+                return (ProfileCommon)this.Context.Profile;
             }
         }
         protected new ASP.global_asax ApplicationInstance
@@ -32,7 +32,7 @@ namespace Modules.Projects.WebUI
             {
                 // The cast gives typed access to the site's global application class, and fails if
                 // Global.asax defines another type.
-                return (ASP.global_asax)(object)this.Context.ApplicationInstance;
+                return (ASP.global_asax)this.Context.ApplicationInstance;
             }
         }
         protected void Page_Load(object sender, EventArgs e)
