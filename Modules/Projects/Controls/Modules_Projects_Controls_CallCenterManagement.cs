@@ -942,7 +942,6 @@ namespace Modules.Projects.Controls {
         /// date. The opened status ("OPENEDFUP") uses a different date phrase.
         /// </summary>
         private string GetTitle() {
-            string.Concat(Objects.Commun.Commun.FOLLOWUPTREAT, "01");
             string lstrTitle = "";
             lstrTitle = ((((((ProjectCode + " : ") 
                         + (RbtFollowUps.SelectedItem.Text + " ")) 
