@@ -76,13 +76,13 @@ namespace Objects.Commun
           // compared.
           case "CreatedDate":
             DateTime createdDate1 = x.CreatedDate;
-            DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            result = dateTime1.CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
+            DateTime parsedCreatedDate = DateTime.Parse(createdDate1.ToString());
+            result = parsedCreatedDate.CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = x.LastUpdate;
-            DateTime dateTime2 = DateTime.Parse(lastUpdate1.ToString());
-            result = dateTime2.CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
+            DateTime parsedLastUpdate = DateTime.Parse(lastUpdate1.ToString());
+            result = parsedLastUpdate.CompareTo(DateTime.Parse(y.LastUpdate.ToString()));
             break;
           // This fallback sorts ascending by Name, for example "dupont" before "Martin" because
           // case is ignored.
@@ -135,8 +135,8 @@ namespace Objects.Commun
             break;
           case "CreatedDate":
             DateTime createdDate1 = y.CreatedDate;
-            DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            result = dateTime1.CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
+            DateTime parsedCreatedDate = DateTime.Parse(createdDate1.ToString());
+            result = parsedCreatedDate.CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = y.LastUpdate;

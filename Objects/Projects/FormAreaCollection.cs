@@ -58,21 +58,21 @@ namespace Objects.Projects
           // compared.
           case "CreatedDate":
             DateTime createdDate1 = y.CreatedDate;
-            DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            result = dateTime1.CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
+            DateTime parsedCreatedDate = DateTime.Parse(createdDate1.ToString());
+            result = parsedCreatedDate.CompareTo(DateTime.Parse(x.CreatedDate.ToString()));
             break;
           case "ModifiedBy":
             result = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "ModifiedDate":
             DateTime modifiedDate1 = y.ModifiedDate;
-            DateTime dateTime2 = DateTime.Parse(modifiedDate1.ToString());
-            result = dateTime2.CompareTo(DateTime.Parse(x.ModifiedDate.ToString()));
+            DateTime parsedModifiedDate = DateTime.Parse(modifiedDate1.ToString());
+            result = parsedModifiedDate.CompareTo(DateTime.Parse(x.ModifiedDate.ToString()));
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = y.LastUpdate;
-            DateTime dateTime3 = DateTime.Parse(lastUpdate1.ToString());
-            result = dateTime3.CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
+            DateTime parsedLastUpdate = DateTime.Parse(lastUpdate1.ToString());
+            result = parsedLastUpdate.CompareTo(DateTime.Parse(x.LastUpdate.ToString()));
             break;
         }
       }
@@ -99,16 +99,16 @@ namespace Objects.Projects
             break;
           case "CreatedDate":
             DateTime createdDate1 = x.CreatedDate;
-            DateTime dateTime1 = DateTime.Parse(createdDate1.ToString());
-            result = dateTime1.CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
+            DateTime parsedCreatedDate = DateTime.Parse(createdDate1.ToString());
+            result = parsedCreatedDate.CompareTo(DateTime.Parse(y.CreatedDate.ToString()));
             break;
           case "ModifiedBy":
             result = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "ModifiedDate":
             DateTime modifiedDate1 = x.ModifiedDate;
-            DateTime dateTime2 = DateTime.Parse(modifiedDate1.ToString());
-            result = dateTime2.CompareTo(DateTime.Parse(y.ModifiedDate.ToString()));
+            DateTime parsedModifiedDate = DateTime.Parse(modifiedDate1.ToString());
+            result = parsedModifiedDate.CompareTo(DateTime.Parse(y.ModifiedDate.ToString()));
             break;
           case "LastUpdate":
             DateTime lastUpdate1 = x.LastUpdate;

@@ -830,17 +830,17 @@ namespace Modules.Projects.Controls {
         }
 
         protected void ImgBtnDelete_Click(object sender, System.Web.UI.ImageClickEventArgs e) {
-            bool flag = false;
+            bool choiceRemoved = false;
             int seq = 0;
             foreach (ListItem item in lstChoice.Items) {
                 if (item.Selected) {
-                    flag = true;
+                    choiceRemoved = true;
                     QuestionData.Remove(QuestionData.QuestionChoiceFind(Question.CritereaSearch.EQ, item.Value));
                     if (!string.IsNullOrEmpty(TxtNewChoice.Text) && item.Text == TxtNewChoice.Text) {
                         TxtNewChoice.Text = "";
                     }
                 }
-                if (flag && seq < QuestionData.Count) {
+                if (choiceRemoved && seq < QuestionData.Count) {
                     QuestionData[seq].SequenceChoice = QuestionData[seq].SequenceChoice - 1;
                 }
                 seq++;
