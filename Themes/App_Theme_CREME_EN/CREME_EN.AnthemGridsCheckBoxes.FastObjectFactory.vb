@@ -303,8 +303,7 @@ Namespace Global.__ASP
         ''' it as a PageTheme.
         ''' </summary>
         Public Shared Function Create_ASP_CREME_EN() As Object
-            Dim o As Object = New ASP.CREME_EN
-            Return o
+            Return New ASP.CREME_EN
         End Function
     End Class
 End Namespace

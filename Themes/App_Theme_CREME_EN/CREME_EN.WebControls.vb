@@ -28,8 +28,7 @@ Partial Public Class CREME_EN
         Get
             ' The field itself is returned, not a copy, so a caller that changes the dictionary
             ' changes the skins of this theme instance.
-            Dim retVal As System.Collections.IDictionary = Me.__controlSkins
-            Return retVal
+            Return Me.__controlSkins
         End Get
     End Property
 
@@ -37,8 +36,7 @@ Partial Public Class CREME_EN
         Get
             ' As with ControlSkins, the array instance is returned. Editing one of its elements
             ' changes it for every later reader of this theme.
-            Dim retVal As String() = Me.__linkedStyleSheets
-            Return retVal
+            Return Me.__linkedStyleSheets
         End Get
     End Property
 

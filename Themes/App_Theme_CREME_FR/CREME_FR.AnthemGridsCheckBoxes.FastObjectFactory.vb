@@ -242,8 +242,7 @@ Friend Class FastObjectFactory_app_theme_creme_fr
     End Sub
 
     Public Shared Function Create_ASP_CREME_FR() As [Object]
-        Dim o As New ASP.CREME_FR()
-        Return o
+        Return New ASP.CREME_FR()
     End Function
 
 End Class

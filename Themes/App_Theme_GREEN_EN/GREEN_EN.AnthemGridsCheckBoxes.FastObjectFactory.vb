@@ -292,8 +292,7 @@ Friend Class FastObjectFactory_app_theme_green_en
     ''' use it as a theme.
     ''' </summary>
     Public Shared Function Create_ASP_GREEN_EN() As Object
-        Dim obj2 As Object = New ASP.GREEN_EN
-        Return obj2
+        Return New ASP.GREEN_EN
     End Function
 
 
