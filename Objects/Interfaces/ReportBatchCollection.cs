@@ -78,25 +78,19 @@ namespace Objects.Interfaces
                         result = returnCodeY.CompareTo(x.ReturnCode);
                         break;
                     case "CreatedDate":
-                        DateTime createdDate = y.CreatedDate;
-                        DateTime createdDateX = createdDate;
-                        result = createdDateX.CompareTo(x.CreatedDate);
+                        result = y.CreatedDate.CompareTo(x.CreatedDate);
                         break;
                     case "CreatedBy":
                         result = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        DateTime modifiedDate = y.ModifiedDate;
-                        DateTime modifiedDateX = modifiedDate;
-                        result = modifiedDateX.CompareTo(x.ModifiedDate);
+                        result = y.ModifiedDate.CompareTo(x.ModifiedDate);
                         break;
                     case "ModifiedBy":
                         result = string.Compare(y.ModifiedBy, x.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        DateTime lastUpdate = y.LastUpdate;
-                        DateTime lastUpdateY = lastUpdate;
-                        result = lastUpdateY.CompareTo(x.LastUpdate);
+                        result = y.LastUpdate.CompareTo(x.LastUpdate);
                         break;
                 }
             }
@@ -136,25 +130,19 @@ namespace Objects.Interfaces
                         result = returnCodeX.CompareTo(y.ReturnCode);
                         break;
                     case "CreatedDate":
-                        DateTime createdDate = x.CreatedDate;
-                        DateTime createdDateY = createdDate;
-                        result = createdDateY.CompareTo(y.CreatedDate);
+                        result = x.CreatedDate.CompareTo(y.CreatedDate);
                         break;
                     case "CreatedBy":
                         result = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "ModifiedDate":
-                        DateTime modifiedDate = x.ModifiedDate;
-                        DateTime modifiedDateY = modifiedDate;
-                        result = modifiedDateY.CompareTo(y.ModifiedDate);
+                        result = x.ModifiedDate.CompareTo(y.ModifiedDate);
                         break;
                     case "ModifiedBy":
                         result = string.Compare(x.ModifiedBy, y.ModifiedBy, StringComparison.InvariantCultureIgnoreCase);
                         break;
                     case "LastUpdate":
-                        DateTime lastUpdate = x.LastUpdate;
-                        DateTime lastUpdateX = lastUpdate;
-                        result = lastUpdateX.CompareTo(y.LastUpdate);
+                        result = x.LastUpdate.CompareTo(y.LastUpdate);
                         break;
                 }
             }
