@@ -340,7 +340,7 @@ namespace Objects.Projects
             if (string.IsNullOrEmpty(QuestionRequest)) return;
 
             string cnn =
-                System.Configuration.ConfigurationManager.ConnectionStrings["BELVONIAConnection"].ToString();
+                System.Configuration.ConfigurationManager.ConnectionStrings["BELVONIAReadConnection"].ToString();
             DataSet ds = Privetec.ApplicationBlocks.Data.SqlHelper.ExecuteDataset(cnn, CommandType.Text, QuestionRequest);
 
             if (ds.Tables.Count > 0 && ds.Tables[0].Columns.Count >= 1)
