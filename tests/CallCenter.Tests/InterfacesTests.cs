@@ -180,6 +180,21 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void DeletingTheListFilteredOnADateKeepsTheTasksOfOtherDates()
+        {
+            var p = Unique();
+            PlannedTasks(p, 3);
+            using (var site = TaskList(p))
+            {
+                site.Post(new Dictionary<string, string> { { Tasks + "TxtFilterOriginalLastUpdate", "02/03/2026" }, { Tasks + "ImgBtnFilter2.x", "5" }, { Tasks + "ImgBtnFilter2.y", "5" } });
+                Assert.Equal(new List<string> { p + "|A01|F01" }, Shown(site, p));
+                Event(site, Tasks + "MnuTasks", "0:0");
+                Confirm(site);
+            }
+            Assert.Equal(p + "|A00|F01," + p + "|A02|F01", Site.Scalar("select group_concat(OtherCode order by OtherCode) from BELVONIA_Tasks where ProjectCode=@p", ("@p", p)));
+        }
+
+        [Fact]
         public void PlannedEventTaskShowsItsEventInTheDetail()
         {
             var p = Unique();

@@ -713,7 +713,18 @@ namespace Modules.Interfaces.Controls
                 strOtherCode = TxtFilterOtherCode.Text;
             }
 
-            BLL.InterfaceManager.TaskDelete("FilteredList", strLunchLabel, strTaskLabel, strProjectCode, strOtherCode);
+            if (TxtFilterOriginalLastUpdate.Text != "")
+            {
+                // The filtered delete takes no date: the tasks the date filter lists go one by one.
+                foreach (Objects.Interfaces.Task objTask in CurrentViewList)
+                {
+                    BLL.InterfaceManager.TaskDelete("OtherCode", objTask);
+                }
+            }
+            else
+            {
+                BLL.InterfaceManager.TaskDelete("FilteredList", strLunchLabel, strTaskLabel, strProjectCode, strOtherCode);
+            }
             InitializeSessionTaskList();
             PositionFilterGridViewTask();
             FilterGridViewTask();
