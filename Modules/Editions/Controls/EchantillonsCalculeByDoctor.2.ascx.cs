@@ -682,22 +682,22 @@ namespace Modules.Editions.Controls
         #region***ImgBtnFilter1_Click
         protected void ImgBtnFilter1_Click(object sender, ImageClickEventArgs e)
         {
-            // Each non-empty filter box adds one condition, so all filled boxes apply together. If
-            // every box is empty, the filter is a single space and the view is not restricted.
+            // Each non-empty filter box adds one condition to the "1=1" seed, so all filled boxes
+            // apply together. If every box is empty, the view is not restricted.
             System.Text.StringBuilder VarWhereClauseParam = new System.Text.StringBuilder();
-            VarWhereClauseParam.Append(" ");
+            VarWhereClauseParam.Append("1=1");
 
 
 
 
             if (TxtFilterProject.Text != "")
             {
-                VarWhereClauseParam.Append(" AND (LOWER ( ProjectLabel)" + " LIKE LOWER('%" + EscapeFilterValue(TxtFilterProject.Text) + "%')");
+                VarWhereClauseParam.Append(" AND (ProjectLabel" + " LIKE '%" + EscapeFilterValue(TxtFilterProject.Text) + "%')");
             }
 
             if (TxtFilterDoctor.Text != "")
             {
-                VarWhereClauseParam.Append(" AND (LOWER ( DoctorName)" + " LIKE LOWER('%" + EscapeFilterValue(TxtFilterDoctor.Text) + "%')");
+                VarWhereClauseParam.Append(" AND (DoctorName" + " LIKE '%" + EscapeFilterValue(TxtFilterDoctor.Text) + "%')");
             }
 
 
@@ -705,24 +705,24 @@ namespace Modules.Editions.Controls
             {
                 // The patient filter matches against the code and the hidden PatientInformation
                 // column joined by a space. Text from either part can therefore match.
-                VarWhereClauseParam.Append(" AND (LOWER ( PatientCode) + ' ' + LOWER(PatientInformation)" + " LIKE LOWER('%" + EscapeFilterValue(TxtFilterPatient.Text) + "%')");
+                VarWhereClauseParam.Append(" AND (PatientCode + ' ' + PatientInformation" + " LIKE '%" + EscapeFilterValue(TxtFilterPatient.Text) + "%')");
             }
 
             if (TxtFilterVisite.Text != "")
             {
-                VarWhereClauseParam.Append(" AND (LOWER ( FollowupLabel)" + " LIKE LOWER('%" + EscapeFilterValue(TxtFilterVisite.Text) + "%')");
+                VarWhereClauseParam.Append(" AND (FollowupLabel" + " LIKE '%" + EscapeFilterValue(TxtFilterVisite.Text) + "%')");
             }
 
             if (TxtFilterFollowupDate.Text != "")
             {
-                VarWhereClauseParam.Append(" AND (LOWER (Convert(varchar(20),FollowupDate,103) )" + " LIKE LOWER('%" + EscapeFilterValue(TxtFilterFollowupDate.Text) + "%')");
+                VarWhereClauseParam.Append(" AND (Convert(FollowupDate, 'System.String')" + " LIKE '%" + EscapeFilterValue(TxtFilterFollowupDate.Text) + "%')");
             }
 
 
             if (TxtFilterCount.Text != "")
             {
                 // The quantity is matched as text, so typing 1 matches 1, 10 and 21.
-                VarWhereClauseParam.Append(" AND (LOWER (Convert(varchar(3),NeededNearOfferedQuantity) )" + " LIKE LOWER('%" + EscapeFilterValue(TxtFilterCount.Text) + "%')");
+                VarWhereClauseParam.Append(" AND (Convert(NeededNearOfferedQuantity, 'System.String')" + " LIKE '%" + EscapeFilterValue(TxtFilterCount.Text) + "%')");
             }
 
 
