@@ -555,6 +555,21 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void SavingAnEditedProjectTracesTheOldLabelAgainstTheNew()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                Edit(site, code);
+                var save = Click(site, "ImgBtnSave");
+                save[site.Name("TxtProjectLabel")] = "Renamed";
+                site.Post(save);
+                Assert.Contains("Projet " + code + "-->Renamed", (string)Site.Scalar("select TraceValue from Privetec_Traces where ProjectCode=@c and TraceTypeCode='2'", ("@c", code)));
+            }
+        }
+
+        [Fact]
         public void TheVisibilityPanelShowsTheChosenProjectsDataOfTheSelectedIntervener()
         {
             using (var site = new Site())

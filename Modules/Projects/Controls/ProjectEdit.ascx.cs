@@ -398,9 +398,9 @@ namespace Modules.Projects.Controls
             if (CurrentViewList.Count > index)
             {
 
-                // P is the object held in the session list, so the form values are written onto it
-                // before the update.
-                P = CurrentViewList[index];
+                // P is read from the store, not taken from the session list, so the list entry keeps
+                // the previous values that the trace compares with the saved ones.
+                P = ProjectManager.ProjectsGet("ProjectCode", CurrentViewList[index].ProjectCode, "", Profile.Culture);
                 // Both branches save the same fields; this one also reads the uploaded image into
                 // Logo, and an unaccepted extension stops the save before any field is changed.
                 if (Upload.PostedFile != null && Upload.PostedFile.ContentLength != 0)
