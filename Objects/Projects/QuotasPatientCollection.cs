@@ -94,8 +94,14 @@ namespace Objects.Projects
           case "DoctorKey":
             result = string.Compare(y.DoctorKey, x.DoctorKey, StringComparison.InvariantCultureIgnoreCase);
             break;
+          case "DoctorName":
+            result = string.Compare(y.DoctorName, x.DoctorName, StringComparison.InvariantCultureIgnoreCase);
+            break;
           case "FormCode":
             result = string.Compare(y.FormCode, x.FormCode, StringComparison.InvariantCultureIgnoreCase);
+            break;
+          case "FormLabel":
+            result = string.Compare(y.FormLabel, x.FormLabel, StringComparison.InvariantCultureIgnoreCase);
             break;
           case "OfferedQuantity":
             double offeredQuantity = y.OfferedQuantity;

@@ -314,6 +314,27 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void ThePatientsQuotasSortDownByDoctorAndByVisit()
+        {
+            var project = CallCenterTests.CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var patient = CallCenterTests.CreatePatient(site, project, "Lemoine" + project);
+                // Listed by date: Q1 (no doctor's name, visit "Appel J0"), then Q2 (the administrator, out of visit).
+                Site.Scalar("insert into BELVONIA_QuotasPatients values (@p, @c, 'EDTD1', '1', 1, now() - interval 2 day, 'Q1', '0', now(), 'admin', now(), 'admin', now()), (@p, @c, '1', '', 1, now() - interval 1 day, 'Q2', '1', now(), 'admin', now(), 'admin', now())", ("@p", project), ("@c", patient));
+                site.Get("Modules/Projects/WebUI/PatientCancelQuotas.aspx?Mode=Patient&ProjectCode=" + project + "&PatientCode=" + patient);
+                var grid = Regex.Match(site.Html, "name=\"([^\"]*GVQuotasPatients)\\$ctl02\\$").Groups[1].Value;
+                // Each click turns the order over; the first one sorts down.
+                foreach (var (column, first, second) in new[] { ("DoctorName", "Q2", "Q1"), ("FormLabel", "Q1", "Q2"), ("FormLabel", "Q2", "Q1") })
+                {
+                    site.Post(new Dictionary<string, string> { { "__EVENTTARGET", grid }, { "__EVENTARGUMENT", "Sort$" + column } });
+                    Assert.InRange(site.Html.IndexOf(">" + first + "<"), 0, site.Html.IndexOf(">" + second + "<"));
+                }
+            }
+        }
+
+        [Fact]
         public void CancellingTheProductSearchSavesNoProduct()
         {
             var project = CallCenterTests.CreateProject();
