@@ -28,9 +28,9 @@ namespace Objects
             public int Compare(ProjectHelper x, ProjectHelper y)
             {
                 int functionReturnValue = 0;
-                // Exact, case-sensitive match on "Ascending". Any other value, null included, uses
+                // Exact, case-sensitive match on "Descending". Any other value, null included, uses
                 // the second branch.
-                if (_sortDirection == System.Web.UI.WebControls.SortDirection.Ascending.ToString())
+                if (_sortDirection == System.Web.UI.WebControls.SortDirection.Descending.ToString())
                 {
                     // Unknown column names, including ones that differ only in case such as
                     // "projectcode", match no case and yield 0 for every pair.
