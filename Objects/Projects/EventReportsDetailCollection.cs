@@ -37,9 +37,9 @@ namespace Objects.Projects
         {
             int iReturnValue = 0;
 
-            // Only the exact text "Ascending" takes this branch. Null or any other value goes to
+            // Only the exact text "Descending" takes this branch. Null or any other value goes to
             // the else branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 switch (_sortColumn)
                 {
@@ -85,7 +85,7 @@ namespace Objects.Projects
             }
             else
             {
-                // The operands are x then y, the reverse of the "Ascending" branch.
+                // The operands are x then y, the reverse of the "Descending" branch.
                 switch (_sortColumn)
                 {
                     case "ProjectCode":
