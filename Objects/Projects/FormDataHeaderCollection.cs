@@ -28,10 +28,10 @@ namespace Objects.Projects
         {
             int returnValue = 0;
 
-            // Only the exact text "Ascending" takes this branch, and it compares y with x, so it
-            // actually sorts in descending order. Any other text, including null, takes the
+            // Only the exact text "Descending" takes this branch, and it compares y with x, so it
+            // sorts in descending order. Any other text, including null, takes the
             // x-with-y branch, which sorts in ascending order.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
 
                 switch (_sortColumn)
