@@ -36,9 +36,9 @@ namespace Objects.Projects
         public int Compare(MulticriteriaSearchResult x, MulticriteriaSearchResult y)
         {
             int result = 0;
-            // Only the exact string "Ascending" selects this branch. Any other value takes the
+            // Only the exact string "Descending" selects this branch. Any other value takes the
             // else branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 // There is no default case, so an unknown column name returns 0 for every pair and
                 // leaves the order unspecified.
