@@ -60,6 +60,7 @@ namespace Objects
                             functionReturnValue = int.Parse(vSequenceQuestion1.ToString()).CompareTo(x.SequenceQuestion);
                             break;
                         case "AreaRank":
+                            // A detail has no area rank of its own: its rank in the area is its question sequence.
                             int vAreaRank1 = y.SequenceQuestion;
                             functionReturnValue = int.Parse(vAreaRank1.ToString()).CompareTo(x.SequenceQuestion);
                             break;
@@ -114,6 +115,10 @@ namespace Objects
                         case "SequenceQuestion":
                             int vSequenceQuestion2 = x.SequenceQuestion;
                             functionReturnValue = int.Parse(vSequenceQuestion2.ToString()).CompareTo(y.SequenceQuestion);
+                            break;
+                        case "AreaRank":
+                            int vAreaRank2 = x.SequenceQuestion;
+                            functionReturnValue = int.Parse(vAreaRank2.ToString()).CompareTo(y.SequenceQuestion);
                             break;
                         case "QuestionCode":
                             functionReturnValue = string.Compare(x.QuestionCode, y.QuestionCode, StringComparison.InvariantCultureIgnoreCase);
