@@ -27,9 +27,9 @@ namespace Objects.Commun
         {
             int returnValue = 0;
 
-            // Only the exact text "Ascending" takes this branch, where y is compared to x. Any
+            // Only the exact text "Descending" takes this branch, where y is compared to x. Any
             // other value takes the else branch, where x is compared to y.
-            if (_sortDirection == System.Web.UI.WebControls.SortDirection.Ascending.ToString())
+            if (_sortDirection == System.Web.UI.WebControls.SortDirection.Descending.ToString())
             {
                 switch (_sortColumn)
                 {
