@@ -15,7 +15,7 @@ namespace Objects.Editions
         /// </summary>
         private string _sortColumn;
         /// <summary>
-        /// Only the exact text "Ascending" selects the first branch. Null and every other value
+        /// Only the exact text "Descending" selects the first branch. Null and every other value
         /// select the second.
         /// </summary>
         private string _sortDirection;
@@ -40,7 +40,7 @@ namespace Objects.Editions
             int k = 0;
             // As in FormChoiceCollection, the first branch passes y before x and the second passes
             // x before y. New columns must keep the same argument order in each branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 // Text columns ignore case and use the invariant culture. Null strings rank below
                 // any non-null string before the arguments are swapped.
