@@ -16,7 +16,7 @@ namespace Objects.Editions
         /// </summary>
         private string _sortColumn;
         /// <summary>
-        /// Matched against the text of SortDirection.Ascending. Any other value, including null or
+        /// Matched against the text of SortDirection.Descending. Any other value, including null or
         /// a different casing, takes the second branch.
         /// </summary>
         private string _sortDirection;
@@ -40,7 +40,7 @@ namespace Objects.Editions
             int r = 0;
             // The two branches differ only in the order in which x and y are passed to each
             // comparison. This flips the sign of every result.
-            if(this._sortDirection == SortDirection.Ascending.ToString())
+            if(this._sortDirection == SortDirection.Descending.ToString())
             {
                 switch(this._sortColumn)
                 {
