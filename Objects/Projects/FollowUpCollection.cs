@@ -34,10 +34,10 @@ namespace Objects.Projects
         {
             int result = 0;
 
-            // Only the exact string "Ascending" (SortDirection.Ascending.ToString()) takes this
-            // branch. Any other value, including null, "asc" or "ascending", takes the else
+            // Only the exact string "Descending" (SortDirection.Descending.ToString()) takes this
+            // branch. Any other value, including null, "desc" or "descending", takes the else
             // branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 switch (_sortColumn)
                 {
