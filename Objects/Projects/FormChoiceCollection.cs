@@ -15,7 +15,7 @@ namespace Objects.Projects
         /// </summary>
         private string _sortColumn;
         /// <summary>
-        /// Only the exact text "Ascending" takes the first branch. Every other value, null
+        /// Only the exact text "Descending" takes the first branch. Every other value, null
         /// included, takes the second.
         /// </summary>
         private string _sortDirection;
@@ -40,7 +40,7 @@ namespace Objects.Projects
             // In this class the first branch passes y before x and the second passes x before y.
             // Any new column has to follow the same argument order as its neighbours in each
             // branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 // Text columns ignore case and use the invariant culture. A null string sorts
                 // below any non-null string before the arguments are swapped.
