@@ -37,9 +37,9 @@ namespace Objects.Projects
         {
             int iReturnValue = 0;
 
-            // Only the exact text "Ascending" picks this branch. "Descending", null or any other
+            // Only the exact text "Descending" picks this branch. "Ascending", null or any other
             // text falls to the else branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 switch (_sortColumn)
                 {
@@ -100,7 +100,7 @@ namespace Objects.Projects
             }
             else
             {
-                // The operands are x then y, the reverse of the "Ascending" branch.
+                // The operands are x then y, the reverse of the "Descending" branch.
                 switch (_sortColumn)
                 {
                     case "ProjectCode":
