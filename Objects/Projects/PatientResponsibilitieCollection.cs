@@ -31,9 +31,9 @@ namespace Objects.Projects
         {
             int ret = 0;
 
-            // Only the exact text "Ascending" picks this branch. Any other value, including null,
+            // Only the exact text "Descending" picks this branch. Any other value, including null,
             // empty or different casing, takes the else branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 switch (_sortColumn)
                 {
@@ -82,7 +82,7 @@ namespace Objects.Projects
             }
             else
             {
-                // This branch handles every direction text other than "Ascending".
+                // This branch handles every direction text other than "Descending".
                 switch (_sortColumn)
                 {
                     case "ProjectCode":
