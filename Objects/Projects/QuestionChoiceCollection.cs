@@ -22,9 +22,9 @@ namespace Objects.Projects
         {
             int ret = 0;
 
-            // Only the exact text "Ascending" takes this branch. Every other value takes the else
+            // Only the exact text "Descending" takes this branch. Every other value takes the else
             // branch.
-            if (_sortDirection == SortDirection.Ascending.ToString())
+            if (_sortDirection == SortDirection.Descending.ToString())
             {
                 switch (_sortColumn)
                 {
@@ -61,7 +61,7 @@ namespace Objects.Projects
             }
             else
             {
-                // This branch handles every direction text other than "Ascending".
+                // This branch handles every direction text other than "Descending".
                 switch (_sortColumn)
                 {
                     case "QuestionCode":
