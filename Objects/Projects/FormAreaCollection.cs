@@ -29,9 +29,9 @@ namespace Objects.Projects
     public int Compare(FormArea x, FormArea y)
     {
       int result = 0;
-      // Only the exact text "Ascending" selects this branch. Any other value, including null, runs
+      // Only the exact text "Descending" selects this branch. Any other value, including null, runs
       // the else block.
-      if (_sortDirection == SortDirection.Ascending.ToString())
+      if (_sortDirection == SortDirection.Descending.ToString())
       {
         switch (_sortColumn)
         {
