@@ -51,6 +51,9 @@ namespace Objects.Projects
             int sequenceArea = y.SequenceArea;
             result = int.Parse(sequenceArea.ToString()).CompareTo(x.SequenceArea);
             break;
+          case "AreaRank":
+            result = y.AreaRank.CompareTo(x.AreaRank);
+            break;
           case "CreatedBy":
             result = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
             break;
@@ -93,6 +96,9 @@ namespace Objects.Projects
           case "SequenceArea":
             int sequenceArea = x.SequenceArea;
             result = int.Parse(sequenceArea.ToString()).CompareTo(y.SequenceArea);
+            break;
+          case "AreaRank":
+            result = x.AreaRank.CompareTo(y.AreaRank);
             break;
           case "CreatedBy":
             result = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
