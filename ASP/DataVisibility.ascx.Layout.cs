@@ -211,11 +211,11 @@ namespace ASP
             ImgBtnMedicalStructFilter2 = CreateFilterButton("ImgBtnMedicalStructFilter2", ImgBtnMedicalStructFilter1_Click);
             TxtMedicalStructFilterPhone = CreateFilterTextBox("TxtMedicalStructFilterPhone", 180);
             ImgBtnMedicalStructFilter3 = CreateFilterButton("ImgBtnMedicalStructFilter3", ImgBtnMedicalStructFilter1_Click);
-            TxtMedicalStructFilterAddressComplete = CreateFilterTextBox("TxtMedicalStructFilterAddressComplete", 180);
+            TxtMedicalStructFilterSector = CreateFilterTextBox("TxtMedicalStructFilterSector", 180);
             ImgBtnMedicalStructFilter4 = CreateFilterButton("ImgBtnMedicalStructFilter4", ImgBtnMedicalStructFilter1_Click);
             // Column widths here follow the grid's bound field widths so each filter box sits
             // above its column.
-            TxtMedicalStructFilterSector = CreateFilterTextBox("TxtMedicalStructFilterSector", 830);
+            TxtMedicalStructFilterAddressComplete = CreateFilterTextBox("TxtMedicalStructFilterAddressComplete", 830);
             ImgBtnMedicalStructFilter5 = CreateFilterButton("ImgBtnMedicalStructFilter5", ImgBtnMedicalStructFilter1_Click);
 
             panel.Controls.Add(new LiteralControl("\r\n    <table border=\"0\" cellpadding=\"0\" cellspacing=\"0\" style=\"height: 20px\">\r\n        <tr>\r\n            <td style=\"width: 230px; height: 20px\">\r\n                "));
@@ -231,11 +231,11 @@ namespace ASP
             panel.Controls.Add(new LiteralControl(FilterButtonCell));
             panel.Controls.Add(ImgBtnMedicalStructFilter3);
             panel.Controls.Add(new LiteralControl(FilterTextCell("width: 180px; height: 20px")));
-            panel.Controls.Add(TxtMedicalStructFilterAddressComplete);
+            panel.Controls.Add(TxtMedicalStructFilterSector);
             panel.Controls.Add(new LiteralControl(FilterButtonCell));
             panel.Controls.Add(ImgBtnMedicalStructFilter4);
             panel.Controls.Add(new LiteralControl(FilterTextCell("width: 830px;height: 20px")));
-            panel.Controls.Add(TxtMedicalStructFilterSector);
+            panel.Controls.Add(TxtMedicalStructFilterAddressComplete);
             panel.Controls.Add(new LiteralControl("\r\n            </td>\r\n            <td style=\"height: 20px\" valign=\"middle\" align=\"center\">\r\n            "));
             panel.Controls.Add(ImgBtnMedicalStructFilter5);
             panel.Controls.Add(new LiteralControl("\r\n            </td>\r\n        </tr>\r\n    </table>\r\n"));

@@ -604,6 +604,31 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void TheWorkPlacesFilterBoxOverTheAddressColumnFiltersOnTheAddress()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                var (doctor, structure) = DoctorInStructure();
+                Site.Scalar("insert into BELVONIA_ProjectActors (ProjectCode, Actor, Role, CreatedDate, ModifiedDate, LastUpdate) values (@c, @d, '2', now(), now(), now())", ("@c", code), ("@d", doctor));
+                site.Get("Modules/Projects/WebUI/ProjectInterveningList.aspx");
+                var project = site.Name("DrpProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project }, { project, code } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project.Replace("ProjectHeader1$DrpProject", "ProjectInterveningList1$GVProjectIntervening") }, { "__EVENTARGUMENT", "Select$0" } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project.Replace("ProjectHeader1$DrpProject", "DataVisibility1$MnuVisibility") }, { "__EVENTARGUMENT", "0:3" } });
+                // the boxes stand in the grid's column order: the fifth is over "Adr", the address
+                var panel = site.Html.Substring(site.Html.IndexOf("PnlFilterMedicalStruct"));
+                var boxes = Regex.Matches(panel.Substring(0, panel.IndexOf("GVMedicalStruct")), "<input type=\"text\"[^>]*name=\"([^\"]*)\"");
+                Assert.Matches(">Adr</a></th>\\s*</tr>", site.Html);
+                var filter = Click(site, "ImgBtnMedicalStructFilter1");
+                filter[boxes[4].Groups[1].Value] = "*Tunis";
+                site.Post(filter);
+                Assert.Contains("Clinique " + structure, site.Html);
+            }
+        }
+
+        [Fact]
         public void TheInterveningListShowsTheDoctorsOfTheChosenSector()
         {
             using (var site = new Site())
