@@ -393,7 +393,7 @@ namespace Modules.Commun.Controls
                 GVReferences.PageIndex = Convert.ToInt32(pageSelect);
 
             GVReferences.BindGrid();
-            GVReferences.NextPage();
+            GVReferences.PreviousPage();
 
         }
       
