@@ -374,10 +374,10 @@ namespace Modules.Commun.Controls
         }
         protected void ImgBtnNextPage_Click(object sender, ImageClickEventArgs e)
         {
-            // The page number is read from the filter text box, so non-numeric text throws a
-            // FormatException. A double is never null, so this check is always true.
-            double pageSelect = Convert.ToDouble(TxtFilterLabelFr.Text);
-            if (pageSelect != null)
+            // The page number is read from the filter text box; text that is no number leaves
+            // the page index as it is.
+            double pageSelect;
+            if (double.TryParse(TxtFilterLabelFr.Text, out pageSelect))
                 GVReferences.PageIndex = Convert.ToInt32(pageSelect);
 
             GVReferences.BindGrid();
@@ -387,9 +387,9 @@ namespace Modules.Commun.Controls
         }
         protected void ImgBtnPrevPage_Click(object sender, ImageClickEventArgs e)
         {
-            double pageSelect = Convert.ToDouble(TxtFilterLabelEn.Text);
+            double pageSelect;
 
-            if (pageSelect != null)
+            if (double.TryParse(TxtFilterLabelEn.Text, out pageSelect))
                 GVReferences.PageIndex = Convert.ToInt32(pageSelect);
 
             GVReferences.BindGrid();
