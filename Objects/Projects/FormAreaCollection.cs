@@ -29,9 +29,9 @@ namespace Objects.Projects
     public int Compare(FormArea x, FormArea y)
     {
       int result = 0;
-      // Only the exact text "Ascending" selects this branch. Any other value, including null, runs
+      // Only the exact text "Descending" selects this branch. Any other value, including null, runs
       // the else block.
-      if (_sortDirection == SortDirection.Ascending.ToString())
+      if (_sortDirection == SortDirection.Descending.ToString())
       {
         switch (_sortColumn)
         {
@@ -50,6 +50,9 @@ namespace Objects.Projects
           case "SequenceArea":
             int sequenceArea = y.SequenceArea;
             result = int.Parse(sequenceArea.ToString()).CompareTo(x.SequenceArea);
+            break;
+          case "AreaRank":
+            result = y.AreaRank.CompareTo(x.AreaRank);
             break;
           case "CreatedBy":
             result = string.Compare(y.CreatedBy, x.CreatedBy, StringComparison.InvariantCultureIgnoreCase);
@@ -93,6 +96,9 @@ namespace Objects.Projects
           case "SequenceArea":
             int sequenceArea = x.SequenceArea;
             result = int.Parse(sequenceArea.ToString()).CompareTo(y.SequenceArea);
+            break;
+          case "AreaRank":
+            result = x.AreaRank.CompareTo(y.AreaRank);
             break;
           case "CreatedBy":
             result = string.Compare(x.CreatedBy, y.CreatedBy, StringComparison.InvariantCultureIgnoreCase);

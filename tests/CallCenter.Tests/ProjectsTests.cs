@@ -555,6 +555,21 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void SavingAnEditedProjectTracesTheOldLabelAgainstTheNew()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                Edit(site, code);
+                var save = Click(site, "ImgBtnSave");
+                save[site.Name("TxtProjectLabel")] = "Renamed";
+                site.Post(save);
+                Assert.Contains("Projet " + code + "-->Renamed", (string)Site.Scalar("select TraceValue from Privetec_Traces where ProjectCode=@c and TraceTypeCode='2'", ("@c", code)));
+            }
+        }
+
+        [Fact]
         public void TheVisibilityPanelShowsTheChosenProjectsDataOfTheSelectedIntervener()
         {
             using (var site = new Site())
@@ -585,6 +600,31 @@ namespace CallCenter.Tests
                 var sheet = site.GetFile(site.ExportExcel());
                 Assert.Contains("<th>Adr</th></tr><tr><td></td><td></td><td></td><td>*</td><td>*Tunis</td></tr>", sheet);
                 Assert.Matches("<tr><td>Clinique " + structure + "</td><td>[^<]*</td><td>[^<]*</td><td>[^<]*</td><td>[^<]*Tunis</td></tr>", sheet);
+            }
+        }
+
+        [Fact]
+        public void TheWorkPlacesFilterBoxOverTheAddressColumnFiltersOnTheAddress()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                var (doctor, structure) = DoctorInStructure();
+                Site.Scalar("insert into BELVONIA_ProjectActors (ProjectCode, Actor, Role, CreatedDate, ModifiedDate, LastUpdate) values (@c, @d, '2', now(), now(), now())", ("@c", code), ("@d", doctor));
+                site.Get("Modules/Projects/WebUI/ProjectInterveningList.aspx");
+                var project = site.Name("DrpProject");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project }, { project, code } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project.Replace("ProjectHeader1$DrpProject", "ProjectInterveningList1$GVProjectIntervening") }, { "__EVENTARGUMENT", "Select$0" } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", project.Replace("ProjectHeader1$DrpProject", "DataVisibility1$MnuVisibility") }, { "__EVENTARGUMENT", "0:3" } });
+                // the boxes stand in the grid's column order: the fifth is over "Adr", the address
+                var panel = site.Html.Substring(site.Html.IndexOf("PnlFilterMedicalStruct"));
+                var boxes = Regex.Matches(panel.Substring(0, panel.IndexOf("GVMedicalStruct")), "<input type=\"text\"[^>]*name=\"([^\"]*)\"");
+                Assert.Matches(">Adr</a></th>\\s*</tr>", site.Html);
+                var filter = Click(site, "ImgBtnMedicalStructFilter1");
+                filter[boxes[4].Groups[1].Value] = "*Tunis";
+                site.Post(filter);
+                Assert.Contains("Clinique " + structure, site.Html);
             }
         }
 
