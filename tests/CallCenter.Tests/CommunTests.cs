@@ -415,6 +415,27 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void DeletingAProviderAddressKeepsItsOtherAddresses()
+        {
+            var provider = Unique("Prv");
+            const string Where = "from Privetec_Addresses where FieldName = 'PROVIDER' and FieldCode = @k and AdrCode = @a";
+            foreach (var adr in new[] { "1", "2" })
+                Site.Scalar("insert into Privetec_Addresses (FieldName, FieldCode, AdrCode, CorporateName, Address, CreatedDate, ModifiedDate, LastUpdate) values ('PROVIDER', @k, @a, 'Prv', @a, now(), now(), now())",
+                    ("@k", provider), ("@a", adr));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Commun/WebUI/AddressEdit.aspx?FieldName=PROVIDER&FieldCode=" + provider + "&AdrCode=2&CorporateName=Prv");
+                site.Post(Click(Addr + "ImgBtnDelete"));
+                site.Get("Modules/Messages/WebUI/MessageConfirmation.aspx");
+                site.Post(Click("MessageConfirmation1$ImgBtnValidate"));
+            }
+            Assert.Equal(0L, Count("select count(*) " + Where, ("@k", provider), ("@a", "2")));
+            Assert.Equal(1L, Count("select count(*) " + Where, ("@k", provider), ("@a", "1")));
+            Site.Scalar("delete from Privetec_Addresses where FieldName = 'PROVIDER' and FieldCode = @k", ("@k", provider));
+        }
+
+        [Fact]
         public void AddressKeepsTheChosenSectorWhenCreatedAndUpdated()
         {
             var key = CreateIntervening(Unique("Sct"));

@@ -504,10 +504,12 @@ namespace Modules.Commun.Controls
         {
             Addresses addresses = new Addresses();
             addresses = CommunManager.AddressesGet("AdressComplete", FieldCode, FieldName, "", Profile.Culture);
+            if (FieldName == "PROVIDER")
+                addresses = CommunManager.AddressesGet("ProviderAdressComplete", FieldCode, FieldName, AdrCode, Profile.Culture);
             // Delete WorkPlaces
             ProjectManager.WorkPlacesDelete("AdrCode", addresses.FieldCode, "", "", addresses.AdrCode);
             // Delete Address
-            CommunManager.AddressesDelete("DeleteAll", addresses);
+            CommunManager.AddressesDelete(FieldName == "PROVIDER" ? "AdrCode" : "DeleteAll", addresses);
 
             FillEdit();
         }
