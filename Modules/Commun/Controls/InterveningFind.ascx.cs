@@ -612,9 +612,9 @@ namespace Modules.Commun.Controls
             SortExpression = "Name";
             GVResults.PageIndex = 0;
 
-            GVResults.Bind();
-
             ChangeValueSelectedInDataBeforeDataBinding();
+
+            GVResults.Bind();
 
             GVResults.Bind();
         }
