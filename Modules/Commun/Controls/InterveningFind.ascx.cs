@@ -624,9 +624,9 @@ namespace Modules.Commun.Controls
             SortExpression = "FirstName";
             GVResults.PageIndex = 0;
 
-            GVResults.Bind();
-
             ChangeValueSelectedInDataBeforeDataBinding();
+
+            GVResults.Bind();
 
             GVResults.Bind();
         }
