@@ -637,9 +637,9 @@ namespace Modules.Commun.Controls
             SortExpression = "Comment";
             GVResults.PageIndex = 0;
 
-            GVResults.Bind();
-
             ChangeValueSelectedInDataBeforeDataBinding();
+
+            GVResults.Bind();
 
             GVResults.Bind();
         }
