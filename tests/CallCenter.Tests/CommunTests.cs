@@ -253,6 +253,25 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void FindScreenKeepsTheTickedRowWhenSortedByName()
+        {
+            const string Find = "InterveningFind1$";
+            var name = Unique("Tck");
+            CreateIntervening(name + "A");
+            CreateIntervening(name + "B");
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Commun/WebUI/InterveningFind.aspx");
+                site.Post(Click(Find + "ImgBtnSearch", (Find + "TxtFindName", name)));
+                Func<string> rowB = () => Regex.Matches(site.Html, "<tr.*?</tr>", RegexOptions.Singleline).Cast<Match>().Select(m => m.Value).Single(r => r.Contains(">" + name + "B<"));
+                var check = Regex.Match(rowB(), "name=\"([^\"]*chkSelect)\"").Groups[1].Value;
+                site.Post(Event(Find + "LblName", "", (check, "on")));
+                Assert.Contains("checked", Regex.Match(rowB(), "<input[^>]*chkSelect[^>]*>").Value);
+            }
+        }
+
+        [Fact]
         public void TreatmentEditNextMovesToTheNextRowOnTheSecondPage()
         {
             const string Module = "ctl00$Cph1$TreatmentKeyWordList1$lstRef", List = "ctl00$Cph2$TreatmentList1$";

@@ -573,6 +573,7 @@ namespace Modules.Commun.Controls
                 Session["RefSortDirection"] = SortDirection.Ascending.ToString();
 
             Session["SortExpression"] = "Name";
+            SaveAcceptedData("ACCEPTER");
             Objects.Commun.FindIntervening.SortData(Session["RefSortDirection"].ToString(), Session["SortExpression"].ToString());
             FillGridView();
         }
@@ -588,6 +589,7 @@ namespace Modules.Commun.Controls
                 Session["RefSortDirection"] = SortDirection.Ascending.ToString();
 
             Session["SortExpression"] = "FirstName";
+            SaveAcceptedData("ACCEPTER");
             Objects.Commun.FindIntervening.SortData(Session["RefSortDirection"].ToString(), Session["SortExpression"].ToString());
             FillGridView();
         }
@@ -610,6 +612,7 @@ namespace Modules.Commun.Controls
                 Session["RefSortDirection"] = SortDirection.Ascending.ToString();
 
             Session["SortExpression"] = "Comment";
+            SaveAcceptedData("ACCEPTER");
             Objects.Commun.FindIntervening.SortData(Session["RefSortDirection"].ToString(), Session["SortExpression"].ToString());
             FillGridView();
         }
