@@ -150,6 +150,32 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void ABreakSavedWithAStopRefusedFromTheCallStillPutsThePatientOnBreak()
+        {
+            var project = CallCenterTests.CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var patient = CallCenterTests.CreatePatient(site, project, "Roux" + project);
+                // a care team without a doctor: the stop is refused
+                Site.Scalar("update BELVONIA_PatientResponsibilities set DoctorKey=null where ProjectCode=@p and PatientCode=@c", ("@p", project), ("@c", patient));
+                CallCenterTests.OpenCall(site, project);
+                site.Post(Click(site, "ImgBtnEdit"));
+                site.Get("Modules/Projects/WebUI/" + Regex.Match(site.Html, "EditPatientFromCallCenter\\.aspx\\?[^\"'\\\\]*").Value);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("chkBrakFlag") }, { site.Name("chkBrakFlag"), "on" } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("chkStopFlag") }, { site.Name("chkStopFlag"), "on" } });
+                var reason = Regex.Match(site.Html, "name=\"[^\"]*DrpStopLabel\"[^>]*>\\s*<option[^>]*value=\"([^\"]*)\"").Groups[1].Value;
+                TickAndSave(site, "chkStopFlag", true, ("DTPStopDate\\$txtDate", Today), ("DrpStopLabel", reason), ("chkBrakFlag", "on"), ("DTPBreakDate\\$txtDate", Today), ("TxtBreakLabel", "Voyage"));
+                Assert.Equal(1L, Events(project, patient, "4"));
+                Assert.Equal(0L, Events(project, patient, "5"));
+                // the break recorded is the patient's too
+                Assert.Equal("SUSPENDED", CallCenterTests.Patient("StatusCode", project, patient));
+                Assert.Equal("Voyage", CallCenterTests.Patient("BreakSubject", project, patient));
+                Assert.Equal("0", CallCenterTests.Patient("StopFlagCode", project, patient));
+            }
+        }
+
+        [Fact]
         public void DeletingAPatientWithoutAnswersAsksTheGenericConfirmation()
         {
             var project = CallCenterTests.CreateProject();

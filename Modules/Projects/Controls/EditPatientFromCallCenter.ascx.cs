@@ -396,7 +396,8 @@ namespace Modules.Projects.Controls
                 objpatient = UpdateBreakInfo(objpatient, BreakFlag);
                 objpatient = UpdateStopInfo(objpatient, StopFlag);
 
-                if (objpatient.Flag == true)
+                // A refused stop still saves a break (or return) already written with its care team, calls and event.
+                if (objpatient.Flag == true && BreakFlag == (objpatient.BreakFlagCode != "0"))
                     return;
 
                 objpatient.CreatedDate = DateTime.Now;
