@@ -107,6 +107,30 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void ABreakSavedWithAStopRefusedStillPutsThePatientOnBreak()
+        {
+            var project = CallCenterTests.CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var patient = CallCenterTests.CreatePatient(site, project, "Blanc" + project);
+                // a care team without a doctor: the stop is refused
+                Site.Scalar("update BELVONIA_PatientResponsibilities set DoctorKey=null where ProjectCode=@p and PatientCode=@c", ("@p", project), ("@c", patient));
+                site.Get(PatientMenu(site, project, "0:1"));
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("chkBrakFlag") }, { site.Name("chkBrakFlag"), "on" } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("chkStopFlag") }, { site.Name("chkStopFlag"), "on" } });
+                var reason = Regex.Match(site.Html, "name=\"[^\"]*DrpStopLabel\"[^>]*>\\s*<option[^>]*value=\"([^\"]*)\"").Groups[1].Value;
+                TickAndSave(site, "chkStopFlag", true, ("DTPStopDate\\$txtDate", Today), ("DrpStopLabel", reason), ("chkBrakFlag", "on"), ("DTPBreakDate\\$txtDate", Today), ("TxtBreakLabel", "Voyage"));
+                Assert.Equal(1L, Events(project, patient, "4"));
+                Assert.Equal(0L, Events(project, patient, "5"));
+                // the break recorded is the patient's too
+                Assert.Equal("SUSPENDED", CallCenterTests.Patient("StatusCode", project, patient));
+                Assert.Equal("Voyage", CallCenterTests.Patient("BreakSubject", project, patient));
+                Assert.Equal("0", CallCenterTests.Patient("StopFlagCode", project, patient));
+            }
+        }
+
+        [Fact]
         public void StoppingThePatientEndsItsCareTeamAndItsCalls()
         {
             var project = CallCenterTests.CreateProject();

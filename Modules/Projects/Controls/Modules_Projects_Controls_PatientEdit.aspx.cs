@@ -470,11 +470,12 @@ namespace Modules.Projects.Controls
                     // save, and that abort happens before PatientUpdate is called.
                     objpatient.Flag = false;
                     // Break is handled before stop. Each method can already write doctor
-                    // assignments, follow-ups, batches and events to storage, so a later abort
-                    // still leaves those changes in place.
+                    // assignments, follow-ups, batches and events to storage, so a stop refused
+                    // after a break (or return) was written does not abort: the patient is saved
+                    // with that break.
                     objpatient = UpdateBreakInfo(objpatient, blnbreakflag);
                     objpatient = UpdateStopInfo(objpatient, blnstopflag);                    
-                    if (objpatient.Flag)
+                    if (objpatient.Flag && blnbreakflag == (objpatient.BreakFlagCode != "0"))
                         return;
 
                     #endregion Update Break, Stop Informations ...
