@@ -408,6 +408,36 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void AProductTakenOffTheSearchIsNoLongerSaved()
+        {
+            var project = CallCenterTests.CreateProject();
+            var product = "P" + project;
+            Site.Scalar("insert into BELVONIA_Products (ProductCode, ProductLabel, LaboratoryCode, CompetitorFlagCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@c, @l, '', '0', now(), 'admin', now(), 'admin', now())", ("@c", product), ("@l", "Sirop " + project));
+            var question = (1000000000 + (Guid.NewGuid().GetHashCode() & 0x3FFFFFFF) % 1000000000).ToString();
+            Site.Scalar("insert into BELVONIA_Questions (ProjectCode, QuestionCode, QuestionLabel, QuestionRequest, ResponseTypeCode, QuestionNatureCode, SelectedCode, DefaultSelectedCode, QuestionDispositionCode, DisplayedResponseNumber, QuestionTypeCode, AssociatedTreatmentCode, RequiredResponseCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @q, 'Traitement en cours', '', '8', '1', '1', '1', '1', 2, '1', '00', '0', now(), 'admin', now(), 'admin', now())", ("@p", project), ("@q", question));
+            Site.Scalar("insert into BELVONIA_FormDetails (ProjectCode, FormCode, SequenceArea, QuestionCode, SequenceQuestion, OrientationCode, VisibilityCode, QuestionVisibilityCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, '1', 1, @q, 5, '1', '1', '0', now(), 'admin', now(), 'admin', now())", ("@p", project), ("@q", question));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var patient = CallCenterTests.CreatePatient(site, project, "Gauthier" + project);
+                CallCenterTests.OpenCall(site, project);
+                var search = Regex.Match(WebUtility.HtmlDecode(site.Html), "MulticriteriaSearch\\.aspx\\?[^\"'\\\\]*").Value;
+                site.Get("Modules/Projects/WebUI/" + search);
+                site.Post(With(Click(site, "BtnSearch"), (site.Name("TxtProductLabel"), project), (site.Name("ChkInternalProduct"), "on")));
+                site.Post(With(Click(site, "ImgBtnSelectDroite"), (site.Name("LstSearchResult"), product)));
+                site.Post(Click(site, "ImgBtnSave"));
+                Assert.Equal(product, Site.Scalar("select group_concat(ResultCode) from BELVONIA_MulticriteriaSearchResults where ProjectCode=@p and PatientCode=@c and QuestionCode=@q", ("@p", project), ("@c", patient), ("@q", question)));
+                // the search again: the saved product is taken off the selection, then saved
+                site.Get("Modules/Projects/WebUI/" + search);
+                site.Post(With(Click(site, "ImgBtnSelectGauche"), (site.Name("LstSelectedResult"), product)));
+                site.Post(Click(site, "ImgBtnSave"));
+                Assert.Equal(0L, Count("select count(*) from BELVONIA_MulticriteriaSearchResults where ProjectCode=@p and PatientCode=@c and QuestionCode=@q", ("@p", project), ("@c", patient), ("@q", question)));
+                site.Get("Modules/Projects/WebUI/" + search);
+                Assert.DoesNotContain("value=\"" + product + "\"", site.Html);
+            }
+        }
+
+        [Fact]
         public void TheProductSearchGivesTheAnswerItsProduct()
         {
             var project = CallCenterTests.CreateProject();

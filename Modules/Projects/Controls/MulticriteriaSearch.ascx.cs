@@ -648,6 +648,14 @@ public class Modules_Projects_Controls_MulticriteriaSearch : System.Web.UI.UserC
                     ProjectManager.MulticriteriaSearchResultInsert("Insert", omSR);
                 }
             }
+            //Suppression des résultats retirés de la sélection
+            foreach (MulticriteriaSearchResult omSR in ProjectManager.MulticriteriaSearchResultList("QuestionCode", ProjectCode, PatientCode, QuestionCode, "", Profile.Culture))
+            {
+                if (!((List<MulticriteriaSearchResult>)Session["MulticriteriaSearchResultList"]).Exists(o => o.ResultCode == omSR.ResultCode))
+                {
+                    ProjectManager.MulticriteriaSearchResultDelete("ResultCode", omSR);
+                }
+            }
 
             if (CallCenterMode == "FollowUp")
             {
