@@ -278,32 +278,33 @@ namespace Modules.Projects.Controls
                     Global_Tools.PurgeDataSetChanges(myDataset, "insert");
 
 
-                    // Parameters are added by position. The order and types must match the insert
-                    // command built by CreateSqlDataAdapterForPatient. Names are limited to 200
-                    // characters and labels and confidential info to 255.
-                    tableAdapter.InsertCommand.Parameters.Add("?", SqlDbType.Int);
-                    tableAdapter.InsertCommand.Parameters.Add("@First_Name", SqlDbType.NVarChar, 200);
-                    tableAdapter.InsertCommand.Parameters.Add("@Last_Name", SqlDbType.NVarChar, 200);
-                    tableAdapter.InsertCommand.Parameters.Add("@BirthDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@ConfidentInfo", SqlDbType.NVarChar, 255);
-                    tableAdapter.InsertCommand.Parameters.Add("@DeseaseDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@HospitalizationDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@EnterDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@BeginTreatementDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@SituationTypeID", SqlDbType.Int);
-                    tableAdapter.InsertCommand.Parameters.Add("@Sign", SqlDbType.Bit);
-                    tableAdapter.InsertCommand.Parameters.Add("@SexType", SqlDbType.Int);
-                    tableAdapter.InsertCommand.Parameters.Add("@Security", SqlDbType.Int);
-                    tableAdapter.InsertCommand.Parameters.Add("@Active", SqlDbType.Bit);
-                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Flag", SqlDbType.Bit);
-                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Label", SqlDbType.NVarChar, 255);
-                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Date", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@Break_Flag", SqlDbType.Bit);
-                    tableAdapter.InsertCommand.Parameters.Add("@Break_Label", SqlDbType.NVarChar, 255);
-                    tableAdapter.InsertCommand.Parameters.Add("@Break_BeginDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@Break_EndDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@LastUpdateDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@LastUpdateUser", SqlDbType.Int);
+                    // SqlClient binds parameters by name, and Update takes each value from the
+                    // row's column named as the parameter's source column. The names and types must
+                    // match the insert command built by CreateSqlDataAdapterForPatient. Names are
+                    // limited to 200 characters and labels and confidential info to 255.
+                    tableAdapter.InsertCommand.Parameters.Add("@PK_Patient", SqlDbType.Int, 0, "PK_Patient");
+                    tableAdapter.InsertCommand.Parameters.Add("@First_Name", SqlDbType.NVarChar, 200, "First_Name");
+                    tableAdapter.InsertCommand.Parameters.Add("@Last_Name", SqlDbType.NVarChar, 200, "Last_Name");
+                    tableAdapter.InsertCommand.Parameters.Add("@BirthDate", SqlDbType.DateTime, 0, "BirthDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@ConfidentInfo", SqlDbType.NVarChar, 255, "ConfidentInfo");
+                    tableAdapter.InsertCommand.Parameters.Add("@DeseaseDate", SqlDbType.DateTime, 0, "DeseaseDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@HospitalizationDate", SqlDbType.DateTime, 0, "HospitalizationDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@EnterDate", SqlDbType.DateTime, 0, "EnterDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@BeginTreatementDate", SqlDbType.DateTime, 0, "BeginTreatementDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@SituationTypeID", SqlDbType.Int, 0, "SituationTypeID");
+                    tableAdapter.InsertCommand.Parameters.Add("@Sign", SqlDbType.Bit, 0, "Sign");
+                    tableAdapter.InsertCommand.Parameters.Add("@SexType", SqlDbType.Int, 0, "SexType");
+                    tableAdapter.InsertCommand.Parameters.Add("@Security", SqlDbType.Int, 0, "Security");
+                    tableAdapter.InsertCommand.Parameters.Add("@Active", SqlDbType.Bit, 0, "Active");
+                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Flag", SqlDbType.Bit, 0, "Stop_Flag");
+                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Label", SqlDbType.NVarChar, 255, "Stop_Label");
+                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Date", SqlDbType.DateTime, 0, "Stop_Date");
+                    tableAdapter.InsertCommand.Parameters.Add("@Break_Flag", SqlDbType.Bit, 0, "Break_Flag");
+                    tableAdapter.InsertCommand.Parameters.Add("@Break_Label", SqlDbType.NVarChar, 255, "Break_Label");
+                    tableAdapter.InsertCommand.Parameters.Add("@Break_BeginDate", SqlDbType.DateTime, 0, "Break_BeginDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@Break_EndDate", SqlDbType.DateTime, 0, "Break_EndDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@LastUpdateDate", SqlDbType.DateTime, 0, "LastUpdateDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@LastUpdateUser", SqlDbType.Int, 0, "LastUpdateUser");
 
 
                     // Update sends each row according to its RowState, so only rows still marked
