@@ -378,31 +378,31 @@ namespace Modules.Projects.Controls
                     // runs before the parameters are added and before Update.
                     Global_Tools.PurgeDataSetChanges(myDataset, "update");
                     
-                    // Positional parameter list; it must follow the update command's placeholder
-                    // order, with the same sizes as the insert list.
-                    tableAdapter.UpdateCommand.Parameters.Add("?", SqlDbType.Int);
-                    tableAdapter.UpdateCommand.Parameters.Add("@First_Name", SqlDbType.NVarChar, 200);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Last_Name", SqlDbType.NVarChar, 200);
-                    tableAdapter.UpdateCommand.Parameters.Add("@BirthDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@ConfidentInfo", SqlDbType.NVarChar, 255);
-                    tableAdapter.UpdateCommand.Parameters.Add("@DeseaseDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@HospitalizationDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@EnterDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@BeginTreatementDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@SituationTypeID", SqlDbType.Int);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Sign", SqlDbType.Bit);
-                    tableAdapter.UpdateCommand.Parameters.Add("@SexType", SqlDbType.Int);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Security", SqlDbType.Int);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Active", SqlDbType.Bit);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Flag", SqlDbType.Bit);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Label", SqlDbType.NVarChar, 255);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Date", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Break_Flag", SqlDbType.Bit);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Break_Label", SqlDbType.NVarChar, 255);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Break_BeginDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Break_EndDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@LastUpdateDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@LastUpdateUser", SqlDbType.Int);
+                    // Parameters bound by name, each to its source column as in create; they must
+                    // follow the update command's names, with the same sizes as the insert list.
+                    tableAdapter.UpdateCommand.Parameters.Add("@PK_Patient", SqlDbType.Int, 0, "PK_Patient");
+                    tableAdapter.UpdateCommand.Parameters.Add("@First_Name", SqlDbType.NVarChar, 200, "First_Name");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Last_Name", SqlDbType.NVarChar, 200, "Last_Name");
+                    tableAdapter.UpdateCommand.Parameters.Add("@BirthDate", SqlDbType.DateTime, 0, "BirthDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@ConfidentInfo", SqlDbType.NVarChar, 255, "ConfidentInfo");
+                    tableAdapter.UpdateCommand.Parameters.Add("@DeseaseDate", SqlDbType.DateTime, 0, "DeseaseDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@HospitalizationDate", SqlDbType.DateTime, 0, "HospitalizationDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@EnterDate", SqlDbType.DateTime, 0, "EnterDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@BeginTreatementDate", SqlDbType.DateTime, 0, "BeginTreatementDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@SituationTypeID", SqlDbType.Int, 0, "SituationTypeID");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Sign", SqlDbType.Bit, 0, "Sign");
+                    tableAdapter.UpdateCommand.Parameters.Add("@SexType", SqlDbType.Int, 0, "SexType");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Security", SqlDbType.Int, 0, "Security");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Active", SqlDbType.Bit, 0, "Active");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Flag", SqlDbType.Bit, 0, "Stop_Flag");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Label", SqlDbType.NVarChar, 255, "Stop_Label");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Date", SqlDbType.DateTime, 0, "Stop_Date");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Break_Flag", SqlDbType.Bit, 0, "Break_Flag");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Break_Label", SqlDbType.NVarChar, 255, "Break_Label");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Break_BeginDate", SqlDbType.DateTime, 0, "Break_BeginDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Break_EndDate", SqlDbType.DateTime, 0, "Break_EndDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@LastUpdateDate", SqlDbType.DateTime, 0, "LastUpdateDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@LastUpdateUser", SqlDbType.Int, 0, "LastUpdateUser");
 
                     tableAdapter.Update(myDataset.Tables[0]);
                     Session["PatientMode"] = PatientModeEnum.navigate;
