@@ -529,8 +529,9 @@ namespace Modules.Projects.Controls
             }
         }
         /// <summary>
-        /// Hides the stop and break panels on every refill. Any exception from the lookup is
-        /// swallowed, so a failed fill leaves the form as it was without any message.
+        /// Hides the stop and break panels on every refill, then shows the patient whose names
+        /// are in the name boxes. Any exception from the lookup or the fill is swallowed without
+        /// any message, leaving the fields not yet filled as they were.
         /// </summary>
         protected void FillField()
         {
@@ -551,6 +552,30 @@ namespace Modules.Projects.Controls
                 maPatient myCurrentPatient = new maPatient();
 
                 Fill_From_DataSet((DataSet)(Session["PatientDataset"]), myPr, myCurrentPatient);
+
+                // The patient found is shown in the form (a missing date as not chosen,
+                // DateTime.MinValue); with no match the form is left as it was.
+                if (!string.IsNullOrEmpty(myCurrentPatient.Last_Name))
+                {
+                    DTPBirthDate.SelectedDate = myCurrentPatient.BirthDate ?? DateTime.MinValue;
+                    TxtConfidentInfo.Text = myCurrentPatient.ConfidentInfo;
+                    DTPDeseaseDate.SelectedDate = myCurrentPatient.DeseaseDate ?? DateTime.MinValue;
+                    DTPHospitalizationDate.SelectedDate = myCurrentPatient.HospitalizationDate ?? DateTime.MinValue;
+                    DTPEnterDate.SelectedDate = myCurrentPatient.EnterDate ?? DateTime.MinValue;
+                    DTPBeginTreatementDate.SelectedDate = myCurrentPatient.BeginTreatementDate ?? DateTime.MinValue;
+                    DrpSitiation.SelectedValue = myCurrentPatient.SituationTypeID.ToString();
+                    DrpSexe.SelectedValue = myCurrentPatient.SexType.ToString();
+                    ChkSign.Checked = myCurrentPatient.Sign == true;
+                    ChkSecurity.Checked = myCurrentPatient.Security != 0;
+                    ChkActive.Checked = myCurrentPatient.Active == true;
+                    chkStopFlag.Checked = myCurrentPatient.Stop_Flag == true;
+                    DTPStopDate.SelectedDate = myCurrentPatient.Stop_Date ?? DateTime.MinValue;
+                    this.DrpStopLabel.Text = myCurrentPatient.StopLabel;
+                    chkBrakFlag.Checked = myCurrentPatient.Break_Flag == true;
+                    this.TxtBreakLabel.Text = myCurrentPatient.Break_Label;
+                    DTPBreakDate.SelectedDate = myCurrentPatient.Break_BeginDate ?? DateTime.MinValue;
+                    DTPReturnDate.SelectedDate = myCurrentPatient.Break_EndDate ?? DateTime.MinValue;
+                }
 
                 myPr = null;
 
