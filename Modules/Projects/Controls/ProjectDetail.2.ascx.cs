@@ -217,12 +217,15 @@ namespace Modules.Projects.Controls
         /// </summary>
         public void SaveCurrentIndex()
         {
-            // Only the project-detail controller stores its index; every other controller leaves
-            // the session unchanged.
+            // The projects and project-detail controllers each store their own index under their
+            // own key; every other controller leaves the session unchanged.
             switch (CurrentController)
             {
+                case Constant.ControllerProjectsCtrName:
+                    Session[Constant.SessionListProjectsCurrentItemIndexSession] = CurrentItemIndexSession;
+                    break;
                 case Constant.ControllerProjectDetailCtrName:
-                    Session[Constant.SessionListProjectDetailCurrentItemIndexSession] = CurrentItemIndexSession;
+                    Session[Constant.SessionListProjectDetailCurrentItemIndexSession] = CurrentDetailItemIndexSession;
                     break;
                 default:
                     break;
