@@ -313,11 +313,15 @@ namespace Modules.Projects.Controls {
             System.Collections.Generic.List<Objects.Projects.WorkPlace> lstobject = new System.Collections.Generic.List<Objects.Projects.WorkPlace>();
             Objects.Projects.WorkPlace objworkPlace = BLL.ProjectManager.WorkPlacesGet("AdrCode", InterveningKey, "", "", AdrCode, Profile.Culture);
             // Dependencies are looked up by the key "InterveningKey-FieldCode". They are skipped
-            // when the work place returned has no FieldCode, and LblDep then keeps its previous
-            // text.
+            // when the work place returned has no FieldCode, and LblDep then shows the empty
+            // dependency message instead of the previous work place's list.
             if (objworkPlace.FieldCode != null)
             {
                 FillDep(InterveningKey + "-" + objworkPlace.FieldCode, "WORKPLACE");
+            }
+            else
+            {
+                LblDep.Text = Resources.Messages.EmptyDepandancy;
             }
             //Fill List
             if (!string.IsNullOrEmpty(objworkPlace.AdrCode))
