@@ -570,6 +570,29 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void AUnitAddedFromTheEditKeepsTheProjectsOtherChoices()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                Func<string> choices = () => (string)Site.Scalar("select concat_ws(' ', ProductCode, ProjectManagerCode, ProportioningType, TimingFrequencyCode, FormatProduct) from BELVONIA_Projects where ProjectCode=@c", ("@c", code));
+                var before = choices();
+                Edit(site, code);
+                // "New" in the unit list opens the small referential panel; the unit is added there.
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProprtioningUnit") }, { site.Name("DrpProprtioningUnit"), "NEW" } });
+                var unit = Unique("Unit ");
+                var add = Click(site, "ImgBtnReferencielSave");
+                add[site.Name("TxtLabel")] = unit;
+                site.Post(add);
+                var added = (string)Site.Scalar("select Code from Privetec_Referenciels where KeyWord='PROPORTIONINGUNIT' and Label=@l", ("@l", unit));
+                site.Post(Click(site, "ImgBtnSave"));
+                Assert.Equal(added, (string)Site.Scalar("select ProportioningUnit from BELVONIA_Projects where ProjectCode=@c", ("@c", code)));
+                Assert.Equal(before, choices());
+            }
+        }
+
+        [Fact]
         public void TheVisibilityPanelShowsTheChosenProjectsDataOfTheSelectedIntervener()
         {
             using (var site = new Site())

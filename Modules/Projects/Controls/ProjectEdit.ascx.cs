@@ -811,11 +811,14 @@ namespace Modules.Projects.Controls
                     CommunManager.ReferencielsInsert("Insert", O);
                     PnlEditProject.Visible = true;
                     PnlNewReferenciel.Visible = false;
-                    // The lists are rebuilt so the new entry appears; FindByValue guards the
-                    // selection in case the entry is not among the loaded items.
-                    FillDrps();
+                    // Only the list that asked for the new entry is rebuilt, so the other lists
+                    // keep the user's choices; FindByValue guards the selection in case the entry
+                    // is not among the loaded items.
                     if (KeyWord == "PROPORTIONINGUNIT")
                     {
+                        Objects.Commun.Commun.FillDrpReferenciel("PROPORTIONINGUNIT", DrpProprtioningUnit);
+                        Objects.Commun.Commun.SortDrp(DrpProprtioningUnit, true);
+                        Objects.Commun.Commun.AddItemToDrp(DrpProprtioningUnit, "F");
                         if (DrpProprtioningUnit.Items.FindByValue(O.Code) != null)
                         {
                             DrpProprtioningUnit.SelectedValue = O.Code;
@@ -823,6 +826,9 @@ namespace Modules.Projects.Controls
                     }
                     else if (KeyWord == "FORMATPRODUCT")
                     {
+                        Objects.Commun.Commun.FillDrpReferenciel("FORMATPRODUCT", DrpFormatProduct);
+                        Objects.Commun.Commun.SortDrp(DrpFormatProduct, true);
+                        Objects.Commun.Commun.AddItemToDrp(DrpFormatProduct, "F");
                         if (DrpFormatProduct.Items.FindByValue(O.Code) != null)
                         {
                             DrpFormatProduct.SelectedValue = O.Code;
