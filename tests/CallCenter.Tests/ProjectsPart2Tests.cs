@@ -122,6 +122,27 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void Product_edit_saves_the_molecule_picked_in_the_products_molecule_list()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var r = ProductReferences();
+                var other = Referenciel("MOLECULE", Unique("Molecule "));
+                var code = Unique("P");
+                NewProduct(site, code, code + " 500", r.mol, r.lab, r.c1, r.c2);
+                Site.Scalar("insert into BELVONIA_ProductCompositions (ProductCode, ChimicalCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @m, now(), 'admin', now(), 'admin', now())", ("@p", code), ("@m", other));
+                site.Get(WebUI + "Products.aspx");
+                site.Post(Click(RowButton(site, code + " 500", "ImgBtnEdit")));
+                site.Get(WebUI + "ProductsEdit.aspx");
+                // the product's own molecule list is the one shown; the second molecule is picked there
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpMolecule") }, { site.Name("DrpMolecule"), other } });
+                site.Post(Click(site.Name("ImgBtnSave")));
+                Assert.Equal(other, Site.Scalar("select ChimicalCode from BELVONIA_Products where ProductCode = @c", ("@c", code)));
+            }
+        }
+
+        [Fact]
         public void Product_delete_is_refused_while_a_project_uses_it()
         {
             using (var site = new Site())

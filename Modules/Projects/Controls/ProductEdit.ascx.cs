@@ -283,7 +283,8 @@ namespace Modules.Projects.Controls
                     product = CurrentViewList[currentindex];
                     product.ProductCode = TxtProductCode.Text;
                     product.ProductLabel = TxtProductLabel.Text;
-                    product.ChimicalCode = DrpChimical.SelectedValue;
+                    // The molecule is read from whichever of the two molecule lists is shown.
+                    product.ChimicalCode = DrpMolecule.Visible ? DrpMolecule.SelectedValue : DrpChimical.SelectedValue;
                     product.LaboratoryCode = DrpLaboratory.SelectedValue;
                     product.TherapeuticClass1Code = DrpTherapeuticClass1.SelectedValue;
                     product.TherapeuticClass2Code = DrpTherapeuticClass2.SelectedValue;
