@@ -143,6 +143,31 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void Product_edit_keeps_the_laboratory_when_a_new_molecule_is_added()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var r = ProductReferences();
+                // a laboratory that is not the list's first
+                var lab = Referenciel("LABORATORY", Unique("Zz Labo "));
+                var code = Unique("P");
+                NewProduct(site, code, code + " 500", r.mol, lab, r.c1, r.c2);
+                site.Get(WebUI + "Products.aspx");
+                site.Post(Click(RowButton(site, code + " 500", "ImgBtnEdit")));
+                site.Get(WebUI + "ProductsEdit.aspx");
+                // "New" in the product's molecule list shows the full list, whose "New" opens the referential panel
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpMolecule") }, { site.Name("DrpMolecule"), "NEW" } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpChimical") }, { site.Name("DrpChimical"), "NEW" } });
+                var label = Unique("Molecule ");
+                site.Post(Click(site.Name("ImgBtnReferencielSave"), new Dictionary<string, string> { { site.Name("TxtLabel"), label } }));
+                var added = Site.Scalar("select Code from Privetec_Referenciels where KeyWord = 'MOLECULE' and Label = @l", ("@l", label));
+                site.Post(Click(site.Name("ImgBtnSave")));
+                Assert.Equal(added + " " + lab, Site.Scalar("select concat_ws(' ', ChimicalCode, LaboratoryCode) from BELVONIA_Products where ProductCode = @c", ("@c", code)));
+            }
+        }
+
+        [Fact]
         public void Product_delete_is_refused_while_a_project_uses_it()
         {
             using (var site = new Site())

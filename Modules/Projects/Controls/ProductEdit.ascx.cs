@@ -396,11 +396,14 @@ namespace Modules.Projects.Controls
                     CommunManager.ReferencielsInsert("Insert", referenciel);
                     PnlNewProduct.Visible = true;
                     PnlNewReferenciel.Visible = false;
-                    // The lists are refilled after the insert so the new value is present before
-                    // the code below tries to select it.
-                    FillDrps();
+                    // Only the list that asked for the new value is refilled, so the others keep
+                    // the user's choices, and the new value is present before the code below
+                    // tries to select it.
                     if (KeyWord == "MOLECULE")
                     {
+                        Commun.FillDrpReferenciel("MOLECULE", DrpChimical);
+                        Commun.SortDrp(DrpChimical, true);
+                        Commun.AddItemToDrp(DrpChimical, "F");
                         ProductComposition productComposition = new ProductComposition();
                         productComposition.ProductCode = TxtProductCode.Text;
                         productComposition.ChimicalCode = referenciel.Code;
@@ -425,6 +428,9 @@ namespace Modules.Projects.Controls
                     }
                     else if (KeyWord == "LABORATORY")
                     {
+                        Commun.FillDrpReferenciel("LABORATORY", DrpLaboratory);
+                        Commun.SortDrp(DrpLaboratory, true);
+                        Commun.AddItemToDrp(DrpLaboratory, "M");
                         if (DrpLaboratory.Items.FindByValue(referenciel.Code) != null)
                             DrpLaboratory.SelectedValue = referenciel.Code;
                     }
