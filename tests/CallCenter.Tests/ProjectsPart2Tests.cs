@@ -168,6 +168,27 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void Product_new_keeps_the_laboratory_chosen_before_a_new_molecule_is_added()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var r = ProductReferences();
+                var lab = Referenciel("LABORATORY", Unique("Zz Labo "));
+                var code = Unique("P");
+                site.Get(WebUI + "ProductsNew.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpTherapeuticClass1") }, { site.Name("DrpTherapeuticClass1"), r.c1 }, { site.Name("DrpLaboratory"), lab } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpChimical") }, { site.Name("DrpChimical"), "NEW" } });
+                var label = Unique("Molecule ");
+                site.Post(Click(site.Name("ImgBtnReferencielSave"), new Dictionary<string, string> { { site.Name("TxtLabel"), label } }));
+                var added = Site.Scalar("select Code from Privetec_Referenciels where KeyWord = 'MOLECULE' and Label = @l", ("@l", label));
+                site.Post(Click(site.Name("ImgBtnSave"), new Dictionary<string, string> {
+                    { site.Name("TxtProductCode"), code }, { site.Name("TxtProductLabel"), code + " 500" }, { site.Name("DrpTherapeuticClass2"), r.c2 } }));
+                Assert.Equal(added + " " + lab, Site.Scalar("select concat_ws(' ', ChimicalCode, LaboratoryCode) from BELVONIA_Products where ProductCode = @c", ("@c", code)));
+            }
+        }
+
+        [Fact]
         public void Product_delete_is_refused_while_a_project_uses_it()
         {
             using (var site = new Site())

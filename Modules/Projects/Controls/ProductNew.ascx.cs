@@ -306,12 +306,13 @@ namespace Modules.Projects.Controls
                     PnlNewProduct.Visible = true;
                     PnlNewReferenciel.Visible = false;
 
-                    // Only the substance and laboratory lists are reloaded here, so a new entry
-                    // appears in those two lists at once.
-                    FillDrps();
-
+                    // Only the list that asked for the new entry is reloaded, so the other lists
+                    // keep the user's choices.
                     if (KeyWord == "MOLECULE")
                     {
+                        Objects.Commun.Commun.FillDrpReferenciel("MOLECULE", DrpChimical);
+                        Objects.Commun.Commun.SortDrp(DrpChimical, true);
+                        Objects.Commun.Commun.AddItemToDrp(DrpChimical, "F");
                         // The code is checked with FindByValue first, because assigning a value
                         // that is not in a ListControl throws ArgumentOutOfRangeException.
                         if (DrpChimical.Items.FindByValue(referenciel.Code) != null)
@@ -320,6 +321,9 @@ namespace Modules.Projects.Controls
                     else
                         if (KeyWord == "LABORATORY")
                         {
+                            Objects.Commun.Commun.FillDrpReferenciel("LABORATORY", DrpLaboratory);
+                            Objects.Commun.Commun.SortDrp(DrpLaboratory, true);
+                            Objects.Commun.Commun.AddItemToDrp(DrpLaboratory, "M");
                             if (DrpLaboratory.Items.FindByValue(referenciel.Code) != null)
                                 DrpLaboratory.SelectedValue = referenciel.Code;
                         }
