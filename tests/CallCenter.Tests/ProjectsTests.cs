@@ -593,6 +593,26 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void CancellingANewUnitKeepsTheProjectsFormat()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                // the project's format comes after another one in the list
+                var format = Unique("Zz Format ");
+                foreach (var f in new[] { Unique("Aa Format "), format })
+                    Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values ('FORMATPRODUCT', @f, @f, now(), 'admin', now(), 'admin', now())", ("@f", f));
+                Site.Scalar("update BELVONIA_Projects set FormatProduct=@f where ProjectCode=@c", ("@f", format), ("@c", code));
+                Edit(site, code);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProprtioningUnit") }, { site.Name("DrpProprtioningUnit"), "NEW" } });
+                site.Post(Click(site, "ImgBtnReferencielCancel"));
+                site.Post(Click(site, "ImgBtnSave"));
+                Assert.Equal(format, (string)Site.Scalar("select FormatProduct from BELVONIA_Projects where ProjectCode=@c", ("@c", code)));
+            }
+        }
+
+        [Fact]
         public void TheVisibilityPanelShowsTheChosenProjectsDataOfTheSelectedIntervener()
         {
             using (var site = new Site())

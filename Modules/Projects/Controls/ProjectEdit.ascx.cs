@@ -853,13 +853,13 @@ namespace Modules.Projects.Controls
         /// <param name="e"></param>
         protected void ImgBtnReferencielCancel_Click(object sender, System.Web.UI.ImageClickEventArgs e)
         {
-            // Cancelling resets both drop-downs to their first item, so the "NEW" choice that
-            // opened the panel is no longer selected.
-            if (DrpProprtioningUnit.Items.Count != 0)
+            // Cancelling resets the drop-down left on "NEW" to its first item, so the "NEW"
+            // choice that opened the panel is no longer selected; the other keeps its choice.
+            if (DrpProprtioningUnit.SelectedValue == "NEW")
             {
                 DrpProprtioningUnit.SelectedValue = DrpProprtioningUnit.Items[0].Value;
             }
-            if (DrpFormatProduct.Items.Count != 0)
+            if (DrpFormatProduct.SelectedValue == "NEW")
             {
                 DrpFormatProduct.SelectedValue = DrpFormatProduct.Items[0].Value;
             }
