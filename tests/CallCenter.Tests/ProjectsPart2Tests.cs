@@ -189,6 +189,25 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void Product_edit_keeps_the_classes_when_a_new_laboratory_is_cancelled()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var r = ProductReferences();
+                var code = Unique("P");
+                NewProduct(site, code, code + " 500", r.mol, r.lab, r.c1, r.c2);
+                site.Get(WebUI + "Products.aspx");
+                site.Post(Click(RowButton(site, code + " 500", "ImgBtnEdit")));
+                site.Get(WebUI + "ProductsEdit.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpLaboratory") }, { site.Name("DrpLaboratory"), "NEW" } });
+                site.Post(Click(site.Name("ImgBtnReferencielCancel")));
+                site.Post(Click(site.Name("ImgBtnSave"), new Dictionary<string, string> { { site.Name("DrpLaboratory"), r.lab } }));
+                Assert.Equal(r.c1 + " " + r.c2, Site.Scalar("select concat_ws(' ', TherapeuticClass1Code, TherapeuticClass2Code) from BELVONIA_Products where ProductCode = @c", ("@c", code)));
+            }
+        }
+
+        [Fact]
         public void Product_delete_is_refused_while_a_project_uses_it()
         {
             using (var site = new Site())

@@ -459,15 +459,15 @@ namespace Modules.Projects.Controls
         }
         protected void ImgBtnReferencielCancel_Click(object sender, ImageClickEventArgs e)
         {
-            // Cancelling puts each list back on its first item so that none of them stays on the
-            // "NEW" entry that opened the panel.
-            if (DrpChimical.Items.Count != 0)
+            // Cancelling puts the list left on the "NEW" entry that opened the panel back on its
+            // first item; the other lists keep their choices.
+            if (DrpChimical.SelectedValue == "NEW")
                 DrpChimical.SelectedValue = DrpChimical.Items[0].Value;
-            if (DrpLaboratory.Items.Count != 0)
+            if (DrpLaboratory.SelectedValue == "NEW")
                 DrpLaboratory.SelectedValue = DrpLaboratory.Items[0].Value;
-            if (DrpTherapeuticClass1.Items.Count != 0)
+            if (DrpTherapeuticClass1.SelectedValue == "NEW")
                 DrpTherapeuticClass1.SelectedValue = DrpTherapeuticClass1.Items[0].Value;
-            if (DrpTherapeuticClass2.Items.Count != 0)
+            if (DrpTherapeuticClass2.SelectedValue == "NEW")
                 DrpTherapeuticClass2.SelectedValue = DrpTherapeuticClass2.Items[0].Value;
             PnlNewProduct.Visible = true;
             PnlNewReferenciel.Visible = false;
