@@ -828,7 +828,7 @@ namespace Modules.Interfaces.Controls
             if (PnlPlanificationTasks.Visible == true)
             {
                 // Jumps to the last page, which is PageCount - 1, unless it is already shown.
-                if ((int)Session["SuivieTaskCurrentPageIndex"] != GVTask.PageCount - 1)
+                if (GVTask.PageCount > 0 && (int)Session["SuivieTaskCurrentPageIndex"] != GVTask.PageCount - 1)
                 {
                     Session["SuivieTaskCurrentPageIndex"] = GVTask.PageCount - 1;
                     FillPageGrid();
@@ -836,7 +836,7 @@ namespace Modules.Interfaces.Controls
             }
             else if (PnlDataErrors.Visible == true)
             {
-                if ((int)Session["DataErrorCurrentPageIndex"] != GVDataErrors.PageCount - 1)
+                if (GVDataErrors.PageCount > 0 && (int)Session["DataErrorCurrentPageIndex"] != GVDataErrors.PageCount - 1)
                 {
                     Session["DataErrorCurrentPageIndex"] = GVDataErrors.PageCount - 1;
                     FillPageGridDataErrors();
