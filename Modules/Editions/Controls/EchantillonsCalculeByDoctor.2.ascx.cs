@@ -734,6 +734,8 @@ namespace Modules.Editions.Controls
 
             dv.RowFilter = VarWhereClauseParam.ToString();
             dv.Sort = "FollowupLabel , DoctorName";
+            GVEdition.DataSource = dv;
+            GVEdition.DataBind();
 
             Int32 intno = 0;
             foreach (DataRowView dr in dv)
