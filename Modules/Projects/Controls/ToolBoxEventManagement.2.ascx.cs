@@ -133,7 +133,8 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
             string c_photoProject = c_photoPhotoProject.Substring(c_dirpathProject + 1);
 
             SPSite site = SPContext.Current.Site;
-            spWeb = site.OpenWeb();
+            if (spWeb == null)
+                spWeb = site.OpenWeb();
             SPListItem c_SPListItem = null;
             SPListItemCollection c_SPListItemCollection = default(SPListItemCollection);
 
