@@ -656,6 +656,17 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
             }
         }
     }
+
+    /// <summary>
+    /// Disposes the web that LoadMenus or Page_Load opened for this request.
+    /// </summary>
+    /// <param name="sender"></param>
+    /// <param name="e"></param>
+    protected void Page_Unload(object sender, EventArgs e)
+    {
+        if (spWeb != null)
+            spWeb.Dispose();
+    }
     #endregion
 
     #region Browser Events Handlers
