@@ -615,7 +615,8 @@ namespace Modules.Editions.Controls
             if (GVEdition.SelectedIndex + 1 < RecordsCount)
                 GVEdition.SelectedIndex = GVEdition.SelectedIndex + 1;
 
-            PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex]["PrescriptionHeaderGuid"].ToString();
+            if (RecordsCount > 0)
+                PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex]["PrescriptionHeaderGuid"].ToString();
         }
         #endregion
 
@@ -631,9 +632,13 @@ namespace Modules.Editions.Controls
 
 
 
-            // Last row of the sorted list. With 12 records this selects index 11.
-            GVEdition.SelectedIndex = RecordsCount - 1;
-            PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex]["PrescriptionHeaderGuid"].ToString();
+            // Last row of the sorted list. With 12 records this selects index 11; with none,
+            // nothing is selected or opened.
+            if (RecordsCount > 0)
+            {
+                GVEdition.SelectedIndex = RecordsCount - 1;
+                PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex]["PrescriptionHeaderGuid"].ToString();
+            }
         }
 
         #endregion
