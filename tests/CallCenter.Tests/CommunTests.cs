@@ -253,6 +253,25 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void FindScreenKeepsTheTickedRowWhenSortedByName()
+        {
+            const string Find = "InterveningFind1$";
+            var name = Unique("Tck");
+            CreateIntervening(name + "A");
+            CreateIntervening(name + "B");
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Commun/WebUI/InterveningFind.aspx");
+                site.Post(Click(Find + "ImgBtnSearch", (Find + "TxtFindName", name)));
+                Func<string> rowB = () => Regex.Matches(site.Html, "<tr.*?</tr>", RegexOptions.Singleline).Cast<Match>().Select(m => m.Value).Single(r => r.Contains(">" + name + "B<"));
+                var check = Regex.Match(rowB(), "name=\"([^\"]*chkSelect)\"").Groups[1].Value;
+                site.Post(Event(Find + "LblName", "", (check, "on")));
+                Assert.Contains("checked", Regex.Match(rowB(), "<input[^>]*chkSelect[^>]*>").Value);
+            }
+        }
+
+        [Fact]
         public void TreatmentEditNextMovesToTheNextRowOnTheSecondPage()
         {
             const string Module = "ctl00$Cph1$TreatmentKeyWordList1$lstRef", List = "ctl00$Cph2$TreatmentList1$";
@@ -412,6 +431,27 @@ namespace CallCenter.Tests
                 site.Post(Click("MessageConfirmation1$ImgBtnValidate"));
             }
             Assert.Equal(0L, Count("select count(*) " + Where, ("@k", key)));
+        }
+
+        [Fact]
+        public void DeletingAProviderAddressKeepsItsOtherAddresses()
+        {
+            var provider = Unique("Prv");
+            const string Where = "from Privetec_Addresses where FieldName = 'PROVIDER' and FieldCode = @k and AdrCode = @a";
+            foreach (var adr in new[] { "1", "2" })
+                Site.Scalar("insert into Privetec_Addresses (FieldName, FieldCode, AdrCode, CorporateName, Address, CreatedDate, ModifiedDate, LastUpdate) values ('PROVIDER', @k, @a, 'Prv', @a, now(), now(), now())",
+                    ("@k", provider), ("@a", adr));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                site.Get("Modules/Commun/WebUI/AddressEdit.aspx?FieldName=PROVIDER&FieldCode=" + provider + "&AdrCode=2&CorporateName=Prv");
+                site.Post(Click(Addr + "ImgBtnDelete"));
+                site.Get("Modules/Messages/WebUI/MessageConfirmation.aspx");
+                site.Post(Click("MessageConfirmation1$ImgBtnValidate"));
+            }
+            Assert.Equal(0L, Count("select count(*) " + Where, ("@k", provider), ("@a", "2")));
+            Assert.Equal(1L, Count("select count(*) " + Where, ("@k", provider), ("@a", "1")));
+            Site.Scalar("delete from Privetec_Addresses where FieldName = 'PROVIDER' and FieldCode = @k", ("@k", provider));
         }
 
         [Fact]

@@ -107,6 +107,30 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void ABreakSavedWithAStopRefusedStillPutsThePatientOnBreak()
+        {
+            var project = CallCenterTests.CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var patient = CallCenterTests.CreatePatient(site, project, "Blanc" + project);
+                // a care team without a doctor: the stop is refused
+                Site.Scalar("update BELVONIA_PatientResponsibilities set DoctorKey=null where ProjectCode=@p and PatientCode=@c", ("@p", project), ("@c", patient));
+                site.Get(PatientMenu(site, project, "0:1"));
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("chkBrakFlag") }, { site.Name("chkBrakFlag"), "on" } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("chkStopFlag") }, { site.Name("chkStopFlag"), "on" } });
+                var reason = Regex.Match(site.Html, "name=\"[^\"]*DrpStopLabel\"[^>]*>\\s*<option[^>]*value=\"([^\"]*)\"").Groups[1].Value;
+                TickAndSave(site, "chkStopFlag", true, ("DTPStopDate\\$txtDate", Today), ("DrpStopLabel", reason), ("chkBrakFlag", "on"), ("DTPBreakDate\\$txtDate", Today), ("TxtBreakLabel", "Voyage"));
+                Assert.Equal(1L, Events(project, patient, "4"));
+                Assert.Equal(0L, Events(project, patient, "5"));
+                // the break recorded is the patient's too
+                Assert.Equal("SUSPENDED", CallCenterTests.Patient("StatusCode", project, patient));
+                Assert.Equal("Voyage", CallCenterTests.Patient("BreakSubject", project, patient));
+                Assert.Equal("0", CallCenterTests.Patient("StopFlagCode", project, patient));
+            }
+        }
+
+        [Fact]
         public void StoppingThePatientEndsItsCareTeamAndItsCalls()
         {
             var project = CallCenterTests.CreateProject();
@@ -146,6 +170,32 @@ namespace CallCenter.Tests
                 Assert.Equal("SUSPENDED", CallCenterTests.Patient("StatusCode", project, patient));
                 Assert.Equal("Hospitalise", CallCenterTests.Patient("BreakSubject", project, patient));
                 Assert.Null(OpenFollowUps(project, patient));
+            }
+        }
+
+        [Fact]
+        public void ABreakSavedWithAStopRefusedFromTheCallStillPutsThePatientOnBreak()
+        {
+            var project = CallCenterTests.CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var patient = CallCenterTests.CreatePatient(site, project, "Roux" + project);
+                // a care team without a doctor: the stop is refused
+                Site.Scalar("update BELVONIA_PatientResponsibilities set DoctorKey=null where ProjectCode=@p and PatientCode=@c", ("@p", project), ("@c", patient));
+                CallCenterTests.OpenCall(site, project);
+                site.Post(Click(site, "ImgBtnEdit"));
+                site.Get("Modules/Projects/WebUI/" + Regex.Match(site.Html, "EditPatientFromCallCenter\\.aspx\\?[^\"'\\\\]*").Value);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("chkBrakFlag") }, { site.Name("chkBrakFlag"), "on" } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("chkStopFlag") }, { site.Name("chkStopFlag"), "on" } });
+                var reason = Regex.Match(site.Html, "name=\"[^\"]*DrpStopLabel\"[^>]*>\\s*<option[^>]*value=\"([^\"]*)\"").Groups[1].Value;
+                TickAndSave(site, "chkStopFlag", true, ("DTPStopDate\\$txtDate", Today), ("DrpStopLabel", reason), ("chkBrakFlag", "on"), ("DTPBreakDate\\$txtDate", Today), ("TxtBreakLabel", "Voyage"));
+                Assert.Equal(1L, Events(project, patient, "4"));
+                Assert.Equal(0L, Events(project, patient, "5"));
+                // the break recorded is the patient's too
+                Assert.Equal("SUSPENDED", CallCenterTests.Patient("StatusCode", project, patient));
+                Assert.Equal("Voyage", CallCenterTests.Patient("BreakSubject", project, patient));
+                Assert.Equal("0", CallCenterTests.Patient("StopFlagCode", project, patient));
             }
         }
 
@@ -354,6 +404,36 @@ namespace CallCenter.Tests
                 site.Post(With(Click(site, "ImgBtnSelectDroite"), (site.Name("LstSearchResult"), product)));
                 site.Post(Click(site, "ImgBtnCancel"));
                 Assert.Equal(0L, Convert.ToInt64(Site.Scalar("select count(*) from BELVONIA_MulticriteriaSearchResults where ProjectCode=@p and PatientCode=@c and QuestionCode=@q", ("@p", project), ("@c", patient), ("@q", question))));
+            }
+        }
+
+        [Fact]
+        public void AProductTakenOffTheSearchIsNoLongerSaved()
+        {
+            var project = CallCenterTests.CreateProject();
+            var product = "P" + project;
+            Site.Scalar("insert into BELVONIA_Products (ProductCode, ProductLabel, LaboratoryCode, CompetitorFlagCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@c, @l, '', '0', now(), 'admin', now(), 'admin', now())", ("@c", product), ("@l", "Sirop " + project));
+            var question = (1000000000 + (Guid.NewGuid().GetHashCode() & 0x3FFFFFFF) % 1000000000).ToString();
+            Site.Scalar("insert into BELVONIA_Questions (ProjectCode, QuestionCode, QuestionLabel, QuestionRequest, ResponseTypeCode, QuestionNatureCode, SelectedCode, DefaultSelectedCode, QuestionDispositionCode, DisplayedResponseNumber, QuestionTypeCode, AssociatedTreatmentCode, RequiredResponseCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @q, 'Traitement en cours', '', '8', '1', '1', '1', '1', 2, '1', '00', '0', now(), 'admin', now(), 'admin', now())", ("@p", project), ("@q", question));
+            Site.Scalar("insert into BELVONIA_FormDetails (ProjectCode, FormCode, SequenceArea, QuestionCode, SequenceQuestion, OrientationCode, VisibilityCode, QuestionVisibilityCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, '1', 1, @q, 5, '1', '1', '0', now(), 'admin', now(), 'admin', now())", ("@p", project), ("@q", question));
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var patient = CallCenterTests.CreatePatient(site, project, "Gauthier" + project);
+                CallCenterTests.OpenCall(site, project);
+                var search = Regex.Match(WebUtility.HtmlDecode(site.Html), "MulticriteriaSearch\\.aspx\\?[^\"'\\\\]*").Value;
+                site.Get("Modules/Projects/WebUI/" + search);
+                site.Post(With(Click(site, "BtnSearch"), (site.Name("TxtProductLabel"), project), (site.Name("ChkInternalProduct"), "on")));
+                site.Post(With(Click(site, "ImgBtnSelectDroite"), (site.Name("LstSearchResult"), product)));
+                site.Post(Click(site, "ImgBtnSave"));
+                Assert.Equal(product, Site.Scalar("select group_concat(ResultCode) from BELVONIA_MulticriteriaSearchResults where ProjectCode=@p and PatientCode=@c and QuestionCode=@q", ("@p", project), ("@c", patient), ("@q", question)));
+                // the search again: the saved product is taken off the selection, then saved
+                site.Get("Modules/Projects/WebUI/" + search);
+                site.Post(With(Click(site, "ImgBtnSelectGauche"), (site.Name("LstSelectedResult"), product)));
+                site.Post(Click(site, "ImgBtnSave"));
+                Assert.Equal(0L, Count("select count(*) from BELVONIA_MulticriteriaSearchResults where ProjectCode=@p and PatientCode=@c and QuestionCode=@q", ("@p", project), ("@c", patient), ("@q", question)));
+                site.Get("Modules/Projects/WebUI/" + search);
+                Assert.DoesNotContain("value=\"" + product + "\"", site.Html);
             }
         }
 

@@ -122,6 +122,92 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void Product_edit_saves_the_molecule_picked_in_the_products_molecule_list()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var r = ProductReferences();
+                var other = Referenciel("MOLECULE", Unique("Molecule "));
+                var code = Unique("P");
+                NewProduct(site, code, code + " 500", r.mol, r.lab, r.c1, r.c2);
+                Site.Scalar("insert into BELVONIA_ProductCompositions (ProductCode, ChimicalCode, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values (@p, @m, now(), 'admin', now(), 'admin', now())", ("@p", code), ("@m", other));
+                site.Get(WebUI + "Products.aspx");
+                site.Post(Click(RowButton(site, code + " 500", "ImgBtnEdit")));
+                site.Get(WebUI + "ProductsEdit.aspx");
+                // the product's own molecule list is the one shown; the second molecule is picked there
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpMolecule") }, { site.Name("DrpMolecule"), other } });
+                site.Post(Click(site.Name("ImgBtnSave")));
+                Assert.Equal(other, Site.Scalar("select ChimicalCode from BELVONIA_Products where ProductCode = @c", ("@c", code)));
+            }
+        }
+
+        [Fact]
+        public void Product_edit_keeps_the_laboratory_when_a_new_molecule_is_added()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var r = ProductReferences();
+                // a laboratory that is not the list's first
+                var lab = Referenciel("LABORATORY", Unique("Zz Labo "));
+                var code = Unique("P");
+                NewProduct(site, code, code + " 500", r.mol, lab, r.c1, r.c2);
+                site.Get(WebUI + "Products.aspx");
+                site.Post(Click(RowButton(site, code + " 500", "ImgBtnEdit")));
+                site.Get(WebUI + "ProductsEdit.aspx");
+                // "New" in the product's molecule list shows the full list, whose "New" opens the referential panel
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpMolecule") }, { site.Name("DrpMolecule"), "NEW" } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpChimical") }, { site.Name("DrpChimical"), "NEW" } });
+                var label = Unique("Molecule ");
+                site.Post(Click(site.Name("ImgBtnReferencielSave"), new Dictionary<string, string> { { site.Name("TxtLabel"), label } }));
+                var added = Site.Scalar("select Code from Privetec_Referenciels where KeyWord = 'MOLECULE' and Label = @l", ("@l", label));
+                site.Post(Click(site.Name("ImgBtnSave")));
+                Assert.Equal(added + " " + lab, Site.Scalar("select concat_ws(' ', ChimicalCode, LaboratoryCode) from BELVONIA_Products where ProductCode = @c", ("@c", code)));
+            }
+        }
+
+        [Fact]
+        public void Product_new_keeps_the_laboratory_chosen_before_a_new_molecule_is_added()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var r = ProductReferences();
+                var lab = Referenciel("LABORATORY", Unique("Zz Labo "));
+                var code = Unique("P");
+                site.Get(WebUI + "ProductsNew.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpTherapeuticClass1") }, { site.Name("DrpTherapeuticClass1"), r.c1 }, { site.Name("DrpLaboratory"), lab } });
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpChimical") }, { site.Name("DrpChimical"), "NEW" } });
+                var label = Unique("Molecule ");
+                site.Post(Click(site.Name("ImgBtnReferencielSave"), new Dictionary<string, string> { { site.Name("TxtLabel"), label } }));
+                var added = Site.Scalar("select Code from Privetec_Referenciels where KeyWord = 'MOLECULE' and Label = @l", ("@l", label));
+                site.Post(Click(site.Name("ImgBtnSave"), new Dictionary<string, string> {
+                    { site.Name("TxtProductCode"), code }, { site.Name("TxtProductLabel"), code + " 500" }, { site.Name("DrpTherapeuticClass2"), r.c2 } }));
+                Assert.Equal(added + " " + lab, Site.Scalar("select concat_ws(' ', ChimicalCode, LaboratoryCode) from BELVONIA_Products where ProductCode = @c", ("@c", code)));
+            }
+        }
+
+        [Fact]
+        public void Product_edit_keeps_the_classes_when_a_new_laboratory_is_cancelled()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var r = ProductReferences();
+                var code = Unique("P");
+                NewProduct(site, code, code + " 500", r.mol, r.lab, r.c1, r.c2);
+                site.Get(WebUI + "Products.aspx");
+                site.Post(Click(RowButton(site, code + " 500", "ImgBtnEdit")));
+                site.Get(WebUI + "ProductsEdit.aspx");
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpLaboratory") }, { site.Name("DrpLaboratory"), "NEW" } });
+                site.Post(Click(site.Name("ImgBtnReferencielCancel")));
+                site.Post(Click(site.Name("ImgBtnSave"), new Dictionary<string, string> { { site.Name("DrpLaboratory"), r.lab } }));
+                Assert.Equal(r.c1 + " " + r.c2, Site.Scalar("select concat_ws(' ', TherapeuticClass1Code, TherapeuticClass2Code) from BELVONIA_Products where ProductCode = @c", ("@c", code)));
+            }
+        }
+
+        [Fact]
         public void Product_delete_is_refused_while_a_project_uses_it()
         {
             using (var site = new Site())

@@ -570,6 +570,49 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void AUnitAddedFromTheEditKeepsTheProjectsOtherChoices()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                Func<string> choices = () => (string)Site.Scalar("select concat_ws(' ', ProductCode, ProjectManagerCode, ProportioningType, TimingFrequencyCode, FormatProduct) from BELVONIA_Projects where ProjectCode=@c", ("@c", code));
+                var before = choices();
+                Edit(site, code);
+                // "New" in the unit list opens the small referential panel; the unit is added there.
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProprtioningUnit") }, { site.Name("DrpProprtioningUnit"), "NEW" } });
+                var unit = Unique("Unit ");
+                var add = Click(site, "ImgBtnReferencielSave");
+                add[site.Name("TxtLabel")] = unit;
+                site.Post(add);
+                var added = (string)Site.Scalar("select Code from Privetec_Referenciels where KeyWord='PROPORTIONINGUNIT' and Label=@l", ("@l", unit));
+                site.Post(Click(site, "ImgBtnSave"));
+                Assert.Equal(added, (string)Site.Scalar("select ProportioningUnit from BELVONIA_Projects where ProjectCode=@c", ("@c", code)));
+                Assert.Equal(before, choices());
+            }
+        }
+
+        [Fact]
+        public void CancellingANewUnitKeepsTheProjectsFormat()
+        {
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var code = NewProject(site);
+                // the project's format comes after another one in the list
+                var format = Unique("Zz Format ");
+                foreach (var f in new[] { Unique("Aa Format "), format })
+                    Site.Scalar("insert into Privetec_Referenciels (KeyWord, Code, Label, CreatedDate, CreatedBy, ModifiedDate, ModifiedBy, LastUpdate) values ('FORMATPRODUCT', @f, @f, now(), 'admin', now(), 'admin', now())", ("@f", f));
+                Site.Scalar("update BELVONIA_Projects set FormatProduct=@f where ProjectCode=@c", ("@f", format), ("@c", code));
+                Edit(site, code);
+                site.Post(new Dictionary<string, string> { { "__EVENTTARGET", site.Name("DrpProprtioningUnit") }, { site.Name("DrpProprtioningUnit"), "NEW" } });
+                site.Post(Click(site, "ImgBtnReferencielCancel"));
+                site.Post(Click(site, "ImgBtnSave"));
+                Assert.Equal(format, (string)Site.Scalar("select FormatProduct from BELVONIA_Projects where ProjectCode=@c", ("@c", code)));
+            }
+        }
+
+        [Fact]
         public void TheVisibilityPanelShowsTheChosenProjectsDataOfTheSelectedIntervener()
         {
             using (var site = new Site())

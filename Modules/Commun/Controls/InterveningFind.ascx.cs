@@ -612,9 +612,9 @@ namespace Modules.Commun.Controls
             SortExpression = "Name";
             GVResults.PageIndex = 0;
 
-            GVResults.Bind();
-
             ChangeValueSelectedInDataBeforeDataBinding();
+
+            GVResults.Bind();
 
             GVResults.Bind();
         }
@@ -624,9 +624,9 @@ namespace Modules.Commun.Controls
             SortExpression = "FirstName";
             GVResults.PageIndex = 0;
 
-            GVResults.Bind();
-
             ChangeValueSelectedInDataBeforeDataBinding();
+
+            GVResults.Bind();
 
             GVResults.Bind();
         }
@@ -637,9 +637,9 @@ namespace Modules.Commun.Controls
             SortExpression = "Comment";
             GVResults.PageIndex = 0;
 
-            GVResults.Bind();
-
             ChangeValueSelectedInDataBeforeDataBinding();
+
+            GVResults.Bind();
 
             GVResults.Bind();
         }

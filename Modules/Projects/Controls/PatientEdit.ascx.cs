@@ -278,32 +278,33 @@ namespace Modules.Projects.Controls
                     Global_Tools.PurgeDataSetChanges(myDataset, "insert");
 
 
-                    // Parameters are added by position. The order and types must match the insert
-                    // command built by CreateSqlDataAdapterForPatient. Names are limited to 200
-                    // characters and labels and confidential info to 255.
-                    tableAdapter.InsertCommand.Parameters.Add("?", SqlDbType.Int);
-                    tableAdapter.InsertCommand.Parameters.Add("@First_Name", SqlDbType.NVarChar, 200);
-                    tableAdapter.InsertCommand.Parameters.Add("@Last_Name", SqlDbType.NVarChar, 200);
-                    tableAdapter.InsertCommand.Parameters.Add("@BirthDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@ConfidentInfo", SqlDbType.NVarChar, 255);
-                    tableAdapter.InsertCommand.Parameters.Add("@DeseaseDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@HospitalizationDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@EnterDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@BeginTreatementDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@SituationTypeID", SqlDbType.Int);
-                    tableAdapter.InsertCommand.Parameters.Add("@Sign", SqlDbType.Bit);
-                    tableAdapter.InsertCommand.Parameters.Add("@SexType", SqlDbType.Int);
-                    tableAdapter.InsertCommand.Parameters.Add("@Security", SqlDbType.Int);
-                    tableAdapter.InsertCommand.Parameters.Add("@Active", SqlDbType.Bit);
-                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Flag", SqlDbType.Bit);
-                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Label", SqlDbType.NVarChar, 255);
-                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Date", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@Break_Flag", SqlDbType.Bit);
-                    tableAdapter.InsertCommand.Parameters.Add("@Break_Label", SqlDbType.NVarChar, 255);
-                    tableAdapter.InsertCommand.Parameters.Add("@Break_BeginDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@Break_EndDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@LastUpdateDate", SqlDbType.DateTime);
-                    tableAdapter.InsertCommand.Parameters.Add("@LastUpdateUser", SqlDbType.Int);
+                    // SqlClient binds parameters by name, and Update takes each value from the
+                    // row's column named as the parameter's source column. The names and types must
+                    // match the insert command built by CreateSqlDataAdapterForPatient. Names are
+                    // limited to 200 characters and labels and confidential info to 255.
+                    tableAdapter.InsertCommand.Parameters.Add("@PK_Patient", SqlDbType.Int, 0, "PK_Patient");
+                    tableAdapter.InsertCommand.Parameters.Add("@First_Name", SqlDbType.NVarChar, 200, "First_Name");
+                    tableAdapter.InsertCommand.Parameters.Add("@Last_Name", SqlDbType.NVarChar, 200, "Last_Name");
+                    tableAdapter.InsertCommand.Parameters.Add("@BirthDate", SqlDbType.DateTime, 0, "BirthDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@ConfidentInfo", SqlDbType.NVarChar, 255, "ConfidentInfo");
+                    tableAdapter.InsertCommand.Parameters.Add("@DeseaseDate", SqlDbType.DateTime, 0, "DeseaseDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@HospitalizationDate", SqlDbType.DateTime, 0, "HospitalizationDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@EnterDate", SqlDbType.DateTime, 0, "EnterDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@BeginTreatementDate", SqlDbType.DateTime, 0, "BeginTreatementDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@SituationTypeID", SqlDbType.Int, 0, "SituationTypeID");
+                    tableAdapter.InsertCommand.Parameters.Add("@Sign", SqlDbType.Bit, 0, "Sign");
+                    tableAdapter.InsertCommand.Parameters.Add("@SexType", SqlDbType.Int, 0, "SexType");
+                    tableAdapter.InsertCommand.Parameters.Add("@Security", SqlDbType.Int, 0, "Security");
+                    tableAdapter.InsertCommand.Parameters.Add("@Active", SqlDbType.Bit, 0, "Active");
+                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Flag", SqlDbType.Bit, 0, "Stop_Flag");
+                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Label", SqlDbType.NVarChar, 255, "Stop_Label");
+                    tableAdapter.InsertCommand.Parameters.Add("@Stop_Date", SqlDbType.DateTime, 0, "Stop_Date");
+                    tableAdapter.InsertCommand.Parameters.Add("@Break_Flag", SqlDbType.Bit, 0, "Break_Flag");
+                    tableAdapter.InsertCommand.Parameters.Add("@Break_Label", SqlDbType.NVarChar, 255, "Break_Label");
+                    tableAdapter.InsertCommand.Parameters.Add("@Break_BeginDate", SqlDbType.DateTime, 0, "Break_BeginDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@Break_EndDate", SqlDbType.DateTime, 0, "Break_EndDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@LastUpdateDate", SqlDbType.DateTime, 0, "LastUpdateDate");
+                    tableAdapter.InsertCommand.Parameters.Add("@LastUpdateUser", SqlDbType.Int, 0, "LastUpdateUser");
 
 
                     // Update sends each row according to its RowState, so only rows still marked
@@ -377,31 +378,31 @@ namespace Modules.Projects.Controls
                     // runs before the parameters are added and before Update.
                     Global_Tools.PurgeDataSetChanges(myDataset, "update");
                     
-                    // Positional parameter list; it must follow the update command's placeholder
-                    // order, with the same sizes as the insert list.
-                    tableAdapter.UpdateCommand.Parameters.Add("?", SqlDbType.Int);
-                    tableAdapter.UpdateCommand.Parameters.Add("@First_Name", SqlDbType.NVarChar, 200);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Last_Name", SqlDbType.NVarChar, 200);
-                    tableAdapter.UpdateCommand.Parameters.Add("@BirthDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@ConfidentInfo", SqlDbType.NVarChar, 255);
-                    tableAdapter.UpdateCommand.Parameters.Add("@DeseaseDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@HospitalizationDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@EnterDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@BeginTreatementDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@SituationTypeID", SqlDbType.Int);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Sign", SqlDbType.Bit);
-                    tableAdapter.UpdateCommand.Parameters.Add("@SexType", SqlDbType.Int);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Security", SqlDbType.Int);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Active", SqlDbType.Bit);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Flag", SqlDbType.Bit);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Label", SqlDbType.NVarChar, 255);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Date", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Break_Flag", SqlDbType.Bit);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Break_Label", SqlDbType.NVarChar, 255);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Break_BeginDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@Break_EndDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@LastUpdateDate", SqlDbType.DateTime);
-                    tableAdapter.UpdateCommand.Parameters.Add("@LastUpdateUser", SqlDbType.Int);
+                    // Parameters bound by name, each to its source column as in create; they must
+                    // follow the update command's names, with the same sizes as the insert list.
+                    tableAdapter.UpdateCommand.Parameters.Add("@PK_Patient", SqlDbType.Int, 0, "PK_Patient");
+                    tableAdapter.UpdateCommand.Parameters.Add("@First_Name", SqlDbType.NVarChar, 200, "First_Name");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Last_Name", SqlDbType.NVarChar, 200, "Last_Name");
+                    tableAdapter.UpdateCommand.Parameters.Add("@BirthDate", SqlDbType.DateTime, 0, "BirthDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@ConfidentInfo", SqlDbType.NVarChar, 255, "ConfidentInfo");
+                    tableAdapter.UpdateCommand.Parameters.Add("@DeseaseDate", SqlDbType.DateTime, 0, "DeseaseDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@HospitalizationDate", SqlDbType.DateTime, 0, "HospitalizationDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@EnterDate", SqlDbType.DateTime, 0, "EnterDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@BeginTreatementDate", SqlDbType.DateTime, 0, "BeginTreatementDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@SituationTypeID", SqlDbType.Int, 0, "SituationTypeID");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Sign", SqlDbType.Bit, 0, "Sign");
+                    tableAdapter.UpdateCommand.Parameters.Add("@SexType", SqlDbType.Int, 0, "SexType");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Security", SqlDbType.Int, 0, "Security");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Active", SqlDbType.Bit, 0, "Active");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Flag", SqlDbType.Bit, 0, "Stop_Flag");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Label", SqlDbType.NVarChar, 255, "Stop_Label");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Stop_Date", SqlDbType.DateTime, 0, "Stop_Date");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Break_Flag", SqlDbType.Bit, 0, "Break_Flag");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Break_Label", SqlDbType.NVarChar, 255, "Break_Label");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Break_BeginDate", SqlDbType.DateTime, 0, "Break_BeginDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@Break_EndDate", SqlDbType.DateTime, 0, "Break_EndDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@LastUpdateDate", SqlDbType.DateTime, 0, "LastUpdateDate");
+                    tableAdapter.UpdateCommand.Parameters.Add("@LastUpdateUser", SqlDbType.Int, 0, "LastUpdateUser");
 
                     tableAdapter.Update(myDataset.Tables[0]);
                     Session["PatientMode"] = PatientModeEnum.navigate;
@@ -528,8 +529,9 @@ namespace Modules.Projects.Controls
             }
         }
         /// <summary>
-        /// Hides the stop and break panels on every refill. Any exception from the lookup is
-        /// swallowed, so a failed fill leaves the form as it was without any message.
+        /// Hides the stop and break panels on every refill, then shows the patient whose names
+        /// are in the name boxes. Any exception from the lookup or the fill is swallowed without
+        /// any message, leaving the fields not yet filled as they were.
         /// </summary>
         protected void FillField()
         {
@@ -550,6 +552,30 @@ namespace Modules.Projects.Controls
                 maPatient myCurrentPatient = new maPatient();
 
                 Fill_From_DataSet((DataSet)(Session["PatientDataset"]), myPr, myCurrentPatient);
+
+                // The patient found is shown in the form (a missing date as not chosen,
+                // DateTime.MinValue); with no match the form is left as it was.
+                if (!string.IsNullOrEmpty(myCurrentPatient.Last_Name))
+                {
+                    DTPBirthDate.SelectedDate = myCurrentPatient.BirthDate ?? DateTime.MinValue;
+                    TxtConfidentInfo.Text = myCurrentPatient.ConfidentInfo;
+                    DTPDeseaseDate.SelectedDate = myCurrentPatient.DeseaseDate ?? DateTime.MinValue;
+                    DTPHospitalizationDate.SelectedDate = myCurrentPatient.HospitalizationDate ?? DateTime.MinValue;
+                    DTPEnterDate.SelectedDate = myCurrentPatient.EnterDate ?? DateTime.MinValue;
+                    DTPBeginTreatementDate.SelectedDate = myCurrentPatient.BeginTreatementDate ?? DateTime.MinValue;
+                    DrpSitiation.SelectedValue = myCurrentPatient.SituationTypeID.ToString();
+                    DrpSexe.SelectedValue = myCurrentPatient.SexType.ToString();
+                    ChkSign.Checked = myCurrentPatient.Sign == true;
+                    ChkSecurity.Checked = myCurrentPatient.Security != 0;
+                    ChkActive.Checked = myCurrentPatient.Active == true;
+                    chkStopFlag.Checked = myCurrentPatient.Stop_Flag == true;
+                    DTPStopDate.SelectedDate = myCurrentPatient.Stop_Date ?? DateTime.MinValue;
+                    this.DrpStopLabel.Text = myCurrentPatient.StopLabel;
+                    chkBrakFlag.Checked = myCurrentPatient.Break_Flag == true;
+                    this.TxtBreakLabel.Text = myCurrentPatient.Break_Label;
+                    DTPBreakDate.SelectedDate = myCurrentPatient.Break_BeginDate ?? DateTime.MinValue;
+                    DTPReturnDate.SelectedDate = myCurrentPatient.Break_EndDate ?? DateTime.MinValue;
+                }
 
                 myPr = null;
 

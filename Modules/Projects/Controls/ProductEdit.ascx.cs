@@ -283,7 +283,8 @@ namespace Modules.Projects.Controls
                     product = CurrentViewList[currentindex];
                     product.ProductCode = TxtProductCode.Text;
                     product.ProductLabel = TxtProductLabel.Text;
-                    product.ChimicalCode = DrpChimical.SelectedValue;
+                    // The molecule is read from whichever of the two molecule lists is shown.
+                    product.ChimicalCode = DrpMolecule.Visible ? DrpMolecule.SelectedValue : DrpChimical.SelectedValue;
                     product.LaboratoryCode = DrpLaboratory.SelectedValue;
                     product.TherapeuticClass1Code = DrpTherapeuticClass1.SelectedValue;
                     product.TherapeuticClass2Code = DrpTherapeuticClass2.SelectedValue;
@@ -395,11 +396,14 @@ namespace Modules.Projects.Controls
                     CommunManager.ReferencielsInsert("Insert", referenciel);
                     PnlNewProduct.Visible = true;
                     PnlNewReferenciel.Visible = false;
-                    // The lists are refilled after the insert so the new value is present before
-                    // the code below tries to select it.
-                    FillDrps();
+                    // Only the list that asked for the new value is refilled, so the others keep
+                    // the user's choices, and the new value is present before the code below
+                    // tries to select it.
                     if (KeyWord == "MOLECULE")
                     {
+                        Commun.FillDrpReferenciel("MOLECULE", DrpChimical);
+                        Commun.SortDrp(DrpChimical, true);
+                        Commun.AddItemToDrp(DrpChimical, "F");
                         ProductComposition productComposition = new ProductComposition();
                         productComposition.ProductCode = TxtProductCode.Text;
                         productComposition.ChimicalCode = referenciel.Code;
@@ -424,6 +428,9 @@ namespace Modules.Projects.Controls
                     }
                     else if (KeyWord == "LABORATORY")
                     {
+                        Commun.FillDrpReferenciel("LABORATORY", DrpLaboratory);
+                        Commun.SortDrp(DrpLaboratory, true);
+                        Commun.AddItemToDrp(DrpLaboratory, "M");
                         if (DrpLaboratory.Items.FindByValue(referenciel.Code) != null)
                             DrpLaboratory.SelectedValue = referenciel.Code;
                     }
@@ -452,15 +459,15 @@ namespace Modules.Projects.Controls
         }
         protected void ImgBtnReferencielCancel_Click(object sender, ImageClickEventArgs e)
         {
-            // Cancelling puts each list back on its first item so that none of them stays on the
-            // "NEW" entry that opened the panel.
-            if (DrpChimical.Items.Count != 0)
+            // Cancelling puts the list left on the "NEW" entry that opened the panel back on its
+            // first item; the other lists keep their choices.
+            if (DrpChimical.SelectedValue == "NEW")
                 DrpChimical.SelectedValue = DrpChimical.Items[0].Value;
-            if (DrpLaboratory.Items.Count != 0)
+            if (DrpLaboratory.SelectedValue == "NEW")
                 DrpLaboratory.SelectedValue = DrpLaboratory.Items[0].Value;
-            if (DrpTherapeuticClass1.Items.Count != 0)
+            if (DrpTherapeuticClass1.SelectedValue == "NEW")
                 DrpTherapeuticClass1.SelectedValue = DrpTherapeuticClass1.Items[0].Value;
-            if (DrpTherapeuticClass2.Items.Count != 0)
+            if (DrpTherapeuticClass2.SelectedValue == "NEW")
                 DrpTherapeuticClass2.SelectedValue = DrpTherapeuticClass2.Items[0].Value;
             PnlNewProduct.Visible = true;
             PnlNewReferenciel.Visible = false;

@@ -811,11 +811,14 @@ namespace Modules.Projects.Controls
                     CommunManager.ReferencielsInsert("Insert", O);
                     PnlEditProject.Visible = true;
                     PnlNewReferenciel.Visible = false;
-                    // The lists are rebuilt so the new entry appears; FindByValue guards the
-                    // selection in case the entry is not among the loaded items.
-                    FillDrps();
+                    // Only the list that asked for the new entry is rebuilt, so the other lists
+                    // keep the user's choices; FindByValue guards the selection in case the entry
+                    // is not among the loaded items.
                     if (KeyWord == "PROPORTIONINGUNIT")
                     {
+                        Objects.Commun.Commun.FillDrpReferenciel("PROPORTIONINGUNIT", DrpProprtioningUnit);
+                        Objects.Commun.Commun.SortDrp(DrpProprtioningUnit, true);
+                        Objects.Commun.Commun.AddItemToDrp(DrpProprtioningUnit, "F");
                         if (DrpProprtioningUnit.Items.FindByValue(O.Code) != null)
                         {
                             DrpProprtioningUnit.SelectedValue = O.Code;
@@ -823,6 +826,9 @@ namespace Modules.Projects.Controls
                     }
                     else if (KeyWord == "FORMATPRODUCT")
                     {
+                        Objects.Commun.Commun.FillDrpReferenciel("FORMATPRODUCT", DrpFormatProduct);
+                        Objects.Commun.Commun.SortDrp(DrpFormatProduct, true);
+                        Objects.Commun.Commun.AddItemToDrp(DrpFormatProduct, "F");
                         if (DrpFormatProduct.Items.FindByValue(O.Code) != null)
                         {
                             DrpFormatProduct.SelectedValue = O.Code;
@@ -847,13 +853,13 @@ namespace Modules.Projects.Controls
         /// <param name="e"></param>
         protected void ImgBtnReferencielCancel_Click(object sender, System.Web.UI.ImageClickEventArgs e)
         {
-            // Cancelling resets both drop-downs to their first item, so the "NEW" choice that
-            // opened the panel is no longer selected.
-            if (DrpProprtioningUnit.Items.Count != 0)
+            // Cancelling resets the drop-down left on "NEW" to its first item, so the "NEW"
+            // choice that opened the panel is no longer selected; the other keeps its choice.
+            if (DrpProprtioningUnit.SelectedValue == "NEW")
             {
                 DrpProprtioningUnit.SelectedValue = DrpProprtioningUnit.Items[0].Value;
             }
-            if (DrpFormatProduct.Items.Count != 0)
+            if (DrpFormatProduct.SelectedValue == "NEW")
             {
                 DrpFormatProduct.SelectedValue = DrpFormatProduct.Items[0].Value;
             }

@@ -133,7 +133,8 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
             string c_photoProject = c_photoPhotoProject.Substring(c_dirpathProject + 1);
 
             SPSite site = SPContext.Current.Site;
-            spWeb = site.OpenWeb();
+            if (spWeb == null)
+                spWeb = site.OpenWeb();
             SPListItem c_SPListItem = null;
             SPListItemCollection c_SPListItemCollection = default(SPListItemCollection);
 
@@ -654,6 +655,17 @@ public partial class Modules_Projects_Controls_ToolBoxEventManagement : System.W
                 }
             }
         }
+    }
+
+    /// <summary>
+    /// Disposes the web that LoadMenus or Page_Load opened for this request.
+    /// </summary>
+    /// <param name="sender"></param>
+    /// <param name="e"></param>
+    protected void Page_Unload(object sender, EventArgs e)
+    {
+        if (spWeb != null)
+            spWeb.Dispose();
     }
     #endregion
 
