@@ -671,13 +671,13 @@ namespace Modules.Editions.Controls
             // navigation handlers. Positions in this view are used as grid indexes.
             dv.Sort = "FollowupLabel , DoctorName";
 
-            // The row position is computed as SelectedIndex + NewSelectedIndex - PageSize *
-            // PageIndex. For example, SelectedIndex 2, NewSelectedIndex 3, PageSize 10 and
-            // PageIndex 0 give position 5 in the sorted view. A row whose PrescriptionHeaderGuid
-            // is DBNull is skipped and nothing is opened.
-            if (dv[GVEdition.SelectedIndex + e.NewSelectedIndex - GVEdition.PageSize * GVEdition.PageIndex]["PrescriptionHeaderGuid"] != System.DBNull.Value)
+            // The row position is computed as NewSelectedIndex + PageSize * PageIndex. For
+            // example, NewSelectedIndex 3, PageSize 10 and PageIndex 1 give position 13 in the
+            // sorted view. A row whose PrescriptionHeaderGuid is DBNull is skipped and nothing is
+            // opened.
+            if (dv[e.NewSelectedIndex + GVEdition.PageSize * GVEdition.PageIndex]["PrescriptionHeaderGuid"] != System.DBNull.Value)
             {
-                PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex + e.NewSelectedIndex - GVEdition.PageSize * GVEdition.PageIndex]["PrescriptionHeaderGuid"].ToString();
+                PrescriptionHeaderGuid = dv[e.NewSelectedIndex + GVEdition.PageSize * GVEdition.PageIndex]["PrescriptionHeaderGuid"].ToString();
                 PnlContentNG.Visible = true;
                 this.CallServer(PrescriptionHeaderGuid, "");
             }
