@@ -504,7 +504,9 @@ namespace Modules.Editions.Controls
                 {
 
 
-                    // At the first row the index stays at 0, so the first row is opened again.
+                    // The step back starts from the found position. At the first row the index
+                    // stays at 0, so the first row is opened again.
+                    GVEdition.SelectedIndex = intno;
                     if (GVEdition.SelectedIndex != 0)
                         GVEdition.SelectedIndex = GVEdition.SelectedIndex - 1;
 
