@@ -460,12 +460,16 @@ namespace Modules.Editions.Controls
             // can be used as GVEdition.SelectedIndex.
             dv.Sort = "FollowupLabel , DoctorName";
 
+            if (dv.Count > 0)
+                PrescriptionHeaderGuid = dv[0]["PrescriptionHeaderGuid"].ToString();
+
             Int32 intno = 0;
             foreach (DataRowView dr in dv)
             {
 
-                // The loop finds the currently open prescription and selects its position. If the
-                // GUID is not in the list, the selection and the opened item stay unchanged.
+                // The loop finds the first row's prescription, taken above, and selects and opens
+                // its position 0. With an empty list the selection and the opened item stay
+                // unchanged.
                 if (PrescriptionHeaderGuid == dr["PrescriptionHeaderGuid"].ToString())
                 {
 
