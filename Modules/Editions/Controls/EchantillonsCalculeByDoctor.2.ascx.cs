@@ -622,7 +622,11 @@ namespace Modules.Editions.Controls
                 GVEdition.SelectedIndex = GVEdition.SelectedIndex + 1;
 
             if (RecordsCount > 0)
+            {
                 PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex]["PrescriptionHeaderGuid"].ToString();
+                PnlContentNG.Visible = true;
+                this.CallServer(PrescriptionHeaderGuid, "");
+            }
         }
         #endregion
 
@@ -644,6 +648,8 @@ namespace Modules.Editions.Controls
             {
                 GVEdition.SelectedIndex = RecordsCount - 1;
                 PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex]["PrescriptionHeaderGuid"].ToString();
+                PnlContentNG.Visible = true;
+                this.CallServer(PrescriptionHeaderGuid, "");
             }
         }
 
