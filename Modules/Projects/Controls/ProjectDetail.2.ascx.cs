@@ -197,12 +197,13 @@ namespace Modules.Projects.Controls
         /// <returns ></returns>
         public String RecoverVarSession(String StrKey)
         {
-            // Answers "" when there is no session table, no current index (-1) or no key. Select
-            // is given an unchecked Id filter, so DRArray[0] throws IndexOutOfRangeException when
-            // no row matches.
+            // Answers "" when there is no session table, no current index (-1), no key, or no
+            // row of the session table with the current Id.
             if ((VarSession != null) && (CurrentItemIndexSession != -1) && (StrKey != null))
             {
                 DataRow[] DRArray = VarSession.Select(Constant.StrFieldId + "=" + CurrentItemIndexSession);
+                if (DRArray.Length == 0)
+                    return "";
                 DataRow DR = DRArray[0];
                 return DR[StrKey].ToString();
 
