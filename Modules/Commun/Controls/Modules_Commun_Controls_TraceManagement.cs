@@ -596,7 +596,7 @@ namespace Modules.Commun.Controls
             }
             else
             {
-                if (GVTrace.Rows.Count < 20)
+                if (GVTrace.PageCount < 2)
                 {
                     ImgBtnPrés.Visible = false;
                     ImgBtnDebut.Visible = false;
