@@ -628,21 +628,21 @@ namespace Modules.Commun.Controls
                     }
                     if (GVTrace.PageIndex < GVTrace.PageCount - 1)
                     {
-                        ImgBtnSuiv.Visible = true;
+                        ImgBtnNextPage.Visible = true;
                         ImgBtnFin.Visible = true;
                     }
                     else
                     {
-                        ImgBtnSuiv.Visible = false;
+                        ImgBtnNextPage.Visible = false;
                         ImgBtnFin.Visible = false;
                     }
                     if (GVTrace.PageIndex <= GVTrace.PageCount - 21)
                     {
-                        ImgBtnNextPage.Visible = true;
+                        ImgBtnSuiv.Visible = true;
                     }
                     else
                     {
-                        ImgBtnNextPage.Visible = false;
+                        ImgBtnSuiv.Visible = false;
                     }
                     if (GVTrace.PageIndex == GVTrace.PageCount - 1)
                     {
