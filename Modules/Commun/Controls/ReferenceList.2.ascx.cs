@@ -15,9 +15,9 @@ namespace Modules.Commun.Controls
     public partial class Modules_Commun_Controls_ReferenceList : System.Web.UI.UserControl
     {
         /// <summary>
-        /// Wires client scripts and hover effects on every request, because attributes added in
-        /// code are not kept in view state and would be lost on postback; grid setup and the first
-        /// bind run only on the initial load.
+        /// Wires client scripts, hover effects and the grid's PageChanged handler on every request,
+        /// because attributes and handlers added in code are not kept between postbacks; grid setup
+        /// and the first bind run only on the initial load.
         /// </summary>
         protected void Page_Load(object sender, EventArgs e)
         {
@@ -28,13 +28,14 @@ namespace Modules.Commun.Controls
 
             AddSabierToControls();
 
+            // The PageChanged handler refreshes the labels after a paging button has moved the
+            // page, which happens after Page_Load's UpdateStatus.
+            GVReferences.PageChanged += new PageChangedEventHandler(GVReferences_PageChanged);
+
             if (!Page.IsPostBack)
             {
                 InitializationGlobalisation();
                 GVReferences.Indexing("Reference");
-                // The PageChanged handler is added only on the first load, so on later postbacks
-                // UpdateStatus in Page_Load is what refreshes the labels.
-                GVReferences.PageChanged += new PageChangedEventHandler(GVReferences_PageChanged);
                 // Twelve rows per page; the delete handler's step back to the previous page relies
                 // on this page size through CurrentPage.Count.
                 GVReferences.ItemsPerPage = 12;
