@@ -200,6 +200,25 @@ namespace CallCenter.Tests
         }
 
         [Fact]
+        public void SavingTheFirstOfTwoEditPopupsSavesItsOwnPatient()
+        {
+            var project = CallCenterTests.CreateProject();
+            using (var site = new Site())
+            {
+                site.SignIn();
+                var first = CallCenterTests.CreatePatient(site, project, "Blanc" + project);
+                var second = CallCenterTests.CreatePatient(site, project, "Noir" + project);
+                var popup = "Modules/Projects/WebUI/EditPatientFromCallCenter.aspx?ProjectCode=" + project + "&PatientCode=";
+                site.Get(popup + first);
+                // the second patient's pop-up, opened in the same session before the first is saved
+                site.GetBytes(popup + second);
+                site.Post(With(Click(site, "ImgBtnSave"), (site.Name("ChkSign"), "on")));
+                Assert.Equal("1", CallCenterTests.Patient("SignFlagCode", project, first));
+                Assert.Equal("Noir" + project, CallCenterTests.Patient("Name", project, second));
+            }
+        }
+
+        [Fact]
         public void DeletingAPatientWithoutAnswersAsksTheGenericConfirmation()
         {
             var project = CallCenterTests.CreateProject();

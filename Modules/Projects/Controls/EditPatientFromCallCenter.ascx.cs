@@ -82,26 +82,26 @@ namespace Modules.Projects.Controls
         {
             get
             {
-                if (Session["EPFC_ProjectCode"] != null)
+                if (ViewState["EPFC_ProjectCode"] != null)
                 {
-                    return Session["EPFC_ProjectCode"].ToString();
+                    return ViewState["EPFC_ProjectCode"].ToString();
                 }
                 else { return ""; }
             }
-            set { Session["EPFC_ProjectCode"] = value; }
+            set { ViewState["EPFC_ProjectCode"] = value; }
         }
 
         public string PatientCode
         {
             get
             {
-                if (Session["EPFC_PatientCode"] != null)
+                if (ViewState["EPFC_PatientCode"] != null)
                 {
-                    return Session["EPFC_PatientCode"].ToString();
+                    return ViewState["EPFC_PatientCode"].ToString();
                 }
                 else { return ""; }
             }
-            set { Session["EPFC_PatientCode"] = value; }
+            set { ViewState["EPFC_PatientCode"] = value; }
         }
         #endregion
         #region "Events"
