@@ -460,12 +460,16 @@ namespace Modules.Editions.Controls
             // can be used as GVEdition.SelectedIndex.
             dv.Sort = "FollowupLabel , DoctorName";
 
+            if (dv.Count > 0)
+                PrescriptionHeaderGuid = dv[0]["PrescriptionHeaderGuid"].ToString();
+
             Int32 intno = 0;
             foreach (DataRowView dr in dv)
             {
 
-                // The loop finds the currently open prescription and selects its position. If the
-                // GUID is not in the list, the selection and the opened item stay unchanged.
+                // The loop finds the first row's prescription, taken above, and selects and opens
+                // its position 0. With an empty list the selection and the opened item stay
+                // unchanged.
                 if (PrescriptionHeaderGuid == dr["PrescriptionHeaderGuid"].ToString())
                 {
 
@@ -504,7 +508,9 @@ namespace Modules.Editions.Controls
                 {
 
 
-                    // At the first row the index stays at 0, so the first row is opened again.
+                    // The step back starts from the found position. At the first row the index
+                    // stays at 0, so the first row is opened again.
+                    GVEdition.SelectedIndex = intno;
                     if (GVEdition.SelectedIndex != 0)
                         GVEdition.SelectedIndex = GVEdition.SelectedIndex - 1;
 
@@ -616,7 +622,11 @@ namespace Modules.Editions.Controls
                 GVEdition.SelectedIndex = GVEdition.SelectedIndex + 1;
 
             if (RecordsCount > 0)
+            {
                 PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex]["PrescriptionHeaderGuid"].ToString();
+                PnlContentNG.Visible = true;
+                this.CallServer(PrescriptionHeaderGuid, "");
+            }
         }
         #endregion
 
@@ -638,6 +648,8 @@ namespace Modules.Editions.Controls
             {
                 GVEdition.SelectedIndex = RecordsCount - 1;
                 PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex]["PrescriptionHeaderGuid"].ToString();
+                PnlContentNG.Visible = true;
+                this.CallServer(PrescriptionHeaderGuid, "");
             }
         }
 
@@ -671,13 +683,13 @@ namespace Modules.Editions.Controls
             // navigation handlers. Positions in this view are used as grid indexes.
             dv.Sort = "FollowupLabel , DoctorName";
 
-            // The row position is computed as SelectedIndex + NewSelectedIndex - PageSize *
-            // PageIndex. For example, SelectedIndex 2, NewSelectedIndex 3, PageSize 10 and
-            // PageIndex 0 give position 5 in the sorted view. A row whose PrescriptionHeaderGuid
-            // is DBNull is skipped and nothing is opened.
-            if (dv[GVEdition.SelectedIndex + e.NewSelectedIndex - GVEdition.PageSize * GVEdition.PageIndex]["PrescriptionHeaderGuid"] != System.DBNull.Value)
+            // The row position is computed as NewSelectedIndex + PageSize * PageIndex. For
+            // example, NewSelectedIndex 3, PageSize 10 and PageIndex 1 give position 13 in the
+            // sorted view. A row whose PrescriptionHeaderGuid is DBNull is skipped and nothing is
+            // opened.
+            if (dv[e.NewSelectedIndex + GVEdition.PageSize * GVEdition.PageIndex]["PrescriptionHeaderGuid"] != System.DBNull.Value)
             {
-                PrescriptionHeaderGuid = dv[GVEdition.SelectedIndex + e.NewSelectedIndex - GVEdition.PageSize * GVEdition.PageIndex]["PrescriptionHeaderGuid"].ToString();
+                PrescriptionHeaderGuid = dv[e.NewSelectedIndex + GVEdition.PageSize * GVEdition.PageIndex]["PrescriptionHeaderGuid"].ToString();
                 PnlContentNG.Visible = true;
                 this.CallServer(PrescriptionHeaderGuid, "");
             }
