@@ -112,11 +112,11 @@ namespace Modules.Projects.Controls
                             switch (CurrentController)
                             {
                                 case Constant.ControllerProjectsCtrName:
-                                    // This cast assumes the page is a WebForm, its MasterPageFile
+                                    // This cast assumes the page is a WebForm, its master page
                                     // is a Modules_UsersModuleControl and the first control of
                                     // ModuleHolder is this same control type; otherwise it throws
                                     // an InvalidCastException.
-                                    OldControl = (Modules_Projects_Controls_ProjectDetail)((Modules_UsersModuleControl)((WebForm)Page).MasterPageFile).ModuleHolder.Controls[0];
+                                    OldControl = (Modules_Projects_Controls_ProjectDetail)((Modules_UsersModuleControl)((WebForm)Page).Master).ModuleHolder.Controls[0];
                                     break;
                                 default:
                                     break;
